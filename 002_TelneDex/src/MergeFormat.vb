@@ -1,0 +1,3 @@
+Partial Class MergeFormat
+
+End Class

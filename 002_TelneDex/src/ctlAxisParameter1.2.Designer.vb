@@ -1,0 +1,62 @@
+Partial Class ctlAxisParameter1
+    Inherits BaseUC
+
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents Panel7 As Panel
+    Friend WithEvents Label3 As Label
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents Label1 As Label
+    Friend WithEvents btnHomeVelocity As Button
+    Friend WithEvents btnHomeTorque As Button
+    Friend WithEvents txtHomeVelocity As TextBox
+    Friend WithEvents btnMoveVelocity As Button
+    Friend WithEvents btnAcceleration As Button
+    Friend WithEvents btnTorqueLimit As Button
+    Friend WithEvents txtMoveVelocity As TextBox
+    Friend WithEvents txtAcceleration As TextBox
+    Friend WithEvents txtTorqueLimit As TextBox
+    Friend WithEvents txtHomeTorque As TextBox
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents TableLayoutPanel4 As TableLayoutPanel
+    Friend WithEvents btnConveyorStep As Button
+    Friend WithEvents btnMinimum As Button
+    Friend WithEvents txtMinimum As TextBox
+    Friend WithEvents btnMaximum As Button
+    Friend WithEvents btnCalibration As Button
+    Friend WithEvents btnToolIndex As Button
+    Friend WithEvents txtMaximum As TextBox
+    Friend WithEvents txtCalibration As TextBox
+    Friend WithEvents txtToolIndex As TextBox
+    Friend WithEvents txtConveyorStep As TextBox
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Label2 As Label
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents btnPusher As Button
+    Friend WithEvents btnBottom As Button
+    Friend WithEvents btnFront As Button
+    Friend WithEvents btnConveyor As Button
+    Friend WithEvents btnMiter As Button
+    Friend WithEvents btnTop As Button
+    Friend WithEvents btnY As Button
+    Friend WithEvents btnZ As Button
+    Friend WithEvents btnR As Button
+    Friend WithEvents btnX As Button
+    Friend WithEvents Panel9 As Panel
+    Friend WithEvents tlpBottomMenu As TableLayoutPanel
+    Public WithEvents TableLayoutPanel14 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel15 As TableLayoutPanel
+    Friend WithEvents btnUpdate As Button
+    Friend WithEvents btnCancel As Button
+    Friend WithEvents ctlMainMenuButton1 As ctlMainMenuButton
+    Friend WithEvents ctlBackButton1 As ctlBackButton
+    Friend WithEvents btnExit As Button
+
+    Friend WithEvents txtTolerance As TextBox
+    Friend WithEvents btnTolerance As Button
+    Friend WithEvents txtYOffset As TextBox
+    Friend WithEvents btnYOffset As Button
+End Class

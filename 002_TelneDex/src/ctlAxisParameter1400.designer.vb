@@ -1,0 +1,1131 @@
+Partial Class ctlAxisParameter1400
+    Inherits BaseUC
+
+    'Required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.Panel9 = New System.Windows.Forms.Panel()
+        Me.tlpBottomMenu = New System.Windows.Forms.TableLayoutPanel()
+        Me.TableLayoutPanel14 = New System.Windows.Forms.TableLayoutPanel()
+        Me.ctlBackButton1 = New TelneDex.ctlBackButton()
+        Me.TableLayoutPanel15 = New System.Windows.Forms.TableLayoutPanel()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnUpdate = New System.Windows.Forms.Button()
+        Me.ctlMainMenuButton1 = New TelneDex.ctlMainMenuButton()
+        Me.btnExit = New System.Windows.Forms.Button()
+        Me.Panel7 = New System.Windows.Forms.Panel()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.TableLayoutPanel3 = New System.Windows.Forms.TableLayoutPanel()
+        Me.btnHomeTorque = New System.Windows.Forms.Button()
+        Me.btnHomeVelocity = New System.Windows.Forms.Button()
+        Me.txtHomeVelocity = New System.Windows.Forms.TextBox()
+        Me.btnMoveVelocity = New System.Windows.Forms.Button()
+        Me.btnAcceleration = New System.Windows.Forms.Button()
+        Me.btnTorqueLimit = New System.Windows.Forms.Button()
+        Me.txtMoveVelocity = New System.Windows.Forms.TextBox()
+        Me.txtAcceleration = New System.Windows.Forms.TextBox()
+        Me.txtTorqueLimit = New System.Windows.Forms.TextBox()
+        Me.txtHomeTorque = New System.Windows.Forms.TextBox()
+        Me.txtTolerance = New System.Windows.Forms.TextBox()
+        Me.btnTolerance = New System.Windows.Forms.Button()
+        Me.Panel3 = New System.Windows.Forms.Panel()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel()
+        Me.btnConveyorStep = New System.Windows.Forms.Button()
+        Me.btnMinimum = New System.Windows.Forms.Button()
+        Me.txtMinimum = New System.Windows.Forms.TextBox()
+        Me.btnMaximum = New System.Windows.Forms.Button()
+        Me.btnCalibration = New System.Windows.Forms.Button()
+        Me.btnToolIndex = New System.Windows.Forms.Button()
+        Me.txtMaximum = New System.Windows.Forms.TextBox()
+        Me.txtCalibration = New System.Windows.Forms.TextBox()
+        Me.txtToolIndex = New System.Windows.Forms.TextBox()
+        Me.txtConveyorStep = New System.Windows.Forms.TextBox()
+        Me.txtYOffset = New System.Windows.Forms.TextBox()
+        Me.btnYOffset = New System.Windows.Forms.Button()
+        Me.Panel4 = New System.Windows.Forms.Panel()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.TableLayoutPanel5 = New System.Windows.Forms.TableLayoutPanel()
+        Me.btnDrive = New System.Windows.Forms.Button()
+        Me.btnPusher = New System.Windows.Forms.Button()
+        Me.btnY = New System.Windows.Forms.Button()
+        Me.btnZ = New System.Windows.Forms.Button()
+        Me.btnX = New System.Windows.Forms.Button()
+        Me.btnR = New System.Windows.Forms.Button()
+        Me.btnConveyor = New System.Windows.Forms.Button()
+        Me.btnMiter = New System.Windows.Forms.Button()
+        Me.btnTop = New System.Windows.Forms.Button()
+        Me.btnBack = New System.Windows.Forms.Button()
+        Me.btnFront = New System.Windows.Forms.Button()
+        Me.btnBottom = New System.Windows.Forms.Button()
+        Me.btnBevelSaw = New System.Windows.Forms.Button()
+        Me.btnGripper = New System.Windows.Forms.Button()
+        Me.btnUnloader = New System.Windows.Forms.Button()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.Panel9.SuspendLayout()
+        Me.tlpBottomMenu.SuspendLayout()
+        Me.TableLayoutPanel15.SuspendLayout()
+        Me.Panel7.SuspendLayout()
+        Me.TableLayoutPanel2.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.TableLayoutPanel3.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.TableLayoutPanel4.SuspendLayout()
+        Me.Panel4.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TableLayoutPanel5.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.ColumnCount = 1
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.Panel9, 0, 3)
+        Me.TableLayoutPanel1.Controls.Add(Me.Panel7, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel5, 0, 2)
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.TableLayoutPanel1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 4
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 41.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 146.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 74.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(1363, 943)
+        Me.TableLayoutPanel1.TabIndex = 0
+        '
+        'Panel9
+        '
+        Me.Panel9.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel9.Controls.Add(Me.tlpBottomMenu)
+        Me.Panel9.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel9.Location = New System.Drawing.Point(0, 869)
+        Me.Panel9.Margin = New System.Windows.Forms.Padding(0)
+        Me.Panel9.Name = "Panel9"
+        Me.Panel9.Size = New System.Drawing.Size(1363, 74)
+        Me.Panel9.TabIndex = 109
+        '
+        'tlpBottomMenu
+        '
+        Me.tlpBottomMenu.ColumnCount = 5
+        Me.tlpBottomMenu.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
+        Me.tlpBottomMenu.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.tlpBottomMenu.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 67.0!))
+        Me.tlpBottomMenu.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.tlpBottomMenu.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
+        Me.tlpBottomMenu.Controls.Add(Me.TableLayoutPanel14, 1, 0)
+        Me.tlpBottomMenu.Controls.Add(Me.ctlBackButton1, 0, 0)
+        Me.tlpBottomMenu.Controls.Add(Me.TableLayoutPanel15, 3, 0)
+        Me.tlpBottomMenu.Controls.Add(Me.ctlMainMenuButton1, 2, 0)
+        Me.tlpBottomMenu.Controls.Add(Me.btnExit, 4, 0)
+        Me.tlpBottomMenu.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tlpBottomMenu.Location = New System.Drawing.Point(0, 0)
+        Me.tlpBottomMenu.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.tlpBottomMenu.Name = "tlpBottomMenu"
+        Me.tlpBottomMenu.RowCount = 1
+        Me.tlpBottomMenu.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.tlpBottomMenu.Size = New System.Drawing.Size(1363, 74)
+        Me.tlpBottomMenu.TabIndex = 105
+        '
+        'TableLayoutPanel14
+        '
+        Me.TableLayoutPanel14.ColumnCount = 1
+        Me.TableLayoutPanel14.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel14.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 27.0!))
+        Me.TableLayoutPanel14.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel14.Location = New System.Drawing.Point(80, 0)
+        Me.TableLayoutPanel14.Margin = New System.Windows.Forms.Padding(0)
+        Me.TableLayoutPanel14.Name = "TableLayoutPanel14"
+        Me.TableLayoutPanel14.RowCount = 1
+        Me.TableLayoutPanel14.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel14.Size = New System.Drawing.Size(568, 74)
+        Me.TableLayoutPanel14.TabIndex = 4
+        '
+        'ctlBackButton1
+        '
+        Me.ctlBackButton1.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.ctlBackButton1.BackColor = System.Drawing.Color.Transparent
+        Me.ctlBackButton1.FloatingPanel = Nothing
+        Me.ctlBackButton1.Location = New System.Drawing.Point(11, 10)
+        Me.ctlBackButton1.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
+        Me.ctlBackButton1.Name = "ctlBackButton1"
+        Me.ctlBackButton1.Size = New System.Drawing.Size(57, 53)
+        Me.ctlBackButton1.TabIndex = 7
+        Me.ctlBackButton1.TabStop = False
+        '
+        'TableLayoutPanel15
+        '
+        Me.TableLayoutPanel15.ColumnCount = 2
+        Me.TableLayoutPanel15.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel15.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel15.Controls.Add(Me.btnCancel, 0, 0)
+        Me.TableLayoutPanel15.Controls.Add(Me.btnUpdate, 1, 0)
+        Me.TableLayoutPanel15.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel15.Location = New System.Drawing.Point(715, 0)
+        Me.TableLayoutPanel15.Margin = New System.Windows.Forms.Padding(0)
+        Me.TableLayoutPanel15.Name = "TableLayoutPanel15"
+        Me.TableLayoutPanel15.RowCount = 1
+        Me.TableLayoutPanel15.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel15.Size = New System.Drawing.Size(568, 74)
+        Me.TableLayoutPanel15.TabIndex = 5
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnCancel.BackColor = System.Drawing.Color.Red
+        Me.btnCancel.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnCancel.FlatAppearance.BorderSize = 4
+        Me.btnCancel.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCancel.ForeColor = System.Drawing.Color.White
+        Me.btnCancel.Location = New System.Drawing.Point(41, 10)
+        Me.btnCancel.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(201, 53)
+        Me.btnCancel.TabIndex = 11
+        Me.btnCancel.Text = "CANCEL"
+        Me.btnCancel.UseVisualStyleBackColor = False
+        Me.btnCancel.Visible = False
+        '
+        'btnUpdate
+        '
+        Me.btnUpdate.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnUpdate.BackColor = System.Drawing.Color.Green
+        Me.btnUpdate.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnUpdate.FlatAppearance.BorderSize = 4
+        Me.btnUpdate.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnUpdate.ForeColor = System.Drawing.Color.White
+        Me.btnUpdate.Location = New System.Drawing.Point(325, 10)
+        Me.btnUpdate.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnUpdate.Name = "btnUpdate"
+        Me.btnUpdate.Size = New System.Drawing.Size(201, 53)
+        Me.btnUpdate.TabIndex = 12
+        Me.btnUpdate.Text = "UPDATE"
+        Me.btnUpdate.UseVisualStyleBackColor = False
+        '
+        'ctlMainMenuButton1
+        '
+        Me.ctlMainMenuButton1.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.ctlMainMenuButton1.FloatingPanel = Nothing
+        Me.ctlMainMenuButton1.Location = New System.Drawing.Point(653, 10)
+        Me.ctlMainMenuButton1.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
+        Me.ctlMainMenuButton1.Name = "ctlMainMenuButton1"
+        Me.ctlMainMenuButton1.Size = New System.Drawing.Size(56, 53)
+        Me.ctlMainMenuButton1.TabIndex = 6
+        Me.ctlMainMenuButton1.TabStop = False
+        '
+        'btnExit
+        '
+        Me.btnExit.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnExit.BackColor = System.Drawing.Color.Transparent
+        Me.btnExit.BackgroundImage = My.Resources.Resources.Exit1
+        Me.btnExit.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnExit.FlatAppearance.BorderSize = 0
+        Me.btnExit.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Gray
+        Me.btnExit.FlatAppearance.MouseOverBackColor = System.Drawing.Color.LightGray
+        Me.btnExit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnExit.Location = New System.Drawing.Point(1294, 10)
+        Me.btnExit.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnExit.Name = "btnExit"
+        Me.btnExit.Size = New System.Drawing.Size(57, 53)
+        Me.btnExit.TabIndex = 3
+        Me.btnExit.TabStop = False
+        Me.btnExit.UseVisualStyleBackColor = False
+        '
+        'Panel7
+        '
+        Me.Panel7.BackColor = System.Drawing.Color.Gray
+        Me.Panel7.Controls.Add(Me.Label3)
+        Me.Panel7.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel7.Location = New System.Drawing.Point(0, 0)
+        Me.Panel7.Margin = New System.Windows.Forms.Padding(0)
+        Me.Panel7.Name = "Panel7"
+        Me.Panel7.Size = New System.Drawing.Size(1363, 41)
+        Me.Panel7.TabIndex = 10
+        '
+        'Label3
+        '
+        Me.Label3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.ForeColor = System.Drawing.Color.White
+        Me.Label3.Location = New System.Drawing.Point(0, 0)
+        Me.Label3.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(1363, 41)
+        Me.Label3.TabIndex = 1
+        Me.Label3.Text = "AXIS PARAMETER"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'TableLayoutPanel2
+        '
+        Me.TableLayoutPanel2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel2.ColumnCount = 3
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.TableLayoutPanel2.Controls.Add(Me.Panel1, 0, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.Panel2, 2, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.PictureBox1, 1, 0)
+        Me.TableLayoutPanel2.Location = New System.Drawing.Point(4, 45)
+        Me.TableLayoutPanel2.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
+        Me.TableLayoutPanel2.RowCount = 1
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(1355, 674)
+        Me.TableLayoutPanel2.TabIndex = 11
+        '
+        'Panel1
+        '
+        Me.Panel1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel1.BackColor = System.Drawing.Color.LightGray
+        Me.Panel1.Controls.Add(Me.TableLayoutPanel3)
+        Me.Panel1.Controls.Add(Me.Panel3)
+        Me.Panel1.Location = New System.Drawing.Point(4, 4)
+        Me.Panel1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(443, 666)
+        Me.Panel1.TabIndex = 5
+        '
+        'TableLayoutPanel3
+        '
+        Me.TableLayoutPanel3.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel3.BackColor = System.Drawing.Color.Silver
+        Me.TableLayoutPanel3.ColumnCount = 2
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 67.17791!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 32.82209!))
+        Me.TableLayoutPanel3.Controls.Add(Me.btnHomeTorque, 0, 4)
+        Me.TableLayoutPanel3.Controls.Add(Me.btnHomeVelocity, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.txtHomeVelocity, 1, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.btnMoveVelocity, 0, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.btnAcceleration, 0, 2)
+        Me.TableLayoutPanel3.Controls.Add(Me.btnTorqueLimit, 0, 3)
+        Me.TableLayoutPanel3.Controls.Add(Me.txtMoveVelocity, 1, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.txtAcceleration, 1, 2)
+        Me.TableLayoutPanel3.Controls.Add(Me.txtTorqueLimit, 1, 3)
+        Me.TableLayoutPanel3.Controls.Add(Me.txtHomeTorque, 1, 4)
+        Me.TableLayoutPanel3.Controls.Add(Me.txtTolerance, 1, 5)
+        Me.TableLayoutPanel3.Controls.Add(Me.btnTolerance, 0, 5)
+        Me.TableLayoutPanel3.Location = New System.Drawing.Point(4, 49)
+        Me.TableLayoutPanel3.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
+        Me.TableLayoutPanel3.RowCount = 6
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.Size = New System.Drawing.Size(435, 613)
+        Me.TableLayoutPanel3.TabIndex = 1
+        '
+        'btnHomeTorque
+        '
+        Me.btnHomeTorque.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnHomeTorque.BackColor = System.Drawing.Color.DimGray
+        Me.btnHomeTorque.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnHomeTorque.FlatAppearance.BorderSize = 4
+        Me.btnHomeTorque.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnHomeTorque.ForeColor = System.Drawing.Color.White
+        Me.btnHomeTorque.Location = New System.Drawing.Point(45, 432)
+        Me.btnHomeTorque.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnHomeTorque.Name = "btnHomeTorque"
+        Me.btnHomeTorque.Size = New System.Drawing.Size(201, 53)
+        Me.btnHomeTorque.TabIndex = 28
+        Me.btnHomeTorque.TabStop = False
+        Me.btnHomeTorque.Text = "HOME TORQUE %"
+        Me.btnHomeTorque.UseVisualStyleBackColor = False
+        '
+        'btnHomeVelocity
+        '
+        Me.btnHomeVelocity.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnHomeVelocity.BackColor = System.Drawing.Color.DimGray
+        Me.btnHomeVelocity.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnHomeVelocity.FlatAppearance.BorderSize = 4
+        Me.btnHomeVelocity.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnHomeVelocity.ForeColor = System.Drawing.Color.White
+        Me.btnHomeVelocity.Location = New System.Drawing.Point(45, 24)
+        Me.btnHomeVelocity.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnHomeVelocity.Name = "btnHomeVelocity"
+        Me.btnHomeVelocity.Size = New System.Drawing.Size(201, 53)
+        Me.btnHomeVelocity.TabIndex = 23
+        Me.btnHomeVelocity.TabStop = False
+        Me.btnHomeVelocity.Text = "HOME VELOCITY"
+        Me.btnHomeVelocity.UseVisualStyleBackColor = False
+        '
+        'txtHomeVelocity
+        '
+        Me.txtHomeVelocity.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtHomeVelocity.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtHomeVelocity.Location = New System.Drawing.Point(296, 34)
+        Me.txtHomeVelocity.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtHomeVelocity.Name = "txtHomeVelocity"
+        Me.txtHomeVelocity.Size = New System.Drawing.Size(105, 34)
+        Me.txtHomeVelocity.TabIndex = 1
+        Me.txtHomeVelocity.Text = "255.865"
+        Me.txtHomeVelocity.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'btnMoveVelocity
+        '
+        Me.btnMoveVelocity.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnMoveVelocity.BackColor = System.Drawing.Color.DimGray
+        Me.btnMoveVelocity.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnMoveVelocity.FlatAppearance.BorderSize = 4
+        Me.btnMoveVelocity.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMoveVelocity.ForeColor = System.Drawing.Color.White
+        Me.btnMoveVelocity.Location = New System.Drawing.Point(45, 126)
+        Me.btnMoveVelocity.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnMoveVelocity.Name = "btnMoveVelocity"
+        Me.btnMoveVelocity.Size = New System.Drawing.Size(201, 53)
+        Me.btnMoveVelocity.TabIndex = 25
+        Me.btnMoveVelocity.TabStop = False
+        Me.btnMoveVelocity.Text = "MOVE VELOCITY"
+        Me.btnMoveVelocity.UseVisualStyleBackColor = False
+        '
+        'btnAcceleration
+        '
+        Me.btnAcceleration.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnAcceleration.BackColor = System.Drawing.Color.DimGray
+        Me.btnAcceleration.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnAcceleration.FlatAppearance.BorderSize = 4
+        Me.btnAcceleration.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAcceleration.ForeColor = System.Drawing.Color.White
+        Me.btnAcceleration.Location = New System.Drawing.Point(45, 228)
+        Me.btnAcceleration.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnAcceleration.Name = "btnAcceleration"
+        Me.btnAcceleration.Size = New System.Drawing.Size(201, 53)
+        Me.btnAcceleration.TabIndex = 26
+        Me.btnAcceleration.TabStop = False
+        Me.btnAcceleration.Text = "ACCELERATION"
+        Me.btnAcceleration.UseVisualStyleBackColor = False
+        '
+        'btnTorqueLimit
+        '
+        Me.btnTorqueLimit.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnTorqueLimit.BackColor = System.Drawing.Color.DimGray
+        Me.btnTorqueLimit.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnTorqueLimit.FlatAppearance.BorderSize = 4
+        Me.btnTorqueLimit.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnTorqueLimit.ForeColor = System.Drawing.Color.White
+        Me.btnTorqueLimit.Location = New System.Drawing.Point(45, 330)
+        Me.btnTorqueLimit.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnTorqueLimit.Name = "btnTorqueLimit"
+        Me.btnTorqueLimit.Size = New System.Drawing.Size(201, 53)
+        Me.btnTorqueLimit.TabIndex = 27
+        Me.btnTorqueLimit.TabStop = False
+        Me.btnTorqueLimit.Text = "TORQUE LIMIT %"
+        Me.btnTorqueLimit.UseVisualStyleBackColor = False
+        '
+        'txtMoveVelocity
+        '
+        Me.txtMoveVelocity.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtMoveVelocity.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMoveVelocity.Location = New System.Drawing.Point(296, 136)
+        Me.txtMoveVelocity.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtMoveVelocity.Name = "txtMoveVelocity"
+        Me.txtMoveVelocity.Size = New System.Drawing.Size(105, 34)
+        Me.txtMoveVelocity.TabIndex = 2
+        Me.txtMoveVelocity.Text = "25.865"
+        Me.txtMoveVelocity.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtAcceleration
+        '
+        Me.txtAcceleration.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtAcceleration.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtAcceleration.Location = New System.Drawing.Point(296, 238)
+        Me.txtAcceleration.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtAcceleration.Name = "txtAcceleration"
+        Me.txtAcceleration.Size = New System.Drawing.Size(105, 34)
+        Me.txtAcceleration.TabIndex = 3
+        Me.txtAcceleration.Text = "25.865"
+        Me.txtAcceleration.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtTorqueLimit
+        '
+        Me.txtTorqueLimit.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtTorqueLimit.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTorqueLimit.Location = New System.Drawing.Point(296, 340)
+        Me.txtTorqueLimit.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtTorqueLimit.Name = "txtTorqueLimit"
+        Me.txtTorqueLimit.Size = New System.Drawing.Size(105, 34)
+        Me.txtTorqueLimit.TabIndex = 4
+        Me.txtTorqueLimit.Text = "25.865"
+        Me.txtTorqueLimit.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtHomeTorque
+        '
+        Me.txtHomeTorque.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtHomeTorque.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtHomeTorque.Location = New System.Drawing.Point(296, 442)
+        Me.txtHomeTorque.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtHomeTorque.Name = "txtHomeTorque"
+        Me.txtHomeTorque.Size = New System.Drawing.Size(105, 34)
+        Me.txtHomeTorque.TabIndex = 5
+        Me.txtHomeTorque.Text = "25.865"
+        Me.txtHomeTorque.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtTolerance
+        '
+        Me.txtTolerance.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtTolerance.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTolerance.Location = New System.Drawing.Point(296, 544)
+        Me.txtTolerance.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtTolerance.Name = "txtTolerance"
+        Me.txtTolerance.Size = New System.Drawing.Size(105, 34)
+        Me.txtTolerance.TabIndex = 30
+        Me.txtTolerance.Text = "0"
+        Me.txtTolerance.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'btnTolerance
+        '
+        Me.btnTolerance.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnTolerance.BackColor = System.Drawing.Color.DimGray
+        Me.btnTolerance.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnTolerance.FlatAppearance.BorderSize = 4
+        Me.btnTolerance.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnTolerance.ForeColor = System.Drawing.Color.White
+        Me.btnTolerance.Location = New System.Drawing.Point(45, 535)
+        Me.btnTolerance.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnTolerance.Name = "btnTolerance"
+        Me.btnTolerance.Size = New System.Drawing.Size(201, 53)
+        Me.btnTolerance.TabIndex = 29
+        Me.btnTolerance.TabStop = False
+        Me.btnTolerance.Text = "TOLERANCE (+/-)"
+        Me.btnTolerance.UseVisualStyleBackColor = False
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.SystemColors.ControlDarkDark
+        Me.Panel3.Controls.Add(Me.Label1)
+        Me.Panel3.Location = New System.Drawing.Point(-3, 0)
+        Me.Panel3.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(444, 42)
+        Me.Panel3.TabIndex = 0
+        '
+        'Label1
+        '
+        Me.Label1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.White
+        Me.Label1.Location = New System.Drawing.Point(0, 0)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(444, 42)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "MOTION PARAMETERS"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Panel2
+        '
+        Me.Panel2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel2.BackColor = System.Drawing.Color.LightGray
+        Me.Panel2.Controls.Add(Me.TableLayoutPanel4)
+        Me.Panel2.Controls.Add(Me.Panel4)
+        Me.Panel2.Location = New System.Drawing.Point(906, 4)
+        Me.Panel2.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(445, 666)
+        Me.Panel2.TabIndex = 6
+        '
+        'TableLayoutPanel4
+        '
+        Me.TableLayoutPanel4.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel4.BackColor = System.Drawing.Color.Silver
+        Me.TableLayoutPanel4.ColumnCount = 2
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 70.0!))
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 30.0!))
+        Me.TableLayoutPanel4.Controls.Add(Me.btnConveyorStep, 0, 4)
+        Me.TableLayoutPanel4.Controls.Add(Me.btnMinimum, 0, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.txtMinimum, 1, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.btnMaximum, 0, 1)
+        Me.TableLayoutPanel4.Controls.Add(Me.btnCalibration, 0, 2)
+        Me.TableLayoutPanel4.Controls.Add(Me.btnToolIndex, 0, 3)
+        Me.TableLayoutPanel4.Controls.Add(Me.txtMaximum, 1, 1)
+        Me.TableLayoutPanel4.Controls.Add(Me.txtCalibration, 1, 2)
+        Me.TableLayoutPanel4.Controls.Add(Me.txtToolIndex, 1, 3)
+        Me.TableLayoutPanel4.Controls.Add(Me.txtConveyorStep, 1, 4)
+        Me.TableLayoutPanel4.Controls.Add(Me.txtYOffset, 1, 5)
+        Me.TableLayoutPanel4.Controls.Add(Me.btnYOffset, 0, 5)
+        Me.TableLayoutPanel4.Location = New System.Drawing.Point(4, 49)
+        Me.TableLayoutPanel4.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
+        Me.TableLayoutPanel4.RowCount = 6
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel4.Size = New System.Drawing.Size(437, 613)
+        Me.TableLayoutPanel4.TabIndex = 1
+        '
+        'btnConveyorStep
+        '
+        Me.btnConveyorStep.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnConveyorStep.BackColor = System.Drawing.Color.DimGray
+        Me.btnConveyorStep.Enabled = False
+        Me.btnConveyorStep.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnConveyorStep.FlatAppearance.BorderSize = 4
+        Me.btnConveyorStep.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnConveyorStep.ForeColor = System.Drawing.Color.White
+        Me.btnConveyorStep.Location = New System.Drawing.Point(52, 432)
+        Me.btnConveyorStep.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnConveyorStep.Name = "btnConveyorStep"
+        Me.btnConveyorStep.Size = New System.Drawing.Size(201, 53)
+        Me.btnConveyorStep.TabIndex = 28
+        Me.btnConveyorStep.TabStop = False
+        Me.btnConveyorStep.Text = "CONVEYOR STEP"
+        Me.btnConveyorStep.UseVisualStyleBackColor = False
+        '
+        'btnMinimum
+        '
+        Me.btnMinimum.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnMinimum.BackColor = System.Drawing.Color.DimGray
+        Me.btnMinimum.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnMinimum.FlatAppearance.BorderSize = 4
+        Me.btnMinimum.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMinimum.ForeColor = System.Drawing.Color.White
+        Me.btnMinimum.Location = New System.Drawing.Point(52, 24)
+        Me.btnMinimum.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnMinimum.Name = "btnMinimum"
+        Me.btnMinimum.Size = New System.Drawing.Size(201, 53)
+        Me.btnMinimum.TabIndex = 23
+        Me.btnMinimum.TabStop = False
+        Me.btnMinimum.Text = "MINIMUM"
+        Me.btnMinimum.UseVisualStyleBackColor = False
+        '
+        'txtMinimum
+        '
+        Me.txtMinimum.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtMinimum.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMinimum.Location = New System.Drawing.Point(309, 34)
+        Me.txtMinimum.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtMinimum.Name = "txtMinimum"
+        Me.txtMinimum.Size = New System.Drawing.Size(105, 34)
+        Me.txtMinimum.TabIndex = 6
+        Me.txtMinimum.Text = "25.865"
+        Me.txtMinimum.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'btnMaximum
+        '
+        Me.btnMaximum.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnMaximum.BackColor = System.Drawing.Color.DimGray
+        Me.btnMaximum.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnMaximum.FlatAppearance.BorderSize = 4
+        Me.btnMaximum.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMaximum.ForeColor = System.Drawing.Color.White
+        Me.btnMaximum.Location = New System.Drawing.Point(52, 126)
+        Me.btnMaximum.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnMaximum.Name = "btnMaximum"
+        Me.btnMaximum.Size = New System.Drawing.Size(201, 53)
+        Me.btnMaximum.TabIndex = 25
+        Me.btnMaximum.TabStop = False
+        Me.btnMaximum.Text = "MAXIMUM"
+        Me.btnMaximum.UseVisualStyleBackColor = False
+        '
+        'btnCalibration
+        '
+        Me.btnCalibration.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnCalibration.BackColor = System.Drawing.Color.DimGray
+        Me.btnCalibration.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnCalibration.FlatAppearance.BorderSize = 4
+        Me.btnCalibration.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCalibration.ForeColor = System.Drawing.Color.White
+        Me.btnCalibration.Location = New System.Drawing.Point(52, 228)
+        Me.btnCalibration.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnCalibration.Name = "btnCalibration"
+        Me.btnCalibration.Size = New System.Drawing.Size(201, 53)
+        Me.btnCalibration.TabIndex = 26
+        Me.btnCalibration.TabStop = False
+        Me.btnCalibration.Text = "CALIBRATION"
+        Me.btnCalibration.UseVisualStyleBackColor = False
+        '
+        'btnToolIndex
+        '
+        Me.btnToolIndex.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnToolIndex.BackColor = System.Drawing.Color.DimGray
+        Me.btnToolIndex.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnToolIndex.FlatAppearance.BorderSize = 4
+        Me.btnToolIndex.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnToolIndex.ForeColor = System.Drawing.Color.White
+        Me.btnToolIndex.Location = New System.Drawing.Point(52, 330)
+        Me.btnToolIndex.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnToolIndex.Name = "btnToolIndex"
+        Me.btnToolIndex.Size = New System.Drawing.Size(201, 53)
+        Me.btnToolIndex.TabIndex = 27
+        Me.btnToolIndex.TabStop = False
+        Me.btnToolIndex.Text = "TOOL INDEX"
+        Me.btnToolIndex.UseVisualStyleBackColor = False
+        '
+        'txtMaximum
+        '
+        Me.txtMaximum.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtMaximum.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMaximum.Location = New System.Drawing.Point(309, 136)
+        Me.txtMaximum.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtMaximum.Name = "txtMaximum"
+        Me.txtMaximum.Size = New System.Drawing.Size(105, 34)
+        Me.txtMaximum.TabIndex = 7
+        Me.txtMaximum.Text = "25.865"
+        Me.txtMaximum.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtCalibration
+        '
+        Me.txtCalibration.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtCalibration.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCalibration.Location = New System.Drawing.Point(309, 238)
+        Me.txtCalibration.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtCalibration.Name = "txtCalibration"
+        Me.txtCalibration.Size = New System.Drawing.Size(105, 34)
+        Me.txtCalibration.TabIndex = 8
+        Me.txtCalibration.Text = "25.865"
+        Me.txtCalibration.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtToolIndex
+        '
+        Me.txtToolIndex.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtToolIndex.Enabled = False
+        Me.txtToolIndex.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtToolIndex.Location = New System.Drawing.Point(309, 340)
+        Me.txtToolIndex.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtToolIndex.Name = "txtToolIndex"
+        Me.txtToolIndex.Size = New System.Drawing.Size(105, 34)
+        Me.txtToolIndex.TabIndex = 9
+        Me.txtToolIndex.Text = "25.865"
+        Me.txtToolIndex.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtConveyorStep
+        '
+        Me.txtConveyorStep.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtConveyorStep.Enabled = False
+        Me.txtConveyorStep.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtConveyorStep.Location = New System.Drawing.Point(309, 442)
+        Me.txtConveyorStep.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtConveyorStep.Name = "txtConveyorStep"
+        Me.txtConveyorStep.Size = New System.Drawing.Size(105, 34)
+        Me.txtConveyorStep.TabIndex = 10
+        Me.txtConveyorStep.Text = "0"
+        Me.txtConveyorStep.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtYOffset
+        '
+        Me.txtYOffset.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtYOffset.Enabled = False
+        Me.txtYOffset.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtYOffset.Location = New System.Drawing.Point(309, 544)
+        Me.txtYOffset.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txtYOffset.Name = "txtYOffset"
+        Me.txtYOffset.Size = New System.Drawing.Size(105, 34)
+        Me.txtYOffset.TabIndex = 30
+        Me.txtYOffset.Text = "0"
+        Me.txtYOffset.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtYOffset.Visible = False
+        '
+        'btnYOffset
+        '
+        Me.btnYOffset.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnYOffset.BackColor = System.Drawing.Color.DimGray
+        Me.btnYOffset.Enabled = False
+        Me.btnYOffset.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnYOffset.FlatAppearance.BorderSize = 4
+        Me.btnYOffset.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnYOffset.ForeColor = System.Drawing.Color.White
+        Me.btnYOffset.Location = New System.Drawing.Point(52, 535)
+        Me.btnYOffset.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnYOffset.Name = "btnYOffset"
+        Me.btnYOffset.Size = New System.Drawing.Size(201, 53)
+        Me.btnYOffset.TabIndex = 29
+        Me.btnYOffset.TabStop = False
+        Me.btnYOffset.Text = "Y-OFFSET"
+        Me.btnYOffset.UseVisualStyleBackColor = False
+        Me.btnYOffset.Visible = False
+        '
+        'Panel4
+        '
+        Me.Panel4.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel4.BackColor = System.Drawing.SystemColors.ControlDarkDark
+        Me.Panel4.Controls.Add(Me.Label2)
+        Me.Panel4.Location = New System.Drawing.Point(-32, 0)
+        Me.Panel4.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.Panel4.Name = "Panel4"
+        Me.Panel4.Size = New System.Drawing.Size(477, 42)
+        Me.Panel4.TabIndex = 0
+        '
+        'Label2
+        '
+        Me.Label2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.White
+        Me.Label2.Location = New System.Drawing.Point(0, 0)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(477, 42)
+        Me.Label2.TabIndex = 0
+        Me.Label2.Text = "POSITION DIMENSIONS"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PictureBox1.BackColor = System.Drawing.Color.White
+        Me.PictureBox1.Image = My.Resources.Resources.RF345_500_R2
+        Me.PictureBox1.Location = New System.Drawing.Point(455, 4)
+        Me.PictureBox1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(443, 666)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox1.TabIndex = 7
+        Me.PictureBox1.TabStop = False
+        '
+        'TableLayoutPanel5
+        '
+        Me.TableLayoutPanel5.BackColor = System.Drawing.Color.Silver
+        Me.TableLayoutPanel5.ColumnCount = 8
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.49918!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.49918!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.49918!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.49918!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.49918!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.49918!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.50328!))
+        Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.50167!))
+        Me.TableLayoutPanel5.Controls.Add(Me.btnDrive, 5, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnPusher, 0, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnY, 2, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnZ, 3, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnX, 1, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnR, 4, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnConveyor, 7, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnMiter, 5, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnTop, 1, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnBack, 4, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnFront, 2, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnBottom, 3, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnBevelSaw, 6, 1)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnGripper, 0, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.btnUnloader, 7, 0)
+        Me.TableLayoutPanel5.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel5.Location = New System.Drawing.Point(5, 728)
+        Me.TableLayoutPanel5.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
+        Me.TableLayoutPanel5.Name = "TableLayoutPanel5"
+        Me.TableLayoutPanel5.RowCount = 2
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
+        Me.TableLayoutPanel5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
+        Me.TableLayoutPanel5.Size = New System.Drawing.Size(1353, 136)
+        Me.TableLayoutPanel5.TabIndex = 12
+        '
+        'btnDrive
+        '
+        Me.btnDrive.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnDrive.BackColor = System.Drawing.Color.DimGray
+        Me.btnDrive.Enabled = False
+        Me.btnDrive.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnDrive.FlatAppearance.BorderSize = 4
+        Me.btnDrive.Font = New System.Drawing.Font("Arial Rounded MT Bold", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnDrive.ForeColor = System.Drawing.Color.White
+        Me.btnDrive.Location = New System.Drawing.Point(850, 5)
+        Me.btnDrive.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
+        Me.btnDrive.Name = "btnDrive"
+        Me.btnDrive.Size = New System.Drawing.Size(159, 58)
+        Me.btnDrive.TabIndex = 40
+        Me.btnDrive.TabStop = False
+        Me.btnDrive.Text = "SAW DRIVE"
+        Me.btnDrive.UseVisualStyleBackColor = False
+        '
+        'btnPusher
+        '
+        Me.btnPusher.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnPusher.BackColor = System.Drawing.Color.DimGray
+        Me.btnPusher.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnPusher.FlatAppearance.BorderSize = 4
+        Me.btnPusher.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPusher.ForeColor = System.Drawing.Color.White
+        Me.btnPusher.Location = New System.Drawing.Point(4, 75)
+        Me.btnPusher.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnPusher.Name = "btnPusher"
+        Me.btnPusher.Size = New System.Drawing.Size(160, 53)
+        Me.btnPusher.TabIndex = 38
+        Me.btnPusher.TabStop = False
+        Me.btnPusher.Text = "PUSHER"
+        Me.btnPusher.UseVisualStyleBackColor = False
+        '
+        'btnY
+        '
+        Me.btnY.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnY.BackColor = System.Drawing.Color.DimGray
+        Me.btnY.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnY.FlatAppearance.BorderSize = 4
+        Me.btnY.Font = New System.Drawing.Font("Arial Rounded MT Bold", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnY.ForeColor = System.Drawing.Color.White
+        Me.btnY.Location = New System.Drawing.Point(384, 5)
+        Me.btnY.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
+        Me.btnY.Name = "btnY"
+        Me.btnY.Size = New System.Drawing.Size(77, 58)
+        Me.btnY.TabIndex = 29
+        Me.btnY.TabStop = False
+        Me.btnY.Text = "Y"
+        Me.btnY.UseVisualStyleBackColor = False
+        '
+        'btnZ
+        '
+        Me.btnZ.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnZ.BackColor = System.Drawing.Color.DimGray
+        Me.btnZ.Enabled = False
+        Me.btnZ.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnZ.FlatAppearance.BorderSize = 4
+        Me.btnZ.Font = New System.Drawing.Font("Arial Rounded MT Bold", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnZ.ForeColor = System.Drawing.Color.White
+        Me.btnZ.Location = New System.Drawing.Point(553, 4)
+        Me.btnZ.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnZ.Name = "btnZ"
+        Me.btnZ.Size = New System.Drawing.Size(77, 60)
+        Me.btnZ.TabIndex = 33
+        Me.btnZ.TabStop = False
+        Me.btnZ.Text = "Z"
+        Me.btnZ.UseVisualStyleBackColor = False
+        '
+        'btnX
+        '
+        Me.btnX.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnX.BackColor = System.Drawing.Color.DimGray
+        Me.btnX.Enabled = False
+        Me.btnX.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnX.FlatAppearance.BorderSize = 4
+        Me.btnX.Font = New System.Drawing.Font("Arial Rounded MT Bold", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnX.ForeColor = System.Drawing.Color.White
+        Me.btnX.Location = New System.Drawing.Point(215, 4)
+        Me.btnX.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnX.Name = "btnX"
+        Me.btnX.Size = New System.Drawing.Size(77, 60)
+        Me.btnX.TabIndex = 30
+        Me.btnX.TabStop = False
+        Me.btnX.Text = "X"
+        Me.btnX.UseVisualStyleBackColor = False
+        '
+        'btnR
+        '
+        Me.btnR.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnR.BackColor = System.Drawing.Color.DimGray
+        Me.btnR.Enabled = False
+        Me.btnR.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnR.FlatAppearance.BorderSize = 4
+        Me.btnR.Font = New System.Drawing.Font("Arial Rounded MT Bold", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnR.ForeColor = System.Drawing.Color.White
+        Me.btnR.Location = New System.Drawing.Point(722, 4)
+        Me.btnR.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnR.Name = "btnR"
+        Me.btnR.Size = New System.Drawing.Size(77, 60)
+        Me.btnR.TabIndex = 31
+        Me.btnR.TabStop = False
+        Me.btnR.Text = "R"
+        Me.btnR.UseVisualStyleBackColor = False
+        '
+        'btnConveyor
+        '
+        Me.btnConveyor.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnConveyor.BackColor = System.Drawing.Color.DimGray
+        Me.btnConveyor.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnConveyor.FlatAppearance.BorderSize = 4
+        Me.btnConveyor.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnConveyor.ForeColor = System.Drawing.Color.White
+        Me.btnConveyor.Location = New System.Drawing.Point(1187, 75)
+        Me.btnConveyor.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnConveyor.Name = "btnConveyor"
+        Me.btnConveyor.Size = New System.Drawing.Size(162, 53)
+        Me.btnConveyor.TabIndex = 35
+        Me.btnConveyor.TabStop = False
+        Me.btnConveyor.Text = "CONVEYOR"
+        Me.btnConveyor.UseVisualStyleBackColor = False
+        '
+        'btnMiter
+        '
+        Me.btnMiter.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnMiter.BackColor = System.Drawing.Color.DimGray
+        Me.btnMiter.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnMiter.FlatAppearance.BorderSize = 4
+        Me.btnMiter.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMiter.ForeColor = System.Drawing.Color.White
+        Me.btnMiter.Location = New System.Drawing.Point(849, 75)
+        Me.btnMiter.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnMiter.Name = "btnMiter"
+        Me.btnMiter.Size = New System.Drawing.Size(160, 53)
+        Me.btnMiter.TabIndex = 34
+        Me.btnMiter.TabStop = False
+        Me.btnMiter.Text = "MITER SAW"
+        Me.btnMiter.UseVisualStyleBackColor = False
+        '
+        'btnTop
+        '
+        Me.btnTop.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnTop.BackColor = System.Drawing.Color.DimGray
+        Me.btnTop.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnTop.FlatAppearance.BorderSize = 4
+        Me.btnTop.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnTop.ForeColor = System.Drawing.Color.White
+        Me.btnTop.Location = New System.Drawing.Point(173, 75)
+        Me.btnTop.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnTop.Name = "btnTop"
+        Me.btnTop.Size = New System.Drawing.Size(160, 53)
+        Me.btnTop.TabIndex = 32
+        Me.btnTop.TabStop = False
+        Me.btnTop.Text = "TOP FAB"
+        Me.btnTop.UseVisualStyleBackColor = False
+        '
+        'btnBack
+        '
+        Me.btnBack.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnBack.BackColor = System.Drawing.Color.DimGray
+        Me.btnBack.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnBack.FlatAppearance.BorderSize = 4
+        Me.btnBack.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBack.ForeColor = System.Drawing.Color.White
+        Me.btnBack.Location = New System.Drawing.Point(680, 75)
+        Me.btnBack.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnBack.Name = "btnBack"
+        Me.btnBack.Size = New System.Drawing.Size(160, 53)
+        Me.btnBack.TabIndex = 39
+        Me.btnBack.TabStop = False
+        Me.btnBack.Text = "BACK FAB"
+        Me.btnBack.UseVisualStyleBackColor = False
+        '
+        'btnFront
+        '
+        Me.btnFront.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnFront.BackColor = System.Drawing.Color.DimGray
+        Me.btnFront.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnFront.FlatAppearance.BorderSize = 4
+        Me.btnFront.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnFront.ForeColor = System.Drawing.Color.White
+        Me.btnFront.Location = New System.Drawing.Point(342, 75)
+        Me.btnFront.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnFront.Name = "btnFront"
+        Me.btnFront.Size = New System.Drawing.Size(160, 53)
+        Me.btnFront.TabIndex = 36
+        Me.btnFront.TabStop = False
+        Me.btnFront.Text = "FRONT FAB"
+        Me.btnFront.UseVisualStyleBackColor = False
+        '
+        'btnBottom
+        '
+        Me.btnBottom.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnBottom.BackColor = System.Drawing.Color.DimGray
+        Me.btnBottom.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnBottom.FlatAppearance.BorderSize = 4
+        Me.btnBottom.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBottom.ForeColor = System.Drawing.Color.White
+        Me.btnBottom.Location = New System.Drawing.Point(511, 75)
+        Me.btnBottom.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnBottom.Name = "btnBottom"
+        Me.btnBottom.Size = New System.Drawing.Size(160, 53)
+        Me.btnBottom.TabIndex = 37
+        Me.btnBottom.TabStop = False
+        Me.btnBottom.Text = "BOTTOM FAB"
+        Me.btnBottom.UseVisualStyleBackColor = False
+        '
+        'btnBevelSaw
+        '
+        Me.btnBevelSaw.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnBevelSaw.BackColor = System.Drawing.Color.DimGray
+        Me.btnBevelSaw.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnBevelSaw.FlatAppearance.BorderSize = 4
+        Me.btnBevelSaw.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBevelSaw.ForeColor = System.Drawing.Color.White
+        Me.btnBevelSaw.Location = New System.Drawing.Point(1018, 75)
+        Me.btnBevelSaw.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnBevelSaw.Name = "btnBevelSaw"
+        Me.btnBevelSaw.Size = New System.Drawing.Size(160, 53)
+        Me.btnBevelSaw.TabIndex = 41
+        Me.btnBevelSaw.TabStop = False
+        Me.btnBevelSaw.Text = "BEVEL SAW"
+        Me.btnBevelSaw.UseVisualStyleBackColor = False
+        '
+        'btnGripper
+        '
+        Me.btnGripper.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnGripper.BackColor = System.Drawing.Color.DimGray
+        Me.btnGripper.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.btnGripper.FlatAppearance.BorderSize = 4
+        Me.btnGripper.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnGripper.ForeColor = System.Drawing.Color.White
+        Me.btnGripper.Location = New System.Drawing.Point(5, 5)
+        Me.btnGripper.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
+        Me.btnGripper.Name = "btnGripper"
+        Me.btnGripper.Size = New System.Drawing.Size(159, 58)
+        Me.btnGripper.TabIndex = 42
+        Me.btnGripper.TabStop = False
+        Me.btnGripper.Text = "GRIPPER"
+        Me.btnGripper.UseVisualStyleBackColor = False
+        '
+        'btnUnloader
+        '
+        Me.btnUnloader.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.btnUnloader.BackColor = System.Drawing.Color.DimGray
+        Me.btnUnloader.Font = New System.Drawing.Font("Arial Rounded MT Bold", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnUnloader.ForeColor = System.Drawing.Color.White
+        Me.btnUnloader.Location = New System.Drawing.Point(1187, 4)
+        Me.btnUnloader.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btnUnloader.Name = "btnUnloader"
+        Me.btnUnloader.Size = New System.Drawing.Size(162, 60)
+        Me.btnUnloader.TabIndex = 44
+        Me.btnUnloader.Text = "UNLOADER"
+        Me.btnUnloader.UseVisualStyleBackColor = False
+        '
+        'ctlAxisParameter1400
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.MaximumSize = New System.Drawing.Size(1365, 945)
+        Me.MinimumSize = New System.Drawing.Size(853, 590)
+        Me.Name = "ctlAxisParameter1400"
+        Me.Size = New System.Drawing.Size(1363, 943)
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.Panel9.ResumeLayout(False)
+        Me.tlpBottomMenu.ResumeLayout(False)
+        Me.TableLayoutPanel15.ResumeLayout(False)
+        Me.Panel7.ResumeLayout(False)
+        Me.TableLayoutPanel2.ResumeLayout(False)
+        Me.Panel1.ResumeLayout(False)
+        Me.TableLayoutPanel3.ResumeLayout(False)
+        Me.TableLayoutPanel3.PerformLayout()
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel2.ResumeLayout(False)
+        Me.TableLayoutPanel4.ResumeLayout(False)
+        Me.TableLayoutPanel4.PerformLayout()
+        Me.Panel4.ResumeLayout(False)
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TableLayoutPanel5.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

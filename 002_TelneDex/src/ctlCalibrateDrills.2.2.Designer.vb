@@ -1,0 +1,5 @@
+Partial Class ctlCalibrateDrills
+    Inherits BaseUC
+
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ctlFabTestNew
+    Inherits BaseUC
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ctlJogAxis1400
+    Inherits BaseUC
+
+End Class

@@ -1,0 +1,28 @@
+Partial Public Class ctlJogAxis1400
+    Inherits BaseUC
+
+    ''' <summary>
+    ''' Runs once when the panel loads. It registers this panel as the current jog screen and then
+    ''' fills its values.
+    ''' </summary>
+    Private Sub ctlJog2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Any error in registering or in LoadScreen jumps to L0. It is reported there and does not
+        ' propagate out of the Load event.
+        On Error GoTo L0
+
+        ' This is set before LoadScreen, so the global refers to this panel even if LoadScreen
+        ' fails partway through.
+        CurctlJogAxis1400 = Me
+
+        LoadScreen()
+
+        Exit Sub
+L0:
+        ' After the error is displayed, the handler exits and the panel stays open with whatever
+        ' values were filled.
+        SafelyDisplayError(Err.Description, "")
+        Exit Sub
+        Resume
+    End Sub
+
+End Class

@@ -1,0 +1,62 @@
+Partial Class ctlJogAxis1400
+    Inherits TelneDex.BaseUC
+
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblAnglePos As System.Windows.Forms.TextBox
+    Friend WithEvents btnAngleNeg As System.Windows.Forms.Button
+    Friend WithEvents btnAnglePos As System.Windows.Forms.Button
+    Friend WithEvents btnAngleMove As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblVelocity As System.Windows.Forms.TextBox
+    Friend WithEvents btnVelocity As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents btnHomePusher As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnPusherNeg As System.Windows.Forms.Button
+    Friend WithEvents btnPusherPos As System.Windows.Forms.Button
+    Friend WithEvents btnPusherMove As System.Windows.Forms.Button
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPusherPos As System.Windows.Forms.TextBox
+    Friend WithEvents tmrJog As System.Windows.Forms.Timer
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnTop As System.Windows.Forms.Button
+    Friend WithEvents btnFront As System.Windows.Forms.Button
+    Friend WithEvents btnBottom As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnXNeg As System.Windows.Forms.Button
+    Friend WithEvents lblXPos As System.Windows.Forms.TextBox
+    Friend WithEvents btnXPos As System.Windows.Forms.Button
+    Friend WithEvents btnXMoveTo As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblDoublePosZZLabel As System.Windows.Forms.Label
+    Friend WithEvents btnYNeg As System.Windows.Forms.Button
+    Friend WithEvents btnZNeg As System.Windows.Forms.Button
+    Friend WithEvents btnDoubleNeg As System.Windows.Forms.Button
+    Friend WithEvents lblYPos As System.Windows.Forms.TextBox
+    Friend WithEvents lblZPos As System.Windows.Forms.TextBox
+    Friend WithEvents lblDoublePos As System.Windows.Forms.TextBox
+    Friend WithEvents btnYPos As System.Windows.Forms.Button
+    Friend WithEvents btnZPos As System.Windows.Forms.Button
+    Friend WithEvents btnDoublePos As System.Windows.Forms.Button
+    Friend WithEvents btnYMoveTo As System.Windows.Forms.Button
+    Friend WithEvents btnZMoveTo As System.Windows.Forms.Button
+    Friend WithEvents btnDoubleMoveTo As System.Windows.Forms.Button
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents lblFabPosition As System.Windows.Forms.Label
+
+End Class

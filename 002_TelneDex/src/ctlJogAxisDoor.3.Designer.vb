@@ -1,0 +1,4 @@
+Partial Class ctlJogAxisDoor
+    Inherits TelneDex.BaseUC
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class ctlRobotCalibration
+    Inherits TelneDex.BaseUC
+
+    Friend WithEvents txtBackZ As TextBox
+    Friend WithEvents txtBackY As TextBox
+    Friend WithEvents txtBackX As TextBox
+    Friend WithEvents txtTopZ As TextBox
+    Friend WithEvents txtTopY As TextBox
+    Friend WithEvents txtTopX As TextBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents lblSpindleChuckEject As Label
+    Friend WithEvents TableLayoutPanel9 As TableLayoutPanel
+    Friend WithEvents btnSaveOffsets As Button
+    Friend WithEvents TableLayoutPreload As TableLayoutPanel
+    Friend WithEvents btnPreloadCarousel As Button
+    Friend WithEvents btnPreloadBack As Button
+    Friend WithEvents btnPreloadTop As Button
+    Friend WithEvents btnPreloadBottom As Button
+    Friend WithEvents btnPreloadFront As Button
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents lblGripperColor As Label
+    Friend WithEvents TableLayoutPanel6 As TableLayoutPanel
+    Friend WithEvents tsPreloadGripperColor As JCS.ToggleSwitch
+    Friend WithEvents lblGripRed As Label
+    Friend WithEvents lblGripBlue As Label
+    Friend WithEvents TableLayoutPanel10 As TableLayoutPanel
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents BACK2Z_MINUS_32 As Button
+    Friend WithEvents BACK2Z_PLUS_32 As Button
+    Friend WithEvents BACK2Y_PLUS_32 As Button
+    Friend WithEvents BACK2X_PLUS_32 As Button
+    Friend WithEvents BACK2Y_MINUS_32 As Button
+    Friend WithEvents BACK2X_MINUS_32 As Button
+    Friend WithEvents FRONT2Z_MINUS_32 As Button
+    Friend WithEvents FRONT2Z_PLUS_32 As Button
+    Friend WithEvents FRONT2Y_PLUS_32 As Button
+    Friend WithEvents FRONT2X_PLUS_32 As Button
+    Friend WithEvents FRONT2Y_MINUS_32 As Button
+    Friend WithEvents FRONT2X_MINUS_32 As Button
+    Friend WithEvents BOTTOM2Z_MINUS_32 As Button
+    Friend WithEvents BOTTOM2Z_PLUS_32 As Button
+    Friend WithEvents BOTTOM2Y_PLUS_32 As Button
+    Friend WithEvents BOTTOM2X_PLUS_32 As Button
+    Friend WithEvents BOTTOM2Y_MINUS_32 As Button
+    Friend WithEvents BOTTOM2X_MINUS_32 As Button
+    Friend WithEvents TOP2Z_MINUS_32 As Button
+    Friend WithEvents TOP2Z_PLUS_32 As Button
+    Friend WithEvents TOP2Y_PLUS_32 As Button
+    Friend WithEvents TOP2Y_MINUS_32 As Button
+    Friend WithEvents TOP2X_PLUS_32 As Button
+    Friend WithEvents TOP2X_MINUS_32 As Button
+    Friend WithEvents btnBottom2 As Button
+    Friend WithEvents txt2BottomZ As TextBox
+    Friend WithEvents txt2BottomY As TextBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class ctlRobotCalibration
+    Inherits BaseUC
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ctlSystemSettings
+    Inherits TelneDex.BaseUC
+
+End Class

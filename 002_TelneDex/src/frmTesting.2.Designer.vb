@@ -1,0 +1,4 @@
+Partial Class frmTesting
+    Inherits System.Windows.Forms.Form
+
+End Class
