@@ -7,8 +7,6 @@ Imports System.ServiceProcess
 Imports System.Windows.Forms
 Partial Module CALTENIX
 
-    Public Const VIF_DIFFCODEPG As Integer = 16
-
     ''' <summary>
     ''' Seeds machine 12 in Inputs, Outputs, MotorSettings and SystemSettings. Any error jumps to
     ''' errhandler and skips every later step, so a failure in an early table leaves the later ones

@@ -1,7 +1,5 @@
 Partial Module CALTENIX
 
-    Public Const VIF_OUTOFSPACE As Integer = 256
-
     ''' <summary>
     ''' Builds one MergeProfiles row for each usable MergeInfo row, plus one MergeProfileDetails row
     ''' for each positive column number on it.

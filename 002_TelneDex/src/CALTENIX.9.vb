@@ -150,6 +150,52 @@ PrintError:
 
     End Sub
 
+    ''' <summary>
+    ''' The Renledor part label on the 100 (EPL, the layout of PrintTorroLioPartLabelJac100's
+    ''' header): part and order, length and finish, product line and bin, tooling code, material
+    ''' flow and project, the part function, and OrderLineWindow as a bar code when bar codes are
+    ''' on. One label is printed.
+    ''' </summary>
+    Public Sub PrintRenledorPartLabel100(PartName As String, OrderName As String, sPartLen As String, BinID As String, RemField As String, Finish As String, sProductLine As String, Qty As Integer, ToolingCode As String, MaterialFlow As String, ProjectName As String, OrderLineWindow As String, PartFunction As String)
+        Dim LabelStr As String
+
+        On Error GoTo PrintError
+
+        sPartLen = Trim(FRAC(CSng(Val(sPartLen)), False))
+
+        LabelStr = "N" & vbCrLf
+        LabelStr += "Q200,28" & vbCrLf
+        LabelStr += "q600" & vbCrLf
+        LabelStr += "D9" & vbCrLf
+        LabelStr += "ZB" & vbCrLf
+
+        LabelStr += "A5,5,0,4,1,1,N,""" & PartName & """" & vbCrLf
+        LabelStr += "A290,5,0,4,1,1,N,""" & OrderName & """" & vbCrLf
+        LabelStr += "A5,35,0,4,1,1,N,""" & sPartLen & """" & vbCrLf
+        LabelStr += "A290,35,0,4,1,1,N,""" & Finish & """" & vbCrLf
+        LabelStr += "A5,65,0,4,1,1,N,""" & sProductLine & """" & vbCrLf
+        LabelStr += "A290,65,0,4,1,1,N,""" & BinID & """" & vbCrLf
+        LabelStr += "A5,95,0,2,1,1,N,""" & ToolingCode & "," & MaterialFlow & "," & ProjectName & """" & vbCrLf
+        LabelStr += "A5,125,0,2,1,1,N,""" & PartFunction & """" & vbCrLf
+
+        If bPrintBarcode AndAlso NullCheckStr(OrderLineWindow) <> "" Then
+            LabelStr += "B165,115,0,3,2,5,48,N,""" & OrderLineWindow & """" & vbCrLf
+            LabelStr += "A5,170,0,2,1,1,N,""" & OrderLineWindow & """" & vbCrLf
+        End If
+
+        LabelStr += "A290,175,0,1,1,1,N,""" & Now.ToString("M/d/yyyy  h:mm tt") & """" & vbCrLf
+        LabelStr += "P1" & vbCrLf
+        SendStringToPrinter(PrinterName, LabelStr)
+
+        Exit Sub
+
+PrintError:
+        MsgBox("PRINTER ERROR!" & vbCrLf & "Check Printer and Connections.")
+        Exit Sub
+        Resume
+
+    End Sub
+
     Public Sub PrintTorroLioPartLabelJac100(PartName As String, OrderName As String, sPartLen As String, BinID As String, RemField As String, Finish As String, sProductSeries As String, Qty As Integer, CWBatch As String, OrderLineWindow As String, ReinforcementCode As String, PartDescription As String, PartRouting As String, PartFunction As String, QASettings2 As String)
         Dim sBarcode As String
         Dim bPrinted As Boolean = False

@@ -355,9 +355,10 @@ Trap:
 
     ''' <summary>
     ''' Returns the CTEMP-th piece of tc8, where each piece ends at a mark, e.g. ("10,20,30", 2,
-    ''' ",") gives "20". This CTEMP parameter hides the module-level one.
+    ''' ",") gives "20". This CTEMP parameter hides the module-level one. With no mark given,
+    ''' pieces end at "^".
     ''' </summary>
-    Public Function TEXTRACT(ByRef tc8 As String, ByVal CTEMP As Short, ByRef mark As String) As String
+    Public Function TEXTRACT(ByRef tc8 As String, ByVal CTEMP As Short, Optional ByRef mark As String = "^") As String
         Dim i As Integer, Result As Integer, j As Integer, K As Integer
         Dim c8t As String
         Dim X(20000) As Integer
@@ -626,12 +627,12 @@ trap:
 
         On Error GoTo trap
 
-        If Not My.Forms.m_frmOPTMSGUnloader Is Nothing Then
-            frmOPTMSGUnloader.Dispose()
-            My.Forms.frmOPTMSGUnloader = Nothing
+        If Not My.Forms.m_frmOPTMSG Is Nothing Then
+            frmOPTMSG.Dispose()
+            My.Forms.frmOPTMSG = Nothing
         End If
 
-        With frmOPTMSGUnloader
+        With frmOPTMSG
             .Cursor = Cursors.Default
             .btnAffirmative.Visible = True
             .btnAffirmative.Text = "OK"
@@ -642,7 +643,7 @@ trap:
             .bIsError = IsError
         End With
 
-        frmOPTMSGUnloader.ShowDialog(frmMain)
+        frmOPTMSG.ShowDialog(frmMain)
 
         OptOKUnloader = (Not ReturnKeyStr.Equals("NO"))
 

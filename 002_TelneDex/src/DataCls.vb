@@ -28,6 +28,52 @@ Public Class DataCls
     Private NewSyncObject As Object
     Private UpdateSyncObject As Object
 
+    ''' <summary>
+    ''' Fills DT from sQuery on DBase. The three flags set what the default view of DT allows, as
+    ''' GetDataView does with AllowChanges. UpdateTable and AddRow write through the command builder.
+    ''' </summary>
+    Public Sub New(ByVal sQuery As String,
+                   ByVal DBase As System.Data.SqlClient.SqlConnection,
+                   Optional ByVal AllowEdit As Boolean = True,
+                   Optional ByVal AllowNew As Boolean = True,
+                   Optional ByVal AllowDelete As Boolean = True)
+
+        Query = sQuery
+        DBConnection = DBase
+        NewSyncObject = SyncObjectGetDataview
+        UpdateSyncObject = SyncObjectExecuteSQL
+
+        SyncLock NewSyncObject
+            DA = New System.Data.SqlClient.SqlDataAdapter(Query, DBConnection)
+            CB = New System.Data.SqlClient.SqlCommandBuilder(DA)
+            DT = New DataTable
+            DT.Locale = System.Globalization.CultureInfo.InvariantCulture
+            DA.Fill(DT)
+        End SyncLock
+
+        DT.DefaultView.AllowEdit = AllowEdit
+        DT.DefaultView.AllowNew = AllowNew
+        DT.DefaultView.AllowDelete = AllowDelete
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes every added, changed and deleted row of DT back to the database.
+    ''' </summary>
+    Public Sub UpdateTable()
+        SyncLock UpdateSyncObject
+            DA.Update(DT)
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Adds the row (made with DT.NewRow) to DT and writes it to the database.
+    ''' </summary>
+    Public Sub AddRow(ByVal NewRow As DataRow)
+        DT.Rows.Add(NewRow)
+        UpdateTable()
+    End Sub
+
     Public Sub Print()
         ' DT is Nothing after Dispose, so call Print only before disposing.
         PrintDataTable(DT)

@@ -246,7 +246,7 @@ Partial Public Class YASKAWA
 
             ' WRITE THE POSITION IN THE REGISTER
             before = SMPosition(Motor, False)
-            start_time = Timer
+            start_time = DateAndTime.Timer
 
             ' 50 ms pause after the triggers drop, before the stop checks and the new values.
             Wait(1 / 20) ' Just a safe guard
@@ -362,10 +362,10 @@ Partial Public Class YASKAWA
 
             orig_pos = SMPosition(mPusher, True) ' Set the original values in case the motion stops us
 
-            message = Timer
+            message = DateAndTime.Timer
 
             ' Wait for the motor to start moving
-            start_time = Timer
+            start_time = DateAndTime.Timer
             ' The bevel gets a 0.1 deadband and other axes 0.01, so smaller drift does not count
             ' as motion.
             If Motor = mBevel Then
@@ -378,7 +378,7 @@ Partial Public Class YASKAWA
             ' Settle loop. Each read that moves more than the deadband restarts the 0.75 s window,
             ' so there is no overall cap while the axis keeps creeping. It ends on enough still
             ' reads in a row or after 0.75 s with no real change.
-            While Abs(Timer - start_time) < 0.75
+            While Abs(DateAndTime.Timer - start_time) < 0.75
                 after = YasReadPosition(Motor, False) ' Read in the position
 
                 If (SMStop(0, False) Or Stop_Button(0)) Then
@@ -394,7 +394,7 @@ Partial Public Class YASKAWA
 
                 If Abs(after - before) > overtime Then ' tolerate small change in position, used to 0.005
                     before = after
-                    start_time = Timer
+                    start_time = DateAndTime.Timer
                     changing = False
                     changing_counts = 0
                 Else
@@ -413,7 +413,7 @@ Partial Public Class YASKAWA
                 End If
             End While
 
-            message = Timer
+            message = DateAndTime.Timer
             kounter = 0
 
             ' These are pass counts at 50 ms each, so the velocity wait is capped near 50 s for

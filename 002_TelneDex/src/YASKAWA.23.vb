@@ -6,8 +6,13 @@ Imports TelneDex.modDbsUtils
 
 Partial Public Class YASKAWA
 
+    ''' <summary>
+    ''' NONE marks an axis, output or input this machine does not have (-1); ZERO is 0.
+    ''' </summary>
+    Private Const NONE As Integer = -1
+    Private Const ZERO As Integer = 0
 
-    Public Function MoveBevelGateDown(ByVal motor As Integer, Optional ByVal ForceCheck As Boolean = False) As Boolean
+    Public Function MoveBevelGateDown(Optional ByVal motor As Integer = -1, Optional ByVal ForceCheck As Boolean = False) As Boolean
 
         Dim STC As Integer
 

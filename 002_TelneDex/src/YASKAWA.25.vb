@@ -760,4 +760,128 @@ ErrHandler:
         Exit Sub
         Resume
     End Sub
+    ''' <summary>
+    ''' Reads the taught position number the robot stands at. With SaveAsLastValid, a real
+    ''' position (above 0) is also kept in LastRobotLocation. Demo reads LastRobotLocation.
+    ''' </summary>
+    Public Function Read_robot_position(Optional ByVal SaveAsLastValid As Boolean = False) As Integer
+        On Error GoTo ErrHandler
+        If Demo Then Return LastRobotLocation
+        If YasControlSigma7 Is Nothing Then InitializeYaskawa()
+        Read_robot_position = YasControlSigma7.xReadRobotPosition()
+        If SaveAsLastValid AndAlso Read_robot_position > 0 Then LastRobotLocation = Read_robot_position
+        Exit Function
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Exit Function
+        Resume
+    End Function
+
+    ''' <summary>
+    ''' Robot_position becomes the robot's position, or LastRobotLocation when the robot reports
+    ''' none (0, between positions).
+    ''' </summary>
+    Public Function Read_Robot_Last_Valid_Position() As Integer
+        Robot_position = Read_robot_position(True)
+        If Robot_position <= 0 Then Robot_position = LastRobotLocation
+        Return Robot_position
+    End Function
+
+    ''' <summary>
+    ''' Moves the robot through each position of a planned path in turn. Zero entries are skipped.
+    ''' Returns False at the first move that does not arrive, or on a stop or halt.
+    ''' </summary>
+    Public Function Move_Robot_Path_Moves(ByVal Moves() As Integer, Optional ByVal MoveType As Boolean = False, Optional ByVal SkipEstopCheck As Boolean = False) As Boolean
+        If Moves Is Nothing Then Return True
+        For Each iMove As Integer In Moves
+            If iMove <= 0 Then Continue For
+            If Stop_Button(0) Or SystemHalt Then Return False
+            If Not MoveRobotToNextPosition(CShort(iMove), MoveType, SkipEstopCheck) Then Return False
+        Next
+        Return True
+    End Function
+
+    Public Function Move_Robot_ONE_Move(ByVal WhichLocation As Integer, Optional ByVal MoveType As Boolean = False) As Boolean
+        Return MoveRobotToNextPosition(CShort(WhichLocation), MoveType)
+    End Function
+
+    ''' <summary>
+    ''' After a stop during a robot move, brings the robot from its last valid position back to
+    ''' the home position 43 along the planned path.
+    ''' </summary>
+    Public Sub RobotRecovery()
+        On Error GoTo ErrHandler
+        If SMStop(0, False) Then Exit Sub
+        Read_Robot_Last_Valid_Position()
+        If Robot_position <> 43 Then
+            Robot_Pos = YasControlSigma7.xRobotMoveSequenceFromPositionToPosition(Robot_position, 43)
+            Move_Robot_Path_Moves(Robot_Pos, True, False)
+            Read_Robot_Last_Valid_Position()
+        End If
+        Exit Sub
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Exit Sub
+        Resume
+    End Sub
+
+    ''' <summary>
+    ''' Changes the tool in the spindle at Location for ToolName with the robot. ToolPosition is
+    ''' the tool's place as FIND_TOOL_IN_CAROUSEL gives it (carousel 1-99; gripper 100-203, even
+    ''' red, odd blue); below 1 it is looked up. Gripper (1 red, 2 blue) takes a tool from the
+    ''' carousel, in the orientation FIND_TOOL_IN_CAROUSEL counts as ready for Location (crossed
+    ''' for TOP and, with the door cabinet, BACK, else FRONT). The tool taken out of the spindle
+    ''' stays in the other gripper.
+    ''' </summary>
+    Public Function LoadToolFromRobot(ByVal Location As String, ByVal ToolPosition As Integer, ByVal ToolName As String, ByVal Gripper As Integer, Optional ByVal ParkRobotAfter As Boolean = True) As Boolean
+        On Error GoTo ErrHandler
+        Dim Station As Integer
+        Dim bNewToolInBlue As Boolean
+        Dim bCross As Boolean
+        Select Case Location.ToUpper
+            Case "TOP" : Station = 1
+            Case "BOTTOM" : Station = 2
+            Case "FRONT" : Station = 3
+            Case "BACK" : Station = 4
+            Case Else : Return False
+        End Select
+        If ToolPosition < 1 Then FIND_TOOL_IN_CAROUSEL(ToolName, ToolPosition, Location)
+        If ToolPosition < 1 Then
+            OPTMSG(ToolName & " IS NOT IN THE CAROUSEL OR A GRIPPER", False)
+            Return False
+        End If
+
+        ParkSlidesForRobot(Location)
+        If Stop_Button(0) Or SystemHalt Then Return False
+
+        If ToolPosition >= 300 Then
+            OPTMSG(ToolName & " IS IN ANOTHER SPINDLE", False)
+            Return False
+        ElseIf ToolPosition >= 100 Then
+            bNewToolInBlue = (ToolPosition Mod 2 = 1)
+            bCross = If(bNewToolInBlue, GripperBlue2Crossed, GripperRed1Crossed)
+        Else
+            ' The carousel turns the tool's seat to the robot, which takes it with the chosen gripper.
+            bNewToolInBlue = (Gripper = 2)
+            bCross = (Station = 1) OrElse (Station = If(bHasDoorMachineCabinet, 4, 3))
+            SMMove(ToolPosition, mCarousel)
+            If Stop_Button(0) Or SystemHalt Then Return False
+            If Not RobotPick(bNewToolInBlue, bCross, 0, CARLOC(ToolPosition), GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed, ToolPosition) Then Return False
+        End If
+
+        ' The other gripper takes the spindle's tool and the new tool goes in.
+        Select Case Station
+            Case 1 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, TopSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case 2 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, BottomSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case 3 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, FrontSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case 4 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, BackSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+        End Select
+
+        If ParkRobotAfter Then ParkRobot()
+        Return True
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Exit Function
+        Resume
+    End Function
 End Class

@@ -145,7 +145,7 @@ Partial Public Class YASKAWA
 
             tmpPositionA = SMPosition(motorA, False)
             tmpPositionB = SMPosition(motorB, False)
-            stopwatch = Timer
+            stopwatch = DateAndTime.Timer
 
             ' in the event of two or more axes being used in a move that would break tool offset logic, have different logic for the DualMove
             If SMPosition(motorA, False) > PositionA Then
@@ -204,21 +204,21 @@ Partial Public Class YASKAWA
 
             ' when we reach this point, it is "initialized" and ready to move
             ' keep checking status until the motor is done
-            Do While Math.Abs(Timer - stopwatch) < 0.45
+            Do While Math.Abs(DateAndTime.Timer - stopwatch) < 0.45
                 curPositionA = SMPosition(motorA, False)
                 curPositionB = SMPosition(motorB, False)
                 If SMStop(0, False) Or Stop_Button(0) Then StopAllOilers() : Return False
                 If SystemHalt Then StopAllOilers() : Return True
                 If Math.Abs(curPositionA - tmpPositionA) > 0.01 Then
                     tmpPositionA = curPositionA
-                    stopwatch = Timer
+                    stopwatch = DateAndTime.Timer
                     posA_stopped = False
                 Else
                     posA_stopped = True
                 End If
                 If Math.Abs(curPositionB - tmpPositionB) > 0.01 Then
                     tmpPositionB = curPositionB
-                    stopwatch = Timer
+                    stopwatch = DateAndTime.Timer
                     posB_stopped = False
                 Else
                     posB_stopped = True
@@ -371,147 +371,5 @@ Partial Public Class YASKAWA
 
     End Sub
 
-    ''' <summary>
-    ''' Output -1 is ignored. Outputs outside 0..Max_Outputs are not written, except door-machine
-    ''' outputs above 100.
-    ''' </summary>
-    Public Sub TurnOnOutput(ByVal Output As Integer)
-        Dim k As Integer
-        Dim rf, rs, rffi As Single
-        Dim dvFabList As DataView
-        Dim gotMonitor As Boolean
-
-        If Output = -1 Then Exit Sub
-
-        If RhinoVersion = RV.vDoorMachine AndAlso Output > 100 Then
-            ' The digits after the first select the roller door. For example, 103 gives "03",
-            ' which is 3, and 1012 gives 12.
-            k = CInt(Output.ToString.Substring(1))
-
-            TurnOnRollerDoor(k, False)
-
-            Output_Array(Output) = True
-        Else
-            If Demo Then
-                Output_Array(Output) = True
-            End If
-            If (My.Computer.Name = "DEVBOX-A" Or My.Computer.Name.ToUpper = "DEVBOX-B") And TestSettings.bTestRun And (Output = DUST Or Output = DUST_BEVEL Or Output = DUST_FAB Or Output = DUST_MITER) Then
-                Exit Sub
-            End If
-            ' Yellow and green lights are mutually exclusive.
-            If Output = YELLOW_LIGHT Then TurnOffOutput(GREEN_LIGHT)
-            If Output = GREEN_LIGHT Then TurnOffOutput(YELLOW_LIGHT)
-
-            If Output >= 0 And Output <= Max_Outputs Then
-                If FabRun.CurrentPartLength <> 0 Then
-                    Select Case Output
-                        Case ROLL_F_IN
-                            If FabRun.CurrentPartLength <> 0 And SawToHFabIn <> 0 Then
-
-                                'turn on roll_f_in only when needed which is if ahead or behind of mark by set amount
-                                'when using lube gun then don't turn on roll_f_in
-                                If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHFabIn Or MASTER_POSITION(0) < SawToHFabIn Then
-                                    Exit Sub
-
-                                End If
-
-                            End If
-                        Case ROLL_F_OUT
-                            If FabRun.CurrentPartLength <> 0 And SawToHFabOut <> 0 Then
-
-                                'turn on roll_f_out only when needed which is if ahead or behind of mark by set amount
-                                'when using lube gun then don't turn on roll_f_out
-                                If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHFabOut Or MASTER_POSITION(0) < SawToHFabOut Then
-                                    Exit Sub
-
-                                End If
-
-                            End If
-                        Case ROLL_S_IN
-                            If FabRun.CurrentPartLength <> 0 And SawToHSawIn <> 0 Then
-                                ' turn on roll_s_in only when needed which is if ahead or behind of mark by set amount
-                                ' when using lube gun then don't turn on roll_s_in
-                                If SawToBlackSawIn <> 0 And SawHClampAngle <> (Math.PI / 2) And SawHClampAngle <> 0 Then
-                                    ' With a tilted clamp, the start mark shifts by the part
-                                    ' depth. For example, HSawIn 20, BlackSawIn 10, tan 1 and
-                                    ' depth 4 give rf 10 and rffi 14, so the window is
-                                    ' 14..part+14.
-                                    rf = (SawToHSawIn - SawToBlackSawIn) / Math.Tan(SawHClampAngle)
-                                    rffi = SawToHSawIn - Math.Tan(SawHClampAngle) * (rf - FabRun.PartDepth)
-                                    If MASTER_POSITION(0) - FabRun.CurrentPartLength > rffi Or MASTER_POSITION(0) < rffi Then
-                                        Exit Sub
-
-                                    End If
-                                Else
-                                    If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHSawIn Or MASTER_POSITION(0) < SawToHSawIn Then
-                                        Exit Sub
-
-                                    End If
-                                End If
-
-                            End If
-                        Case ROLL_S_OUT
-                            If FabRun.CurrentPartLength <> 0 And SawToHSawOut <> 0 Then
-                                'turn on roll_s_out only when needed which is if ahead or behind of mark by set amount
-                                'when using lube gun then don't turn on roll_s_out
-                                If SawToBlackSawOut <> 0 And SawHClampAngle <> (Math.PI / 2) And SawHClampAngle <> 0 Then
-                                    ' For example, HSawOut 20, BlackSawOut 10, tan 1 and depth 4
-                                    ' give rf 10 and rs 26. Unlike the in-rollers, there is only
-                                    ' an upper bound.
-                                    rf = Math.Abs((SawToHSawOut - SawToBlackSawOut) / Math.Tan(SawHClampAngle))
-                                    rs = SawToBlackSawOut + (SawToHSawOut - SawToBlackSawOut) + Math.Tan(SawHClampAngle) * (rf - FabRun.PartDepth)
-                                    If MASTER_POSITION(0) - FabRun.CurrentPartLength > rs Then
-                                        Exit Sub
-
-                                    End If
-                                Else
-                                    If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHSawOut Then
-                                        Exit Sub
-
-                                    End If
-                                End If
-                            End If
-                    End Select
-                End If
-
-                ' On named threads with the fab job screen shown, the write happens while holding
-                ' the lock on dvFabList. The lock is released only if it was taken.
-                If (CurScreen = ShowScreenTypes.Fab6FabJob AndAlso CurctlFab6FabJob IsNot Nothing AndAlso Threading.Thread.CurrentThread.Name IsNot Nothing) Then
-                    dvFabList = CurctlFab6FabJob.dvFabList
-                    gotMonitor = False
-
-                    Try
-                        Monitor.Enter(dvFabList, gotMonitor)
-
-                        ' Any of the three saw clamp outputs drives both OUT and IN; CLAMP_SAW
-                        ' itself is not written. This path applies to every v545, while the
-                        ' unlocked path also requires Mfg to contain "KT".
-                        If (RhinoVersion = RV.v545 And (Output = CLAMP_SAW_IN Or Output = CLAMP_SAW_OUT Or Output = CLAMP_SAW)) Then
-                            Yas_WriteOutput(CLAMP_SAW_OUT, True)
-                            Yas_WriteOutput(CLAMP_SAW_IN, True)
-                        ElseIf MoxaIO Then
-                            MXTurnOnOutput(Output)
-                        Else
-                            Yas_WriteOutput(Output, True)
-                        End If
-                    Finally
-                        If (gotMonitor) Then
-                            Monitor.Exit(dvFabList)
-                        End If
-                    End Try
-                Else
-                    If (RhinoVersion = RV.v545 And Mfg.ToUpper.Contains("KT") And (Output = CLAMP_SAW_IN Or Output = CLAMP_SAW_OUT Or Output = CLAMP_SAW)) Then
-                        Yas_WriteOutput(CLAMP_SAW_OUT, True)
-                        Yas_WriteOutput(CLAMP_SAW_IN, True)
-                    ElseIf MoxaIO Then
-                        MXTurnOnOutput(Output)
-                    Else
-                        Yas_WriteOutput(Output, True)
-                    End If
-                End If
-
-            End If
-        End If
-    End Sub
 
 End Class

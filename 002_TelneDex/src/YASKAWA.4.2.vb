@@ -3,134 +3,7 @@ Imports System.Threading
 
 Partial Public Class YASKAWA
 
-    Public Sub TurnOffOutput(ByVal Output As Integer)
-        '********
-        'Turns off any Output value in TPS (131 & up)
-        'And Turns off any Moxa I/O on indexers (1 - 127)
-        '********
-        Dim cnt As Integer
-        Dim dv As DataView
-        ' -1 marks an unassigned output, so callers may pass unconfigured outputs.
-        If Output = -1 Then Exit Sub
-        'CHECK IF USING ROLLER DOOR
-        If RhinoVersion = RV.vDoorMachine AndAlso Output > 100 Then
-            ' Drops the first digit and keeps the rest as the roller door number, so Output 105
-            ' becomes door 5. This runs before the Demo check, so roller doors are switched even
-            ' in demo.
-            cnt = Output.ToString.Substring(1)
-            TurnOffRollerDoor(cnt, False)
-            Output_Array(Output) = False
-            Exit Sub
-        End If
-        ' Demo only records the state, with no hardware write.
-        If Demo Then
-            Output_Array(Output) = False
-            Exit Sub
-        End If
 
-        ' When the fab job screen is showing and the call comes from a named thread, the write is
-        ' done under a lock on the fab list view. It then serializes with any other code that
-        ' locks the same DataView.
-        If CurScreen = modScreens.ShowScreenTypes.Fab6FabJob AndAlso Not CurctlFab6FabJob Is Nothing AndAlso Not Thread.CurrentThread.Name Is Nothing Then
-            dv = CurctlFab6FabJob.dvFabList
-            SyncLock dv
-                ' On a v545 with a KT manufacturer, a request for either saw clamp output turns
-                ' off both, and the range check below is skipped.
-                If RhinoVersion = RV.v545 And Mfg.ToUpper.Contains("KT") And (Output = CLAMP_SAW_IN Or Output = CLAMP_SAW_OUT) Then
-                    'turn them both off
-                    Yas_WriteOutput(CLAMP_SAW_OUT, False)
-                    Yas_WriteOutput(CLAMP_SAW_IN, False)
-                    Exit Sub
-                End If
-                ' Numbers outside 0 to Max_Outputs are ignored.
-                If Output >= 0 And Output <= Max_Outputs Then
-                    If MoxaIO Then
-                        MXTurnOffOutput(Output)
-                    Else
-                        Yas_WriteOutput(Output, False)
-                    End If
-                End If
-            End SyncLock
-        Else
-            If RhinoVersion = RV.v545 And Mfg.ToUpper.Contains("KT") And (Output = CLAMP_SAW_IN Or Output = CLAMP_SAW_OUT) Then
-                'turn them both off
-                Yas_WriteOutput(CLAMP_SAW_OUT, False)
-                Yas_WriteOutput(CLAMP_SAW_IN, False)
-                Exit Sub
-            End If
-            If Output >= 0 And Output <= Max_Outputs Then
-                If MoxaIO Then
-                    MXTurnOffOutput(Output)
-                Else
-                    Yas_WriteOutput(Output, False)
-                End If
-            End If
-        End If
-    End Sub
-
-    Public Sub Read_Inputs()
-        'Reads Active Inputs & Reverses state
-        'as necessary
-        '********
-        Dim cnt As Integer
-        Dim tempIO As Dictionary(Of Integer, Integer)
-        Dim myRegister, myBit As Integer
-        Dim ex As Exception
-        Dim st As StackTrace
-        Dim sf As StackFrame
-        Dim linenumber As Integer
-        Try
-
-            If Demo Then Exit Sub
-            If MoxaIO Then
-                MXReadInputs()
-                ' Pauses 50 ms between reading inputs and outputs.
-                Wait(0.05F)
-                MXReadOutputs()
-            Else
-                If bIsSigma7 AndAlso YasControlSigma7 Is Nothing Then InitializeYaskawa()
-                ' With no control object, Input_Array keeps its previous values.
-                If Not bIsSigma7 AndAlso YasControl1 Is Nothing Then Exit Sub
-                If bIs3_0 Then
-                    tempIO = New Dictionary(Of Integer, Integer)
-                    For cnt = 0 To InputBlocks.Count - 1
-                        tempIO.Add(InputBlocks(cnt), YasControlSigma7.xReadIOBlock(InputBlocks(cnt)))
-                    Next
-                    For cnt = 0 To dvGlobalInputs.Count - 1
-                        ' Inputs with Rev3Number below 16 are bits of register 0, indexed by
-                        ' InputNumber. Higher numbers pack 32 bits per register, so Rev3Number 70
-                        ' is register 2, bit 6.
-                        If dvGlobalInputs(cnt).Item("Rev3Number") < 16 Then
-                            myRegister = 0
-                            myBit = dvGlobalInputs(cnt).Item("InputNumber") - 1
-                        Else
-                            myRegister = Math.Floor(dvGlobalInputs(cnt).Item("Rev3Number") / 32)
-                            myBit = dvGlobalInputs(cnt).Item("Rev3Number") Mod 32
-                        End If
-                        ' Masking and dividing by the bit weight gives 1 or 0, so a register value
-                        ' of 64 for bit 6 reads as True. A register missing from InputBlocks
-                        ' throws and is reported by the handler below.
-                        Input_Array(dvGlobalInputs(cnt).Item("InputNumber") - 1) = (tempIO.Item(myRegister) And (2 ^ myBit)) / (2 ^ myBit) = 1
-                        ' A nonzero INPUT_DIR inverts the reading. A zero keeps it as read.
-                        Input_Array(dvGlobalInputs(cnt).Item("InputNumber") - 1) = Input_Array(dvGlobalInputs(cnt).Item("InputNumber") - 1) Xor Not (INPUT_DIR(dvGlobalInputs(cnt).Item("InputNumber") - 1) = 0)
-                    Next
-                Else
-                    'normal I/O
-                    For cnt = 0 To Max_Inputs
-                        ' Max_Inputs is inclusive.
-                        Input_Array(cnt) = Yas_ReadInput(cnt) Xor Not (INPUT_DIR(cnt) = 0)
-                    Next
-                End If
-            End If
-
-        Catch ex
-            st = New StackTrace(ex, True)
-            sf = st.GetFrame(0)
-            ' This is 0 when no debug symbols are available.
-            linenumber = sf.GetFileLineNumber()
-            SafelyDisplayError("Line: " & linenumber & " - " & ex.Message, "")
-        End Try
-    End Sub
 
     ''' <summary>
     ''' Returns True only when a cut completes. A stop, a declined retry or an error returns False.
@@ -154,7 +27,7 @@ Partial Public Class YASKAWA
 SAWSTART:
         If Demo Then Return True
         If bTurnOffDrillsWhenCutting Then AllDrillsOff()
-        If Stop_Button(WheelAxes.X_Axis) Then Return False
+        If Stop_Button(0) Then Return False
         ' After a halt, clamps are reset and the flag is cleared so the restarted sequence clamps
         ' again.
         If SystemHalt Then
@@ -166,10 +39,10 @@ SAWSTART:
             YasTriggerJog(mBevelDrive, False)
             ' The stroke goes near its top limit before the bevel axis turns to 180.
             SMMove(MinDim(mBevelStroke) + 1 / 8, mBevelStroke, False, False, 0, False, False, 0)
-            If Stop_Button(WheelAxes.X_Axis) Then Return False
+            If Stop_Button(0) Then Return False
             If SystemHalt Then GoTo SAWSTART
             SMMove(180, mBevel, False, False, 0, False, False, 0)
-            If Stop_Button(WheelAxes.X_Axis) Then Return False
+            If Stop_Button(0) Then Return False
             If SystemHalt Then GoTo SAWSTART
             TurnOnOutput(CLAMP_SAW_IN)
         Else
@@ -202,7 +75,7 @@ SAWSTART:
         ' saw jog and waits about 5.25 s more before asking the operator. A test run skips all of
         ' this.
         If Not SAW_MOTOR_IS_ON() And Not TestSettings.bTestRun Then
-            If RhinoVersion = RV.v1350 Or RhinoVersion = RV.v545_2 Or RhinoVersion = RV.v145_Sigma7CW Or (bHasMiter And bIs3_0) Then
+            If RhinoVersion = RV.v1350 Or RhinoVersion = RV.v545_2 Or RhinoVersion = RV.v145_Sigma7 Or (bHasMiter And bIs3_0) Then
                 'wait for saw to spin up
                 cnt = 0
                 Do While Not SAW_MOTOR_IS_ON()
@@ -246,7 +119,7 @@ SAWSTART:
                         If SMStop(0, False) Then
                             Return False
                         End If
-                        If Stop_Button(WheelAxes.X_Axis) Then
+                        If Stop_Button(0) Then
                             Return False
                         End If
                         If SystemHalt Then GoTo SAWSTART
@@ -289,7 +162,7 @@ SAWSTART:
         Select Case RhinoVersion
             Case RV.v545
                 base = 7.25
-            Case RV.v1400, RV.v145, RV.v145_Sigma7CW, RV.v145_Sigma7Brivatia
+            Case RV.v1400, RV.v145, RV.v145_Sigma7, RV.v145_Sigma7Brivatia
                 base = 3.343
             Case Else
                 base = 5.75
@@ -301,7 +174,7 @@ SAWSTART:
                 ' 3.99 = 3.01, so StrokeLen = ToolIndex - 3.79. base must stay below the radius,
                 ' otherwise Pow of a negative number returns NaN.
                 StrokeLen = ToolIndex(mStroke) - OffsetHt + (OffsetHt - Pow(Pow(OffsetHt, 2) - (7.25 * 7.25), 0.5)) + 0.2
-            Case RV.v1400, RV.v145, RV.v145_Sigma7CW, RV.v145_Sigma7Brivatia
+            Case RV.v1400, RV.v145, RV.v145_Sigma7, RV.v145_Sigma7Brivatia
                 StrokeLen = ToolIndex(mStroke) - OffsetHt + (OffsetHt - Pow(Pow(OffsetHt, 2) - (3.343 * 3.343), 0.5)) + 0.2
             Case Else
                 StrokeLen = ToolIndex(mStroke) - OffsetHt + (OffsetHt - Pow(Pow(OffsetHt, 2) - (5.75 * 5.75), 0.5)) + 0.2
@@ -324,7 +197,7 @@ SAWSTART:
                 Select Case RhinoVersion
                     Case RV.v545
                         StrokeLen = ToolIndex(mStroke) - OffsetHt + (OffsetHt - Pow(Pow(OffsetHt, 2) - base ^ 2, 0.5)) + 0.2
-                    Case RV.v1400, RV.v145, RV.v145_Sigma7CW, RV.v145_Sigma7Brivatia
+                    Case RV.v1400, RV.v145, RV.v145_Sigma7, RV.v145_Sigma7Brivatia
                         StrokeLen = ToolIndex(mStroke) - OffsetHt + (OffsetHt - Pow(Pow(OffsetHt, 2) - base ^ 2, 0.5)) + 0.2
                     Case Else
                         StrokeLen = ToolIndex(mStroke) - OffsetHt + (OffsetHt - Pow(Pow(OffsetHt, 2) - base ^ 2, 0.5)) + 0.2
@@ -345,7 +218,7 @@ SAWSTART:
         If RetractHeight > ToolIndex(mStroke) - SawDia / 2 - PreSawOffset Then RetractHeight = 0.65
         If RetractHeight < 0.65 Then RetractHeight = 0.65
         SMMove(RetractHeight, mStroke, False, False, 0, False, False, 0)
-        If Stop_Button(WheelAxes.X_Axis) Then Return False
+        If Stop_Button(0) Then Return False
         If SystemHalt Then GoTo SAWSTART
         ' v545 always cuts to full depth, whatever was computed above.
         If RhinoVersion = RV.v545 Then
@@ -372,23 +245,23 @@ SAWSTART:
                         ' Passes after the first rapid down to PreSawOffset above the previous
                         ' depth, then feed the rest.
                         SMMove(CSng(ProtectionHt + (dCutIncrement * (cnt - 1)) - PreSawOffset), mStroke, False, False, 0, False, False, 0)
-                        If Stop_Button(WheelAxes.X_Axis) Then GoTo SAWSTART
+                        If Stop_Button(0) Then GoTo SAWSTART
                         If SystemHalt Then GoTo SAWSTART
                     End If
                     SMMove(CSng(ProtectionHt + (dCutIncrement * cnt)), mStroke, False, False, StrokeSpeed(0), False, False, 0)
                 End If
-                If Stop_Button(WheelAxes.X_Axis) Then Return False
+                If Stop_Button(0) Then Return False
                 If SystemHalt Then GoTo SAWSTART
 
                 SMMove(RetractHeight, mStroke, False, False, 0, False, False, 0)
-                If Stop_Button(WheelAxes.X_Axis) Then Return False
+                If Stop_Button(0) Then Return False
                 If SystemHalt Then GoTo SAWSTART
             Next
         Else
             ' A single pass feeds straight to depth with no RPM check.
             SMMove(cutHt, mStroke, False, False, StrokeSpeed(0), False, False, 0)
         End If
-        If Stop_Button(WheelAxes.X_Axis) Then Return False
+        If Stop_Button(0) Then Return False
         If SystemHalt Then GoTo SAWSTART
 
         If RhinoVersion = RV.v545 Then
@@ -399,7 +272,7 @@ SAWSTART:
         End If
 
         If SMStop(0, False) Then Return False
-        If Stop_Button(WheelAxes.X_Axis) Then Return False
+        If Stop_Button(0) Then Return False
         If SystemHalt Then Return False
         ' On v1350 with a nonzero dDustSawTime, miter dust stays on after the cut. swDustSaw
         ' restarts below so the elapsed time can be measured.
@@ -448,7 +321,7 @@ ErrorHandler:
         If Demo Then Exit Sub
         ' Outputs set to -1 for a version are skipped by TurnOffOutput.
         Select Case RhinoVersion
-            Case RV.v545, RV.v145, RV.v145_Sigma7CW, RV.v145_Sigma7Brivatia
+            Case RV.v545, RV.v145, RV.v145_Sigma7, RV.v145_Sigma7Brivatia
                 TurnOffOutput(CLAMP_SAW_IN)
                 TurnOffOutput(CLAMP_SAW_OUT)
             Case RV.v1400

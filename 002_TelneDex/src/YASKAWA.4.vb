@@ -7,7 +7,7 @@ Partial Public Class YASKAWA
 
     'The sigma7 classes
 
-    Function SMStop(ByVal Ax As Integer, Optional ByVal IOTesting As Boolean = False) As Boolean
+    Function SMStop(Optional ByVal Ax As Integer = 0, Optional ByVal IOTesting As Boolean = False) As Boolean
         On Error GoTo SMStopErr
 
         ' Returns the default False before anything is checked.

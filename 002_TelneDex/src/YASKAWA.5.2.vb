@@ -50,7 +50,7 @@ Partial Public Class YASKAWA
     Public Sub RollerInON()
         ' In demo mode no output is touched.
         If Demo = True Then Exit Sub
-        If RhinoVersion = RV.v545 Or RhinoVersion = RV.v100 Or RhinoVersion = RV.v145 Or RhinoVersion = RV.v145_Sigma7CW Or RhinoVersion = RV.v145_Sigma7Brivatia Or RhinoVersion = RV.v100_Sigma5 Or RhinoVersion = RV.v214 Then
+        If RhinoVersion = RV.v545 Or RhinoVersion = RV.v100 Or RhinoVersion = RV.v145 Or RhinoVersion = RV.v145_Sigma7 Or RhinoVersion = RV.v145_Sigma7Brivatia Or RhinoVersion = RV.v100_Sigma5 Or RhinoVersion = RV.v214 Then
             TurnOnOutput(ROLL_S_IN)
         Else
             If RhinoVersion = RV.v1400 Then
@@ -174,7 +174,7 @@ Partial Public Class YASKAWA
                 TurnOffOutput(CLAMP_SAW_IN)
                 TurnOffOutput(CLAMP_SAW_OUT)
             ' On the v145 versions, releasing the saw clamps also turns off both saw rollers.
-            Case RV.v145, RV.v145_Sigma7CW, RV.v145_Sigma7Brivatia
+            Case RV.v145, RV.v145_Sigma7, RV.v145_Sigma7Brivatia
                 TurnOffOutput(CLAMP_SAW_IN)
                 TurnOffOutput(CLAMP_SAW_OUT)
                 TurnOffOutput(ROLL_S_IN)
@@ -191,12 +191,9 @@ Partial Public Class YASKAWA
             Case RV.v545, RV.v100, RV.v214
                 Read_Inputs()
                 Return Input_Array(MOTOR_ON)
-            Case RV.v105, RV.v210, RV.v220, RV.v130, RV.v140, RV.v145, RV.v130_Sigma7Brivatia
+            Case RV.v145
                 ' These versions always report the motor as off and read no input.
                 Return False
-            Case RV.v130_Sigma7CW, RV.v140_Sigma7CW
-                Read_Inputs()
-                Return Input_Array(SAW_AT_SPEED)
             Case Else
                 ' The saw counts as running when its velocity is at least Saw_Hertz - 1, so with
                 ' Saw_Hertz 60 a reading of 59 passes. A low reading is taken again after 0.1 s,

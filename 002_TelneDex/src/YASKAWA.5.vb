@@ -5,6 +5,13 @@ Partial Public Class YASKAWA
 	Dim curr_vel As Single
 	
 	''' <summary>
+	''' Status word of an axis that is enabled and holds its place: the enabled bit alone.
+	''' </summary>
+	Private Enum YASKAWA_TP_STATUS
+		HOLDING = 1
+	End Enum
+	
+	''' <summary>
 	''' -1 marks an axis that is not fitted. The motor is left with the servo off; callers must
 	''' switch it back on.
 	''' </summary>

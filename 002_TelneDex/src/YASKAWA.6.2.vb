@@ -2,8 +2,11 @@ Partial Public Class YASKAWA
     ''' <summary>
     ''' Moves the axes to tool-loading positions for the side named in Motor ("TOP", "FRONT",
     ''' "BOTTOM", "BACK", or "" by default). The move sequence depends on RhinoVersion.
+    ''' With a robot (and not SkipRobot), ToolName is then loaded into that spindle by the robot
+    ''' (LoadToolFromRobot from ToolPosition, or where FIND_TOOL_IN_CAROUSEL finds it when -1).
     ''' </summary>
-    Sub LoadTools(Optional ByVal Motor As String = "")
+    Sub LoadTools(Optional ByVal Motor As String = "", Optional ByVal ToolPosition As Integer = -1, Optional ByVal ToolName As String = "", _
+                  Optional ByVal SkipRobot As Boolean = False, Optional ByVal ParkRobotAfter As Boolean = False)
         ' Each pass runs one sequence. A SystemHalt seen at any check jumps back here and restarts
         ' the whole sequence from the current positions. A Stop_Button(0) seen at any check leaves
         ' the routine, and the remaining moves are not issued.
@@ -360,5 +363,8 @@ Partial Public Class YASKAWA
             ' sequence runs once.
             Exit Do
         Loop
+        If bRobot AndAlso Not SkipRobot AndAlso ToolName <> "" AndAlso Motor <> "" AndAlso Not Stop_Button(0) Then
+            LoadToolFromRobot(Motor, ToolPosition, ToolName, 2, ParkRobotAfter)
+        End If
     End Sub
 End Class

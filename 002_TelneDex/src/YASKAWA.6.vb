@@ -270,7 +270,7 @@ EMshutdown_err:
         Exit Sub
 
 
-        MoveLost_Pos = SMPosition(Motor, False) : MoveStart_Time = Timer
+        MoveLost_Pos = SMPosition(Motor, False) : MoveStart_Time = DateAndTime.Timer
         CMD = False : MoveLost_Time = Math.Abs(SMPosition(Motor, False) - Position) / FeedRate
 
         If (Math.Abs(SMPosition(Motor, False) - Position) < Tol(Motor)) Then Exit Sub
@@ -294,7 +294,7 @@ Smmove_Retry:
 
                 completed = YasTriggerAbsolute(Motor)
 
-                Time_Start = Timer()
+                Time_Start = DateAndTime.Timer
                 Do While Math.Abs(YasReadVelocity(Motor)) < 0.005
                     If CMD = True Then
                         If (Math.Abs(Position - SMPosition(Motor, False)) < Tol(Motor)) Then
@@ -311,7 +311,7 @@ Smmove_Retry:
 
                     'CHECK IF MOTOR STARTED  TO DROP VELOCITY - BEFORE ACTUAL CHECK
                     Wait(0.05)
-                    If (Math.Abs(Timer - Time_Start) > 10) Then
+                    If (Math.Abs(DateAndTime.Timer - Time_Start) > 10) Then
 
                         'If time but the motor hasn't moved, then there is a motor drive error somewhere
                         If motor_drive_error(Motor) Then
@@ -357,7 +357,7 @@ Smmove_Retry:
                         End If
                     End If
 
-                    If Timer() + 1.5 > Time_Start + MoveLost_Time Then
+                    If DateAndTime.Timer + 1.5 > Time_Start + MoveLost_Time Then
 
                         GoTo Continue_Smmove
 
@@ -365,7 +365,7 @@ Smmove_Retry:
 
                 Loop
 
-                Do While Math.Abs(Timer - MoveStart_Time) < 0.45
+                Do While Math.Abs(DateAndTime.Timer - MoveStart_Time) < 0.45
                     Motor_Pos = SMPosition(Motor, False)
                     If SMStop(0, False) Or Stop_Button(0) = True Then _
                         StopAllOilers() : Exit Sub
@@ -377,7 +377,7 @@ Smmove_Retry:
                     If Math.Abs(Motor_Pos - MoveLost_Pos) > 0.01 Then
                         MoveLost_Pos = Motor_Pos
                         Restore = True
-                        MoveStart_Time = Timer
+                        MoveStart_Time = DateAndTime.Timer
                     Else
                         Restore = False
                     End If

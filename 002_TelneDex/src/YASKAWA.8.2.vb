@@ -199,7 +199,11 @@ Partial Public Class YASKAWA
 
     End Function
 
-    Public Sub AllDrillsOff()
+    ''' <summary>
+    ''' Stops every spindle. WarmUp is passed True by the warm-up routine; the spindles stop the
+    ''' same way either way.
+    ''' </summary>
+    Public Sub AllDrillsOff(Optional ByVal WarmUp As Boolean = False)
 
         If Demo = True Then Exit Sub
         Drill_OFF(1)
@@ -435,7 +439,7 @@ Partial Public Class YASKAWA
             If RhinoVersion = RV.v1350 Or _
             RhinoVersion = RV.v1650 Or _
             RhinoVersion = RV.v545_2 Or _
-            RhinoVersion = RV.v145_Sigma7CW Or _
+            RhinoVersion = RV.v145_Sigma7 Or _
             bIs3_0 = True Then
                 Do
                     ' The servo is cycled off for 0.125 s and back on, and the jog is cleared to
@@ -481,7 +485,7 @@ Partial Public Class YASKAWA
 
         ' SAW_MOTOR's jog trigger is only cleared on 3.0 machines, when a bevel axis is fitted, or
         ' on v145_Sigma7CW.
-        If bIs3_0 = True Or mBevel <> -1 Or RhinoVersion = RV.v145_Sigma7CW Then YasTriggerJog(SAW_MOTOR, False)
+        If bIs3_0 = True Or mBevel <> -1 Or RhinoVersion = RV.v145_Sigma7 Then YasTriggerJog(SAW_MOTOR, False)
         If mBevel <> -1 Then
             YasTriggerJog(mBevelDrive, False)
             SMJog(mBevelDrive, 0, 0)
@@ -613,4 +617,155 @@ Drop:
         vib_PauseBetweenInterpolatedMoves = 23
     End Enum
 
+
+    ''' <summary>
+    ''' Stops the saw: a saw started by its TURN_ON_SAW output (RunUpcutSaw) has the output
+    ''' dropped, and a drive saw is stopped by TurnOffSaw.
+    ''' </summary>
+    Public Sub SAW_OFF()
+        If TURN_ON_SAW <> -1 Then TurnOffOutput(TURN_ON_SAW)
+        TurnOffSaw()
+    End Sub
+
+    ''' <summary>
+    ''' Sets the saw and bevel drive frequencies from their RPM settings (two-pole motors:
+    ''' 60 RPM per hertz, so 3000 RPM gives 50 Hz).
+    ''' </summary>
+    Public Sub SetSawHertz()
+        Saw_Hertz = CInt(SawRPM / 60)
+        Bevel_Hertz = CInt(BevelRPM / 60)
+    End Sub
+
+    ''' <summary>
+    ''' Checks the saw is at speed before a cut pass, waiting up to about 5 s. Returns "OK", or
+    ''' after the operator's answer "RETRY" or "EXIT".
+    ''' </summary>
+    Public Function CheckSawRPM() As String
+        Dim Attempt As Integer = 0
+        If Demo Or TestSettings.bTestRun Then Return "OK"
+        Do While Not SAW_MOTOR_IS_ON()
+            If SMStop(0, False) Or Stop_Button(0) Then Return "EXIT"
+            If Attempt > 20 Then
+                If EstopRetry("SAW DRIVE TIME OUT, WOULD YOU LIKE TO TRY AGAIN?") Then Return "RETRY"
+                If Not frmOPTMSG Is Nothing Then frmOPTMSG.Dispose() : frmOPTMSG = Nothing
+                Return "EXIT"
+            End If
+            Wait(0.25)
+            Attempt += 1
+        Loop
+        Return "OK"
+    End Function
+
+    ''' <summary>
+    ''' Before the pusher or gripper homes, every photo eye must be clear of material. While one is
+    ''' blocked the operator is asked to clear it; declining raises a stop.
+    ''' </summary>
+    Public Sub CheckAllEyes()
+        If Demo Then Exit Sub
+        Do
+            Read_Inputs()
+            If Not ((EYE_FAB_IN <> -1 AndAlso Input_Array(EYE_FAB_IN)) OrElse (EYE_FAB_OUT <> -1 AndAlso Input_Array(EYE_FAB_OUT)) OrElse _
+                    (EYE_SAW_IN <> -1 AndAlso Input_Array(EYE_SAW_IN)) OrElse (EYE_SAW_OUT <> -1 AndAlso Input_Array(EYE_SAW_OUT))) Then Exit Do
+            If Not EstopRetry("MATERIAL IS BLOCKING A PHOTO EYE. REMOVE IT AND TRY AGAIN?") Then
+                Stop_Button(0) = True
+                Exit Do
+            End If
+        Loop
+        If Not frmOPTMSG Is Nothing Then frmOPTMSG.Dispose() : frmOPTMSG = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Forgets the last photo eye readings, so the next part is judged on fresh reads.
+    ''' </summary>
+    Public Sub ClearAllEyes()
+        If EYE_FAB_IN <> -1 Then Input_Array(EYE_FAB_IN) = False
+        If EYE_FAB_OUT <> -1 Then Input_Array(EYE_FAB_OUT) = False
+        If EYE_SAW_IN <> -1 Then Input_Array(EYE_SAW_IN) = False
+        If EYE_SAW_OUT <> -1 Then Input_Array(EYE_SAW_OUT) = False
+    End Sub
+
+    ''' <summary>
+    ''' Cuts with the dual saws: SawSelect 1 saw 1 (mStroke, SAW_MOTOR), 2 saw 2 (mStroke2,
+    ''' SAW_MOTOR2), 3 both together. Each stroke feeds to 0.06 inside its maximum and returns to
+    ''' RetractHeight. -1 takes the miter saw's defaults: retract 0.65, feed StrokeSpeed(0).
+    ''' </summary>
+    Public Function RunDualSaw(ByVal SawSelect As Integer, Optional ByVal RetractHeight As Single = -1, Optional ByVal StrokeFeed As Single = -1) As Boolean
+        On Error GoTo ErrorHandler
+        Dim StrokeA As Integer = -1
+        Dim StrokeB As Integer = -1
+        If Demo Then Return True
+        If RetractHeight = -1 Then RetractHeight = 0.65
+        If StrokeFeed = -1 Then StrokeFeed = StrokeSpeed(0)
+        If SawSelect <> 2 Then StrokeA = mStroke
+        If SawSelect <> 1 Then StrokeB = mStroke2
+        If StrokeA <> -1 AndAlso SAW_MOTOR <> -1 Then SMJog(SAW_MOTOR, Saw_Hertz, 0)
+        If StrokeB <> -1 AndAlso SAW_MOTOR2 <> -1 Then SMJog(SAW_MOTOR2, Saw_Hertz, 0)
+        If Not TestSettings.bTestRun AndAlso CheckSawRPM() <> "OK" Then Return False
+        TurnOnOutput(DUST)
+        If FabRun.Oil Then TurnOnOutput(OIL_SAW)
+        If Not SMDualMove(StrokeA, MaxDim(mStroke) - 0.06, StrokeB, If(StrokeB = -1, 0, MaxDim(StrokeB) - 0.06), False, StrokeFeed, StrokeFeed) Then
+            TurnOffOutput(DUST)
+            TurnOffOutput(OIL_SAW)
+            Return False
+        End If
+        SMDualMove(StrokeA, RetractHeight, StrokeB, RetractHeight)
+        TurnOffOutput(OIL_SAW)
+        TurnOffOutput(DUST)
+        If Stop_Button(0) Or SystemHalt Then Return False
+        Return True
+ErrorHandler:
+        TurnOffOutput(DUST)
+        TurnOffOutput(OIL_SAW)
+        SafelyDisplayYasError(Err.Description, mStroke)
+        Return False
+    End Function
+
+    Public Sub Turn_On_GripperVClamp()
+        TurnOnOutput(GRIPPER_V_CLAMP)
+    End Sub
+
+    Public Sub Turn_Off_GripperHClamp()
+        TurnOffOutput(GRIPPER_H_CLAMP)
+    End Sub
+
+    Public Sub Turn_Off_GripperVClamp()
+        TurnOffOutput(GRIPPER_V_CLAMP)
+    End Sub
+
+    ''' <summary>
+    ''' Clamps the part with the horizontal gripper clamp. With WaitForClamp it waits up to 2 s
+    ''' for GRIPPER_H_EXTENDED to drop (the clamp closed on the part).
+    ''' </summary>
+    Public Sub Turn_On_GripperHClamp(Optional ByVal WaitForClamp As Boolean = False)
+        TurnOnOutput(GRIPPER_H_CLAMP)
+        If Not WaitForClamp Or Demo Or GRIPPER_H_EXTENDED = -1 Then Exit Sub
+        Dim swWait As Stopwatch = Stopwatch.StartNew
+        Do
+            Read_Inputs()
+            If Not Input_Array(GRIPPER_H_EXTENDED) Then Exit Do
+            If Stop_Button(0) Or SystemHalt Or swWait.Elapsed.TotalSeconds > 2 Then Exit Do
+            Wait(0.05)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' The horizontal gripper clamp holds while the gripper homes.
+    ''' </summary>
+    Public Sub Turn_On_GripperHClampHoming()
+        TurnOnOutput(GRIPPER_H_CLAMP)
+    End Sub
+
+    Public Sub Turn_Off_AllGripperClamps()
+        TurnOffOutput(GRIPPER_V_CLAMP)
+        TurnOffOutput(GRIPPER_H_CLAMP)
+    End Sub
+
+    ''' <summary>
+    ''' On the 1250-type machines the bottom drill is parked clear (ParkDrills "BOTTOM") before the
+    ''' back drill works, unless it already stands in its load position.
+    ''' </summary>
+    Public Sub ParkBottomOn1250()
+        If mBZ = -1 Then Exit Sub
+        If Not IsInLoadPosition("BOTTOM") Then ParkDrills("BOTTOM")
+    End Sub
 End Class

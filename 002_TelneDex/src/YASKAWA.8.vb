@@ -433,4 +433,110 @@ ErrHandler:
 
     End Function
 
+
+    ''' <summary>
+    ''' Reads the axis position from the drive that owns it, in user units; 0 in demo mode or for
+    ''' Motor -1. ReadPusherMotorPos is taken for the callers' form; every axis, the pusher
+    ''' included, is read from its drive.
+    ''' </summary>
+    Function YasReadPosition(ByVal Motor As Long, Optional ByVal ReadPusherMotorPos As Boolean = False) As Single
+
+        On Error GoTo ErrHandler
+
+        YasReadPosition = 0
+
+        If Demo Then Exit Function
+        If Motor = -1 Then Exit Function
+
+        If bIsSigma7 Then
+            If YasControlSigma7 Is Nothing Then InitializeYaskawa()
+            If bHasSharedFrontDrill AndAlso Motor = mFX Then Motor = mBX
+            If bHasSharedFrontDrill AndAlso Motor = mFY Then Motor = mBY
+            YasReadPosition = YasControlSigma7.xReadMotionPosition(Motor)
+            Exit Function
+        End If
+
+        Select Case Motor
+            Case mPusher, mTZ, mFX, mBZ, DRILL_TOP, DRILL_FNT, DRILL_BTM, mConveyor, mStroke, mMiter, mGripper, mConveyorUL
+                If YasControl1 Is Nothing Then InitializeYaskawa()
+                YasReadPosition = YasControl1.xReadMotionPosition(Motor)
+            Case mTX, mTY, mFZ, mFY, mBX, mBY, SAW_MOTOR, SAW_MOTOR2
+                If YasControl2 Is Nothing Then InitializeYaskawa()
+                YasReadPosition = YasControl2.xReadMotionPosition(Motor)
+        End Select
+
+        Exit Function
+
+ErrHandler:
+        SafelyDisplayYasError(Err.Description, Motor)
+        Exit Function
+        Resume
+
+    End Function
+
+    ''' <summary>
+    ''' Sets the drive's torque limit (percent) for Motor.
+    ''' </summary>
+    Public Function YasSetTorqueLimit(ByVal Motor As Long, ByVal TorqueLimit As Single) As Boolean
+        On Error GoTo ErrHandler
+        If (Motor = -1) Then Exit Function
+        If bIsSigma7 = True Then
+            If bHasSharedFrontDrill = True Then
+                If Motor = mFX Then Motor = mBX
+                If Motor = mFY Then Motor = mBY
+            End If
+            YasSetTorqueLimit = YasControlSigma7.xWriteMotionSetTorqueLimit(Motor, TorqueLimit)
+            Exit Function
+        End If
+
+        Select Case Motor
+            Case mPusher, mTZ, mFX, mBZ, DRILL_TOP, DRILL_FNT, DRILL_BTM, mConveyor, mStroke, mMiter
+                YasSetTorqueLimit = YasControl1.xWriteMotionSetTorqueLimit(Motor, TorqueLimit)
+            Case mTX, mTY, mFZ, mFY, mBX, mBY
+                YasSetTorqueLimit = YasControl2.xWriteMotionSetTorqueLimit(Motor, TorqueLimit)
+            Case Else
+                YasSetTorqueLimit = False
+        End Select
+
+        Exit Function
+ErrHandler:
+        SafelyDisplayYasError(Err.Description, Motor)
+        Exit Function
+        Resume
+    End Function
+
+    ''' <summary>
+    ''' True when the controllers answer: the Sigma7 controller, or on Sigma5 the first controller
+    ''' and, with drills, the drill controller too.
+    ''' </summary>
+    Public Function YasReadConnected() As Boolean
+        On Error GoTo ErrHandler
+        If Demo Then Return False
+        If bIsSigma7 Then
+            If YasControlSigma7 Is Nothing Then Return False
+            Return YasControlSigma7.xBaseReadConnected
+        End If
+        If YasControl1 Is Nothing OrElse Not YasControl1.xBaseReadConnected Then Return False
+        If bHasDrills Then
+            If YasControl2 Is Nothing OrElse Not YasControl2.xBaseReadConnected Then Return False
+        End If
+        Return True
+ErrHandler:
+        SafelyDisplayYasError(Err.Description, -1)
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Raw count of the plunger probe, read on the pusher drive's auxiliary encoder input (Sigma 7;
+    ''' the Sigma 5 controller class has no such read, so there it is 0). Callers scale the
+    ''' difference of two readings by 0.00098 to inches.
+    ''' </summary>
+    Public Function YasReadPlunger() As Single
+        On Error GoTo ErrHandler
+        If Demo Or Not bIsSigma7 Then Return 0
+        Return YasControlSigma7.xReadMotionAuxEncoder(mPusher)
+ErrHandler:
+        SafelyDisplayYasError(Err.Description, mPusher)
+        Return 0
+    End Function
 End Class

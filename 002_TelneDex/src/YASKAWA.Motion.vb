@@ -436,7 +436,7 @@ L0:
             CALTENIX.MotionLogDataView(motorA, PositionA, True)
             CALTENIX.MotionLogDataView(motorB, PositionB, True)
             If Not unattented Then
-                If Not Y_DualMove(motorA, PositionA, motorB, PositionB, velocityA, velocityB, skip_miter_offset_wait, Coordinated_Move) Then Return False
+                If Not Y_DualMove(motorA, PositionA, motorB, PositionB, velocityA, velocityB, skip_miter_offset_wait) Then Return False
 
             Else
                 Y_DualUnattendedMove(motorA, PositionA, motorB, PositionB, velocityA, 1)
@@ -524,4 +524,240 @@ L0:
         Resume
     End Sub
 
+
+    ''' <summary>
+    ''' Makes sure Motor stands at Position after an unattended move; if it is off by more than
+    ''' its tolerance it is moved there again.
+    ''' </summary>
+    Public Function CheckMotorPosition(ByVal Motor As Integer, ByVal Position As Single) As Boolean
+        If Motor = -1 Or Demo Then Return True
+        If Math.Abs(SMPosition(Motor, False) - Position) <= Tol(Motor) Then Return True
+        Return SMMove(Position, Motor, False, False, 0, False, False, 0)
+    End Function
+
+    ''' <summary>
+    ''' Makes sure the pusher stands at its master position MASTER_POSITION(0).
+    ''' </summary>
+    Public Sub CheckPusherPosition()
+        CheckMotorPosition(mPusher, MASTER_POSITION(0))
+    End Sub
+
+    ''' <summary>
+    ''' An absolute move of Motor at FeedRate whose drive torque is held to TorqueLimit.
+    ''' </summary>
+    Public Function Y_TorqueLimitMove(ByVal Position As Single, ByVal Motor As Integer, ByVal TorqueLimit As Single, Optional ByVal FeedRate As Single = 0) As Boolean
+        Return Y_Move(Position, Motor, False, FeedRate, False, 0, TorqueLimit)
+    End Function
+
+    ''' <summary>
+    ''' Finds the calibration fixture with a torque-limited find (SMFindPartNew). When the surface
+    ''' is not found within MaxDistance of the start, the operator is told and a stop is raised.
+    ''' </summary>
+    Public Sub SMFindPartForCalibration(ByVal Motor As Integer, ByVal FeedRate As Single, ByRef FoundPosition As Single, _
+                                        ByVal FindTorque As Single, ByVal UseNewFindPart As Boolean, ByVal MaxDistance As Single)
+        Dim StartPosition As Single = SMPosition(Motor, False)
+        SMFindPartNew(Motor, FeedRate, FoundPosition, FindTorque, UseNewFindPart)
+        If Demo Or Stop_Button(0) Or SystemHalt Then Exit Sub
+        If Math.Abs(FoundPosition - StartPosition) > MaxDistance Then
+            OPTMSG(AXIS_NAME(Motor).ToUpper & " DID NOT FIND THE FIXTURE WITHIN " & MaxDistance, False)
+            Stop_Button(0) = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Path-queue axis pair (X of the pair) and spindle number of a drill head.
+    ''' </summary>
+    Private Function GetRoutMotorset(ByVal Location As String, ByRef Spindle As Integer) As Integer
+        Select Case Location.ToUpper
+            Case "TOP" : Spindle = 1 : Return mTX
+            Case "BOTTOM" : Spindle = 2 : Return mBX
+            Case "FRONT" : Spindle = 3 : Return mFZ
+            Case "BACK" : Spindle = 4 : Return mBackZ
+        End Select
+        Spindle = 0
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' Runs the filled path queue of motorset at FeedRate and waits until the controller reports
+    ''' the interpolated move complete (status bit 1024). A stop or halt stops the axes and
+    ''' returns False.
+    ''' </summary>
+    Private Function RunPathQueueToEnd(ByVal motorset As Integer) As Boolean
+        If Not bIsSigma7 Then
+            If Not YasControl2.xWriteMotionTriggerBuildQueue(motorset) Then Return False
+            Wait(0.1)
+        End If
+        If Not YasRunPathQueue(motorset, True) Then Return False
+        Wait(0.1)
+        Do While (YasReadStatus(motorset) And 1024L) = 0
+            Application.DoEvents()
+            If SMStop(0, False) Or Stop_Button(0) Or SystemHalt Then
+                YasRunPathQueue(motorset, False)
+                motor_stop(motorset)
+                motor_stop(motorset + 1)
+                Return False
+            End If
+            Wait(0.02)
+        Loop
+        YasRunPathQueue(motorset, False)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Clears the queue of motorset and sets its interpolated feed; the spindle is brought to RPM
+    ''' first when it is not already turning at it.
+    ''' </summary>
+    Private Function StartRoutQueue(ByVal motorset As Integer, ByVal Spindle As Integer, ByVal FeedRate As Single, ByVal RPM As Single) As Boolean
+        If motorset = -1 Then Return False
+        If RPM > 0 AndAlso Not CheckDrillVelocity(Spindle, RPM) Then
+            If Not Drill_ON(Spindle, RPM, True, False) Then Return False
+        End If
+        If Not YasSetInterpolateVelocity(motorset, FeedRate) Then Return False
+        If Not YasSetInterpolateAccel(motorset, accel(motorset)) Then Return False
+        Return YasClearPathQueue(motorset)
+    End Function
+
+    ''' <summary>
+    ''' Routs an arc of TraverseAngle degrees (-360 a full circle) of Radius around the spindle's
+    ''' present position, starting at angle 0.
+    ''' </summary>
+    Public Function RoutCircle(ByVal motorset As Integer, ByVal Radius As Single, ByVal FeedRate As Single, ByVal TraverseAngle As Single) As Boolean
+        If motorset = -1 Then Return False
+        If Demo Then Return True
+        If Not YasSetInterpolateVelocity(motorset, FeedRate) Then Return False
+        If Not YasSetInterpolateAccel(motorset, accel(motorset)) Then Return False
+        If Not YasClearPathQueue(motorset) Then Return False
+        If Not YasAddPathQueueArc(motorset, Radius, 0, TraverseAngle, False) Then Return False
+        Return RunPathQueueToEnd(motorset)
+    End Function
+
+    ''' <summary>
+    ''' Routs a Width by Height rectangle starting at its corner where the spindle stands, and
+    ''' returns to that corner.
+    ''' </summary>
+    Public Function RoutRectangle(ByVal Location As String, ByVal Width As Single, ByVal Height As Single, ByVal FeedRate As Single, ByVal RPM As Single, Optional ByVal Rounded As Boolean = False, Optional ByVal Radius As Single = 0) As Boolean
+        Return RoutRectangleNew(Location, Width, Height, FeedRate, RPM, Rounded, Radius)
+    End Function
+
+    ''' <summary>
+    ''' As RoutRectangle; with Rounded the corners are arcs of Radius (at most half the shorter
+    ''' side). Path coordinates are relative to the start corner.
+    ''' </summary>
+    Public Function RoutRectangleNew(ByVal Location As String, ByVal Width As Single, ByVal Height As Single, ByVal FeedRate As Single, ByVal RPM As Single, Optional ByVal Rounded As Boolean = False, Optional ByVal Radius As Single = 0) As Boolean
+        Dim Spindle As Integer
+        Dim motorset As Integer = GetRoutMotorset(Location, Spindle)
+        If Demo Then Return True
+        If Not StartRoutQueue(motorset, Spindle, FeedRate, RPM) Then Return False
+        If Not Rounded Then Radius = 0
+        If Radius > Math.Min(Width, Height) / 2 Then Radius = Math.Min(Width, Height) / 2
+        If Radius <= 0 Then
+            If Not YasAddPathQueueLine(motorset, Width, 0) Then Return False
+            If Not YasAddPathQueueLine(motorset, Width, Height) Then Return False
+            If Not YasAddPathQueueLine(motorset, 0, Height) Then Return False
+            If Not YasAddPathQueueLine(motorset, 0, 0) Then Return False
+        Else
+            ' The start corner stands Radius in from each side, so each arc ends where the next
+            ' side begins.
+            If Not YasAddPathQueueLine(motorset, Width - 2 * Radius, 0) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 270, 90) Then Return False
+            If Not YasAddPathQueueLine(motorset, Width - Radius, Height - Radius) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 0, 90) Then Return False
+            If Not YasAddPathQueueLine(motorset, 0, Height) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 90, 90) Then Return False
+            If Not YasAddPathQueueLine(motorset, -Radius, Radius) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 180, 90) Then Return False
+        End If
+        Return RunPathQueueToEnd(motorset)
+    End Function
+
+    ''' <summary>
+    ''' As RoutRectangleNew, but the spindle stands at the rectangle's centre: it goes out to a
+    ''' corner, around, and back to the centre.
+    ''' </summary>
+    Public Function RoutRectangleCenter(ByVal Location As String, ByVal Width As Single, ByVal Height As Single, ByVal FeedRate As Single, ByVal RPM As Single, Optional ByVal Rounded As Boolean = False, Optional ByVal Radius As Single = 0) As Boolean
+        Dim Spindle As Integer
+        Dim motorset As Integer = GetRoutMotorset(Location, Spindle)
+        If Demo Then Return True
+        If Not StartRoutQueue(motorset, Spindle, FeedRate, RPM) Then Return False
+        If Not Rounded Then Radius = 0
+        If Radius > Math.Min(Width, Height) / 2 Then Radius = Math.Min(Width, Height) / 2
+        Dim X0 As Single = -Width / 2 + Radius
+        Dim Y0 As Single = -Height / 2
+        If Not YasAddPathQueueLine(motorset, X0, Y0) Then Return False
+        If Radius <= 0 Then
+            If Not YasAddPathQueueLine(motorset, Width / 2, Y0) Then Return False
+            If Not YasAddPathQueueLine(motorset, Width / 2, Height / 2) Then Return False
+            If Not YasAddPathQueueLine(motorset, -Width / 2, Height / 2) Then Return False
+            If Not YasAddPathQueueLine(motorset, -Width / 2, Y0) Then Return False
+        Else
+            If Not YasAddPathQueueLine(motorset, Width / 2 - Radius, Y0) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 270, 90) Then Return False
+            If Not YasAddPathQueueLine(motorset, Width / 2, Height / 2 - Radius) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 0, 90) Then Return False
+            If Not YasAddPathQueueLine(motorset, -Width / 2 + Radius, Height / 2) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 90, 90) Then Return False
+            If Not YasAddPathQueueLine(motorset, -Width / 2, Y0 + Radius) Then Return False
+            If Not YasAddPathQueueArc(motorset, Radius, 180, 90) Then Return False
+        End If
+        If Not YasAddPathQueueLine(motorset, 0, 0) Then Return False
+        Return RunPathQueueToEnd(motorset)
+    End Function
+
+    ''' <summary>
+    ''' Clears a Width by Height pocket from its start corner: outlines the rectangle, then cuts
+    ''' back and forth across it in Pocket steps (the tool diameter's worth when Pocket is 0).
+    ''' </summary>
+    Public Function RoutRectanglePocket(ByVal Location As String, ByVal Width As Single, ByVal Height As Single, ByVal Pocket As Single, ByVal FeedRate As Single, ByVal RPM As Single) As Boolean
+        Dim Spindle As Integer
+        Dim motorset As Integer = GetRoutMotorset(Location, Spindle)
+        Dim StepOver As Single = Pocket
+        Dim Y As Single
+        Dim bRight As Boolean = True
+        If Demo Then Return True
+        If StepOver <= 0 AndAlso Spindle > 0 Then StepOver = tool(Spindle).DrillDia / 2
+        If StepOver <= 0 Then StepOver = 0.125
+        If Not StartRoutQueue(motorset, Spindle, FeedRate, RPM) Then Return False
+        If Not YasAddPathQueueLine(motorset, Width, 0) Then Return False
+        If Not YasAddPathQueueLine(motorset, Width, Height) Then Return False
+        If Not YasAddPathQueueLine(motorset, 0, Height) Then Return False
+        If Not YasAddPathQueueLine(motorset, 0, 0) Then Return False
+        Y = 0
+        Do While Y + StepOver < Height
+            Y += StepOver
+            If Not YasAddPathQueueLine(motorset, If(bRight, 0, Width), Y) Then Return False
+            If Not YasAddPathQueueLine(motorset, If(bRight, Width, 0), Y) Then Return False
+            bRight = Not bRight
+        Loop
+        If Not YasAddPathQueueLine(motorset, 0, 0) Then Return False
+        Return RunPathQueueToEnd(motorset)
+    End Function
+
+    ''' <summary>
+    ''' Cuts a pattern fab (FabCode "PA") with the head named in its FabLocation: the drill goes in
+    ''' to ZDepth, then one step deeper (StepDepth) for each further pass of Steps, and at each
+    ''' depth the head follows PatternData (PATTERN_FILE_CUT) from XStart, YStart. The drill is
+    ''' taken back to ZStart at the end.
+    ''' </summary>
+    Public Sub RunPattern(ByVal drvFab As DataRowView, ByVal ZStart As Single, ByVal ZDepth As Single, ByVal XStart As Single, ByVal YStart As Single, ByVal Steps As Integer, ByVal StepDepth As Single)
+        Dim Spindle As Integer
+        Dim ZMotor, DrillMotor As Integer
+        Dim i As Integer
+        GetRoutMotorset(NCStr(drvFab.Item("FabLocation")), Spindle)
+        Select Case Spindle
+            Case 1 : ZMotor = mTZ : DrillMotor = DRILL_TOP
+            Case 2 : ZMotor = mBZ : DrillMotor = DRILL_BTM
+            Case 3 : ZMotor = mFX : DrillMotor = DRILL_FNT
+            Case 4 : ZMotor = mBackX : DrillMotor = DRILL_BACK
+            Case Else : Exit Sub
+        End Select
+        If Steps < 1 Then Steps = 1
+        For i = 1 To Steps
+            If Not SMDrillMove(ZMotor, ZDepth + (i - 1) * StepDepth, tool(Spindle).DrillFeed, tool(Spindle).DrillRPM, DrillMotor) Then Exit For
+            If Stop_Button(0) Or SystemHalt Then Exit Sub
+            If Not PATTERN_FILE_CUT(Spindle, NCStr(drvFab.Item("PatternData")), tool(Spindle).DrillDia, XStart, YStart, 0, 0, 0, XStart, YStart, XStart, YStart) Then Exit For
+            If Stop_Button(0) Or SystemHalt Then Exit Sub
+        Next
+        SMMove(ZStart, ZMotor, False, False, 0, False, False, 0)
+    End Sub
 End Class

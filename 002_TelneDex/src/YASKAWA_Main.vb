@@ -370,11 +370,11 @@ ERROR_HANDLER:
                 Select Case Output
                     Case ROLL_F_IN
                         If Not FabRun.CurrentPartLength = 0 And SawToHFabIn <> 0 Then
-                            If MASTER_POSITION(mMaster) - FabRun.CurrentPartLength > SawToHFabIn Or MASTER_POSITION(mMaster) < SawToHFabIn Then Exit Sub
+                            If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHFabIn Or MASTER_POSITION(0) < SawToHFabIn Then Exit Sub
                         End If
                     Case ROLL_F_OUT
                         If Not FabRun.CurrentPartLength = 0 And SawToHFabOut <> 0 Then
-                            If MASTER_POSITION(mMaster) - FabRun.CurrentPartLength > SawToHFabOut Or MASTER_POSITION(mMaster) < SawToHFabOut Then Exit Sub
+                            If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHFabOut Or MASTER_POSITION(0) < SawToHFabOut Then Exit Sub
                         End If
                     Case ROLL_S_IN
                         If Not FabRun.CurrentPartLength = 0 And SawToHSawIn <> 0 Then
@@ -385,9 +385,9 @@ ERROR_HANDLER:
                                 ' Example: stations 20 and 18 at 45 degrees give an offset of 2. A
                                 ' depth of 1.5 moves the station to 20 - 0.5 = 19.5.
                                 Modified_Position = SawToHSawIn - (Math.Tan(SawHClampAngle) * (PartOffset - FabRun.PartDepth))
-                                If MASTER_POSITION(mMaster) - FabRun.CurrentPartLength > Modified_Position Or MASTER_POSITION(mMaster) < Modified_Position Then Exit Sub
+                                If MASTER_POSITION(0) - FabRun.CurrentPartLength > Modified_Position Or MASTER_POSITION(0) < Modified_Position Then Exit Sub
                             Else
-                                If MASTER_POSITION(mMaster) - FabRun.CurrentPartLength > SawToHSawIn Or MASTER_POSITION(mMaster) < SawToHSawIn Then Exit Sub
+                                If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHSawIn Or MASTER_POSITION(0) < SawToHSawIn Then Exit Sub
                             End If
                         End If
                     Case ROLL_S_OUT
@@ -397,9 +397,9 @@ ERROR_HANDLER:
                                 ' Example: stations 30 and 28 at 45 degrees with a depth of 1.5
                                 ' give 30.5. Only the trailing edge is checked for this output.
                                 Modified_Position = SawToBlackSawOut + (SawToHSawOut - SawToBlackSawOut) + (Math.Tan(SawHClampAngle) * (PartOffset - FabRun.PartDepth))
-                                If MASTER_POSITION(mMaster) - FabRun.CurrentPartLength > Modified_Position Then Exit Sub
+                                If MASTER_POSITION(0) - FabRun.CurrentPartLength > Modified_Position Then Exit Sub
                             Else
-                                If MASTER_POSITION(mMaster) - FabRun.CurrentPartLength > SawToHSawOut Then Exit Sub
+                                If MASTER_POSITION(0) - FabRun.CurrentPartLength > SawToHSawOut Then Exit Sub
                             End If
                         End If
                 End Select
@@ -512,5 +512,59 @@ ERROR_HANDLER:
 
 ERROR_HANDLER:
         SafelyDisplayError(Err.Description)
+    End Sub
+
+    ''' <summary>
+    ''' Turns every output off. With SaveStates (e-stop shutdown) the states are kept first, so
+    ''' ResetClamps can turn the same outputs back on after a retry.
+    ''' </summary>
+    Public Sub TurnOffAllOutput(Optional ByVal SaveStates As Boolean = False)
+        Dim x As Integer
+        If SaveStates Then SaveOutputs()
+        For x = 0 To Max_Outputs
+            TurnOffOutput(x)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Closes a door-machine roller on the part: the roller (motor index, or its output index
+    ''' motor + 100) moves to ToolIndex - part depth with its torque limited to Move_Strength, so it
+    ''' presses on the part and holds. bUnattendedMove returns without waiting for the move.
+    ''' The reverse of TurnOffRollerDoor.
+    ''' </summary>
+    Public Sub TurnOnRollerDoor(ByVal MotorNumber As Integer, Optional ByVal bUnattendedMove As Boolean = True)
+        On Error GoTo ERROR_HANDLER
+        Dim OpenCloseIndex As Integer
+        Dim RollerON_Position As Single
+        If MotorNumber = -1 Then Exit Sub
+        If MotorNumber > 100 Then
+            OpenCloseIndex = MotorNumber
+            MotorNumber = MotorNumber - 100
+        Else
+            OpenCloseIndex = MotorNumber + 100
+        End If
+        SyncLock SyncObjectRollerDoor
+            Output_Array(OpenCloseIndex) = True
+            If Demo Or TestSettings.bTestRun Then Exit Sub
+
+            If motor_drive_error(MotorNumber) = True Or motor_enabled(MotorNumber) = False Then
+                completed = YasServoON(MotorNumber, False)
+                Wait(0.3)
+                completed = YasServoON(MotorNumber, True)
+                Wait(0.3)
+            End If
+
+            RollerON_Position = ToolIndex(MotorNumber) - FabRun.PartDepth
+            If RollerON_Position > MaxDim(MotorNumber) Then RollerON_Position = MaxDim(MotorNumber)
+            If RollerON_Position < MinDim(MotorNumber) Then RollerON_Position = MinDim(MotorNumber)
+
+            InRollerTorqueMove(MotorNumber) = True
+            Y_Move(RollerON_Position, MotorNumber, False, 0, bUnattendedMove, 0, Move_Strength(MotorNumber))
+        End SyncLock
+        Exit Sub
+
+ERROR_HANDLER:
+        SafelyDisplayError(Err.Description)
+        InRollerTorqueMove(MotorNumber) = False
     End Sub
 End Class

@@ -222,9 +222,9 @@ Err_Handler:
                     MsgBox("PROCESS INTERRUPTED - RESTARTING")
                 Else
                     If Motor = mPusher Then
-                        Call SMFindPart(Motor, Home_Velocity(Motor), FoundPosition, Home_Strength(Motor))
+                        Call SMFindPartNew(Motor, Home_Velocity(Motor), FoundPosition, Home_Strength(Motor))
                     Else
-                        Call SMFindPart(Motor, Home_Velocity(Motor), FoundPosition, Home_Strength(Motor)) 'MOVE TO LIMIT OTHEREND
+                        Call SMFindPartNew(Motor, Home_Velocity(Motor), FoundPosition, Home_Strength(Motor)) 'MOVE TO LIMIT OTHEREND
                     End If
                     ' MaxDim is written before the stop check, so a stop still leaves the new
                     ' length in place.
@@ -600,4 +600,156 @@ Err_Handler:
         Call MsgBox(Err.Description)
     End Function
 
+
+    ''' <summary>
+    ''' Stops one spindle (1 top, 2 bottom, 3 front, 4 back) and its coolant, the reverse of
+    ''' Drill_ON.
+    ''' </summary>
+    Public Sub Drill_OFF(ByVal FabAxis As Integer)
+        On Error GoTo Err_Handler
+        If Demo Then Exit Sub
+        Select Case FabAxis
+            Case 1
+                If mTZ = -1 Then Exit Sub
+                completed = YasTriggerJog(DRILL_TOP, False)
+                TurnOffOutput(COOL_TOP)
+            Case 2
+                If mBZ = -1 Then Exit Sub
+                completed = YasTriggerJog(DRILL_BTM, False)
+                TurnOffOutput(COOL_BOTTOM)
+            Case 3
+                If mFZ = -1 Then Exit Sub
+                completed = YasTriggerJog(DRILL_FNT, False)
+                TurnOffOutput(COOL_FRONT)
+            Case 4
+                If mBackX = -1 Then Exit Sub
+                completed = YasTriggerJog(DRILL_BACK, False)
+                TurnOffOutput(COOL_BACK)
+        End Select
+        Exit Sub
+Err_Handler:
+        SafelyDisplayYasError(Err.Description, -1)
+    End Sub
+
+    ''' <summary>
+    ''' Starts each spindle in Drills (drill motor, RPM) with Drill_ON. A stop or halt ends it.
+    ''' </summary>
+    Public Sub DrillsON(ByVal Drills As Dictionary(Of Integer, Integer))
+        For Each kvDrill As KeyValuePair(Of Integer, Integer) In Drills
+            If Stop_Button(0) Or SystemHalt Then Exit Sub
+            Select Case kvDrill.Key
+                Case DRILL_TOP : Drill_ON(1, kvDrill.Value, True, False)
+                Case DRILL_BTM : Drill_ON(2, kvDrill.Value, True, False)
+                Case DRILL_FNT : Drill_ON(3, kvDrill.Value, True, False)
+                Case DRILL_BACK : Drill_ON(4, kvDrill.Value, True, False)
+            End Select
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Waits up to 5 s for a spindle (1 top, 2 bottom, 3 front, 4 back) to reach RPM, with the
+    ''' same 0.3% margin Drill_ON allows. RPM 0 waits for the spindle to stop. Returns False when
+    ''' the time runs out.
+    ''' </summary>
+    Public Function CheckDrillVelocity(ByVal FabAxis As Integer, Optional ByVal RPM As Single = 0) As Boolean
+        On Error GoTo Err_Handler
+        Dim Drill_Motor As Integer
+        Dim Velocity As Single
+        If Demo Or TestSettings.bTestRun Then Return True
+        Select Case FabAxis
+            Case 1 : Drill_Motor = DRILL_TOP
+            Case 2 : Drill_Motor = DRILL_BTM
+            Case 3 : Drill_Motor = DRILL_FNT
+            Case 4 : Drill_Motor = DRILL_BACK
+            Case Else : Return True
+        End Select
+        If Drill_Motor = -1 Then Return True
+        If DrillType = 2 Then
+            If RPM > 36000 Then RPM = 36000
+        Else
+            If RPM > 18000 Then RPM = 18000
+        End If
+        Dim swWait As Stopwatch = Stopwatch.StartNew
+        Do
+            Velocity = Math.Abs(YasReadVelocity(Drill_Motor))
+            If RPM = 0 Then
+                If Velocity < 0.015 Then Return True
+            ElseIf Velocity > 0 AndAlso Math.Abs(RPM / Velocity) <= 1.003 Then
+                Return True
+            End If
+            If Stop_Button(0) Or SystemHalt Then Return False
+            If swWait.Elapsed.TotalSeconds > 5 Then Return False
+            Call Wait(0.05)
+        Loop
+Err_Handler:
+        SafelyDisplayYasError(Err.Description, Drill_Motor)
+    End Function
+
+    ''' <summary>
+    ''' Feeds two drills together (top and bottom), each at its own feed rate, after each spindle
+    ''' is at its speed. An axis whose depth is 0 or less is not fed.
+    ''' </summary>
+    Public Function DualDrillMove(ByVal motorA As Integer, ByVal PositionA As Single, ByVal FeedRateA As Single, ByVal DrillRPMA As Single, ByVal DepthA As Single, _
+                                  ByVal motorB As Integer, ByVal PositionB As Single, ByVal FeedRateB As Single, ByVal DrillRPMB As Single, ByVal DepthB As Single) As Boolean
+        If DepthA <= 0 Then motorA = -1
+        If DepthB <= 0 Then motorB = -1
+        If motorA <> -1 AndAlso Not CheckDrillVelocity(GetDrillNumber(motorA), DrillRPMA) Then
+            If Not Drill_ON(GetDrillNumber(motorA), DrillRPMA, True, False) Then Return False
+        End If
+        If motorB <> -1 AndAlso Not CheckDrillVelocity(GetDrillNumber(motorB), DrillRPMB) Then
+            If Not Drill_ON(GetDrillNumber(motorB), DrillRPMB, True, False) Then Return False
+        End If
+        Return SMDualMove(motorA, PositionA, motorB, PositionB, False, FeedRateA, FeedRateB)
+    End Function
+
+    ''' <summary>
+    ''' Spindle number (1 top, 2 bottom, 3 front, 4 back) of a drill slide axis, 0 for others.
+    ''' </summary>
+    Private Function GetDrillNumber(ByVal Motor As Integer) As Integer
+        Select Case GetDrillLocation(Motor)
+            Case "TOP" : Return 1
+            Case "BOTTOM" : Return 2
+            Case "FRONT" : Return 3
+            Case "BACK" : Return 4
+        End Select
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' The feed of a drill move: the slide goes to Position at FeedRate with the spindle's oiler
+    ''' on (unless skip_oil). Returns False when the move did not finish.
+    ''' </summary>
+    Public Function DrillMove(ByVal Position As Single, ByVal Motor As Integer, ByVal FeedRate As Single, ByVal DrillRPM As Single, _
+                              Optional ByVal Relative As Boolean = False, Optional ByVal bWaitForMove As Boolean = True, _
+                              Optional ByVal Drill_Motor As Integer = -1, Optional ByVal skip_oil As Boolean = False) As Boolean
+        Dim Oiler As Integer = -1
+        Select Case Drill_Motor
+            Case DRILL_TOP : Oiler = OIL_TOP
+            Case DRILL_BTM : Oiler = OIL_BTM
+            Case DRILL_FNT : Oiler = OIL_FNT
+            Case DRILL_BACK : Oiler = OIL_BACK
+        End Select
+        If Not skip_oil AndAlso bPulseOil AndAlso Oiler <> -1 AndAlso RhinoVersion <> RV.v545 Then TurnOnOutput(Oiler)
+        If bWaitForMove Then
+            DrillMove = SMMove(Position, Motor, Relative, False, FeedRate)
+        Else
+            Y_UnattendedMove(Motor, Position, FeedRate)
+            DrillMove = True
+        End If
+        If Oiler <> -1 Then OilPulseOff(Oiler)
+    End Function
+
+    ''' <summary>
+    ''' Turns the servo of Motor back on when it reads as disabled or in error, so a
+    ''' bi-directional axis holds its place.
+    ''' </summary>
+    Public Sub CheckMotorIsEnabled(ByVal Motor As Integer)
+        If Demo Or Motor = -1 Then Exit Sub
+        If Not motor_enabled(Motor) OrElse motor_drive_error(Motor) Then
+            completed = YasServoON(Motor, False)
+            Call Wait(0.25)
+            completed = YasServoON(Motor, True)
+            Call Wait(0.25)
+        End If
+    End Sub
 End Class

@@ -36,7 +36,7 @@ Partial Public Class YASKAWA
         ' the error instead of raising it.
         On Error GoTo NoRobot
 
-        Dim RobotIPAddress As String = "192.168.42.1"
+        Dim RobotIPAddress As String = My.Settings.ControllerIPAddress
         If bIsDeveloperComputer _
                     OrElse My.Computer.Name.ToUpper = "DEVPC-01" OrElse My.Computer.Name.ToUpper = "DEVPC-02" OrElse
                     My.Computer.Name.ToUpper = "DEVPC-03" OrElse My.Computer.Name.ToUpper = "DEVPC-04" OrElse
@@ -61,7 +61,7 @@ Partial Public Class YASKAWA
 
             YasControlSigma7 = New ObleVia.YaskawaControlsClass
             YasControl1 = New MSIYaskawaControls.YaskawaControlsClass
-            YasControl1.xWriteSetIPAddress("192.168.42.1")
+            YasControl1.xWriteSetIPAddress(RobotIPAddress)
 
             If bUseCoils And Not bCoilsReset Then
                 YasControl1.xWriteTurnAllCoilsOff()
@@ -79,7 +79,7 @@ Partial Public Class YASKAWA
 
             If bHasDrills Then
                 YasControl2 = New MSIYaskawaControlsInterpolated.YaskawaControlsClass
-                YasControl2.xWriteSetIPAddress("192.168.42.2")
+                YasControl2.xWriteSetIPAddress(RobotIPAddress)
 
                 If bUseCoils And Not bCoilsReset Then
                     YasControl2.xWriteTurnAllCoilsOff()
@@ -105,7 +105,7 @@ Partial Public Class YASKAWA
             'Sigma 7 Control
             YasControlSigma7 = New ObleVia.YaskawaControlsClass
 
-            YasControlSigma7.xWriteSetIPAddress("192.168.42.1")
+            YasControlSigma7.xWriteSetIPAddress(RobotIPAddress)
 
             If bUseCoils And Not bCoilsReset Then
                 YasControlSigma7.xWriteTurnAllCoilsOff()
@@ -206,4 +206,21 @@ NoRobot:     'Yaskawa Robot not available. So running in ""Demo Mode"
 
 #End Region
 
+
+    ''' <summary>
+    ''' Reports a controller error like SafelyDisplayError, naming the axis and, on Sigma 7, the
+    ''' drive's error code when a motor is given (-1: none).
+    ''' </summary>
+    Public Sub SafelyDisplayYasError(ByVal ErrDesc As String, Optional ByVal Motor As Integer = -1)
+        Try
+            If Motor >= 0 AndAlso Motor <= UBound(AXIS_NAME) Then
+                ErrDesc = AXIS_NAME(Motor) & ": " & ErrDesc
+                If Not Demo AndAlso bIsSigma7 AndAlso YasControlSigma7 IsNot Nothing Then
+                    ErrDesc = ErrDesc & " (DRIVE ERROR CODE " & YasControlSigma7.xReadMotionErrorCode(Motor) & ")"
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+        SafelyDisplayError(ErrDesc, "YASKAWA")
+    End Sub
 End Class

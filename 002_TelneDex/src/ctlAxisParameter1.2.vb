@@ -52,20 +52,6 @@ PROC_ERR:
         ' A model not listed here keeps the button visibility set in the designer. Each case sets
         ' only the buttons it names.
         Select Case RhinoVersion
-            Case RV.v10, RV.v11, RV.v6100
-                btnMiter.Visible = True
-                btnTop.Visible = True
-                btnFront.Visible = True
-                btnBottom.Visible = True
-                btnX.Visible = True
-                btnY.Visible = True
-            Case RV.v6, RV.v7, RV.v8, RV.v9, RV.v8_
-                btnMiter.Visible = False
-                btnTop.Visible = True
-                btnFront.Visible = True
-                btnBottom.Visible = True
-                btnX.Visible = True
-                btnY.Visible = True
             Case RV.v100
                 btnMiter.Visible = True
                 btnTop.Visible = False
@@ -73,77 +59,13 @@ PROC_ERR:
                 btnBottom.Visible = False
                 btnX.Visible = False
                 btnY.Visible = False
-            Case RV.v600, RV.v700, RV.v46
-                btnMiter.Visible = True
-                btnTop.Visible = False
-                btnFront.Visible = False
-                btnBottom.Visible = False
-                btnX.Visible = False
-                btnY.Visible = False
-                If FEED_LEFT_TO_RIGHT = True Then
-                    PictureBox1.Image = My.Resources.RF145_500_L
-                Else
-                    PictureBox1.Image = My.Resources.RF145_500_R
-                End If
-            Case RV.v1200, RV.v1300, RV.v1400
+            Case RV.v1400
                 btnMiter.Visible = False
                 btnTop.Visible = True
                 btnFront.Visible = True
                 btnBottom.Visible = True
                 btnX.Visible = True
                 btnY.Visible = False
-            Case RV.v2000, RV.v2100, RV.v2200, RV.v2400, RV.v3000
-                ' Row 0 gets zero height and column 0 gets 100 percent width. Every other column
-                ' gets zero width, so only the first column of this panel stays visible.
-                TableLayoutPanel5.RowStyles.Item(0).Height = 0
-                TableLayoutPanel5.ColumnStyles.Item(0).SizeType = SizeType.Percent
-                TableLayoutPanel5.ColumnStyles.Item(0).Width = 100 'This will change the current column 100%
-                For i = 1 To TableLayoutPanel5.ColumnCount - 1
-                    TableLayoutPanel5.ColumnStyles.Item(i).Width = 0 'This will change all other columns to 0%
-                Next
-
-            Case RV.v2300
-                btnMiter.Visible = False
-                btnTop.Visible = False
-                btnFront.Visible = False
-                btnBottom.Visible = False
-                btnX.Visible = False
-                btnY.Visible = False
-            Case RV.v3200
-                btnMiter.Visible = True
-                btnTop.Visible = True
-                btnFront.Visible = True
-                btnBottom.Visible = True
-                btnX.Visible = True
-                btnY.Visible = True
-            ' These models reuse the front and miter buttons under other captions. Top, bottom, X
-            ' and Y keep their designer visibility.
-            Case RV.v200, RV.v6_RRF
-                btnFront.Text = "BACK FAB"
-                btnMiter.Visible = True
-                btnMiter.Text = "ROLLERS"
-                btnConveyor.Visible = False
-                btnR.Visible = False
-            Case RV.vMotoRhino, RV.vMotoRhinoSE
-                btnMiter.Visible = False
-                btnFront.Visible = False
-                btnTop.Visible = False
-                btnBottom.Visible = False
-                btnX.Visible = False
-                btnY.Visible = False
-                btnZ.Visible = False
-                btnR.Visible = False
-                btnStroke45.Visible = True
-                btnStroke135.Visible = True
-
-                btnPusher.Visible = True
-                ' A motor index of -1 means the model has no such motor. The head screens use the
-                ' same check on their Y motors.
-                If mConveyor <> -1 Then
-                    btnConveyor.Visible = True
-                Else
-                    btnConveyor.Visible = False
-                End If
         End Select
 
         ' Every array is indexed by motor number. Passing a different index shows the same fields

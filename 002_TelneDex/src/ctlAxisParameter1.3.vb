@@ -35,17 +35,8 @@ Partial Public Class ctlAxisParameter1
         ' Only the listed models change the miter button; any other model keeps its current state.
         ' The stroke buttons are enabled here for some models but never disabled by this routine.
         Select Case RhinoVersion
-            Case RV.vRF069F, RV.vRF345, RV.vDoorMachine, RV.vDoorMachineFS,
-                 RV.vRF069F_1150, RV.vRF104F_COPE, RV.vRF101F_BeamSaw,
-                 RV.vTurnTable, RV.vRF1100, RV.vRF9500,
-                 RV.vTurnTableSmall, RV.vRF270F_1
+            Case RV.vDoorMachine, RV.vDoorMachineFS
                 btnMiter.Enabled = True
-            Case RV.vRF103F_450, RV.vRF35, RV.vRF300, RV.vRF103F_1500, RV.vRF079F, RV.vRF103F_700_AGR, RV.vRF2000_WDM
-                btnMiter.Enabled = False
-            Case RV.vRF100F_1WAY, RV.vRF316F_WP315
-                btnMiter.Enabled = False
-                btnStroke45.Enabled = True
-                btnStroke135.Enabled = True
         End Select
 
         ' The picture is mirrored to match the line's feed direction.
@@ -148,21 +139,8 @@ L0:     SafelyDisplayError(Err.Description, "")
         ' Models not listed keep the miter and stroke buttons in whatever state the previous
         ' selection left.
         Select Case RhinoVersion
-            Case RV.vDoorMachine, RV.vDoorMachineFS, RV.vRF101F_BeamSaw
+            Case RV.vDoorMachine, RV.vDoorMachineFS
                 btnMiter.Enabled = True
-            Case RV.vRF35
-                btnMiter.Enabled = False
-            Case RV.vRF300
-                btnMiter.Enabled = False
-            Case RV.vRF103F_450, RV.vRF103F_1500, RV.vRF079F, RV.vRF103F_700_AGR, RV.vTurnTable, RV.vRF270F_1
-                btnMiter.Enabled = False
-            Case RV.vRF104F_COPE, RV.vJB_9200_Drill, RV.vRF316F_WP315
-                btnMiter.Enabled = False
-                ' These models re-enable the conveyor button after it was disabled above, so it
-                ' stays clickable while selected.
-                btnConveyor.Enabled = True
-                btnStroke45.Enabled = True
-                btnStroke135.Enabled = True
         End Select
 
         If FEED_LEFT_TO_RIGHT Then

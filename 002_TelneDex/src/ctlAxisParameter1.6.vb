@@ -226,7 +226,7 @@ ErrHandler:
         Resume Exit_Function
     End Sub
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.ctlParameters, True, True, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
     Private Sub btnTolerance_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTolerance.Click
         On Error GoTo ErrHandler

@@ -7,6 +7,22 @@ Partial Public Class ctlAxisParameter1400
     Inherits BaseUC
 
     ''' <summary>
+    ''' Publishes this instance and its bottom menu, then opens on the pusher as btnPusher does.
+    ''' </summary>
+    Private Sub ctlAxisParameter1400_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        On Error GoTo PROC_ERR
+
+        CurctlAxisParameters1400 = Me
+        BottomMenu = tlpBottomMenu
+
+        btnPusher_Click(btnPusher, EventArgs.Empty)
+        Exit Sub
+
+PROC_ERR:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    ''' <summary>
     ''' Shows the front clamp, which uses axis index mFX. An axis index of -1 means that axis is not
     ''' fitted on this machine. The checks at the end disable buttons for absent axes, which
     ''' overrides the blanket enabling further up.
@@ -51,12 +67,8 @@ Partial Public Class ctlAxisParameter1400
         btnDrive.Text = "XX"
         ' Versions not listed here leave btnMiter in its previous enabled state.
         Select Case RhinoVersion
-            Case RV.v1100, RV.v1100LL, RV.v1100XL, RV.v1400, RV.vARCH,
-                 RV.v1000LL, RV.v1001, RV.vCOM10, RV.vPIP14, RV.vPIP34,
-                 RV.vSection10, RV.vARCH3, RV.vARCH5XL, RV.vCorpoD
+            Case RV.v1100, RV.v1400
                 btnMiter.Enabled = True 'Miters available for these machines
-            Case RV.v1200ProtoA, RV.v1200ProtoB, RV.v1200ProtoC
-                btnMiter.Enabled = False 'Miters not available for these machines
         End Select
         ' The picture depends on whether the front clamp has its own Y axis.
         If RhinoVersion = RV.v1400 Then
@@ -199,12 +211,8 @@ ErrLine:
         End If
         ' Versions not listed here leave btnMiter as it was.
         Select Case RhinoVersion
-            Case RV.v1100, RV.v1100LL, RV.v1100XL, RV.v1400, RV.vARCH,
-                 RV.v1000LL, RV.v1001, RV.vCOM10, RV.vPIP14, RV.vPIP34,
-                 RV.vSection10, RV.vARCH3, RV.vARCH5XL, RV.vCorpoD
+            Case RV.v1100, RV.v1400
                 btnMiter.Enabled = True
-            Case RV.v1200ProtoA, RV.v1200ProtoB, RV.v1200ProtoC
-                btnMiter.Enabled = False
         End Select
         ' The picture depends on whether the bottom clamp has its own Y axis.
         If RhinoVersion = RV.v1400 Then
@@ -281,7 +289,7 @@ ErrLine:
     ''' Shows the back clamp on axis index mBackX. btnDrive is hidden only after the save prompt, so
     ''' Cancel leaves its visibility unchanged.
     ''' </summary>
-    Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
         On Error GoTo ErrLine
         If TxtEdited.Count > 0 Then
             Dim iResponse As Integer
@@ -310,19 +318,15 @@ ErrLine:
         ' vARCH and versions not named here load a back-clamp picture. The other cases keep the
         ' picture of the previously shown axis.
         Select Case RhinoVersion
-            Case RV.v1000, RV.v1100, RV.v1100LL, RV.v1100XL, RV.v1200,
-                 RV.v900, RV.v900XL
+            Case RV.v1100
                 btnMiter.Enabled = True 'Miters available for these machines
-            Case RV.v1200ProtoA, RV.v1200ProtoB, RV.v1200ProtoC
-                btnMiter.Enabled = False 'Miters not available for these machines
-            Case RV.v1400, RV.vARCH
+            Case RV.v1400
                 btnMiter.Enabled = True 'Miters available for these machines
                 If mBackY = -1 Then
                     PictureBox1.Image = My.Resources.RF1400_500_BK21_X
                 Else
                     PictureBox1.Image = My.Resources.RF1400_500_BK31_X
                 End If
-            Case RV.v1100ProtoA, RV.v1100ProtoB, RV.v1000XL
             Case Else
                 If mBackY = -1 Then
                     PictureBox1.Image = My.Resources.RF1400_500_BK21_X 'ver 1.6.5.97
@@ -458,13 +462,8 @@ ErrLine:
         txtYOffset.Visible = False
         btnBevelSaw.Enabled = True
         Select Case RhinoVersion
-            Case RV.v1000, RV.v1001, RV.v1100, RV.v1100LL, RV.v1100XL,
-                 RV.v1200, RV.v1400, RV.v900, RV.v900XL, RV.v1000LL,
-                 RV.vCOM10, RV.vPIP14, RV.vPIP34, RV.vSection10, RV.vARCH,
-                 RV.vARCH3, RV.vARCH5XL, RV.vCorpoD
+            Case RV.v1100, RV.v1400
                 btnMiter.Enabled = True 'Miters available for these machines
-            Case RV.v1200ProtoA, RV.v1200ProtoB, RV.vCOM8
-                btnMiter.Enabled = False 'Miters not available for these machines
         End Select
         ' The pusher picture follows the feed direction only and does not depend on RhinoVersion.
         If FEED_LEFT_TO_RIGHT = True Then   'ver 1.6.5.97 

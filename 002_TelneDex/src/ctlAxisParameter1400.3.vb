@@ -5,17 +5,7 @@ Partial Public Class ctlAxisParameter1400
     ''' btnY_Click reads topClicked, frontClicked, bottomClicked and backClicked to decide which
     ''' head's Y axis to load.
     ''' </summary>
-    Private xBtnClicked,
-            yBtnClicked,
-            zBtnClicked,
-            rBtnClicked,
-            topClicked,
-            frontClicked,
-            bottomClicked,
-            backClicked,
-            miterClicked,
-            conveyorClicked,
-            driveClicked As Boolean
+    Private xBtnClicked As Boolean
 
     Private Sub btnConveyor_Click(sender As System.Object, e As System.EventArgs) Handles btnConveyor.Click
 
@@ -59,10 +49,8 @@ Partial Public Class ctlAxisParameter1400
         ' This overrides the enable above for the listed versions. Any version not listed keeps
         ' btnMiter enabled.
         Select Case RhinoVersion
-            Case RV.v1100, RV.v1400, RV.v400, RV.v600
+            Case RV.v1100, RV.v1400
                 btnMiter.Enabled = True
-            Case RV.v1100_QB1, RV.v1100_1400, RV.v1000, RV.v800
-                btnMiter.Enabled = False
         End Select
 
         If FEED_LEFT_TO_RIGHT Then

@@ -235,7 +235,7 @@ errHandler:
     End Sub
 #End Region
 
-    Private Sub btnUnloader_Click(sender As Object, e As EventArgs)
+    Private Sub btnUnloader_Click(sender As Object, e As EventArgs) Handles btnUnloader.Click
         On Error GoTo err
         ' The drive selector is hidden for the unloader and gripper, and nothing here shows it
         ' again.
@@ -276,15 +276,9 @@ errHandler:
         btnBevelSaw.Enabled = True
         ' Models not listed here keep the miter enabled from the line above.
         Select Case RhinoVersion
-            Case RV.v1101, RV.v1102, RV.v1103, RV.v1200, RV.v1301, RV.v1302, RV.v1401, RV.v1402, RV.v1500, RV.v1501, RV.v1502, RV.v1600, RV.v1700, RV.v1800
+            Case RV.v1500
                 btnMiter.Enabled = True
                 '8/29/21 DO NOT coordinate the miter arm with the stopper in the autoloader, it causes problems
-            Case RV.v100B
-                btnMiter.Enabled = False
-            Case RV.v100BN
-                btnMiter.Enabled = False
-            Case RV.v1000
-                btnMiter.Enabled = False
         End Select
 
         If FEED_LEFT_TO_RIGHT Then
@@ -370,7 +364,7 @@ err:
         Resume
     End Sub
 
-    Private Sub btnGripper_Click(sender As Object, e As EventArgs)
+    Private Sub btnGripper_Click(sender As Object, e As EventArgs) Handles btnGripper.Click
         On Error GoTo err
         btnDrive.Visible = False
         If TxtEdited.Count > 0 Then
@@ -419,11 +413,8 @@ err:
         ' as the unloader's.
         Select Case RhinoVersion
 
-            Case RV.v100, RV.v100v, RV.v1101, RV.v1102, RV.v1103, RV.v1200, RV.v1301, RV.v1302, RV.v100g, RV.v1401, RV.v1402, RV.v1403, RV.v1500, RV.v1501, RV.v1502, RV.v1600, RV.v1700, RV.v1800
+            Case RV.v100, RV.v1500
                 btnMiter.Enabled = True
-            Case RV.v100B, RV.v100BN, RV.v100K
-                btnMiter.Enabled = False
-
         End Select
 
 
@@ -494,4 +485,325 @@ err:
         Exit Sub
         Resume
     End Sub
+    ''' <summary>
+    ''' Shows the top clamp on axis index mTX, as btnFront_Click does for the front clamp.
+    ''' </summary>
+    Private Sub btnTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop.Click
+        On Error GoTo ErrLine
+        btnDrive.Visible = False
+        ' Pending edits must be resolved before the fields are overwritten with another axis's
+        ' values. Yes saves them through btnUpdate_Click and No discards them. Cancel exits before
+        ' any of the selection, picture or fields change.
+        If TxtEdited.Count > 0 Then
+            Dim iResponse As Integer
+            iResponse = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
+            If iResponse = vbYes Then
+                btnUpdate_Click(Nothing, Nothing)
+            ElseIf iResponse = vbNo Then
+                WhitenTextboxes()
+            ElseIf iResponse = vbCancel Then
+                Exit Sub
+            End If
+        End If
+        ' bLoading stays True while buttons and fields are rewritten. It is cleared before
+        ' WhitenTextboxes runs on the freshly loaded values.
+        bLoading = True
+        btnConveyor.Enabled = True
+        btnPusher.Enabled = True
+        btnTop.Enabled = False
+        btnFront.Enabled = True
+        btnBottom.Enabled = True
+        ' Without an offloader system, the gripper and unloader buttons keep whatever enabled
+        ' state they already had.
+        If OffloaderSystem = True Then
+            btnGripper.Enabled = True
+            btnUnloader.Enabled = True
+        End If
+        If mBackX = -1 Then 'Older machines without back clamp
+            btnBack.Enabled = False
+        Else
+            btnBack.Enabled = True
+        End If
+        btnBevelSaw.Enabled = True
+        btnDrive.Text = "XX"
+        ' Versions not listed here leave btnMiter in its previous enabled state.
+        Select Case RhinoVersion
+            Case RV.v1100, RV.v1400
+                btnMiter.Enabled = True 'Miters available for these machines
+        End Select
+        ' The picture depends on whether the top clamp has its own Y axis.
+        If RhinoVersion = RV.v1400 Then
+            If mTY = -1 Then
+                PictureBox1.Image = My.Resources.RF1400_500_TP21_X
+            Else
+                PictureBox1.Image = My.Resources.RF1400_500_TP31_X
+            End If
+        Else
+            If FEED_LEFT_TO_RIGHT = True Then   'ver 1.6.5.97 
+                PictureBox1.Image = My.Resources.RF1100_500_T_X_Left
+            Else
+                PictureBox1.Image = My.Resources.RF1100_500_T_X_Right
+            End If
+        End If
+        ' Runs before the selection flags below are set. Moving those flags above this call would
+        ' let it reset them.
+        SetAllButtonsToFalse()
+        xBtnClicked = True
+        topClicked = True
+        txtHomeVelocity.Text = CStr(Home_Velocity(mTX))
+        txtMoveVelocity.Text = CStr(Vel(mTX))
+        txtAcceleration.Text = CStr(accel(mTX))
+        txtTorqueLimit.Text = CStr(Move_Strength(mTX))
+        txtHomeTorque.Text = CStr(Home_Strength(mTX))
+        txtMinimum.Text = CStr(MinDim(mTX))
+        txtMaximum.Text = CStr(MaxDim(mTX))
+        txtCalibration.Text = CStr(YasCalibration(mTX))
+        txtToolIndex.Text = CStr(ToolIndex(mTX))
+        txtTolerance.Text = CStr(Tol(mTX))
+        ' A missing Y offset is shown as 0 rather than left blank.
+        txtYOffset.Text = CStr(NullCheckSingle(YOffset(mTX), 0))   'ver 1.6.5.104
+        btnX.Enabled = True
+        ' With no Y axis on this clamp, the Y button is disabled and the Y offset field is offered
+        ' in its place. With a Y axis, the offset field is hidden.
+        If mTY = -1 Then   'ver 1.6.5.92
+            btnY.Enabled = False
+            btnYOffset.Visible = True
+            txtYOffset.Visible = True
+            btnYOffset.Enabled = True
+            txtYOffset.Enabled = True
+        Else
+            btnYOffset.Visible = False
+            txtYOffset.Visible = False
+            btnY.Enabled = True
+        End If
+        btnZ.Enabled = True
+        btnR.Enabled = False
+        btnConveyorStep.Enabled = False
+        btnToolIndex.Enabled = True
+        txtConveyorStep.Enabled = False
+        txtToolIndex.Enabled = True
+        ' Green with black text marks the selected axis and clamp. All others are dim gray with
+        ' white text.
+        btnX.BackColor = Color.Green
+        btnY.BackColor = Color.DimGray
+        btnZ.BackColor = Color.DimGray
+        btnR.BackColor = Color.DimGray
+        btnDrive.BackColor = Color.DimGray
+        btnGripper.BackColor = Color.DimGray
+        btnUnloader.BackColor = Color.DimGray
+        btnPusher.BackColor = Color.DimGray
+        btnTop.BackColor = Color.Green
+        btnFront.BackColor = Color.DimGray
+        btnBottom.BackColor = Color.DimGray
+        btnBack.BackColor = Color.DimGray
+        btnMiter.BackColor = Color.DimGray
+        btnConveyor.BackColor = Color.DimGray
+        btnBevelSaw.BackColor = Color.DimGray
+        btnGripper.ForeColor = Color.White
+        btnUnloader.ForeColor = Color.White
+        btnPusher.ForeColor = Color.White
+        btnTop.ForeColor = Color.Black
+        btnFront.ForeColor = Color.White
+        btnBottom.ForeColor = Color.White
+        btnBack.ForeColor = Color.White
+        btnMiter.ForeColor = Color.White
+        btnConveyor.ForeColor = Color.White
+        btnBevelSaw.ForeColor = Color.White
+        bLoading = False
+        WhitenTextboxes()
+        ' These checks only take away buttons for axes that are absent. They never enable
+        ' anything.
+        If mTZ = -1 Then btnTop.Enabled = False
+        If mFX = -1 Then btnFront.Enabled = False
+        If mBZ = -1 Then btnBottom.Enabled = False
+        Exit Sub
+ErrLine:
+        SafelyDisplayError(Err.Description, "")
+        ' Resume without Next runs the statement that raised the error again after the message is
+        ' shown.
+        Resume
+    End Sub
+
+    Private Sub btnZ_Click(sender As Object, e As EventArgs) Handles btnZ.Click
+        On Error GoTo ERR_RTN
+        ' THE PROMPT RUNS BEFORE ANY FLAG OR COLOR CHANGES, SO btnUpdate_Click RUNS WHILE THE OLD
+        ' AXIS FLAGS ARE STILL SET. CANCEL LEAVES THE PANEL AND ITS EDITS AS THEY WERE.
+        If TxtEdited.Count > 0 Then
+            Select Case MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", vbYesNoCancel)
+                Case vbYes
+                    Call btnUpdate_Click(Nothing, Nothing)
+                Case vbNo
+                    ' NO SKIPS THE SAVE. IF A STATION BLOCK BELOW MATCHES, THE EDITED TEXT IS THEN
+                    ' OVERWRITTEN BY THE NEW AXIS VALUES.
+                    Call WhitenTextboxes()
+                Case vbCancel
+                    Exit Sub
+            End Select
+        End If
+        ' bLoading STAYS TRUE ONLY WHILE THE TEXTBOXES ARE REFILLED. IT IS CLEARED BEFORE
+        ' WhitenTextboxes RUNS.
+        bLoading = True
+        xBtnClicked = False
+        yBtnClicked = False
+        zBtnClicked = True
+        rBtnClicked = False
+        btnX.BackColor = Color.DimGray
+        btnY.BackColor = Color.DimGray
+        btnZ.BackColor = Color.Green
+        btnR.BackColor = Color.DimGray
+        ' THE STATION BLOCKS ARE SEPARATE IFS, NOT ELSEIF. IF MORE THAN ONE STATION FLAG IS SET,
+        ' THE LAST MATCHING BLOCK'S VALUES AND PICTURE ARE WHAT STAY ON SCREEN. IF NONE IS SET,
+        ' THE TEXTBOXES KEEP THE PREVIOUS AXIS VALUES.
+        If topClicked = True Then
+            ' FEED_LEFT_TO_RIGHT ONLY PICKS THE LEFT OR RIGHT PICTURE. THE VALUES SHOWN DO NOT
+            ' DEPEND ON IT.
+            If FEED_LEFT_TO_RIGHT = True Then
+                PictureBox1.Image = My.Resources.RF1100_500_T_Z_Left
+            Else
+                PictureBox1.Image = My.Resources.RF1100_500_T_Z_Right
+            End If
+            txtHomeVelocity.Text = Home_Velocity(mTZ)
+            txtMoveVelocity.Text = Vel(mTZ)
+            txtAcceleration.Text = accel(mTZ)
+            txtTorqueLimit.Text = Move_Strength(mTZ)
+            txtHomeTorque.Text = Home_Strength(mTZ)
+            txtMinimum.Text = MinDim(mTZ)
+            txtMaximum.Text = MaxDim(mTZ)
+            txtCalibration.Text = YasCalibration(mTZ)
+            txtToolIndex.Text = ToolIndex(mTZ)
+            txtTolerance.Text = Tol(mTZ)
+        End If
+        If frontClicked = True Then
+            If FEED_LEFT_TO_RIGHT = True Then
+                PictureBox1.Image = My.Resources.RF1100_500_F_Z_Left
+            Else
+                PictureBox1.Image = My.Resources.RF1100_500_F_Z_Right
+            End If
+            ' DOOR MACHINE VERSIONS READ THE FRONT STATION FROM THE mBack MOTORS INSTEAD OF THE mF
+            ' MOTORS. btnX_Click USES THE SAME SPLIT, SO BOTH MUST CHANGE TOGETHER.
+            If RhinoVersion = RV.vDoorMachine OrElse RhinoVersion = RV.vDoorMachineFS Then
+                txtHomeVelocity.Text = Home_Velocity(mBackZ)
+                txtMoveVelocity.Text = Vel(mBackZ)
+                txtAcceleration.Text = accel(mBackZ)
+                txtTorqueLimit.Text = Move_Strength(mBackZ)
+                txtHomeTorque.Text = Home_Strength(mBackZ)
+                txtMinimum.Text = MinDim(mBackZ)
+                txtMaximum.Text = MaxDim(mBackZ)
+                txtCalibration.Text = YasCalibration(mBackZ)
+                txtToolIndex.Text = ToolIndex(mBackZ)
+                txtTolerance.Text = Tol(mBackZ)
+            Else
+                txtHomeVelocity.Text = Home_Velocity(mFZ)
+                txtMoveVelocity.Text = Vel(mFZ)
+                txtAcceleration.Text = accel(mFZ)
+                txtTorqueLimit.Text = Move_Strength(mFZ)
+                txtHomeTorque.Text = Home_Strength(mFZ)
+                txtMinimum.Text = MinDim(mFZ)
+                txtMaximum.Text = MaxDim(mFZ)
+                txtCalibration.Text = YasCalibration(mFZ)
+                txtToolIndex.Text = ToolIndex(mFZ)
+                txtTolerance.Text = Tol(mFZ)
+            End If
+        End If
+        If bottomClicked = True Then
+            If FEED_LEFT_TO_RIGHT = True Then
+                PictureBox1.Image = My.Resources.RF1100_500_B_Z_Left
+            Else
+                PictureBox1.Image = My.Resources.RF1100_500_B_Z_Right
+            End If
+            txtHomeVelocity.Text = Home_Velocity(mBZ)
+            txtMoveVelocity.Text = Vel(mBZ)
+            txtAcceleration.Text = accel(mBZ)
+            txtTorqueLimit.Text = Move_Strength(mBZ)
+            txtHomeTorque.Text = Home_Strength(mBZ)
+            txtMinimum.Text = MinDim(mBZ)
+            txtMaximum.Text = MaxDim(mBZ)
+            txtCalibration.Text = YasCalibration(mBZ)
+            txtToolIndex.Text = ToolIndex(mBZ)
+            txtTolerance.Text = Tol(mBZ)
+        End If
+
+        ' ON THE Z BUTTON THE MITER STATION SHOWS mStroke AND LEAVES THE PICTURE AS IT WAS.
+        If backClicked = True Then
+            txtHomeVelocity.Text = Home_Velocity(mBackZ)
+            txtMoveVelocity.Text = Vel(mBackZ)
+            txtAcceleration.Text = accel(mBackZ)
+            txtTorqueLimit.Text = Move_Strength(mBackZ)
+            txtHomeTorque.Text = Home_Strength(mBackZ)
+            txtMinimum.Text = MinDim(mBackZ)
+            txtMaximum.Text = MaxDim(mBackZ)
+            txtCalibration.Text = YasCalibration(mBackZ)
+            txtToolIndex.Text = ToolIndex(mBackZ)
+            txtTolerance.Text = Tol(mBackZ)
+        End If
+
+        If miterClicked = True Then
+            txtHomeVelocity.Text = Home_Velocity(mStroke)
+            txtMoveVelocity.Text = Vel(mStroke)
+            txtAcceleration.Text = accel(mStroke)
+            txtTorqueLimit.Text = Move_Strength(mStroke)
+            txtHomeTorque.Text = Home_Strength(mStroke)
+            txtMinimum.Text = MinDim(mStroke)
+            txtMaximum.Text = MaxDim(mStroke)
+            txtCalibration.Text = YasCalibration(mStroke)
+            txtToolIndex.Text = ToolIndex(mStroke)
+            txtTolerance.Text = Tol(mStroke)
+        End If
+        bLoading = False
+        ' THIS RUNS ON EVERY SWITCH THAT GETS THIS FAR, EVEN WHEN NO STATION BLOCK MATCHED.
+        Call WhitenTextboxes()
+        Exit Sub
+ERR_RTN:
+        ' ANY RUNTIME ERROR IN THE HANDLER IS SHOWN AND THE HANDLER LEAVES. WHATEVER WAS SET
+        ' BEFORE THE ERROR STAYS AS IT IS.
+        SafelyDisplayError(Err.Description, "")
+        Exit Sub
+        Resume
+    End Sub
+
+    Private Sub btnR_Click(sender As Object, e As EventArgs) Handles btnR.Click
+        On Error GoTo ERR_RTN
+        If TxtEdited.Count > 0 Then
+            Select Case MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", vbYesNoCancel)
+                Case vbYes
+                    Call btnUpdate_Click(Nothing, Nothing)
+                Case vbNo
+                    Call WhitenTextboxes()
+                Case vbCancel
+                    Exit Sub
+            End Select
+        End If
+        bLoading = True
+        xBtnClicked = False
+        yBtnClicked = False
+        zBtnClicked = False
+        rBtnClicked = True
+        btnX.BackColor = Color.DimGray
+        btnY.BackColor = Color.DimGray
+        btnZ.BackColor = Color.DimGray
+        btnR.BackColor = Color.Green
+        ' ONLY THE MITER STATION LOADS VALUES FOR R, FROM mMiter, AND THE PICTURE NEVER CHANGES.
+        ' FOR ANY OTHER STATION THE BUTTON TURNS GREEN BUT THE TEXTBOXES KEEP THE LAST AXIS
+        ' VALUES.
+        If miterClicked = True Then
+            txtHomeVelocity.Text = Home_Velocity(mMiter)
+            txtMoveVelocity.Text = Vel(mMiter)
+            txtAcceleration.Text = accel(mMiter)
+            txtTorqueLimit.Text = Move_Strength(mMiter)
+            txtHomeTorque.Text = Home_Strength(mMiter)
+            txtMinimum.Text = MinDim(mMiter)
+            txtMaximum.Text = MaxDim(mMiter)
+            txtCalibration.Text = YasCalibration(mMiter)
+            txtToolIndex.Text = ToolIndex(mMiter)
+            txtTolerance.Text = Tol(mMiter)
+        End If
+        bLoading = False
+        Call WhitenTextboxes()
+        Exit Sub
+ERR_RTN:
+        SafelyDisplayError(Err.Description, "")
+        Exit Sub
+        Resume
+    End Sub
+
 End Class

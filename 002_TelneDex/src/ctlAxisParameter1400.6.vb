@@ -233,7 +233,7 @@ errhandler:
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.tsMotorSettings, True, True, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
 
 
@@ -251,7 +251,7 @@ errHandler:
         btnTolerance.Enabled = True
     End Sub
 
-    Private Sub btnYOffset_Click(sender As Object, e As EventArgs)
+    Private Sub btnYOffset_Click(sender As Object, e As EventArgs) Handles btnYOffset.Click
         On Error GoTo errHandler
         btnYOffset.Enabled = False
         frmKeypad.sValue = txtYOffset.Text

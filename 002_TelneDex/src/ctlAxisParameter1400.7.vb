@@ -1,7 +1,7 @@
 Partial Public Class ctlAxisParameter1400
     Inherits BaseUC
 
-    Private Sub btnBevelSaw_Click(sender As Object, e As EventArgs)
+    Private Sub btnBevelSaw_Click(sender As Object, e As EventArgs) Handles btnBevelSaw.Click
         Dim Msgboxresult As Integer
         ' Only prompts when at least one field is recorded in TxtEdited; with no pending edits the
         ' bevel saw values load straight away.

@@ -405,7 +405,7 @@ err:    SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.FloodScreen, True, True, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
 
 End Class

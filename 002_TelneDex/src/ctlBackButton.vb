@@ -28,9 +28,9 @@ Public Class ctlBackButton
                 End If
             ElseIf ScreenStack.Contains(ShowScreenTypes.ToolLibrary) Then
                 CurctlToolLibrary.CheckIfDataChanged()
-                If CurCtlFABTest IsNot Nothing Then
+                If CurctlFabTestNew IsNot Nothing Then
                     'update the drill bases
-                    CurCtlFABTest.RefreshDrillList()
+                    CurctlFabTestNew.RefreshDrillList()
                 End If
                 ScreenStack.Pop()
                 ShowScreen(ScreenStack.Peek)

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ctlCalibrateBevelSawOld
+Partial Class ctlCalibrateBevelSaw
     Inherits BaseUC
 
     'NOTE: The following procedure is required by the Windows Form Designer

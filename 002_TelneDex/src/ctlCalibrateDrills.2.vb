@@ -9,7 +9,7 @@ Imports Def = TelneDex.YEnum
 Partial Public Class ctlCalibrateDrills
     Inherits BaseUC
 
-    Private Sub btnHeight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHeight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHeight.Click
         On Error GoTo PROC_ERR
         frmKeypad.sValue = txtHeight.Text
 
@@ -20,7 +20,7 @@ Partial Public Class ctlCalibrateDrills
 PROC_ERR:
         SafelyDisplayError(Err.Description)
     End Sub
-    Private Sub btnDepth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDepth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDepth.Click
         On Error GoTo PROC_ERR
         frmKeypad.sValue = txtDepth.Text
         frmKeypad.bPassCode = False
@@ -70,115 +70,12 @@ PROC_ERR:
         ' Per-model layout. A model not listed in any Case keeps the designer layout unchanged.
         Select Case RhinoVersion
 
-            Case RV.v1400, RV.v1400_21, RV.v1400_22, RV.v1400_28
+            Case RV.v1400
                 tlpSetup.RowStyles(3).Height = 25
                 tlpMeasuredValues.RowStyles(3).Height = 25
                 btnSawSetting.Text = "SAW FEED"
                 txtSawSetting.Text = "1"
                 btnLoadBack.Visible = True
-            Case RV.v800, RV.v800_ROTATOR, RV.v1495, RV.v900_73
-
-                tlpMeasuredValues.RowStyles(3).Height = 0
-                btnSawSetting.Text = "SAW FEED"
-                txtSawSetting.Text = "1"
-                btnBackIPlane.Visible = False
-                txtBackIPlane.Visible = False
-                Label27.Visible = False
-                tsBackON.Visible = False
-                cboToolNameBack.Visible = False
-                txtBackCollet.Visible = False
-                txtBackDia.Visible = False
-                cboHSKChuckBack.Visible = False
-                tsBackTap.Visible = False
-                txtBackX.Visible = False
-                txtBackY.Visible = False
-                txtBackZ.Visible = False
-                txtBackDepth.Visible = False
-                btnBackIPlane.Visible = False
-                txtBackIPlane.Visible = False
-            Case RV.v380_0, RV.v380_2, RV.v380_3, RV.v380_3_0, RV.v380_3_5, RV.v510_72
-
-                tlpMeasuredValues.RowStyles(3).Height = 0
-                btnSawSetting.Text = "SAW HEIGHT"
-                txtSawSetting.Text = "3"
-                Label7.Visible = False
-                cboHSKChuckBack.Visible = False
-                cboHSKChuckBottom.Visible = False
-                cboHSKChuckFront.Visible = False
-                cboHSKChuckTOP.Visible = False
-                btnLoadBack.Visible = False
-                Label27.Visible = False
-                tsBackON.Visible = False
-                cboToolNameBack.Visible = False
-                txtBackCollet.Visible = False
-                txtBackDia.Visible = False
-                cboHSKChuckBack.Visible = False
-                tsBackTap.Visible = False
-                txtBackX.Visible = False
-                txtBackY.Visible = False
-                txtBackZ.Visible = False
-                txtBackDepth.Visible = False
-                btnBackIPlane.Visible = False
-                txtBackIPlane.Visible = False
-            Case RV.v740, RV.v740_28, RV.v740_29
-                btnSawSetting.Text = "SAW HEIGHT"
-                txtSawSetting.Text = "3"
-                Label7.Visible = False
-                cboHSKChuckBack.Visible = False
-                cboHSKChuckBottom.Visible = False
-                cboHSKChuckFront.Visible = False
-                cboHSKChuckTOP.Visible = False
-                btnLoadBack.Visible = True
-                btnFrontIPlane.Visible = False
-                txtFrontIPlane.Visible = False
-                tlpSetup2.ColumnStyles(7).Width = 0
-
-                ' Every cell in row 2 of tlpSetup, and in row 1 of tlpMeasuredValues below, must
-                ' hold a control. An empty cell returns Nothing, the Visible call raises, and
-                ' loading jumps to PROC_ERR, leaving the motor torques and tool lists unloaded.
-                For Col As Integer = 0 To tlpSetup.ColumnCount - 1
-                    tlpSetup.GetControlFromPosition(Col, 2).Visible = False
-                Next
-                For Col As Integer = 0 To tlpMeasuredValues.ColumnCount - 1
-                    tlpMeasuredValues.GetControlFromPosition(Col, 1).Visible = False
-                Next
-                tlpMeasuredValues.RowStyles(1).Height = 0
-                tlpSetup.RowStyles(2).Height = 0
-                ' Unchecked here because the front row is collapsed for this model.
-                tsFrontON.Checked = False
-
-            Case RV.v1060_1, RV.v1460, RV.v1460_35
-                btnSawSetting.Text = "SAW HEIGHT"
-                txtSawSetting.Text = "3"
-                Label7.Visible = False
-                cboHSKChuckBack.Visible = False
-                cboHSKChuckBottom.Visible = False
-                cboHSKChuckFront.Visible = False
-                cboHSKChuckTOP.Visible = False
-                btnLoadBack.Visible = True
-            Case RV.v800_19
-                tlpSetup.RowStyles(3).Height = 25
-                tlpMeasuredValues.RowStyles(3).Height = 25
-                btnSawSetting.Text = "SAW HEIGHT"
-                txtSawSetting.Text = "3"
-                Label7.Visible = False
-                cboHSKChuckBack.Visible = False
-                cboHSKChuckBottom.Visible = False
-                cboHSKChuckFront.Visible = False
-                cboHSKChuckTOP.Visible = False
-                btnLoadBack.Visible = True
-                Label27.Visible = True
-                tsBackON.Visible = True
-                cboToolNameBack.Visible = True
-                txtBackCollet.Visible = True
-                txtBackDia.Visible = True
-                tsBackTap.Visible = True
-                txtBackX.Visible = True
-                txtBackY.Visible = True
-                txtBackZ.Visible = True
-                txtBackDepth.Visible = True
-                btnBackIPlane.Visible = True
-                txtBackIPlane.Visible = True
         End Select
 
         ' Without a saw, every cut-related control is hidden and columns 1 to 3 of tlpSetup2
@@ -339,7 +236,7 @@ PROC_ERR:
         LoadScreen()
     End Sub
 
-    Private Sub btnPartLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPartLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPartLength.Click
         On Error GoTo PROC_ERR
 
         frmKeypad.sValue = txtStockSize.Text
@@ -361,10 +258,10 @@ PROC_ERR:
         Enabled = False
         If bNeedToFindMotors AndAlso Not Demo Then Yas1.FindYasMotors(False)
 
-        ' A Cincinnati drill must have been warmed up today. After STARTUP_DRILLS the date is
+        ' A high speed spindle (DrillType 2) must have been warmed up today. After STARTUP_DRILLS the date is
         ' checked again, so calibration continues only if the warm-up updated LastSpindleWarmUp.
         ' Declining the prompt also ends the run.
-        If DrillType = DrillTypes.Cincinnati Then
+        If DrillType = 2 Then
             If LastSpindleWarmUp.Date <> Now.Date Then
                 If CALTENIX.OptYesNo("SPINDLE WARM UP HAS NOT BEEN RUN TODAY AND YOU CANNOT CONTINUE UNTIL THEY HAVE BEEN WARMED UP." & vbNewLine & "DO YOU WANT TO WARM UP SPINDLES NOW?") Then
                     Yas1.STARTUP_DRILLS()
@@ -400,7 +297,7 @@ PROC_ERR:
         If bHasMiter And bIs3_0 Or mBevel <> -1 Then Yas1.YasTriggerJog(SAW_MOTOR, False)
         Yas1.AllClampsOff()
         ' Only a double roller setup has rollers 2 and 3 to turn off.
-        If DoorRollerType = DoorRollerTypes.Double Then
+        If DoorRollerType = 1 Then
             Yas1.TurnOffRollerDoor(mRoller2, False, False)
             Yas1.TurnOffRollerDoor(mRoller3, False, False)
         End If
@@ -417,9 +314,9 @@ PROC_ERR:
         frmMain.Cursor = Cursors.Default
     End Sub
 
-    Private Sub btnSelectPart_Click(sender As Object, e As EventArgs)
+    Private Sub btnSelectPart_Click(sender As Object, e As EventArgs) Handles btnSelectPart.Click
         SelectPartBool = True
-        ShowScreen(ShowScreenTypes.PartSelect, True, False, True)
+        ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
     End Sub
 
     ''' <summary>
@@ -456,4 +353,51 @@ PROC_ERR:
         SafelyDisplayError(Err.Description)
         Return False
     End Function
+    ''' <summary>
+    ''' Dimples the clamped part with every switched-on head at the positions entered for it, so
+    ''' the operator can measure where each dimple landed and ENTER VALUES can correct the tool
+    ''' indexes. Returns False when a stop or halt ended the run.
+    ''' </summary>
+    Private Function StartCalibration() As Boolean
+        Yas1.HorizontalClampsOn()
+        Yas1.VerticalClampsOn()
+        If tsTopON.Checked AndAlso Not DrillDimple(1, cboToolNameTOP.Text, mTX, Val(txtTopX.Text), mTY, Val(txtTopY.Text), mTZ, Val(txtTopZ.Text)) Then Return False
+        If tsFrontON.Checked AndAlso Not DrillDimple(3, cboToolNameFront.Text, mFY, Val(txtFrontY.Text), mFZ, Val(txtFrontZ.Text), mFX, Val(txtFrontX.Text)) Then Return False
+        If tsBottomON.Checked AndAlso Not DrillDimple(2, cboToolNameBottom.Text, mBX, Val(txtBottomX.Text), mBY, Val(txtBottomY.Text), mBZ, Val(txtBottomZ.Text)) Then Return False
+        If tsBackON.Checked AndAlso Not DrillDimple(4, cboToolNameBack.Text, mBackY, Val(txtBackY.Text), mBackZ, Val(txtBackZ.Text), mBackX, Val(txtBackX.Text)) Then Return False
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Machines without Y motors (mTY = -1): the Y of each dimple is where the part lies, so only
+    ''' the other axes move; DrillDimple skips the absent Y motors.
+    ''' </summary>
+    Private Function StartCalibrationNoY() As Boolean
+        Return StartCalibration()
+    End Function
+
+    ''' <summary>
+    ''' One head: moves its two positioning axes, runs the spindle at the tool's library RPM, feeds
+    ''' the plunge axis to the entered position, then sends it home and stops the spindle.
+    ''' FabAxis numbers the heads as Drill_ON does (1 top, 2 bottom, 3 front, 4 back).
+    ''' </summary>
+    Private Function DrillDimple(FabAxis As Integer, ToolName As String, Motor1 As Integer, Pos1 As Single,
+                                 Motor2 As Integer, Pos2 As Single, PlungeMotor As Integer, PlungePos As Single) As Boolean
+        If PlungeMotor = -1 Then Return True
+        Dim RPM As Single = 0
+        Dim dv As DataView = GetDataView("SELECT * FROM DrillLib WHERE DrillName = '" & Replace(ToolName, "'", "''") & "'", DataDB, "", True)
+        If dv.Count > 0 Then RPM = NullCheckSingle(dv(0).Item("DrillRPM"), 0)
+
+        If Motor1 <> -1 Then Yas1.SMMove(Pos1, Motor1)
+        If Stop_Button(0) OrElse SystemHalt Then Return False
+        If Motor2 <> -1 Then Yas1.SMMove(Pos2, Motor2)
+        If Stop_Button(0) OrElse SystemHalt Then Return False
+
+        Yas1.Drill_ON(FabAxis, RPM)
+        Yas1.SMMove(PlungePos, PlungeMotor)
+        Yas1.SMMoveAxisToHomePosition(PlungeMotor)
+        Yas1.Drill_OFF(FabAxis)
+        Return Not (Stop_Button(0) OrElse SystemHalt)
+    End Function
+
 End Class

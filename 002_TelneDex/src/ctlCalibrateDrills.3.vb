@@ -8,7 +8,7 @@ Partial Public Class ctlCalibrateDrills
     ''' logs them. Sides are processed in order Top, Front, Bottom, Back, so an early exit leaves
     ''' the later sides untouched.
     ''' </summary>
-    Private Sub btnUpdateSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdateSettings.Click
+    Private Sub btnUpdateSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdateSettings.Click, btnEnterValues.Click
         'Requires Tool Indexes (TX, TY, FX, FY, FZ, BX, BY and BZ)
         'to be selected *before* this function is called
         'if any are missing it assumes you didn't use that axis

@@ -180,7 +180,7 @@ ErrHandler:
     ''' The caption is the state. "LOAD" sends the top drill to its tool-loading position and shows
     ''' "PARK", while "PARK" parks it and shows "LOAD".
     ''' </summary>
-    Private Sub btnLoadTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLoadTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadTop.Click
         On Error GoTo ErrHandler
 
         frmMain.Cursor = Cursors.WaitCursor
@@ -243,7 +243,7 @@ ErrHandler:
         Resume
     End Sub
 
-    Private Sub btnLoadFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLoadFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadFront.Click
         On Error GoTo ErrHandler
 
         frmMain.Cursor = Cursors.WaitCursor
@@ -297,7 +297,7 @@ ErrHandler:
         Resume
     End Sub
 
-    Private Sub btnLoadBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLoadBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadBottom.Click
         On Error GoTo ErrHandler
 
         frmMain.Cursor = Cursors.WaitCursor
@@ -409,7 +409,7 @@ ErrHandler:
     ''' The loop ends only through Exit Do or Exit Sub, since 1 = 2 is never true, and the whole
     ''' control stays disabled meanwhile.
     ''' </summary>
-    Private Sub btnLoadBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLoadBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadBack.Click
         On Error GoTo ErrHandler
 
         frmMain.Cursor = Cursors.WaitCursor

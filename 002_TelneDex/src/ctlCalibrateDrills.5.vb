@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class ctlCalibrateDrills
     Inherits BaseUC
 
-    Private Sub txtTopMeasuredX_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtTopMeasuredX_TextChanged(sender As Object, e As EventArgs) Handles txtTopMeasuredX.TextChanged
 
         If bLoading Then Exit Sub
 
@@ -29,7 +29,7 @@ Partial Public Class ctlCalibrateDrills
         End If
     End Sub
 
-    Private Sub txtBottomMeasuredX_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtBottomMeasuredX_TextChanged(sender As Object, e As EventArgs) Handles txtBottomMeasuredX.TextChanged
 
         If bLoading Then Exit Sub
 
@@ -52,7 +52,7 @@ Partial Public Class ctlCalibrateDrills
     End Sub
 
 
-    Private Sub txtFrontMeasuredZ_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtFrontMeasuredZ_TextChanged(sender As Object, e As EventArgs) Handles txtFrontMeasuredZ.TextChanged
         If bLoading Then Exit Sub
 
         If txtFrontZ.Text <> "" AndAlso Math.Abs(Val(txtFrontZ.Text) - Val(txtFrontMeasuredZ.Text)) > 0.125 Then
@@ -181,7 +181,7 @@ WrapItUp:
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.SCR_CONFIG_MENU, True, True, True)
+        ShowScreen(ShowScreenTypes.CalibrationMenu, True, True, True)
     End Sub
 
     Private Sub btnCalibrateFixture_Click(sender As Object, e As EventArgs) Handles btnCalibrateFixture.Click
@@ -215,5 +215,124 @@ WrapItUp:
 
     End Sub
 
+
+    ''' <summary>
+    ''' Opens the keypad on a value box and writes the entry back, as btnHeight and btnDepth do.
+    ''' </summary>
+    Private Sub EnterValue(txt As TextBox)
+        On Error GoTo PROC_ERR
+        frmKeypad.sValue = txt.Text
+        frmKeypad.bPassCode = False
+
+        frmKeypad.ShowDialog()
+        txt.Text = frmKeypad.sValue
+        txt.Focus()
+        Exit Sub
+PROC_ERR:
+        SafelyDisplayError(Err.Description)
+    End Sub
+
+    Private Sub btnTopIPlane_Click(sender As Object, e As EventArgs) Handles btnTopIPlane.Click
+        EnterValue(txtTopIPlane)
+    End Sub
+
+    Private Sub btnFrontIPlane_Click(sender As Object, e As EventArgs) Handles btnFrontIPlane.Click
+        EnterValue(txtFrontIPlane)
+    End Sub
+
+    Private Sub btnBottomIPlane_Click(sender As Object, e As EventArgs) Handles btnBottomIPlane.Click
+        EnterValue(txtBottomIPlane)
+    End Sub
+
+    Private Sub btnBackIPlane_Click(sender As Object, e As EventArgs) Handles btnBackIPlane.Click
+        EnterValue(txtBackIPlane)
+    End Sub
+
+    Private Sub btnTrim_Click(sender As Object, e As EventArgs) Handles btnTrim.Click
+        EnterValue(txtTrim)
+    End Sub
+
+    Private Sub btnCutLength_Click(sender As Object, e As EventArgs) Handles btnCutLength.Click
+        EnterValue(txtCutLength)
+    End Sub
+
+    Private Sub btnSawSetting_Click(sender As Object, e As EventArgs) Handles btnSawSetting.Click
+        EnterValue(txtSawSetting)
+    End Sub
+
+    Private Sub btnQty_Click(sender As Object, e As EventArgs) Handles btnQty.Click
+        EnterValue(txtQty)
+    End Sub
+
+    ''' <summary>
+    ''' Stores the screen in the first row of CalibrateDrillsSettings, the row ResetControls reads
+    ''' back.
+    ''' </summary>
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        On Error GoTo ErrHandler
+        Dim DataClass1 As New DataCls("SELECT * FROM CalibrateDrillsSettings", DataDB, True, True, True)
+        Dim r As DataRow
+
+        If DataClass1.DT.Rows.Count = 0 Then
+            r = DataClass1.DT.NewRow()
+            DataClass1.DT.Rows.Add(r)
+        Else
+            r = DataClass1.DT.Rows(0)
+        End If
+
+        r("TopOn") = tsTopON.Checked
+        r("TopTool") = cboToolNameTOP.Text
+        r("TopChuck") = cboHSKChuckTOP.Text
+        r("TopTap") = tsTopTap.Checked
+        r("TopX") = Val(txtTopX.Text)
+        r("TopY") = Val(txtTopY.Text)
+        r("TopZ") = Val(txtTopZ.Text)
+        r("TopDepth") = Val(txtTopDepth.Text)
+
+        r("FrontOn") = tsFrontON.Checked
+        r("FrontTool") = cboToolNameFront.Text
+        r("FrontChuck") = cboHSKChuckFront.Text
+        r("FrontTap") = tsFrontTap.Checked
+        r("FrontX") = Val(txtFrontX.Text)
+        r("FrontY") = Val(txtFrontY.Text)
+        r("FrontZ") = Val(txtFrontZ.Text)
+        r("FrontDepth") = Val(txtFrontDepth.Text)
+
+        r("BottomOn") = tsBottomON.Checked
+        r("BottomTool") = cboToolNameBottom.Text
+        r("BottomChuck") = cboHSKChuckBottom.Text
+        r("BottomTap") = tsBottomTap.Checked
+        r("BottomX") = Val(txtBottomX.Text)
+        r("BottomY") = Val(txtBottomY.Text)
+        r("BottomZ") = Val(txtBottomZ.Text)
+        r("BottomDepth") = Val(txtBottomDepth.Text)
+
+        r("BackOn") = tsBackON.Checked
+        r("BackTool") = cboToolNameBack.Text
+        r("BackChuck") = cboHSKChuckBack.Text
+        r("BackTap") = tsBackTap.Checked
+        r("BackX") = Val(txtBackX.Text)
+        r("BackY") = Val(txtBackY.Text)
+        r("BackZ") = Val(txtBackZ.Text)
+        r("BackDepth") = Val(txtBackDepth.Text)
+
+        r("PartLength") = Val(txtStockSize.Text)
+        r("PartHeight") = Val(txtHeight.Text)
+        r("PartDepth") = Val(txtDepth.Text)
+        r("IPlaneTop") = Val(txtTopIPlane.Text)
+        r("IPlaneFront") = Val(txtFrontIPlane.Text)
+        r("IPlaneBottom") = Val(txtBottomIPlane.Text)
+        r("IPlaneBack") = Val(txtBackIPlane.Text)
+        r("Trim") = Val(txtTrim.Text)
+        r("CutLength") = Val(txtCutLength.Text)
+        r("SawSetting") = CInt(Val(txtSawSetting.Text))
+        r("Quantity") = CInt(Val(txtQty.Text))
+
+        DataClass1.UpdateTable()
+        DataClass1.Dispose()
+        Exit Sub
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
 
 End Class

@@ -44,13 +44,4 @@ Partial Public Class ctlCalibrateDrills
 
  Private bLoading As Boolean
 
- ''' <summary>
- ''' InitializeComponent creates the designer controls, so nothing may touch them in this
- ''' constructor before it runs.
- ''' </summary>
- <System.Diagnostics.DebuggerNonUserCode()> _
- Public Sub New()
-  InitializeComponent()
- End Sub
-
 End Class

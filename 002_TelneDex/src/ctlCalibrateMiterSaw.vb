@@ -110,7 +110,7 @@ Err_Renamed:
 
     Private Sub btnSelectPart_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectPart.Click
         SelectPartBool = True
-        ShowScreen(ShowScreenTypes.SSDustsystem, True, False, True)
+        ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
     End Sub
 
     ''' <summary>
@@ -304,7 +304,7 @@ Cut_Part:
             GoTo Start_Process
         End If
 
-        LoadMachine(dFirstPartLength, Val(txtStockSize.Text), False)
+        LOAD_MACHINE(dFirstPartLength, Val(txtStockSize.Text), False)
 Cut_Part1:
         If Stop_Button(0) And Not Demo Then
             Call GoToEstop()

@@ -106,7 +106,7 @@ ErrHandler:
             wait = 0.125
             call CALTENIX.Wait(wait)
 
-            Call Yas1.RunMiterSaw(0.65F, 1, True, False, False, False, False)
+            Call Yas1.RunMiterSaw(0.65F, 1, True, False, False, False)
         Else
             Call Yas1.TurnOnOutput(CLAMP_SAW)
             Call Yas1.RunUpcutSaw(2)
@@ -128,7 +128,7 @@ ErrHandler:
         wait = 0.125
         Call CALTENIX.Wait(wait)
 
-        Call Turn_On_GripperVClamp()
+        Call Yas1.Turn_On_GripperVClamp()
 
         'test if has miter
         If bHasMiter Then
@@ -144,7 +144,7 @@ ErrHandler:
         Else
             Call Yas1.SMMove(0.125, mGripper, False, False, 0, False, False, 0)
         End If
-        Call Turn_On_GripperHClamp(False)
+        Call Yas1.Turn_On_GripperHClamp(False)
         wait = 0.125
         Call CALTENIX.Wait(wait)
 
@@ -241,7 +241,7 @@ ErrHandler:
         Yas1.TurnOnOutput(CONVEYOR_LIFT_UL)
 
         Yas1.SMMove(txtScrapLocation.Text, mGripper, False, False, 0, False, False, 0)
-        Turn_Off_AllGripperClamps()
+        Yas1.Turn_Off_AllGripperClamps()
 
         Yas1.SMMove(GripperOutsidePos, mGripper, False, False, 0, False, False, 0)
 

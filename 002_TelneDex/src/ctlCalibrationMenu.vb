@@ -4,11 +4,11 @@
 ''' </summary>
 Public Class ctlCalibrationMenu
     Private Sub btnCalibratePusher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalibratePusher.Click
-        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrationPusher, True, False, True)
+        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibratePusher, True, False, True)
     End Sub
 
     Private Sub btnCalibratePlunger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalibratePlunger.Click
-        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibratePlunger, True, False, True)
+        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibratePlunger, True, False, True)
     End Sub
 
     Private Sub btnCalibrateDrills_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalibrateDrills.Click
@@ -87,7 +87,7 @@ Public Class ctlCalibrationMenu
         End If
 
 
-        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrateDrills, True, False, True)
+        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibrateDrills, True, False, True)
     End Sub
 
     ''' <summary>
@@ -178,7 +178,7 @@ Public Class ctlCalibrationMenu
         ' The entry is compared as text with MainPasscode. A wrong or cancelled entry just returns
         ' with no message. Bevel and miter use the same check.
         If passcode = MainPasscode.ToString Then
-            Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrateSaw, True, False, True)
+            Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibrateSaw, True, False, True)
         End If
 
     End Sub
@@ -197,7 +197,7 @@ Public Class ctlCalibrationMenu
         End Using
 
         If passcode = MainPasscode.ToString Then
-            Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrateBevel, True, False, True)
+            Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibrateBevelSaw, True, False, True)
         End If
 
     End Sub
@@ -216,7 +216,7 @@ Public Class ctlCalibrationMenu
         End Using
 
         If passcode = MainPasscode.ToString Then
-            Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrateMiterSaw, True, False, True)
+            Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibrateMiterSaw, True, False, True)
         End If
 
     End Sub
@@ -228,10 +228,10 @@ Public Class ctlCalibrationMenu
     End Sub
 
     Private Sub btnCalibrateRobot_Click(sender As System.Object, e As System.EventArgs) Handles btnCalibrateRobot.Click
-        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrateRobot, True, False, True)
+        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibrateRobot, True, False, True)
     End Sub
 
     Private Sub btnCalibrateUnloader_Click(sender As System.Object, e As System.EventArgs) Handles btnCalibrateUnloader.Click
-        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.scrCalibrateUnloader, True, False, True)
+        Call modScreens.ShowScreen(modScreens.ShowScreenTypes.CalibrateUnloader, True, False, True)
     End Sub
 End Class

@@ -189,7 +189,7 @@ ErrorHandler:
     ''' </summary>
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
         CheckForChanges()
-        ShowScreen(ShowScreenTypes.frmMain, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         CurctlCarouselLibrary = Nothing
     End Sub
 

@@ -285,7 +285,7 @@ ErrorHandler:
 
     Private Sub btnToolLibrary_Click(sender As Object, e As EventArgs) Handles btnToolLibrary.Click
         CheckForChanges()
-        ShowScreen(ShowScreenTypes.frmToolLibrary, True, False, True)
+        ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
     End Sub
     ''' <summary>
     ''' Brings slots 1 to 10 round. TX is moved before the carousel each time. Me.Enabled stays
@@ -334,7 +334,7 @@ ErrorHandler:
     End Sub
     Private Sub btnCalibrate_Click(sender As Object, e As EventArgs) Handles btnCalibrate.Click
         CheckForChanges()
-        ShowScreen(ShowScreenTypes.frmToolCalibration, True, False, True)
+        ShowScreen(ShowScreenTypes.CalibrateRobot, True, False, True)
     End Sub
     ''' <summary>
     ''' After the dialog closes, the assignments are reloaded and recoloured, so the labels show

@@ -530,7 +530,7 @@ PROC_ERR:
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
         CheckIfDataChanged()
 
-        ShowScreen(ShowScreenTypes.Main, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
     End Sub
 
 End Class

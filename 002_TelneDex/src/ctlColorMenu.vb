@@ -226,7 +226,7 @@ Err_:
         FabRun.Color = Color
 
 
-        ShowScreen(ShowScreenTypes.cutting, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
 
 
         Exit Sub
@@ -265,7 +265,7 @@ Err_:
 
         ctlRecut.OrderLineWindow = FabRun.OrderID
 
-        ShowScreen(ShowScreenTypes.Recuts, True, False, True)
+        ShowScreen(ShowScreenTypes.Recut, True, False, True)
 
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class ctlDatabaseMenu
     Me.Enabled = False
     ' Pusher and Stop models use the newer tool library screen.
     If RhinoVersion = RV.vRhinoPusher_1 Or RhinoVersion = RV.vRhinoPusher_2 Or RhinoVersion = RV.vRhinoStop_1 Or RhinoVersion = RV.vRhinoStop_2 Then 'StopTool 
-      ShowScreen(ShowScreenTypes.NewToolLibrary, True, False, True)
+      ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
     Else
       ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
     End If
@@ -47,7 +47,7 @@ Public Class ctlDatabaseMenu
 
   Private Sub btnCutList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReports.Click
     Me.Enabled = False
-    ShowScreen(ShowScreenTypes.ReportsMenu, True, False, True)
+    ShowScreen(ShowScreenTypes.Reports, True, False, True)
     Me.Enabled = True
   End Sub
 
@@ -80,57 +80,6 @@ Public Class ctlDatabaseMenu
 
     'Keep this hard coded for now, setting machine by human
     Select Case RhinoVersion
-
-      ' This Select runs after the clearance check. Enabled = True here overrides a level-1 lock
-      ' for these models.
-      Case RV.vRhino_Selector_1, RV.vRhinoBeckhoff_1, RV.vRhinoAlphaLaser_AutoLaser, RV.vRhinoAlphaLaser_AutoLaserUT, RV.vRhinoDelta_1, RV.vRhinoOmeg, RV.vRhinoAlpha_2, RV.vRhinoAlphaLaser, RV.vRhinoAlphaLaserUT, RV.vRhinoDeviator_Delta, RV.vRhinoDelta_2, RV.vRhinoBreaker_1, RV.vRhinoOmeg2_1
-        btnChuckLibrary.Enabled = True
-        btnChuckLibrary.Text = "CHUCK LIBRARY"
-        btnToolLibrary.Enabled = True
-        btnToolLibrary.Text = "TOOL LIBRARY"
-        btnStockInventory.Enabled = True
-        btnPartsLibrary.Enabled = True
-      Case RV.vRhinoBend_PC1, RV.VRhinoBend_PC2, RV.vRhinoIron_Man, RV.VRhino_Selector_2, RV.vRhinoOmeg2_2, RV.vRhinoInsertMachine, RV.vRhinoAlpha_3, RV.vRhinoDeviator_Charlie, RV.vRhinoBeta_2, RV.vRhinoDelta_3, RV.vRhinoOmeg2_New
-        btnChuckLibrary.Enabled = False
-        ' A disabled button with empty text leaves a blank tile, so the grid keeps its shape.
-        btnChuckLibrary.Text = ""
-        btnToolLibrary.Enabled = True
-        btnToolLibrary.Text = "TOOL LIBRARY"
-
-      Case RV.vRhinoTeamBonding, RV.vRhinoTeamWelding
-        btnChuckLibrary.Enabled = False
-        btnChuckLibrary.Text = ""
-        btnToolLibrary.Enabled = True
-        btnToolLibrary.Text = "TOOL LIBRARY"
-        btnDropInventory.Enabled = False
-        btnDropInventory.Text = ""
-        btnRacks.Enabled = False
-        btnRacks.Text = ""
-        btnStockInventory.Enabled = False
-        btnStockInventory.Text = ""
-        ' Reports takes the stock button's slot.
-        Call SwapControlLocations(btnStockInventory, btnReports)
-
-
-      Case RV.vRhinoTruck_1, RV.vRhinoMotion_Masters, RV.vRhinoInsert_1, RV.vRhinoOmeg3_1, RV.vRhinoTruck_2, RV.vRhinoDeviator_Beta, RV.vRhinoOmeg3_KifaServoSix_1
-        btnChuckLibrary.Enabled = False
-        btnChuckLibrary.Text = ""
-        btnToolLibrary.Enabled = False
-        btnToolLibrary.Text = ""
-
-      Case RV.vRhinoArm_Extension, RV.vRhinoPowderCoat_Selector, RV.vRhinoInsert_Selector
-        btnChuckLibrary.Enabled = False
-        btnChuckLibrary.Text = ""
-        btnToolLibrary.Enabled = False
-        btnToolLibrary.Text = ""
-
-      Case RV.vRhinoBreaklegMachine, RV.vRhinoVectorDroid, RV.vRhinoBeckhoff_Legacy
-        btnChuckLibrary.Enabled = False
-        btnChuckLibrary.Text = ""
-        btnToolLibrary.Enabled = False
-        btnToolLibrary.Text = ""
-        btnReports.Enabled = False
-        btnReports.Text = ""
 
       Case 13, 14, 15, 16
         btnChuckLibrary.Enabled = False

@@ -176,7 +176,7 @@ Err_Renamed:
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
 
-        ShowScreen(ShowScreenTypes.ctlScreen1, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
 
     End Sub
 
@@ -229,7 +229,7 @@ Err_Renamed:
         ItemScreen1.ShowDialog()
 
         btnSelect.Enabled = True
-        ShowScreen(ShowScreenTypes.ctlDoorPart, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab6FabJob, True, False, True)
         Exit Sub
 
 Err_Renamed:

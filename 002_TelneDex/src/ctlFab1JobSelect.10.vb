@@ -719,6 +719,47 @@ err_handler:
 
     End Sub
 
+    ''' <summary>
+    ''' Adds to FabData one row per operation left in dvOps (the merges filter it to one fab code)
+    ''' for the cut-list line tagged TempCutlistID. The operation's columns that FabData also has are
+    ''' copied; the fab is placed at Position along the part, measured from the other end when
+    ''' bMirror is set, and a Position below 0 keeps the operation's own X. The part height and
+    ''' width come from row ExtIndex of dvExtrusion when there is one. Returns False for a circle (CL)
+    ''' smaller than its tool, on which the merges stop with that message.
+    ''' </summary>
+    Private Function AddFabData(ByVal OrderID As Long, ByVal TempCutlistID As String, ByVal dvOps As DataView, ByVal fabData As DataCls,
+                                ByVal dvExtrusion As DataView, ByVal ExtIndex As Integer, ByVal Position As String, ByVal PartLength As Single,
+                                ByVal bMirror As Boolean) As Boolean
+        If dvOps Is Nothing Then Return True
+        Dim dX As Single
+        For i As Integer = 0 To dvOps.Count - 1
+            Dim dr As DataRow = fabData.DT.NewRow
+            For Each col As DataColumn In dvOps.Table.Columns
+                If fabData.DT.Columns.Contains(col.ColumnName) AndAlso Not fabData.DT.Columns(col.ColumnName).AutoIncrement AndAlso
+                   String.Compare(col.ColumnName, "PKey", True) <> 0 AndAlso Not IsDBNull(dvOps(i)(col.ColumnName)) Then
+                    dr(col.ColumnName) = dvOps(i)(col.ColumnName)
+                End If
+            Next
+            dr("OrderID") = OrderID
+            dr("TempCutlistID") = New Guid(TempCutlistID)
+            If Val(Position) >= 0 Then
+                dX = Val(Position)
+            Else
+                dX = NullCheckSingle(dr("XLocation"), 0)
+            End If
+            If bMirror AndAlso PartLength > 0 Then dX = PartLength - dX
+            dr("XLocation") = Math.Round(dX, 4)
+            If dvExtrusion IsNot Nothing AndAlso ExtIndex > -1 AndAlso ExtIndex < dvExtrusion.Count Then
+                dr("MaterialHeight") = NullCheckSingle(dvExtrusion(ExtIndex)("HEIGHT"), 0)
+                dr("MaterialWidth") = NullCheckSingle(dvExtrusion(ExtIndex)("DEPTH"), 0)
+            End If
+            ' A circle is cut with a tool smaller than it; one smaller than its tool cannot be made.
+            If NullCheckStr(dr("FabCode")) = "CL" AndAlso NullCheckNum(dr("Diameter"), 0) - NullCheckNum(dr("ToolDia"), 0) < -0.005 Then Return False
+            fabData.DT.Rows.Add(dr)
+        Next
+        Return True
+    End Function
+
 #End Region
 
 End Class

@@ -123,7 +123,7 @@ Partial Public Class ctlFab1JobSelect
                     ' the operator to the stock screen and ends the handler. In that case the
                     ' roller flags below are not cleared.
                     If dv1.Count Then
-                        ShowScreen(ShowScreenTypes.ctlFab1Stock, True, False, True)
+                        ShowScreen(ShowScreenTypes.ColorMenu, True, False, True)
                         btnSelectList.Enabled = True
                         Exit Sub
                     End If
@@ -134,22 +134,22 @@ Partial Public Class ctlFab1JobSelect
                 ' everyone else goes to frame stock.
                 If Mfg.ToUpper.Contains("EVLETIA") Or Mfg.ToUpper.Contains("BRIVATIA") Or Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("ELVOVIO") Then
                     If CurrentClearanceLevel = "1" Then
-                        ShowScreen(ShowScreenTypes.ctlFab1FramePush, True, False, True)
+                        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
                     Else
-                        ShowScreen(ShowScreenTypes.ctlFab1FrameStock, True, False, True)
+                        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
                     End If
                 Else
-                    ShowScreen(ShowScreenTypes.ctlFab1FrameStock, True, False, True)
+                    ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
                 End If
             Else
                 If Mfg.ToUpper.Contains("EVLETIA") Or Mfg.ToUpper.Contains("BRIVATIA") Or Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("ELVOVIO") Then
                     If CurrentClearanceLevel = "1" Then
-                        ShowScreen(ShowScreenTypes.ctlFab1FramePush, True, False, True)
+                        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
                     Else
-                        ShowScreen(ShowScreenTypes.ctlFab1FrameStock, True, False, True)
+                        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
                     End If
                 Else
-                    ShowScreen(ShowScreenTypes.ctlFab1FrameStock, True, False, True)
+                    ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
                 End If
             End If
         End If
@@ -220,13 +220,13 @@ ErrHandler:
                         End If
                     Else
                         If Mfg.ToUpper.Contains("CORNERSTONE") Then
-                            If Not CornerstoneMerge("") Then
+                            If Not MergeUsingMergeInfo() Then
                                 btnMergeList.Enabled = True
                                 frmMain.Cursor = Cursors.Default
                                 Exit Sub
                             End If
                         Else
-                            If DefaultMerge() = False Then
+                            If MergeUsingMergeInfo() = False Then
                                 btnMergeList.Enabled = True
                                 frmMain.Cursor = Cursors.Default
                                 Exit Sub
@@ -245,7 +245,7 @@ ErrHandler:
             If Mfg.ToUpper.Contains("BRIVATIA") Then
                 ' In this branch, the default-merge checkbox overrides the maker's own merge.
                 If chkDefaultMerge.Checked Then
-                    If DefaultMerge() = False Then
+                    If MergeUsingMergeInfo() = False Then
                         btnMergeList.Enabled = True
                         frmMain.Cursor = Cursors.Default
                         Exit Sub
@@ -260,13 +260,13 @@ ErrHandler:
             Else
                 If Mfg.ToUpper.Contains("CORNERSTONE") Then
                     If chkDefaultMerge.Checked Then
-                        If DefaultMerge() = False Then
+                        If MergeUsingMergeInfo() = False Then
                             btnMergeList.Enabled = True
                             frmMain.Cursor = Cursors.Default
                             Exit Sub
                         End If
                     Else
-                        If Not CornerstoneMerge("") Then
+                        If Not MergeUsingMergeInfo() Then
                             btnMergeList.Enabled = True
                             frmMain.Cursor = Cursors.Default
                             Exit Sub
@@ -275,7 +275,7 @@ ErrHandler:
                 Else
                     If Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("ELVOVIO") Then
                         If chkDefaultMerge.Checked Then
-                            If DefaultMerge() = False Then
+                            If MergeUsingMergeInfo() = False Then
                                 btnMergeList.Enabled = True
                                 frmMain.Cursor = Cursors.Default
                                 Exit Sub
@@ -289,7 +289,7 @@ ErrHandler:
                         End If
                     Else
                         If cboMergeProfiles.Text = "DEFAULT" Then
-                            If DefaultMerge() = False Then
+                            If MergeUsingMergeInfo() = False Then
                                 btnMergeList.Enabled = True
                                 frmMain.Cursor = Cursors.Default
                                 Exit Sub

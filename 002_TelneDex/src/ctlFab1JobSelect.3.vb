@@ -483,7 +483,7 @@ PROC_EXIT:
         ' (used to find deleted/recent orders)
         dvOrders = modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True)
 
-        PID_BELLENO.Load_Defaults(False)
+        PID_TPS.Load_Defaults(False)
 
         chkUseCustom.Checked = bUseCustomMerge
 

@@ -280,7 +280,7 @@ ErrHand:
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
 
         Update_defaults()
-        ShowScreen(modScreens.ShowScreenTypes.MainSelectScreen, True, False, True)
+        ShowScreen(modScreens.ShowScreenTypes.MainMenu, True, False, True)
 
     End Sub
 
@@ -312,6 +312,199 @@ ErrHand:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
 
+    End Sub
+
+    ''' <summary>
+    ''' Puts a 9600/9700 machine into door or stick work. With bAsk the operator confirms a change of
+    ''' mode first; False is returned when it is declined.
+    ''' </summary>
+    Private Function SetMachineMode(ByVal NewMode As DoorMode, ByVal bAsk As Boolean) As Boolean
+        If bAsk AndAlso FabRun.DoorMachineMode <> NewMode Then
+            Dim sMsg As String = "SWITCH THE MACHINE TO " & If(NewMode = DoorMode.Door, "DOOR", "STICK") & " MODE?"
+            If Not OptYesNo(sMsg, False, 0) Then Return False
+        End If
+        FabRun.DoorMachineMode = NewMode
+        SetDoorModeButtonColor()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The button of the current door/stick mode is green, the other one grey.
+    ''' </summary>
+    Private Sub SetDoorModeButtonColor()
+        btnDoorMode.BackColor = If(FabRun.DoorMachineMode = DoorMode.Door, Color.Green, Color.DimGray)
+        btnStickMode.BackColor = If(FabRun.DoorMachineMode = DoorMode.Stick, Color.Green, Color.DimGray)
+    End Sub
+
+    Private Sub btnDoorMode_Click(sender As Object, e As EventArgs) Handles btnDoorMode.Click
+        SetMachineMode(DoorMode.Door, True)
+    End Sub
+
+    Private Sub btnStickMode_Click(sender As Object, e As EventArgs) Handles btnStickMode.Click
+        SetMachineMode(DoorMode.Stick, True)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the match-part state of the previous job, so the fab job asks for match parts only
+    ''' when a part of the newly selected list sets them.
+    ''' </summary>
+    Private Sub RemoveMatchParts()
+        FabRun.MatchPart = ""
+        FabRun.MatchPartCIDs = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Called by frmNewParts once the parts gathered during the merges have been handled; the next
+    ''' LoadOrders starts an empty list again.
+    ''' </summary>
+    Public Sub ClearPartsToAdd()
+        dvPartsToCheck = Nothing
+    End Sub
+
+    Private Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
+        LoadOrders(False)
+    End Sub
+
+    Private Sub chkShowComplete_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowComplete.CheckedChanged
+        ' LoadOrders sets the box from bShowCompletedOrders itself, so only a change by the operator
+        ' reloads the list.
+        If chkShowComplete.Checked = bShowCompletedOrders Then Exit Sub
+        bShowCompletedOrders = chkShowComplete.Checked
+        LoadOrders(True)
+    End Sub
+
+    Private Sub chkDefaultMerge_CheckedChanged(sender As Object, e As EventArgs) Handles chkDefaultMerge.CheckedChanged
+        ' MERGE LIST reads the box when it runs; the custom-merge box only applies to the maker's
+        ' own merge, so it is offered only while the default merge is off.
+        chkUseCustom.Enabled = Not chkDefaultMerge.Checked
+    End Sub
+
+    Private Sub btnMarkComplete_Click(sender As Object, e As EventArgs) Handles btnMarkComplete.Click
+        On Error GoTo ErrHand
+        If fg1.Row < 1 Then Exit Sub
+        Dim sMsg As String = "MARK THE ORDER " & NullCheckStr(fg1.Item(fg1.Row, "NAME")) & " AS COMPLETE?"
+        If Not OptYesNo(sMsg, False, 0) Then Exit Sub
+        Dim cmd As New SqlCommand("UPDATE ORDERS SET IsComplete = 1 WHERE PKey = @PKey", DataDB)
+        cmd.Parameters.AddWithValue("@PKey", NullCheckLong(fg1.Item(fg1.Row, "PKey")))
+        cmd.ExecuteNonQuery()
+        cmd.Dispose()
+        LoadOrders(True)
+        Exit Sub
+ErrHand:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    ''' <summary>
+    ''' Cancels the selected order on the PrideLix network: it is listed in RhinoCancelledOrders, and
+    ''' CheckForCancelledOrders then removes its cut list here and on every machine that checks.
+    ''' </summary>
+    Private Sub btnCancelOrder_Click(sender As Object, e As EventArgs) Handles btnCancelOrder.Click
+        On Error GoTo ErrHand
+        If fg1.Row < 1 Then Exit Sub
+        Dim sOrder As String = NullCheckStr(fg1.Item(fg1.Row, "NAME"))
+        Dim sMsg As String = "CANCEL THE ORDER " & sOrder & " ON ALL MACHINES?"
+        If Not OptYesNo(sMsg, False, 0) Then Exit Sub
+        If RSMultiDataDB Is Nothing Then ConnectToPrideLix()
+        If RSMultiDataDB Is Nothing Then Exit Sub
+        Dim cmd As New SqlCommand("INSERT INTO RhinoCancelledOrders (OrderName, RecordsDeleted) VALUES (@OrderName, 0)", RSMultiDataDB)
+        cmd.Parameters.AddWithValue("@OrderName", sOrder)
+        cmd.ExecuteNonQuery()
+        cmd.Dispose()
+        CheckForCancelledOrders()
+        LoadOrders(True)
+        Exit Sub
+ErrHand:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    Private Sub btnSendOrder_Click(sender As Object, e As EventArgs) Handles btnSendOrder.Click
+        If fg1.Row < 1 Then Exit Sub
+        Dim frm As New frmSendOrder
+        frm.OrderID = NullCheckLong(fg1.Item(fg1.Row, "PKey"))
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+
+    Private Sub btnRecut_Click(sender As Object, e As EventArgs) Handles btnRecut.Click
+        ' The recut screen lists the cut-list lines of the selected order.
+        If CurctlRecut IsNot Nothing Then CurctlRecut.sWhere = ""
+        If fg1.Row > 0 Then
+            ctlRecut.OrderLineWindow = NullCheckStr(fg1.Item(fg1.Row, "NAME"))
+        Else
+            ctlRecut.OrderLineWindow = ""
+        End If
+        ShowScreen(ShowScreenTypes.Recut, True, False, True)
+    End Sub
+
+    ''' <summary>
+    ''' Estimates the run time of the selected order on a worker thread; tmrEstimate shows the
+    ''' progress in the ESTIMATE column until the thread ends.
+    ''' </summary>
+    Private Sub btnRunTime_Click(sender As Object, e As EventArgs) Handles btnRunTime.Click
+        If fg1.Row < 1 Then Exit Sub
+        If tmrEstimate.Enabled Then Exit Sub
+        EstimateRow = fg1.Row
+        Dim iOrderID As Integer = NullCheckLong(fg1.Item(EstimateRow, "PKey"))
+        sEstimateStatus = "Estimating... "
+        EstimateThread = New Threading.Thread(Sub() EstimateRunTime(iOrderID))
+        EstimateThread.IsBackground = True
+        EstimateThread.Start()
+        tmrEstimate.Start()
+    End Sub
+
+    Private Sub tmrEstimate_Tick(sender As Object, e As EventArgs) Handles tmrEstimate.Tick
+        If EstimateRow > 0 AndAlso EstimateRow < fg1.Rows.Count Then fg1.Item(EstimateRow, "EstimatedRunTime") = sEstimateStatus
+        If EstimateThread Is Nothing OrElse Not EstimateThread.IsAlive Then
+            tmrEstimate.Stop()
+            EstimateThread = Nothing
+            LoadOrders(True)
+        End If
+    End Sub
+
+    Private Sub ctlBackButton1_MouseClickCustom(sender As Object, e As EventArgs) Handles ctlBackButton1.MouseClickCustom
+        tmrEstimate.Stop()
+    End Sub
+
+    Private Sub ctlMainMenuButton1_MouseClickCustom(sender As Object, e As EventArgs) Handles ctlMainMenuButton1.MouseClickCustom
+        tmrEstimate.Stop()
+    End Sub
+
+    Private Sub txtFilter_Enter(sender As Object, e As EventArgs) Handles txtFilter.Enter
+        txtFilter.SelectAll()
+    End Sub
+
+    Private Sub txtFilter_GotFocus(sender As Object, e As EventArgs) Handles txtFilter.GotFocus
+        txtFilter.SelectAll()
+    End Sub
+
+    Private Sub txtFilter_Leave(sender As Object, e As EventArgs) Handles txtFilter.Leave
+        txtFilter.DeselectAll()
+    End Sub
+
+    Private Sub txtFilter_TextChanged(sender As Object, e As EventArgs) Handles txtFilter.TextChanged
+        FilterOrders()
+    End Sub
+
+    Private Sub txtFilter_KeyDown(sender As Object, e As KeyEventArgs) Handles txtFilter.KeyDown
+        ' Enter selects the first order left by the filter.
+        If e.KeyCode = Keys.Enter AndAlso fg1.Rows.Count > 1 Then fg1.Select(1, 1)
+    End Sub
+
+    ''' <summary>
+    ''' Shows only the orders whose name contains the filter text, keeping completed orders hidden
+    ''' unless they are shown.
+    ''' </summary>
+    Private Sub FilterOrders()
+        If dvOrders Is Nothing Then Exit Sub
+        Dim sFilter As String = If(bShowCompletedOrders, "", "IsComplete = 0")
+        Dim FS As String = txtFilter.Text.Trim.Replace("'", "''")
+        If FS <> "" Then
+            If sFilter <> "" Then sFilter &= " AND "
+            sFilter &= "NAME LIKE '%" & FS & "%'"
+        End If
+        fg1.BeginUpdate()
+        dvOrders.RowFilter = sFilter
+        fg1.EndUpdate()
     End Sub
 
 End Class

@@ -651,6 +651,148 @@ ErrorHandler:
 
     End Function
 
+    ''' <summary>
+    ''' Imports one cut-list file as a new order through the merge profile chosen in cboMergeProfiles
+    ''' (MergeProfiles: delimiter and header row; MergeProfileDetails: which 1-based field fills
+    ''' which CUTLIST column). An empty path opens a file prompt; cancelling returns False. The file
+    ''' is moved to MergeBak, the order is named after the file, and the order is sorted into
+    ''' batches. Returns False after an error.
+    ''' </summary>
+    Private Function MergeUsingMergeProfile(Optional ByVal sFilePath As String = "") As Boolean
+        On Error GoTo ErrorHandler
+
+        Dim dvProfile As DataView
+        Dim dvDetails As DataView
+        Dim sFileContents As String
+        Dim sLines() As String
+        Dim sFields() As String
+        Dim sDelimiter As String
+        Dim sOrderName As String
+        Dim CurrentOrderID As Long
+        Dim RowData As DataRow
+        Dim i As Integer
+        Dim j As Integer
+        Dim iField As Integer
+        Dim sColumn As String
+        Dim sValue As String
+
+        dvProfile = ParamView("SELECT * FROM MergeProfiles WHERE ProfileName = @p0", DataDB, cboMergeProfiles.Text)
+        If dvProfile Is Nothing OrElse dvProfile.Count = 0 Then
+            OPTMSG("MERGE PROFILE " & cboMergeProfiles.Text & " NOT FOUND", False)
+            Return False
+        End If
+        dvDetails = ParamView("SELECT * FROM MergeProfileDetails WHERE MergeProfileID = @p0", DataDB, dvProfile(0)("ID"))
+
+        If sFilePath = "" Then
+            Dim dlgOpen As New System.Windows.Forms.OpenFileDialog()
+            dlgOpen.InitialDirectory = MergeLocation
+            If dlgOpen.ShowDialog() <> DialogResult.OK Then Return False
+            sFilePath = dlgOpen.FileName
+        End If
+        frmMain.Cursor = Cursors.WaitCursor
+        My.Application.DoEvents()
+        sFileContents = My.Computer.FileSystem.ReadAllText(sFilePath, System.Text.Encoding.Default)
+
+        ' The order takes the file name without its extension; the file is archived in MergeBak.
+        sOrderName = System.IO.Path.GetFileNameWithoutExtension(sFilePath)
+        If Not My.Computer.FileSystem.DirectoryExists(MergeLocation & "\MergeBak\") Then My.Computer.FileSystem.CreateDirectory(MergeLocation & "\MergeBak\")
+        If System.IO.File.Exists(MergeLocation & "\MergeBak\" & System.IO.Path.GetFileName(sFilePath)) Then System.IO.File.Delete(MergeLocation & "\MergeBak\" & System.IO.Path.GetFileName(sFilePath))
+        System.IO.File.Move(sFilePath, MergeLocation & "\MergeBak\" & System.IO.Path.GetFileName(sFilePath))
+
+        Dim dv As DataView = ParamView("SELECT * FROM Orders WHERE NAME = @p0", DataDB, sOrderName)
+        If dv.Count > 0 Then
+            If OptYesNo("AN ORDER BY THIS NAME ALREADY EXISTS, WOULD YOU LIKE TO CHANGE THE ORDER NAME?", False, 0) Then
+                sOrderName = InputBox("NEW ORDER NAME", "CHANGE ORDER NAME", sOrderName)
+            End If
+        End If
+        dv.Dispose()
+
+        Dim DC As New DataCls("SELECT * FROM ORDERS WHERE PKey = -1", DataDB, True, True, False)
+        AddHandler DC.DA.RowUpdated, AddressOf OnRowUpdated_PKey
+        Dim DC2 As New DataCls("SELECT * FROM CUTLIST WHERE PKey = -1", DataDB, True, True, False)
+
+        RowData = DC.DT.NewRow
+        RowData("NAME") = sOrderName
+        RowData("LoadDate") = Now.ToString
+        RowData("MACHINE") = 0
+        DC.DT.Rows.Add(RowData)
+        DC.UpdateTable()
+        CurrentOrderID = NullCheckLong(RowData("PKey"))
+
+        sDelimiter = NullCheckStr(dvProfile(0)("Delimiter")).Trim
+        If sDelimiter = "" Then sDelimiter = ","
+        sLines = Split(sFileContents, vbCrLf)
+
+        For i = 0 To sLines.Count - 1
+            If i = 0 AndAlso NullCheckBool(dvProfile(0)("SkipHeader")) Then Continue For
+            If sLines(i).Trim = "" Then Continue For
+            sFields = Split(sLines(i), sDelimiter)
+
+            RowData = DC2.DT.NewRow
+            RowData("OrderID") = CurrentOrderID
+            RowData("OrderName") = sOrderName
+            RowData("QTY_CUT") = 0
+            RowData("QtyUsed") = 0
+            For j = 0 To dvDetails.Count - 1
+                sColumn = NullCheckStr(dvDetails(j)("ColumnName"))
+                iField = CInt(Val(NullCheckStr(dvDetails(j)("ColumnNumber")))) - 1
+                If sColumn = "" OrElse iField < 0 OrElse iField > sFields.Count - 1 OrElse Not DC2.DT.Columns.Contains(sColumn) Then Continue For
+                sValue = sFields(iField).Trim
+                Select Case Type.GetTypeCode(DC2.DT.Columns(sColumn).DataType)
+                    Case TypeCode.String
+                        RowData(sColumn) = sValue
+                    Case TypeCode.Boolean
+                        RowData(sColumn) = NullCheckBool(sValue)
+                    Case TypeCode.Int16, TypeCode.Int32, TypeCode.Int64, TypeCode.Byte
+                        RowData(sColumn) = CInt(Val(sValue))
+                    Case TypeCode.Single, TypeCode.Double, TypeCode.Decimal
+                        RowData(sColumn) = Math.Round(Val(sValue), 4)
+                    Case Else
+                        If sValue <> "" Then RowData(sColumn) = sValue
+                End Select
+            Next
+            If NullCheckStr(RowData("NAME")).Trim = "" Then RowData("NAME") = "PART"
+            If NullCheckStr(RowData("FINISH")).Trim = "" Then RowData("FINISH") = "NONE"
+            DC2.DT.Rows.Add(RowData)
+        Next
+        DC2.UpdateTable()
+
+        ' Batches are formed from the stored parts, so this runs after the cut-list update.
+        CALTENIX.SortIntoBatches(CurrentOrderID, True)
+        VERIFY_CUTLIST_DATA(CurrentOrderID)
+
+        DC.Dispose()
+        DC2.Dispose()
+        frmMain.Cursor = Cursors.Default
+        Return True
+
+ErrorHandler:
+        frmMain.Cursor = Cursors.Default
+        SafelyDisplayError(Err.Description, "")
+        Return False
+    End Function
+
 #End Region
+
+    ''' <summary>
+    ''' Runs a SELECT whose values are passed as parameters @p0, @p1, ... in order and returns its
+    ''' rows as a DataView (Nothing after an error, as GetDataView does).
+    ''' </summary>
+    Private Function ParamView(ByVal sSQL As String, ByVal DBase As SqlClient.SqlConnection, ByVal ParamArray Values() As Object) As DataView
+        On Error GoTo ErrHandler
+        Dim cmd As New SqlClient.SqlCommand(sSQL, DBase)
+        For i As Integer = 0 To Values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, Values(i))
+        Next
+        Dim dt As New DataTable
+        Using da As New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        cmd.Dispose()
+        Return dt.DefaultView
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Return Nothing
+    End Function
 
 End Class

@@ -530,7 +530,7 @@ bye:
         FabRun.OrderName = NullCheckStr(Orders.DT.Rows(0)("NAME"))
         FabRun.IsCustom = True
 
-        ShowScreen(ShowScreenTypes.FabStartup, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
 
         btnCreateList.Enabled = True
         Exit Sub

@@ -42,6 +42,7 @@ Partial Public Class ctlFab1JobSelect
     Private bDeleting As Boolean = False
     Private bMerging As Boolean = False
     Private EstimateRow As Integer
+    Private EstimateThread As Thread
     Private dvPartsToCheck As DataView
 
     Private bLJamb As Boolean

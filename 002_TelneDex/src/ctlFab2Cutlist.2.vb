@@ -256,4 +256,59 @@ EH:
         Resume
     End Sub
 
+    Private Sub ctlFab2Cutlist_Load(sender As Object, e As EventArgs) Handles Me.Load
+        CurctlFab2Cutlist = Me
+        LoadCutList()
+        LoadFabrications()
+    End Sub
+
+    Private Sub fgCutList_RowColChange(sender As Object, e As EventArgs) Handles fgCutList.RowColChange
+        ' The fab grid follows the selected cut-list piece.
+        If bLoadingFabs Then Exit Sub
+        LoadFabrications()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the edits, copies and deletes of both grids to the database.
+    ''' </summary>
+    Private Sub SaveCutList()
+        If dcCutlist IsNot Nothing Then dcCutlist.UpdateTable()
+        If dcFabData IsNot Nothing Then dcFabData.UpdateTable()
+        bChanged = False
+    End Sub
+
+    ''' <summary>
+    ''' FAB LIST: the cut list is saved and the part or batch to run is chosen next.
+    ''' </summary>
+    Private Sub btnFabList_Click(sender As Object, e As EventArgs) Handles btnFabList.Click
+        On Error GoTo EH
+        btnFabList.Enabled = False
+        SaveCutList()
+        ShowScreen(ShowScreenTypes.Fab3SelectPart, True, False, True)
+        btnFabList.Enabled = True
+        Exit Sub
+EH:
+        btnFabList.Enabled = True
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    Private Sub btnResetAllQtyCut_Click(sender As Object, e As EventArgs) Handles btnResetAllQtyCut.Click
+        On Error GoTo EH
+        If dcCutlist Is Nothing Then Exit Sub
+        If Not OptYesNo("RESET THE CUT QUANTITY OF EVERY PIECE IN THIS LIST TO 0?", False, 0) Then Exit Sub
+        For Each dr As DataRow In dcCutlist.DT.Rows
+            If dr.RowState <> DataRowState.Deleted Then dr("QTY_CUT") = 0
+        Next
+        bChanged = True
+        fgCutList.Refresh()
+        Exit Sub
+EH:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
+        SaveCutList()
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+    End Sub
+
 End Class

@@ -12,7 +12,7 @@ Partial Public Class ctlFab2Cutlist
     ''' Elvovio the machine model (RhinoVersion) decides it. Any failure is caught below and shown
     ''' with its line number.
     ''' </summary>
-    Private Sub btnPrintTag_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrintTag_Click(sender As Object, e As EventArgs) Handles btnPrintTag.Click
         Try
             Dim BarcodeSeq As String
             Dim BCLabel As String

@@ -10,7 +10,7 @@ Partial Public Class ctlFab2Cutlist
 
     'JUST TO CREATE AN EXCEL FILE FOR A REPORTING RUN
 
-    Private Sub btnExportCutlist_Click(sender As Object, e As EventArgs)
+    Private Sub btnExportCutlist_Click(sender As Object, e As EventArgs) Handles btnExportCutlist.Click
         On Error GoTo L0
 
         Dim filename As String
@@ -84,7 +84,7 @@ L0:
         Resume
     End Sub
 
-    Private Sub btnExportFabData_Click(sender As Object, e As EventArgs)
+    Private Sub btnExportFabData_Click(sender As Object, e As EventArgs) Handles btnExportFabData.Click
         On Error GoTo L0
         Dim filename As String
         Dim saveFileDialog1 As New SaveFileDialog
@@ -125,14 +125,14 @@ L0:
         Resume
     End Sub
 
-    Private Sub fgCutList_AfterDeleteRow(sender As Object, e As RowColEventArgs)
+    Private Sub fgCutList_AfterDeleteRow(sender As Object, e As RowColEventArgs) Handles fgCutList.AfterDeleteRow
         bChanged = True
     End Sub
     ''' <summary>
     ''' The delete goes ahead only after the user confirms, so AfterDeleteRow flags a change only
     ''' for confirmed deletes.
     ''' </summary>
-    Private Sub fgCutList_BeforeDeleteRow(sender As Object, e As RowColEventArgs)
+    Private Sub fgCutList_BeforeDeleteRow(sender As Object, e As RowColEventArgs) Handles fgCutList.BeforeDeleteRow
 
         If (OptYesNo("ARE YOU SURE YOU WOULD LIKE TO DELETE THIS CUT?", False, 0) = False) Then
             e.Cancel = True
@@ -140,7 +140,7 @@ L0:
 
     End Sub
 
-    Private Sub btnViewPatternData_Click(sender As Object, e As EventArgs)
+    Private Sub btnViewPatternData_Click(sender As Object, e As EventArgs) Handles btnViewPatternData.Click
         With frmPlotPattern
             .FabID = CInt(fgFabs.Item(fgFabs.Row, "PKey").ToString)
             ' Opens modeless and on top, so the plot stays visible next to the grid.
@@ -149,7 +149,7 @@ L0:
         End With
     End Sub
 
-    Private Sub fgFabs_RowColChange(sender As Object, e As EventArgs)
+    Private Sub fgFabs_RowColChange(sender As Object, e As EventArgs) Handles fgFabs.RowColChange
         ' Ignored while the fab grid is being filled.
         If bLoadingFabs Then Exit Sub
 
@@ -164,7 +164,7 @@ L0:
     End Sub
 
 
-    Private Sub fgCutList_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub fgCutList_KeyDown(sender As Object, e As KeyEventArgs) Handles fgCutList.KeyDown
 
         ' c1 is the leftmost selected column.
         Dim ColNum As Integer = fgCutList.Selection.c1
@@ -181,14 +181,14 @@ L0:
 
     End Sub
 
-    Private Sub btnAdd_Click(sender As Object, e As EventArgs)
+    Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
 
         ' Rows.Add appends after the last row.
         fgCutList.Row = fgCutList.Rows.Count - 1
         fgCutList.Rows.Add()
     End Sub
 
-    Private Sub btnCopy_Click(sender As Object, e As EventArgs)
+    Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
         Dim NewTempID As Guid
         On Error GoTo L0
         If fgCutList.Row < 1 Then Exit Sub
@@ -233,7 +233,7 @@ L0:
         Resume
     End Sub
 
-    Private Sub chkShowMore_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkShowMore_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowMore.CheckedChanged
         On Error GoTo L10
         If chkShowMore.Checked Then
             For i As Integer = 0 To fgCutList.Cols.Count - 1
@@ -297,7 +297,7 @@ L10:
     End Sub
 
 
-    Private Sub fgFabs_SelChange(sender As Object, e As EventArgs)
+    Private Sub fgFabs_SelChange(sender As Object, e As EventArgs) Handles fgFabs.SelChange
         Dim YMaxBoundry As Double
         Dim YMinBoundry As Double
         On Error GoTo L0

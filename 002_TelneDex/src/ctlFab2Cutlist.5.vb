@@ -5,7 +5,7 @@ Partial Public Class ctlFab2Cutlist
     ''' Opens the fab test screen only when the selected fabrications' Y span is narrower than the
     ''' fab window. Otherwise it does nothing and shows no message.
     ''' </summary>
-    Private Sub btnRunInFabTest_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnRunInFabTest_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRunInFabTest.Click
         Dim mSelLow As Double
         Dim mSumHigh As Double
         Dim mSumLow As Double
@@ -20,7 +20,7 @@ Partial Public Class ctlFab2Cutlist
         On Error GoTo Err_Handler
         i = 0
         If dvGlobalDrillLib Is Nothing Then
-            PID_BELLENO.OpenGlobalDrillLibrary()
+            PID_TPS.OpenGlobalDrillLibrary()
         End If
 
         '' ----- generate a list of selected fabrication ID's to populate the FabTest App with
@@ -80,7 +80,7 @@ Partial Public Class ctlFab2Cutlist
             ' Screen will only show if selected parts fit in one interval..
             If (mSumHigh - mSumLow) < mFabWindowWidth Then
                 ' A span exactly equal to the window width never gets here.
-                ShowScreen(ShowScreenTypes.FABTEST_SCREEN, True, False, True)
+                ShowScreen(ShowScreenTypes.FabTestNew, True, False, True)
                 CurctlFabTestNew.ImportFromJob(mIDs, mSumHigh, fgCutList(fgCutList.Row, "NAME").ToString)
             End If
         End If
@@ -93,7 +93,7 @@ Err_Handler:
     End Sub
 
 
-    Private Sub btnViewFabs_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnViewFabs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnViewFabs.Click
         On Error GoTo Err_Handler
         Dim frmWin As New frmPlotDoor
         ''---- get highlighted door frm

@@ -86,21 +86,21 @@ vbErrHandler:
 
     End Sub
 
-    Private Sub txtFilter_Enter(sender As Object, e As System.EventArgs)
+    Private Sub txtFilter_Enter(sender As Object, e As System.EventArgs) Handles txtFilter.Enter
         txtFilter.SelectAll()
     End Sub
-    Private Sub txtFilter_GotFocus(sender As Object, e As System.EventArgs)
+    Private Sub txtFilter_GotFocus(sender As Object, e As System.EventArgs) Handles txtFilter.GotFocus
         txtFilter.SelectAll()
     End Sub
-    Private Sub txtFilter_Leave(sender As Object, e As System.EventArgs)
+    Private Sub txtFilter_Leave(sender As Object, e As System.EventArgs) Handles txtFilter.Leave
         txtFilter.DeselectAll()
     End Sub
-    Private Sub txtFilter_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub txtFilter_TextChanged(sender As Object, e As System.EventArgs) Handles txtFilter.TextChanged
         ' The list is filtered again on every keystroke.
         FilterTool(txtFilter.Text.Trim, False)
 
     End Sub
-    Private Sub txtFilter_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtFilter_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtFilter.KeyDown
 
         If e.KeyCode = Keys.Enter Then
             If txtFilter.Text.Trim = "" Then

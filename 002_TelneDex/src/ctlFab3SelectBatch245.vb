@@ -231,7 +231,7 @@ Retry2:         Dim dp As Short = 0
                 dvTrack2PullList = GetPullList(dvTrack2Patterns)
             End If
             ' Opened even when neither track had parts to optimize.
-            ShowScreen(ShowScreenTypes.ctlPtScreenFabAutoRun, True, False, True)
+            ShowScreen(ShowScreenTypes.Fab4PullList245, True, False, True)
         Catch ex As Exception
             Dim st As StackTrace = New StackTrace(ex, True)
             Dim sf As StackFrame = st.GetFrame(0)

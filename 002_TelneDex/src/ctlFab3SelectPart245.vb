@@ -197,7 +197,7 @@ L0:
 
             End If
 
-            ShowScreen(ShowScreenTypes.Fab3Confirm, True, False, True)
+            ShowScreen(ShowScreenTypes.Fab4PullList245, True, False, True)
             Exit Sub
         Catch ex As Exception
             Dim st As New StackTrace(ex, True)

@@ -435,7 +435,7 @@ NextFab:
             RunOptimization()
         End If
 
-        ShowScreen(ShowScreenTypes.OPTIMIZE, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab5PullList, True, False, True)
         frmMain.Cursor = Cursors.Default
         Enabled = True
         btnNext.Enabled = True

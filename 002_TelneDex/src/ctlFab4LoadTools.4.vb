@@ -375,7 +375,7 @@ ErrorHandler:
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.ScreenSettings, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 
     Private Sub tsTopOnOff_CheckedChanged(sender As Object, e As EventArgs) Handles tsTopOnOff.CheckedChanged
@@ -519,7 +519,7 @@ ErrorHandler:
 
     Private Sub btnPartsLibrary_Click(sender As Object, e As EventArgs) Handles btnPartsLibrary.Click
         ctlPartsLibrary.PullPart = FabRun.PartName
-        ShowScreen(ShowScreenTypes.ScreenPartsLibrary, True, False, True)
+        ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
     End Sub
 
     ''' <summary>

@@ -6,7 +6,7 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class ctlFab4LoadToolsNew
     Inherits TelneDex.BaseUC
 
-    Private Sub fgUniqueFabs_AfterEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fgUniqueFabs_AfterEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgUniqueFabs.AfterEdit
         Dim drv As DataRowView
         ' Choosing a number for any fab turns on ordered mode for the whole run, after a prompt.
         ' Declining puts this cell back to N/A.
@@ -117,7 +117,7 @@ Partial Public Class ctlFab4LoadToolsNew
     ''' This applies only while editing is off. Once unlocked, the grid stays editable until
     ''' ShowUniqueFabs sets it again.
     ''' </summary>
-    Private Sub fgUniqueFabs_Click(sender As Object, e As EventArgs)
+    Private Sub fgUniqueFabs_Click(sender As Object, e As EventArgs) Handles fgUniqueFabs.Click
         If fgUniqueFabs.AllowEditing = False Then
             Dim sTemp As String
             Using f As New frmKeypad
@@ -142,7 +142,7 @@ Partial Public Class ctlFab4LoadToolsNew
         End If
     End Sub
 
-    Private Sub fgUniqueFabs_MouseEnterCell(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fgUniqueFabs_MouseEnterCell(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgUniqueFabs.MouseEnterCell
         Dim sHint As String = ""
         ' Header cells show column hints. SurfaceLocation body cells show the coordinate it sets
         ' for that face.
@@ -175,168 +175,4 @@ Partial Public Class ctlFab4LoadToolsNew
         ' Any other column clears the tooltip.
         ToolTip1.SetToolTip(fgUniqueFabs, "")
     End Sub
-
-    Private Sub btnEditTop_Click(sender As Object, e As EventArgs)
-        ' The tool load screen reads ToolToEdit. It is set before ShowScreen and cleared once
-        ' ShowScreen returns.
-        ToolToEdit = cboToolNameTOP.Text
-        ShowScreen(ShowScreenTypes.frmToolLoadRouter, True, False, True)
-        ToolToEdit = ""
-    End Sub
-
-    Private Sub btnEditFront_Click(sender As Object, e As EventArgs)
-        ToolToEdit = cboToolNameFRONT.Text
-        ShowScreen(ShowScreenTypes.frmToolLoadRouter, True, False, True)
-        ToolToEdit = ""
-    End Sub
-
-    Private Sub btnEditBottom_Click(sender As Object, e As EventArgs)
-        ToolToEdit = cboToolNameBOTTOM.Text
-        ShowScreen(ShowScreenTypes.frmToolLoadRouter, True, False, True)
-        ToolToEdit = ""
-    End Sub
-
-    Private Sub btnEditBack_Click(sender As Object, e As EventArgs)
-        ToolToEdit = cboToolNameBack.Text
-        ShowScreen(ShowScreenTypes.frmToolLoadRouter, True, False, True)
-        ToolToEdit = ""
-    End Sub
-
-    Private Sub btnBevelFeed_Click(sender As Object, e As EventArgs)
-        frmKeypad.sValue = txtBevelFeed.Text
-        frmKeypad.bPassCode = False
-        frmKeypad.ShowDialog()
-        txtBevelFeed.Text = frmKeypad.sValue
-    End Sub
-
-    ''' <summary>
-    ''' Returns True at the first assigned axis whose tool index is negative. An axis set to -1 has
-    ''' no tool and is skipped.
-    ''' </summary>
-    Private Function CheckForNegativeToolIndex() As Boolean
-        If mTZ <> -1 Then
-            If ToolIndex(mTZ) < 0 Then
-                Return True
-            End If
-        End If
-        If mTY <> -1 Then
-            If ToolIndex(mTY) < 0 Then
-                Return True
-            End If
-        End If
-        If mTX <> -1 Then
-            If ToolIndex(mTX) < 0 Then
-                Return True
-            End If
-        End If
-
-        If mFZ <> -1 Then
-            If ToolIndex(mFZ) < 0 Then
-                Return True
-            End If
-        End If
-        If mFY <> -1 Then
-            If ToolIndex(mFY) < 0 Then
-                Return True
-            End If
-        End If
-        If mFX <> -1 Then
-            If ToolIndex(mFX) < 0 Then
-                Return True
-            End If
-        End If
-        If mBZ <> -1 Then
-            If ToolIndex(mBZ) < 0 Then
-                Return True
-            End If
-        End If
-        If mBY <> -1 Then
-            If ToolIndex(mBY) < 0 Then
-                Return True
-            End If
-        End If
-        If mBX <> -1 Then
-            If ToolIndex(mBX) < 0 Then
-                Return True
-            End If
-        End If
-        If mBackZ <> -1 Then
-            If ToolIndex(mBackZ) < 0 Then
-                Return True
-            End If
-        End If
-        If mBackY <> -1 Then
-            If ToolIndex(mBackY) < 0 Then
-                Return True
-            End If
-        End If
-        If mBackX <> -1 Then
-            If ToolIndex(mBackX) < 0 Then
-                Return True
-            End If
-        End If
-        Return False
-    End Function
-
-    ''' <summary>
-    ''' Shows only the first failing setting and returns False. RPMs must be at least 100. Feeds,
-    ''' lengths and angles must be at least 0.005, so a DrillFeed of 0.004 fails and 0.005 passes.
-    ''' </summary>
-    Private Function CheckToolData(fabaxis) As Boolean
-        Dim sMsg As String
-        If tool(fabaxis).DrillRPM < 100 Then
-            sMsg = "YOU MUST SET A VALID DRILL RPM FOR TOOL " & tool(fabaxis).DrillName
-            CALTENIX.OPTMSG(sMsg, False)
-            Return False
-        End If
-        If tool(fabaxis).DrillFeed < 0.005 Then
-            sMsg = "YOU MUST SET A VALID DRILL FEED FOR TOOL " & tool(fabaxis).DrillName
-            CALTENIX.OPTMSG(sMsg, False)
-            Return False
-        End If
-        If tool(fabaxis).DrillLen < 0.005 Then
-            sMsg = "YOU MUST SET A VALID DRILL LENGTH FOR TOOL " & tool(fabaxis).DrillName
-            CALTENIX.OPTMSG(sMsg, False)
-            Return False
-        End If
-        ' Names starting with "EM" also need a step RPM and step feed.
-        If tool(fabaxis).DrillName.StartsWith("EM") Then
-            If tool(fabaxis).StepRPM < 100 Then
-                sMsg = "YOU MUST SET A VALID STEP RPM FOR TOOL " & tool(fabaxis).DrillName
-                CALTENIX.OPTMSG(sMsg, False)
-                Return False
-            End If
-            If tool(fabaxis).StepFeed < 0.005 Then
-                sMsg = "YOU MUST SET A VALID STEP FEED FOR TOOL " & tool(fabaxis).DrillName
-                CALTENIX.OPTMSG(sMsg, False)
-                Return False
-            End If
-        Else
-            ' Names starting with "CSD" or "CSR" also need step RPM, feed, length and CS angle.
-            ' Any other name is checked on its drill values only.
-            If tool(fabaxis).DrillName.StartsWith("CSD") OrElse tool(fabaxis).DrillName.StartsWith("CSR") Then
-                If tool(fabaxis).StepRPM < 100 Then
-                    sMsg = "YOU MUST SET A VALID STEP RPM FOR TOOL " & tool(fabaxis).DrillName
-                    CALTENIX.OPTMSG(sMsg, False)
-                    Return False
-                End If
-                If tool(fabaxis).StepFeed < 0.005 Then
-                    sMsg = "YOU MUST SET A VALID STEP FEED FOR TOOL " & tool(fabaxis).DrillName
-                    CALTENIX.OPTMSG(sMsg, False)
-                    Return False
-                End If
-                If tool(fabaxis).StepLen < 0.005 Then
-                    sMsg = "YOU MUST SET A VALID STEP LENGTH FOR TOOL " & tool(fabaxis).DrillName
-                    CALTENIX.OPTMSG(sMsg, False)
-                    Return False
-                End If
-                If tool(fabaxis).CSAngle < 0.005 Then
-                    sMsg = "YOU MUST SET A VALID CS ANGLE FOR TOOL " & tool(fabaxis).DrillName
-                    CALTENIX.OPTMSG(sMsg, False)
-                    Return False
-                End If
-            End If
-        End If
-        Return True
-    End Function
 End Class

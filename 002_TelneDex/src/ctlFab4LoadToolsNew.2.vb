@@ -10,7 +10,7 @@ Partial Public Class ctlFab4LoadToolsNew
     ''' screen. Every early exit restores the cursor, Me.Enabled and btnNext. Any new exit must do
     ''' the same.
     ''' </summary>
-    Private Sub btnNext_Click(sender As Object, e As EventArgs)
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         ' A runtime error anywhere in the handler, including inside SqlNumber, jumps to
         ' SHOW_ERROR. That path restores the UI and ends the click.
         On Error GoTo SHOW_ERROR
@@ -1101,7 +1101,7 @@ Partial Public Class ctlFab4LoadToolsNew
 
         If (RhinoVersion = RV.vDoorMachine OrElse RhinoVersion = RV.vDoorMachineFS) AndAlso FabRun.IsDoorPart OrElse
                 FabRun.DoorMachineMode = DoorMode.Door Then
-            ShowScreen(ShowScreenTypes.ctlFABTrimDoor, True, False, True)
+            ShowScreen(ShowScreenTypes.Fab5SelectDoor, True, False, True)
         Else
             ' Fab-only runs build their patterns directly. Other runs go through cut optimization,
             ' and both then show the fab table.
@@ -1111,7 +1111,7 @@ Partial Public Class ctlFab4LoadToolsNew
                 RunOptimization()
             End If
 
-            ShowScreen(ShowScreenTypes.ctlFABViewFabTable, True, False, True)
+            ShowScreen(ShowScreenTypes.Fab5PullList, True, False, True)
         End If
         frmMain.Cursor = Cursors.Default
         Me.Enabled = True

@@ -6,7 +6,7 @@ Imports YaskawaControls
 Partial Public Class ctlFab4LoadToolsNew
     Inherits BaseUC
 
-    Private Sub cboToolNameTOP_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboToolNameTOP_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolNameTOP.SelectedIndexChanged
         Dim sImageName As String
 
         On Error GoTo VBRigErrorHandler
@@ -84,7 +84,7 @@ VBRigErrorHandler:
 
     End Sub
 
-    Private Sub cboToolNameFRONT_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboToolNameFRONT_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolNameFRONT.SelectedIndexChanged
         Dim sImageName As String
 
         On Error GoTo VBRigErrorHandler
@@ -148,7 +148,7 @@ VBRigErrorHandler:
 
     End Sub
 
-    Private Sub cboToolNameBOTTOM_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboToolNameBOTTOM_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolNameBOTTOM.SelectedIndexChanged
         Dim sImageName As String
 
         On Error GoTo VBRigErrorHandler
@@ -211,7 +211,7 @@ VBRigErrorHandler:
 
     End Sub
 
-    Private Sub cboToolNameBack_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboToolNameBack_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolNameBack.SelectedIndexChanged
         Dim sImageName As String
 
         On Error GoTo VBRigErrorHandler
@@ -496,7 +496,7 @@ VBRigErrorHandler:
         End If
     End Sub
 
-    Private Sub btnOkTop_Click(sender As Object, e As EventArgs)
+    Private Sub btnOkTop_Click(sender As Object, e As EventArgs) Handles btnOkTop.Click
         Dim bSuccess As Boolean
         Dim strMsg As String
 
@@ -506,7 +506,7 @@ VBRigErrorHandler:
         ' Red means not ready. Going to green needs a confirmed chuck lock on THREED drills; any
         ' other color always returns to red without a check.
         If btnOkTop.BackColor = Color.Red Then
-            If DrillType = MotorNames.THREED Then
+            If DrillType = 2 Then
                 ' Spindle 1 is TOP; a failed lock leaves the button red and shows the message.
                 bSuccess = Yas1.CHECK_FOR_DRILL_LOCK(1)
                 If Not bSuccess Then
@@ -521,14 +521,14 @@ VBRigErrorHandler:
         End If
     End Sub
 
-    Private Sub btnOkFront_Click(sender As Object, e As EventArgs)
+    Private Sub btnOkFront_Click(sender As Object, e As EventArgs) Handles btnOkFront.Click
         Dim bSuccess As Boolean
         Dim strMsg As String
 
         If Not btnOkFront.Enabled Then Exit Sub
 
         If btnOkFront.BackColor = Color.Red Then
-            If DrillType = MotorNames.THREED Then
+            If DrillType = 2 Then
                 ' Spindle 3 is FRONT, matching tool(3).
                 bSuccess = Yas1.CHECK_FOR_DRILL_LOCK(3)
                 If Not bSuccess Then
@@ -543,14 +543,14 @@ VBRigErrorHandler:
         End If
     End Sub
 
-    Private Sub btnOkBottom_Click(sender As Object, e As EventArgs)
+    Private Sub btnOkBottom_Click(sender As Object, e As EventArgs) Handles btnOkBottom.Click
         Dim bSuccess As Boolean
         Dim strMsg As String
 
         If Not btnOkBottom.Enabled Then Exit Sub
 
         If btnOkBottom.BackColor = Color.Red Then
-            If DrillType = MotorNames.THREED Then
+            If DrillType = 2 Then
                 ' Spindle 2 is BOTTOM, matching tool(2).
                 bSuccess = Yas1.CHECK_FOR_DRILL_LOCK(2)
                 If Not bSuccess Then
@@ -565,14 +565,14 @@ VBRigErrorHandler:
         End If
     End Sub
 
-    Private Sub btnOkBack_Click(sender As Object, e As EventArgs)
+    Private Sub btnOkBack_Click(sender As Object, e As EventArgs) Handles btnOKBack.Click
         Dim bSuccess As Boolean
         Dim strMsg As String
 
         If Not btnOKBack.Enabled Then Exit Sub
 
         If btnOKBack.BackColor = Color.Red Then
-            If DrillType = MotorNames.THREED Then
+            If DrillType = 2 Then
                 ' Spindle 4 is BACK, matching tool(4).
                 bSuccess = Yas1.CHECK_FOR_DRILL_LOCK(4)
                 If Not bSuccess Then
@@ -588,7 +588,7 @@ VBRigErrorHandler:
     End Sub
 
 
-    Private Sub btnSawFeed_Click(sender As Object, e As EventArgs)
+    Private Sub btnSawFeed_Click(sender As Object, e As EventArgs) Handles btnSawFeed.Click
         ' The keypad starts from the current value; ShowDialog blocks, so sValue is read only
         ' after it closes.
         frmKeypad.sValue = txtSawFeed.Text

@@ -6,7 +6,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class ctlFab4LoadToolsNew
     Inherits BaseUC
 
-    Private Sub fgUniqueFabs_RowColChange(sender As Object, e As EventArgs)
+    Private Sub fgUniqueFabs_RowColChange(sender As Object, e As EventArgs) Handles fgUniqueFabs.RowColChange
         On Error GoTo L1
         'set cut type permissions
         If modFenveTra.CurrentClearanceLevel = "1" Then
@@ -90,37 +90,37 @@ L1:
 
     End Sub
 
-    Private Sub btnEditTop_Click(sender As Object, e As EventArgs)
+    Private Sub btnEditTop_Click(sender As Object, e As EventArgs) Handles btnEditTop.Click
         ' Pass the current screen data
         Me.ToolToEdit = cboToolNameTOP.Text
         ' ToolToEdit carries the selected tool name to the edit screen. It must be set before
         ' ShowScreen.
-        ShowScreen(ShowScreenTypes.sEditToolScreen, True, False, True)
+        ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
         ' The name is cleared once ShowScreen returns, so a later caller does not see this tool.
         Me.ToolToEdit = ""
 
 
     End Sub
 
-    Private Sub btnEditFront_Click(sender As Object, e As EventArgs)
+    Private Sub btnEditFront_Click(sender As Object, e As EventArgs) Handles btnEditFront.Click
         ' Pass the current screen data
         Me.ToolToEdit = cboToolNameFRONT.Text
-        ShowScreen(ShowScreenTypes.sEditToolScreen, True, False, True)
+        ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
         Me.ToolToEdit = ""
 
     End Sub
 
-    Private Sub btnEditBottom_Click(sender As Object, e As EventArgs)
+    Private Sub btnEditBottom_Click(sender As Object, e As EventArgs) Handles btnEditBottom.Click
         ' Pass the current screen data
         Me.ToolToEdit = cboToolNameBOTTOM.Text
-        ShowScreen(ShowScreenTypes.sEditToolScreen, True, False, True)
+        ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
         Me.ToolToEdit = ""
     End Sub
 
-    Private Sub btnEditBack_Click(sender As Object, e As EventArgs)
+    Private Sub btnEditBack_Click(sender As Object, e As EventArgs) Handles btnEditBack.Click
         ' Pass the current screen data
         Me.ToolToEdit = cboToolNameBack.Text
-        ShowScreen(ShowScreenTypes.sEditToolScreen, True, False, True)
+        ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
         Me.ToolToEdit = ""
     End Sub
 
@@ -179,7 +179,7 @@ L0:
         Call modDbsUtils.SafelyDisplayError(Err.Description, "")
     End Function
 
-    Private Sub btnBevelFeed_Click(sender As Object, e As EventArgs)
+    Private Sub btnBevelFeed_Click(sender As Object, e As EventArgs) Handles btnBevelFeed.Click
         ' The keypad shares these fields between callers, so they are loaded first. It then opens
         ' with the current feed and is not in pass-code mode.
         frmKeypad.sValue = txtBevelFeed.Text
@@ -354,4 +354,180 @@ L0:
         Return True
 
     End Function
+
+    Private Sub ctlFab4LoadToolsNew_Load(sender As Object, e As EventArgs) Handles Me.Load
+        CurctlFab4LoadToolsNew = Me
+        BottomMenu = tlpBottomMenu
+        LoadScreen()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the screen for the part in FabRun: the drill library and chucks in each spindle's
+    ''' lists with the tool each spindle holds (DRILL_TOOLS), which spindles this part's fabs use
+    ''' (their switches and panels), the part's unique fabs and the saw feeds.
+    ''' </summary>
+    Public Sub LoadScreen()
+        On Error GoTo L0
+        bLoading = True
+        bLoadingScreenData = True
+
+        Dim dvDrills As DataView = GetDataView("SELECT DrillName FROM DrillLib ORDER BY DrillName", DataDB, "", True)
+        Dim dvChucks As DataView = GetDataView("SELECT * FROM ChuckLibrary2", DataDB, "", True)
+        Dim sDefaultChuck As String = ""
+        For i As Integer = 0 To dvChucks.Count - 1
+            If NullCheckBool(dvChucks(i)("IsDefault")) Then sDefaultChuck = NullCheckStr(dvChucks(i)("ChuckName"))
+        Next
+        Dim cboTools() As ComboBox = {Nothing, cboToolNameTOP, cboToolNameBOTTOM, cboToolNameFRONT, cboToolNameBack}
+        Dim cboChucks() As ComboBox = {Nothing, cboHSKChuckTOP, cboHSKChuckBOTTOM, cboHSKChuckFRONT, cboHSKChuckBack}
+        For iTool As Integer = 1 To 4
+            cboTools(iTool).Items.Clear()
+            For i As Integer = 0 To dvDrills.Count - 1
+                cboTools(iTool).Items.Add(NullCheckStr(dvDrills(i)("DrillName")))
+            Next
+            cboChucks(iTool).Items.Clear()
+            For i As Integer = 0 To dvChucks.Count - 1
+                cboChucks(iTool).Items.Add(NullCheckStr(dvChucks(i)("ChuckName")))
+            Next
+            cboChucks(iTool).Text = sDefaultChuck
+            cboTools(iTool).Text = NullCheckStr(DRILL_TOOLS(iTool))
+        Next
+
+        ' A spindle is used when a fab of this part, finish and batch still to cut is on its side.
+        Dim dvSides As DataView = ParamView("SELECT DISTINCT FabData.FabLocation FROM FabData INNER JOIN CUTLIST ON FabData.CutListID = CUTLIST.PKey " &
+                                            "WHERE FabData.OrderID = @p0 AND CUTLIST.NAME = @p1 AND CUTLIST.FINISH = @p2 AND CUTLIST.BATCH = @p3 AND CUTLIST.QTY > CUTLIST.QTY_CUT",
+                                            DataDB, FabRun.OrderID, FabRun.PartName, FabRun.Finish, FabRun.Batch)
+        bTopHasFabs = False : bBottomHasFabs = False : bFrontHasFabs = False : bBackHasFabs = False
+        For i As Integer = 0 To dvSides.Count - 1
+            Select Case NullCheckStr(dvSides(i)("FabLocation")).Trim.ToUpper
+                Case "TOP" : bTopHasFabs = True
+                Case "BOTTOM" : bBottomHasFabs = True
+                Case "FRONT" : bFrontHasFabs = True
+                Case "BACK" : bBackHasFabs = True
+            End Select
+        Next
+        tsTopOnOff.Checked = bTopHasFabs : tlpTop.Enabled = bTopHasFabs
+        tsBottomOnOff.Checked = bBottomHasFabs : tlpBottom.Enabled = bBottomHasFabs
+        tsFrontOnOff.Checked = bFrontHasFabs : tlpFront.Enabled = bFrontHasFabs
+        tsBackOnOff.Checked = bBackHasFabs : tlpBack.Enabled = bBackHasFabs
+        btnOkTop.BackColor = If(bTopHasFabs, Color.Red, Color.Gray)
+        btnOkBottom.BackColor = If(bBottomHasFabs, Color.Red, Color.Gray)
+        btnOkFront.BackColor = If(bFrontHasFabs, Color.Red, Color.Gray)
+        btnOKBack.BackColor = If(bBackHasFabs, Color.Red, Color.Gray)
+
+        txtSawFeed.Text = SquareFeed.ToString
+        txtMiterFeed.Text = MiterFeed.ToString
+        txtBevelFeed.Text = BevelFeed.ToString
+
+        ShowUniqueFabs(fgUniqueFabs)
+        RefreshToolInfo()
+        WhitenTextboxes()
+
+        bLoading = False
+        bLoadingScreenData = False
+        Exit Sub
+L0:
+        bLoading = False
+        bLoadingScreenData = False
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    ' The switches turn a spindle's tool panel on or off for this run.
+    Private Sub tsTopOnOff_CheckedChanged(sender As Object, e As EventArgs) Handles tsTopOnOff.CheckedChanged
+        If Not bLoadingScreenData Then tlpTop.Enabled = tsTopOnOff.Checked
+    End Sub
+
+    Private Sub tsBottomOnOff_CheckedChanged(sender As Object, e As EventArgs) Handles tsBottomOnOff.CheckedChanged
+        If Not bLoadingScreenData Then tlpBottom.Enabled = tsBottomOnOff.Checked
+    End Sub
+
+    Private Sub tsFrontOnOff_CheckedChanged(sender As Object, e As EventArgs) Handles tsFrontOnOff.CheckedChanged
+        If Not bLoadingScreenData Then tlpFront.Enabled = tsFrontOnOff.Checked
+    End Sub
+
+    Private Sub tsBackOnOff_CheckedChanged(sender As Object, e As EventArgs) Handles tsBackOnOff.CheckedChanged
+        If Not bLoadingScreenData Then tlpBack.Enabled = tsBackOnOff.Checked
+    End Sub
+
+    ''' <summary>
+    ''' LOAD moves a spindle to its tool-load position; the button then reads PARK, which moves the
+    ''' spindle back out of the way.
+    ''' </summary>
+    Private Sub LoadOrParkTool(ByVal btn As Button, ByVal sSpindle As String, ByVal iParkMotor As Integer)
+        On Error GoTo ErrorHandler
+        frmMain.Cursor = Cursors.WaitCursor
+        btn.Enabled = False
+        If Not Yas1.SMStop(0, False) AndAlso SystemHalt Then SystemHalt = False
+        If btn.Text = "LOAD" Then
+            Stop_Button(0) = False
+            Yas1.LoadTools(sSpindle, -1, "", False, False)
+            btn.BackColor = Color.Red
+            btn.Text = "PARK"
+        Else
+            If iParkMotor <> -1 Then Yas1.SMMove(0.125, iParkMotor, False, False, 0, False, False, 0)
+            If Stop_Button(0) Then Halt_ALL_Runs()
+            btn.BackColor = Color.DimGray
+            btn.Text = "LOAD"
+        End If
+        btn.Enabled = True
+        frmMain.Cursor = Cursors.Default
+        Exit Sub
+ErrorHandler:
+        SafelyDisplayError(Err.Description, "")
+        btn.Enabled = True
+        frmMain.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub btnLoadTop_Click(sender As Object, e As EventArgs) Handles btnLoadTop.Click
+        LoadOrParkTool(btnLoadTop, "TOP", mTX)
+    End Sub
+
+    Private Sub btnLoadBottom_Click(sender As Object, e As EventArgs) Handles btnLoadBottom.Click
+        LoadOrParkTool(btnLoadBottom, "BOTTOM", mBX)
+    End Sub
+
+    Private Sub btnLoadFront_Click(sender As Object, e As EventArgs) Handles btnLoadFront.Click
+        LoadOrParkTool(btnLoadFront, "FRONT", mFZ)
+    End Sub
+
+    Private Sub btnLoadBack_Click(sender As Object, e As EventArgs) Handles btnLoadBack.Click
+        LoadOrParkTool(btnLoadBack, "BACK", mBackZ)
+    End Sub
+
+    Private Sub btnMiterFeed_Click(sender As Object, e As EventArgs) Handles btnMiterFeed.Click
+        frmKeypad.sValue = txtMiterFeed.Text
+        frmKeypad.bPassCode = False
+        frmKeypad.ShowDialog()
+        txtMiterFeed.Text = frmKeypad.sValue
+    End Sub
+
+    Private Sub btnPartsLibrary_Click(sender As Object, e As EventArgs) Handles btnPartsLibrary.Click
+        ctlPartsLibrary.PullPart = FabRun.PartName
+        ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
+    End Sub
+
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a SELECT whose values are passed as parameters @p0, @p1, ... in order and returns its
+    ''' rows as a DataView (Nothing after an error, as GetDataView does).
+    ''' </summary>
+    Private Function ParamView(ByVal sSQL As String, ByVal DBase As SqlClient.SqlConnection, ByVal ParamArray Values() As Object) As DataView
+        On Error GoTo ErrHandler
+        Dim cmd As New SqlClient.SqlCommand(sSQL, DBase)
+        For i As Integer = 0 To Values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, Values(i))
+        Next
+        Dim dt As New DataTable
+        Using da As New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        cmd.Dispose()
+        Return dt.DefaultView
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Return Nothing
+    End Function
+
 End Class

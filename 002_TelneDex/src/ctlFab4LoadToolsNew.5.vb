@@ -194,7 +194,7 @@ Partial Public Class ctlFab4LoadToolsNew
 
     End Function
 
-    Private Sub tmrAutoSelectPart_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrAutoSelectPart_Tick(sender As Object, e As EventArgs) Handles tmrAutoSelectPart.Tick
 
         ' The timer is disabled before btnNext is called, so one arming advances by a single part.
         If swAutoSelectPart.Elapsed.Seconds > 0.5 Then
@@ -205,8 +205,8 @@ Partial Public Class ctlFab4LoadToolsNew
         End If
     End Sub
 
-    Private Sub btnCarousel_Click(sender As Object, e As EventArgs)
-        ShowScreen(ShowScreenTypes.frmToolCarousel, True, False, True)
+    Private Sub btnCarousel_Click(sender As Object, e As EventArgs) Handles btnCarousel.Click
+        ShowScreen(ShowScreenTypes.CarouselLibrary, True, False, True)
 
     End Sub
 

@@ -587,7 +587,7 @@ Public Class ctlFab5MakeCuts245
             ' Cleared so later stop checks do not fire again for the same press.
             Stop_Button(0) = False
 
-            ShowScreen(ShowScreenTypes.Main, True, True, True)
+            ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Catch ex As Exception
             Dim st As New StackTrace(ex, True)
             Dim sf As StackFrame = st.GetFrame(0)
@@ -633,4 +633,201 @@ Public Class ctlFab5MakeCuts245
         t1 = New Threading.Thread(AddressOf Yas1.ManageDropMultiThread)
         t2 = New Threading.Thread(AddressOf YasPusherDLL.ManageDropMultiThread)
     End Sub
+
+    Private Sub txtCurrentPattern_TextChanged(sender As Object, e As EventArgs)
+        ' The tracks show the pieces of the pattern now on screen.
+        If Val(txtCurrentPattern.Text) < 1 Then Exit Sub
+        If dvTrack1 IsNot Nothing Then dvTrack1.RowFilter = "PatternNumber = " & CInt(Val(txtCurrentPattern.Text))
+        If dvTrack2 IsNot Nothing Then dvTrack2.RowFilter = "PatternNumber = " & CInt(Val(txtCurrentPattern.Text))
+        RefreshDisplay(1)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the pieces of the current pattern on both track bars, one section per piece sized by
+    ''' its length, sets the number of cuts (the longer track's piece count) and makes CurrentCut
+    ''' the cut shown.
+    ''' </summary>
+    Private Sub RefreshDisplay(ByVal CurrentCut As Integer)
+        On Error GoTo EZError
+        ShowTrack(tlpTrack1, dvTrack1)
+        ShowTrack(tlpTrack2, dvTrack2)
+        Dim iCuts As Integer = 0
+        If dvTrack1 IsNot Nothing Then iCuts = dvTrack1.Count
+        If dvTrack2 IsNot Nothing AndAlso dvTrack2.Count > iCuts Then iCuts = dvTrack2.Count
+        txtTotalCuts.Text = iCuts.ToString
+        txtCurrentCut.Text = CurrentCut.ToString
+        ChangePanelColors()
+        Exit Sub
+EZError:
+        SafelyDisplayError(Err.Description)
+    End Sub
+
+    Private Sub ShowTrack(ByVal tlpTrack As TableLayoutPanel, ByVal dvTrack As DataView)
+        tlpTrack.SuspendLayout()
+        tlpTrack.Controls.Clear()
+        tlpTrack.ColumnStyles.Clear()
+        tlpTrack.GrowStyle = TableLayoutPanelGrowStyle.AddColumns
+        If dvTrack IsNot Nothing Then
+            For i As Integer = 0 To dvTrack.Count - 1
+                Dim dLength As Single = NullCheckSingle(dvTrack(i)("Cutlength"), 0)
+                tlpTrack.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, If(dLength <= 0, 1, dLength)))
+                Dim oPanel As New Panel
+                oPanel.Name = "panel" & i
+                oPanel.Dock = DockStyle.Fill
+                oPanel.BorderStyle = BorderStyle.FixedSingle
+                oPanel.Margin = New Padding(1, 0, 1, 0)
+                tlpTrack.Controls.Add(oPanel, i, 0)
+            Next
+        End If
+        tlpTrack.ResumeLayout()
+    End Sub
+
+    ''' <summary>
+    ''' Colours the track sections: pieces already cut grey, the current cut blue, the rest green.
+    ''' </summary>
+    Private Sub ChangePanelColors()
+        Dim iCut As Integer = CInt(Val(txtCurrentCut.Text))
+        For Each tlpTrack As TableLayoutPanel In {tlpTrack1, tlpTrack2}
+            For i As Integer = 0 To tlpTrack.Controls.Count - 1
+                Dim ctl As Control = tlpTrack.Controls("panel" & i)
+                If ctl Is Nothing Then Continue For
+                If i + 1 < iCut Then
+                    ctl.BackColor = Color.Gray
+                ElseIf i + 1 = iCut Then
+                    ctl.BackColor = Color.Blue
+                Else
+                    ctl.BackColor = Color.Green
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' After the last pattern of a batch: when the order still has pieces to cut the batch screen
+    ''' comes back for the next batch, otherwise the order is marked complete and job select opens.
+    ''' </summary>
+    Private Sub GET_NEXT_BATCH_TO_CUT()
+        On Error GoTo EZError
+        Dim sMsg As String
+        Dim dvLeft As DataView = ParamView("SELECT SUM(QTY - QTY_CUT) AS QtyLeft FROM CUTLIST WHERE OrderID = @p0 AND QTY > QTY_CUT", DataDB, FabRun.OrderID)
+        If dvLeft IsNot Nothing AndAlso dvLeft.Count > 0 AndAlso NullCheckLong(dvLeft(0)("QtyLeft")) > 0 Then
+            sMsg = "BATCH " & FabRun.Batch & " COMPLETED."
+            OptOK(sMsg)
+            ScreenStack.Clear()
+            ScreenStack.Push(ShowScreenTypes.MainMenu)
+            ScreenStack.Push(ShowScreenTypes.Fab1Job)
+            ShowScreen(ShowScreenTypes.Fab3SelectPart)
+        Else
+            Dim cmd As New SqlClient.SqlCommand("UPDATE ORDERS SET IsComplete = 1 WHERE PKey = @PKey", DataDB)
+            cmd.Parameters.AddWithValue("@PKey", FabRun.OrderID)
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
+            sMsg = FabRun.OrderName & " COMPLETED."
+            OptOK(sMsg)
+            ScreenStack.Clear()
+            ScreenStack.Push(ShowScreenTypes.MainMenu)
+            ShowScreen(ShowScreenTypes.Fab1Job)
+        End If
+        Exit Sub
+EZError:
+        SafelyDisplayError(Err.Description)
+    End Sub
+
+    ''' <summary>
+    ''' Takes the drop of Drop_Size the track pulled out of the drop library: one fewer of that part
+    ''' and finish, and the row goes when it was the last one.
+    ''' </summary>
+    Private Sub REMOVE_DROP(ByVal Drop_Size As Single, ByVal PartName As String, ByVal Finish As String)
+        On Error GoTo EZError
+        Dim cmd As New SqlClient.SqlCommand("SELECT * FROM DROPS WHERE LENGTH = @Length AND PARTNAME = @PartName AND FINISH = @Finish AND QTY > 0", DataDB)
+        cmd.Parameters.AddWithValue("@Length", Drop_Size)
+        cmd.Parameters.AddWithValue("@PartName", PartName)
+        cmd.Parameters.AddWithValue("@Finish", Finish)
+        Dim dt As New DataTable
+        Using da As New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        cmd.Dispose()
+        If dt.Rows.Count = 0 Then Exit Sub
+        If NullCheckLong(dt.Rows(0)("QTY")) <= 1 Then
+            cmd = New SqlClient.SqlCommand("DELETE FROM DROPS WHERE PKey = @PKey", DataDB)
+        Else
+            cmd = New SqlClient.SqlCommand("UPDATE DROPS SET QTY = QTY - 1 WHERE PKey = @PKey", DataDB)
+        End If
+        cmd.Parameters.AddWithValue("@PKey", dt.Rows(0)("PKey"))
+        cmd.ExecuteNonQuery()
+        cmd.Dispose()
+        Exit Sub
+EZError:
+        SafelyDisplayError(Err.Description)
+    End Sub
+
+    ''' <summary>
+    ''' Counts the piece just cut on a track in the external cut-list database (cuts: Qty,
+    ''' FrameName), when one is set up.
+    ''' </summary>
+    Private Sub LogCutToExtServer(ByVal Track As Integer)
+        On Error GoTo EZError
+        If Not OpenExternalDB() Then Exit Sub
+        Dim dvTrack As DataView = If(Track = 2, dvTrack2, dvTrack1)
+        Dim iRow As Integer = CInt(Val(txtCurrentCut.Text)) - 1
+        Dim sFrame As String = ""
+        If dvTrack IsNot Nothing AndAlso iRow >= 0 AndAlso iRow < dvTrack.Count AndAlso dvTrack.Table.Columns.Contains("FrameName") Then sFrame = NullCheckStr(dvTrack(iRow)("FrameName"))
+        Dim cmd As New SqlClient.SqlCommand("INSERT INTO cuts (Qty, FrameName) VALUES (@Qty, @FrameName)", ExtDB)
+        cmd.Parameters.AddWithValue("@Qty", 1)
+        cmd.Parameters.AddWithValue("@FrameName", sFrame)
+        cmd.ExecuteNonQuery()
+        cmd.Dispose()
+        Exit Sub
+EZError:
+        SafelyDisplayError(Err.Description, "LogCutToExtServer")
+    End Sub
+
+    ''' <summary>
+    ''' Records the stick a track has finished (part, finish, pattern length) in the external
+    ''' database's StockLog, when one is set up and has that table; only its columns are filled.
+    ''' </summary>
+    Private Sub LogStockToExtServer(ByVal Track As Integer)
+        On Error GoTo EZError
+        If Not OpenExternalDB() Then Exit Sub
+        Dim dvTrack As DataView = If(Track = 2, dvTrack2, dvTrack1)
+        If dvTrack Is Nothing OrElse dvTrack.Count = 0 Then Exit Sub
+        Dim dvLookup As DataView = GetDataView("SELECT name FROM SYS.TABLES", ExtDB, "", True)
+        dvLookup.Sort = "name"
+        If dvLookup.Find("StockLog") = -1 Then Exit Sub
+        Dim dc As New DataCls("SELECT * FROM StockLog WHERE 1 = 0", ExtDB, False, True, False)
+        Dim dr As DataRow = dc.DT.NewRow
+        Dim vals As New Dictionary(Of String, Object) From {{"PartName", dvTrack(0)("Name")}, {"Finish", dvTrack(0)("Finish")}, {"Length", dvTrack(0)("Pattern_Length")}, {"Qty", 1}, {"OrderName", FabRun.OrderName}, {"Date", Now}}
+        For Each kv As KeyValuePair(Of String, Object) In vals
+            If dc.DT.Columns.Contains(kv.Key) Then dr(kv.Key) = kv.Value
+        Next
+        dc.DT.Rows.Add(dr)
+        dc.UpdateTable()
+        dc.Dispose()
+        Exit Sub
+EZError:
+        SafelyDisplayError(Err.Description, "LogStockToExtServer")
+    End Sub
+
+    ''' <summary>
+    ''' Runs a SELECT whose values are passed as parameters @p0, @p1, ... in order and returns its
+    ''' rows as a DataView (Nothing after an error, as GetDataView does).
+    ''' </summary>
+    Private Function ParamView(ByVal sSQL As String, ByVal DBase As SqlClient.SqlConnection, ByVal ParamArray Values() As Object) As DataView
+        On Error GoTo ErrHandler
+        Dim cmd As New SqlClient.SqlCommand(sSQL, DBase)
+        For i As Integer = 0 To Values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, Values(i))
+        Next
+        Dim dt As New DataTable
+        Using da As New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        cmd.Dispose()
+        Return dt.DefaultView
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Return Nothing
+    End Function
+
 End Class

@@ -37,6 +37,32 @@ Public Class ctlFab5PullList
         SetupToggleSwitches(tsDepleteDrops, False)
         SetupToggleSwitches(tsUseDrops, False)
         LoadPullList()
+        If bUseSecondScreen Then ShowPullListDisplay()
+    End Sub
+
+    ''' <summary>
+    ''' Jobs set to use the second screen show the pull list display (frmPullListDisplay1) there:
+    ''' on the monitor named in Options.PLDLocation, else on any monitor other than the main one.
+    ''' </summary>
+    Private Sub ShowPullListDisplay()
+        On Error GoTo ErrHand
+        If frmPullListDisplay1 Is Nothing OrElse frmPullListDisplay1.IsDisposed Then frmPullListDisplay1 = New frmPullListDisplay
+        Dim dvOptions As DataView = GetDataView("SELECT PLDLocation FROM Options", DataDB, "", True)
+        Dim sDevice As String = ""
+        If dvOptions IsNot Nothing AndAlso dvOptions.Count > 0 Then sDevice = NullCheckStr(dvOptions(0)("PLDLocation"))
+        Dim scrShow As Screen = Nothing
+        For Each scr As Screen In Screen.AllScreens
+            If scr.DeviceName = sDevice OrElse (sDevice = "" AndAlso Not scr.Primary) Then scrShow = scr
+        Next
+        If scrShow IsNot Nothing Then
+            frmPullListDisplay1.StartPosition = FormStartPosition.Manual
+            frmPullListDisplay1.Location = scrShow.WorkingArea.Location
+        End If
+        If Not frmPullListDisplay1.Visible Then frmPullListDisplay1.Show()
+        frmPullListDisplay1.UpdatePattern(FabRun.OrderID, FabRun.PartName, FabRun.Batch, False, 1, 0)
+        Exit Sub
+ErrHand:
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
 
@@ -101,7 +127,7 @@ Public Class ctlFab5PullList
         ReserveDrops()
         btnNext.Enabled = False
 
-        ShowScreen(ShowScreenTypes.OPTIMIZATION, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab6FabJob, True, False, True)
         Exit Sub
 ErrHand:
         SafelyDisplayError(Err.Description, "")
@@ -677,7 +703,7 @@ ErrHand:
     End Sub
 
     Private Sub btnLoadTools_Click(sender As Object, e As EventArgs) Handles btnLoadTools.Click
-        ShowScreen(ShowScreenTypes.LOADTOOLS, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab4LoadTools, True, False, True)
 
     End Sub
 

@@ -119,7 +119,7 @@ L0:
                 ' A failed load ends the run: the stop button forces an e-stop, a halt restarts
                 ' from L0, and anything else just returns.
                 If Not GetFabListAndLoad(JustLoaded) Then
-                    If Stop_Button(eAxis.mPusher) Then
+                    If Stop_Button(mPusher) Then
                         GoToEstop(False)
                         Exit Sub
                     End If
@@ -137,7 +137,7 @@ L0:
                 ' saw.
                 dvFabList.Sort = "[Pusher Position] DESC"
 
-                Dim prevPartPosn As Single = MASTER_POSITION(eAxis.mPusher)
+                Dim prevPartPosn As Single = MASTER_POSITION(mPusher)
 
                 If bMotionLog Then
                     If dvMotionLogMain Is Nothing Then
@@ -155,12 +155,12 @@ L0:
                         Continue For
                     End If
 
-                    If Yas1.SMStop(eAxis.mPusher, False) Then
+                    If Yas1.SMStop(mPusher, False) Then
                         GoToEstop(False)
                         Exit Sub
                     End If
 
-                    If Stop_Button(eAxis.mPusher) Then
+                    If Stop_Button(mPusher) Then
                         GoToEstop(False)
                         Exit Sub
                     End If
@@ -211,7 +211,7 @@ L0:
                         ' position.
                         If bJustBackedUp Then
                             Yas1.SMMove(prevPartPosn + 0.1, mPusher, False, False, 0, False, False, 0)
-                            If Stop_Button(eAxis.mPusher) Then
+                            If Stop_Button(mPusher) Then
                                 GoToEstop(False)
                                 Exit Sub
                             End If
@@ -227,12 +227,12 @@ L0:
                         ' TRIM rows use the listed position; other rows are shifted by Kerf, so
                         ' 48.000 with a kerf of 0.125 becomes 47.875.
                         If NullCheckStr(dvFabList(i)("Type")).ToUpper = "TRIM" Then
-                            MASTER_POSITION(eAxis.mPusher) = NullCheckSingle(dvFabList(i)("Pusher Position"), 0)
+                            MASTER_POSITION(mPusher) = NullCheckSingle(dvFabList(i)("Pusher Position"), 0)
                         Else
-                            MASTER_POSITION(eAxis.mPusher) = NullCheckSingle(dvFabList(i)("Pusher Position"), 0) - Kerf
+                            MASTER_POSITION(mPusher) = NullCheckSingle(dvFabList(i)("Pusher Position"), 0) - Kerf
                         End If
 
-                        prevPartPosn = MASTER_POSITION(eAxis.mPusher)
+                        prevPartPosn = MASTER_POSITION(mPusher)
 
                         ' BackUpMove starts at 0, so a nonzero value below arose during this
                         ' position's moves.
@@ -241,8 +241,8 @@ L0:
 
                         If TestSettings.bSkipPusherMoves Then GoTo SkipPush
 
-                        SafeZoneCheckNew(MASTER_POSITION(eAxis.mPusher), False, False)
-                        If Stop_Button(eAxis.mPusher) Then
+                        SafeZoneCheckNew(MASTER_POSITION(mPusher), False, False)
+                        If Stop_Button(mPusher) Then
                             GoToEstop(False)
                             Exit Sub
                         End If
@@ -254,22 +254,22 @@ L0:
                         If NEXT_MOVE_SLOW Then
                             ' Within 8.5 the pusher ratchets straight over at SlowMoveVelocity; a
                             ' 6 inch gap at 2 per second gives a 3 second timeout.
-                            If Yas1.SMPosition(mPusher, False) - MASTER_POSITION(eAxis.mPusher) < 8.5 Then
+                            If Yas1.SMPosition(mPusher, False) - MASTER_POSITION(mPusher) < 8.5 Then
                                 'next part is close, so just ratchet over
-                                dCheckPusherTimeOut = (Yas1.SMPosition(mPusher, False) - MASTER_POSITION(eAxis.mPusher)) / SlowMoveVelocity
+                                dCheckPusherTimeOut = (Yas1.SMPosition(mPusher, False) - MASTER_POSITION(mPusher)) / SlowMoveVelocity
 
-                                Yas1.SMMove(MASTER_POSITION(eAxis.mPusher), mPusher, False, False, SlowMoveVelocity, False, False, 0)
+                                Yas1.SMMove(MASTER_POSITION(mPusher), mPusher, False, False, SlowMoveVelocity, False, False, 0)
                             Else
                                 'next part is far so pull it back to 8.5 inches first
                                 Yas1.SMVelMove(Yas1.SMPosition(mPusher, False) - 8.5, mPusher, SlowMoveVelocity, False, False, -1)
-                                dCheckPusherTimeOut = (Yas1.SMPosition(mPusher, False) - MASTER_POSITION(eAxis.mPusher)) / Vel(mPusher)
+                                dCheckPusherTimeOut = (Yas1.SMPosition(mPusher, False) - MASTER_POSITION(mPusher)) / Vel(mPusher)
                                 'check for parts
-                                SafeZoneCheckNew(MASTER_POSITION(eAxis.mPusher), False, False)
+                                SafeZoneCheckNew(MASTER_POSITION(mPusher), False, False)
                                 'then ratchet over to slow velocity
-                                Yas1.SMMove(MASTER_POSITION(eAxis.mPusher), mPusher, False, False, 0, False, False, 0)
+                                Yas1.SMMove(MASTER_POSITION(mPusher), mPusher, False, False, 0, False, False, 0)
                             End If
 
-                            If Stop_Button(eAxis.mPusher) Then
+                            If Stop_Button(mPusher) Then
                                 GoToEstop(False)
                                 Exit Sub
                             End If
@@ -280,7 +280,7 @@ L0:
                             'BACK UP IF NEEDED
                             If BackUpMove <> 0 Then
                                 Yas1.SMMove(BackUpMove, mPusher, False, False, 0, False, False, 0)
-                                If Stop_Button(eAxis.mPusher) Then
+                                If Stop_Button(mPusher) Then
                                     GoToEstop(False)
                                     Exit Sub
                                 End If
@@ -289,23 +289,23 @@ L0:
                                 End If
                             End If
 
-                            prevPartPosn = MASTER_POSITION(eAxis.mPusher)
+                            prevPartPosn = MASTER_POSITION(mPusher)
                             NEXT_MOVE_SLOW = False
                         Else
-                            dCheckPusherTimeOut = (Yas1.SMPosition(mPusher, False) - MASTER_POSITION(eAxis.mPusher)) / Vel(mPusher)
+                            dCheckPusherTimeOut = (Yas1.SMPosition(mPusher, False) - MASTER_POSITION(mPusher)) / Vel(mPusher)
                             If BackUpMove > 0 Then
                                 'move past the parts with no psh check
                                 Yas1.SMMove(BackUpMove, mPusher, False, False, 0, False, False, 0)
 
                                 'move to the psh requested position
-                                Yas1.SMMove(MASTER_POSITION(eAxis.mPusher), mPusher, False, False, MeasureVelocity, False, False, 0)
+                                Yas1.SMMove(MASTER_POSITION(mPusher), mPusher, False, False, MeasureVelocity, False, False, 0)
                             Else
-                                Yas1.SMMove(MASTER_POSITION(eAxis.mPusher), mPusher, False, False, 0, False, False, 0)
+                                Yas1.SMMove(MASTER_POSITION(mPusher), mPusher, False, False, 0, False, False, 0)
                             End If
 
                             If BackUpMove > 0 Then Yas1.SMMove(BackUpMove, mPusher, False, False, 0, False, False, 0)
 
-                            If Stop_Button(eAxis.mPusher) Then
+                            If Stop_Button(mPusher) Then
                                 GoToEstop(False)
                                 Exit Sub
                             End If
@@ -326,7 +326,7 @@ SkipPush:
 
                         ' The in roller closes only when the part end has cleared it and the
                         ' target is more than 2 beyond it.
-                        If pspos - FabRun.CurrentPartLength < SawToHSawIn And MASTER_POSITION(eAxis.mPusher) > SawToHSawIn + 2 Then
+                        If pspos - FabRun.CurrentPartLength < SawToHSawIn And MASTER_POSITION(mPusher) > SawToHSawIn + 2 Then
                             Yas1.TurnOnOutput(ROLL_S_IN)
                         End If
 
@@ -335,14 +335,14 @@ SkipPush:
                             Wait(0.5)
                         End If
 
-                        If MASTER_POSITION(eAxis.mPusher) > SawToVSawIn + 2 Then Yas1.TurnOnOutput(CLAMP_SAW_IN)
+                        If MASTER_POSITION(mPusher) > SawToVSawIn + 2 Then Yas1.TurnOnOutput(CLAMP_SAW_IN)
                         If pspos - FabRun.CurrentPartLength < SawToVSawOut Then Yas1.TurnOnOutput(CLAMP_SAW_OUT)
 
                         ' Roller and clamp states are saved once all changes for this position are
                         ' made.
                         Yas1.SaveOutputs()
 
-                        If CurScreen = ShowScreenTypes.Fab6FabJob Then CurctlFab6FabJob.lblStatus.Text = "POSITION = " & Format(MASTER_POSITION(eAxis.mPusher), UoMformat) & " - CUTTING PART"
+                        If CurScreen = ShowScreenTypes.Fab6FabJob Then CurctlFab6FabJob.lblStatus.Text = "POSITION = " & Format(MASTER_POSITION(mPusher), UoMformat) & " - CUTTING PART"
 
                         ' The saw runs only when exactly one cut or trim sits at this position;
                         ' otherwise the next row is taken without sawing.
@@ -352,7 +352,7 @@ SkipPush:
                             ' row without removing a part.
                             If NullCheckStr(dvFabList(i)("TYPE")).ToUpper = "TRIM" Then
                                 Yas1.RunDualSaw(1, -1, -1)
-                                If Stop_Button(eAxis.mPusher) Then
+                                If Stop_Button(mPusher) Then
                                     GoToEstop(False)
                                     Exit Sub
                                 End If
@@ -368,7 +368,7 @@ SkipPush:
                                 ' it is more than 0.125 short of it.
                                 If i = dvFabList.Count - 1 Then
                                     Yas1.RunDualSaw(3, -1, -1)
-                                    If Stop_Button(eAxis.mPusher) Then
+                                    If Stop_Button(mPusher) Then
                                         GoToEstop(False)
                                         Exit Sub
                                     End If
@@ -387,13 +387,13 @@ SkipPush:
                                             End If
                                             Continue For
                                         Else
-                                            If Stop_Button(eAxis.mPusher) Then
+                                            If Stop_Button(mPusher) Then
                                                 GoToEstop(False)
                                                 GoTo ExitMe
                                             End If
                                         End If
                                     Else
-                                        If Stop_Button(eAxis.mPusher) Then
+                                        If Stop_Button(mPusher) Then
                                             GoToEstop(False)
                                             GoTo ExitMe
                                         End If
@@ -401,7 +401,7 @@ SkipPush:
                                 Else
                                     Yas1.RunDualSaw(3, -1, -1)
 
-                                    If Stop_Button(eAxis.mPusher) Then
+                                    If Stop_Button(mPusher) Then
                                         GoToEstop(False)
                                         Exit Sub
                                     End If
@@ -413,7 +413,7 @@ SkipPush:
                                     ' length is recorded.
                                     If RhinoVersion = RV.v214 OrElse RhinoVersion = RV.v645 Then
                                         Yas1.SMDualMove(mStroke, 0.125, mStroke2, 0.125, False, 0, 0, False, False)
-                                        If Stop_Button(eAxis.mPusher) Then
+                                        If Stop_Button(mPusher) Then
                                             GoToEstop(False)
                                             Exit Sub
                                         End If
@@ -425,7 +425,7 @@ SkipPush:
                                     FabRun.CurrentPartLength = Yas1.SMPosition(mPusher, False)
 
                                     If Not RemovePart(0) Then
-                                        If Stop_Button(eAxis.mPusher) Then
+                                        If Stop_Button(mPusher) Then
                                             GoToEstop(False)
                                             GoTo ExitMe
                                         End If

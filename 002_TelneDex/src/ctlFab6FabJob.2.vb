@@ -10,7 +10,7 @@ Partial Public Class ctlFab6FabJob
     Private Sub btnPullList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPullList.Click
 
         btnPullList.Enabled = False
-        ShowScreen(ShowScreenTypes.DigCutListView, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab5PullList, True, False, True)
         btnPullList.Enabled = True
 
     End Sub
@@ -26,12 +26,8 @@ Partial Public Class ctlFab6FabJob
         bStarted = False
 
         Select Case RhinoVersion
-            Case RV.vAutoCut, RV.vSawStop_GR, RV.vAutoCutMultinest, RV.vAutoCutFence, RV.vDoorMachine,
-            RV.vDualHead, RV.vAutoCutFence_CH, RV.vAutoCut_FS, RV.vMule, RV.vJK48_Flat_Bed,
-            RV.vJK58_Flat_Bed, RV.vDualHeadYardMachineFS, RV.vDualHeadYardMachine, RV.vDualHead_FlatbedFS, RV.vDualHead_FlatbedFS_2Cam,
-            RV.vDualHead_Flatbed, RV.vDualHead_Sigma7_EDGE, RV.vDualHead_Sigma7_EDGE_FS, RV.vQuadHeadRhino3, RV.vQuadHeadYaskawa7_20ft,
-            RV.vQuadHeadYaskawa7,
-            RV.vDoorMachineFS, RV.v145_Sigma7, RV.vDualHead_Sigma7
+            Case RV.vDoorMachine,
+            RV.vDoorMachineFS, RV.v145_Sigma7
                 txtSawRPM.Visible = True
                 lblSawRPM.Visible = True
             Case Else

@@ -213,17 +213,17 @@ PROC_ERR:
 
         ' Saw RPM is shown only for the models listed here; any other model hides it.
         Select Case RhinoVersion
-            Case RV.v507, RV.vEIP184, RV.vInterpfromFile, RV.v328, RV.v411, RV.v417, RV.v507_HHJH_PGMV, RV.v530, RV.v530_FANUC_Ixdavik, RV.v530_FANUC_Teldatix, RV.v545, RV.v548, RV.v558, RV.v507_EIP_uw, RV.v545_NoGrip, RV.v437, RV.v100_Sigma5, RV.v545_Dualdrill, RV.v545_Velsatra, RV.v107
+            Case RV.v545, RV.v100_Sigma5
                 txtSawRPM.Visible = True
                 lblSawRPM.Visible = True
 
-            Case RV.vCalranex152, RV.v100
+            Case RV.v100
                 txtSawRPM.Visible = False
                 lblSawRPM.Visible = False
                 btnPullList.Visible = False
 
             ' In door mode these models hide saw RPM and the pull list button.
-            Case RV.vDoorMachine, RV.vDoorMachineFS, RV.vZalbera601_Saw, RV.v101
+            Case RV.vDoorMachine, RV.vDoorMachineFS
                 If FabRun.DoorMachineMode = DoorMode.Door Then
                     txtSawRPM.Visible = False
                     lblSawRPM.Visible = False

@@ -217,55 +217,6 @@ EZError:
 
         End If
     End Sub
-    ''' <summary>
-    ''' Stops a run: drills out, oilers off, cutters retracted, then the pusher halted and the
-    ''' loader flags cleared. A stop or system halt on the way ends it early.
-    ''' </summary>
-    Private Sub Halt_ALL_Runs()
-
-        On Error GoTo EZError
-        Yas1.pull_drills_out()
-        Yas1.StopAllOilers()
-        Dim bSafeToRun As Boolean
-        bSafeToRun = Stop_Button(0)
-        'pull cutter all the way out so there is room to rotate the part.
-        If mStroke <> -1 Then
-            Yas1.SMMove(0.25, mStroke, False)
-            If Stop_Button(0) Then
-                GoToEstop()
-                Exit Sub
-            ElseIf SystemHalt Then
-                Exit Sub
-            End If
-        End If
-        If mStroke2 <> -1 Then
-            Yas1.SMMove(0.25, mStroke2, False)
-            If Stop_Button(0) Then
-                GoToEstop()
-                Exit Sub
-            ElseIf SystemHalt Then
-                Exit Sub
-            End If
-        End If
-
-        ' Put back the stop state read before the retract moves, so the final e-stop decision uses
-        ' that value, not one left behind by the moves.
-        Stop_Button(0) = bSafeToRun
-        If Stop_Button(0) Then
-            GoToEstop()
-            Exit Sub
-        ElseIf SystemHalt Then
-            Exit Sub
-        End If
-        ' The pusher is halted only after both cutters are out and no stop or halt is pending.
-        Yas1.SMHalt(mPusher, False)
-        lblStatus.Text = "PATTERN STOPPED"
-        LOADER_TURNED_ON = False
-        AUTO_LOADER_LOADED = False
-        Exit Sub
-EZError:
-        SafelyDisplayError(Err.Description)
-    End Sub
 
     '---------------------------------------------------------------------------------------
     ' Function   : GET_NEXT_PART_TO_CUT
@@ -369,7 +320,7 @@ EZError:
                 ' menu.
                 ScreenStack.Clear()
                 ScreenStack.Push(ShowScreenTypes.MainMenu)
-                ShowScreen(ShowScreenTypes.Fab8Completed)
+                ShowScreen(ShowScreenTypes.Fab1Job)
 
                 CutlistDV.Dispose()
                 CutlistDV = Nothing
@@ -382,7 +333,7 @@ EZError:
                 ScreenStack.Push(ShowScreenTypes.MainMenu)
                 ScreenStack.Push(ShowScreenTypes.Fab1Job)
                 ScreenStack.Push(ShowScreenTypes.Fab2CutList)
-                ShowScreen(ShowScreenTypes.Fab6CutListBatchComplete)
+                ShowScreen(ShowScreenTypes.Fab3SelectPart)
                 CutlistDV.Dispose()
                 CutlistDV = Nothing
                 Exit Sub
@@ -396,7 +347,7 @@ EZError:
                 ScreenStack.Push(ShowScreenTypes.MainMenu)
                 ScreenStack.Push(ShowScreenTypes.Fab1Job)
                 ScreenStack.Push(ShowScreenTypes.Fab2CutList)
-                ShowScreen(ShowScreenTypes.Fab6CutListBatchComplete)
+                ShowScreen(ShowScreenTypes.Fab3SelectPart)
             Else
                 Dim strSQLCmd As String
                 ' Same totals, limited to the current batch; a quote in Batch is doubled for SQL.
@@ -413,7 +364,7 @@ EZError:
                     ScreenStack.Clear()
                     ScreenStack.Push(ShowScreenTypes.MainMenu)
                     ScreenStack.Push(ShowScreenTypes.Fab1Job)
-                    ShowScreen(ShowScreenTypes.Fab1ColorComplete)
+                    ShowScreen(ShowScreenTypes.ColorMenu)
 
                     CutlistDV.Dispose()
                     CutlistDV = Nothing

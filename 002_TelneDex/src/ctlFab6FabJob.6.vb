@@ -78,7 +78,7 @@ Partial Public Class ctlFab6FabJob
         modFenveTra.LOADER_TURNED_ON = False
         modFenveTra.AUTO_LOADER_LOADED = False
         Call Wait(0.1)
-        ShowScreen(ShowScreenTypes.SelectJobMenu, True, True, True)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
 EndSub:
         Exit Sub
 ErrorHandler:
@@ -264,7 +264,7 @@ ErrorHandler:
 
         modFenveTra.LOADER_TURNED_ON = False
         modFenveTra.AUTO_LOADER_LOADED = False
-        ShowScreen(ShowScreenTypes.SelectJobMenu, True, True, True)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
     End Sub
 
     Private Sub LogJobTime(ByVal index As Integer)

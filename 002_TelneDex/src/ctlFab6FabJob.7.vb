@@ -167,7 +167,7 @@ RunEngines:
                                     ScreenStack.Push(ShowScreenTypes.MainMenu)
                                     ScreenStack.Push(ShowScreenTypes.Fab1Job)
                                     ScreenStack.Push(ShowScreenTypes.Fab2CutList)
-                                    ShowScreen(ShowScreenTypes.Fab3PatternCategories, True, False, True)
+                                    ShowScreen(ShowScreenTypes.Fab3SelectPart, True, False, True)
                                     ' The stop and halt states are read after the screen
                                     ' change returns.
                                     If Stop_Button(0) = True Then

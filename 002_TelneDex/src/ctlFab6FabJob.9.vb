@@ -887,7 +887,7 @@ TOPOFLOOP1:
                                                         End If
                                                         Yas1.Y_UnattendedMove(mBevel, 180)
                                                     ElseIf fgPatternDetails.Item(fgPatternDetails.Row, "TrailAngleType") = "BEVEL" Then
-                                                        Yas1.YasTriggerJog(SAW_MOTOR)
+                                                        Yas1.YasTriggerJog(SAW_MOTOR, False)
                                                         Yas1.Y_UnattendedMove(mStroke, 0.125)
                                                     End If
                                                 End If

@@ -338,7 +338,7 @@ err_:
     'go to screen
     FabRun.OrderID = lOrderID
     FabRun.IsFrameJob = True
-    ShowScreen(ShowScreenTypes.ctlRunFabFromScratch, True, False, True)
+    ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
 
   End Sub
 

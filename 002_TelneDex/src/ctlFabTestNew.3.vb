@@ -215,7 +215,7 @@ PROC_ERR:
 
     End Sub
 
-    Private Sub cboToolTop_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolFront.SelectedValueChanged, cboToolBack.SelectedValueChanged, cboToolBottom.SelectedValueChanged
+    Private Sub cboToolTop_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolFront.SelectedValueChanged, cboToolBack.SelectedValueChanged, cboToolBottom.SelectedValueChanged, cboToolTop.SelectedValueChanged
 
         On Error GoTo PROC_ERR
 
@@ -374,11 +374,11 @@ PROC_ERR:
 
     End Sub ' SetupFabList
 
-    Private Sub btnSelectPart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 
+    Private Sub btnSelectPart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectPart.Click 
 
         ' The flag is set before the selection screen opens.
         SelectPartBool = True
-        Call ShowScreen(ShowScreenTypes.ctlSelectPart, True, False, True)
+        Call ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
 
     End Sub
 
@@ -436,7 +436,7 @@ PROC_ERR:
 
     End Function ' UpdatePartParam
 
-    Private Sub btnHFabIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 
+    Private Sub btnHFabIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHFabIn.Click 
 
         If RhinoVersion = RV.vDoorMachine OrElse RhinoVersion = RV.vDoorMachineFS Then
             ' On door machines the button colour is the only on/off state read here. Elsewhere the
@@ -463,5 +463,18 @@ PROC_ERR:
 #End Region
 
 #End Region
+
+    ''' <summary>
+    ''' Called by the back button when the tool library closes: reloads the library and fills the
+    ''' four tool lists again, so edited or new drills show.
+    ''' </summary>
+    Public Sub RefreshDrillList()
+        cboToolTop.Items.Clear()
+        cboToolFront.Items.Clear()
+        cboToolBottom.Items.Clear()
+        cboToolBack.Items.Clear()
+        PID_TPS.OpenGlobalDrillLibrary()
+        SetupTools()
+    End Sub
 
 End Class ' ctlFabTestNew

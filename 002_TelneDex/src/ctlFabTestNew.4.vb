@@ -5,7 +5,7 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class ctlFabTestNew
     Inherits BaseUC
 
-    Private Sub btnHFabOut_Click(sender As Object, e As EventArgs)
+    Private Sub btnHFabOut_Click(sender As Object, e As EventArgs) Handles btnHFabOut.Click
         ' Door-machine versions switch this roller through the roller-door calls on mRoller3, and
         ' the button colour, not Output_Array, decides whether it goes on or off.
         If RhinoVersion = RV.vDoorMachine OrElse RhinoVersion = RV.vDoorMachineFS Then
@@ -31,7 +31,7 @@ Partial Public Class ctlFabTestNew
 
     End Sub
 
-    Private Sub btnHSawIn_Click(sender As Object, e As EventArgs)
+    Private Sub btnHSawIn_Click(sender As Object, e As EventArgs) Handles btnHSawIn.Click
         If Output_Array(ROLL_S_IN) Then
             btnHSawIn.BackColor = Color.DimGray
             Yas1.TurnOffOutput(ROLL_S_IN)
@@ -41,7 +41,7 @@ Partial Public Class ctlFabTestNew
         End If
     End Sub
 
-    Private Sub btnHSawOut_Click(sender As Object, e As EventArgs)
+    Private Sub btnHSawOut_Click(sender As Object, e As EventArgs) Handles btnHSawOut.Click
         ' A negative ROLL_S_OUT index means the button does nothing.
         If ROLL_S_OUT > -1 Then
             If Output_Array(ROLL_S_OUT) Then
@@ -150,7 +150,7 @@ Partial Public Class ctlFabTestNew
         End If
     End Sub
 
-    Private Sub btnPusherPos_Click(sender As Object, e As EventArgs)
+    Private Sub btnPusherPos_Click(sender As Object, e As EventArgs) Handles btnPusherPos.Click
 
         On Error GoTo 5
 
@@ -194,7 +194,7 @@ Partial Public Class ctlFabTestNew
 5:      SafelyDisplayError(Err.Description, "")
     End Sub
 
-    Private Sub txtPusherPos_leave(sender As Object, e As EventArgs)
+    Private Sub txtPusherPos_leave(sender As Object, e As EventArgs) Handles txtPusherPos.Leave
         On Error GoTo 5
         Select Case True
             ' Val reads leading digits only, so "12abc" counts as 12 and non-numeric text counts
@@ -227,7 +227,7 @@ Partial Public Class ctlFabTestNew
 
     End Sub
 
-    Private Sub btnFunctionsFabPart_Click(sender As Object, e As EventArgs)
+    Private Sub btnFunctionsFabPart_Click(sender As Object, e As EventArgs) Handles btnFunctionsFabPart.Click
         On Error GoTo 5
 
         ' Every exit below, including the error handler, re-enables the control and restores the

@@ -206,9 +206,9 @@ VBRigErrorHandler:
 
     End Function
 
-    Private Sub btnExit_Click(sender As Object, e As EventArgs)
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
 
-        ShowScreen(ShowScreenTypes.SCR_AUTO, True, False, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
 
     End Sub
 End Class

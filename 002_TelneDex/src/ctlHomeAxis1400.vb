@@ -54,150 +54,6 @@ Public Class ctlHomeAxis1400
         ' A model not listed here keeps the designer layout, with all six axes and the Back column
         ' showing.
         Select Case RhinoVersion
-            Case RV.Cannonball, RV.Seahawk, RV.SeaHawk2D
-                picSaw.Visible = True
-                tsSawOnOff.Visible = True
-                picTop.Visible = True
-                picFront.Visible = True
-                picBottom.Visible = True
-                tsBottomOnOff.Visible = True
-                tsTopOnOff.Visible = True
-                tsFrontOnOff.Visible = True
-                Label1.Visible = True
-                Label2.Visible = True
-                Label4.Visible = True
-                Panel6.Visible = False
-                ' Column 3 is an absolute 244 in the designer. Hiding Panel6 alone would leave an
-                ' empty gap, so the column is collapsed to width 0. tsBackOnOFf sits in that
-                ' column and is hidden along with it.
-                TableLayoutPanel4.ColumnStyles(3).Width = 0
-            Case RV.Dolphin7000, RV.Dolphin8000, RV.Dolphin9000, RV.Coronado8000, RV.rhino3000, RV.rhino8000Z
-                picSaw.Visible = False
-                tsSawOnOff.Visible = False
-                picTop.Visible = True
-                picFront.Visible = True
-                picBottom.Visible = True
-                tsBottomOnOff.Visible = True
-                tsTopOnOff.Visible = True
-                tsFrontOnOff.Visible = True
-                Label1.Visible = True
-                Label2.Visible = True
-                Label4.Visible = True
-                Panel6.Visible = False
-                TableLayoutPanel4.ColumnStyles(3).Width = 0
-            Case RV.PHD6000
-                picSaw.Visible = True
-                tsSawOnOff.Visible = True
-                picTop.Visible = False
-                picFront.Visible = False
-                picBottom.Visible = False
-                tsBottomOnOff.Visible = False
-                tsTopOnOff.Visible = False
-                tsFrontOnOff.Visible = False
-                Label1.Visible = False
-                Label2.Visible = False
-                Label4.Visible = False
-                Panel6.Visible = False
-                TableLayoutPanel4.ColumnStyles(3).Width = 0
-            Case RV.Phd130S, RV.PHD120, RV.zRhino3D
-                picSaw.Visible = True
-                If FEED_LEFT_TO_RIGHT = True Then
-                    picSaw.Image = My.Resources.RF145_500_L
-                Else
-                    picSaw.Image = My.Resources.RF145_500_R
-                End If
-                tsSawOnOff.Visible = True
-                picTop.Visible = False
-                picFront.Visible = False
-                picBottom.Visible = False
-                tsBottomOnOff.Visible = False
-                tsTopOnOff.Visible = False
-                tsFrontOnOff.Visible = False
-                Label1.Visible = False
-                Label2.Visible = False
-                Label4.Visible = False
-                Panel6.Visible = False
-                TableLayoutPanel4.ColumnStyles(3).Width = 0
-            Case RV.PHD3000S, RV.PHD110
-                picSaw.Visible = True
-                tsSawOnOff.Visible = True
-                picTop.Visible = True
-                picFront.Visible = True
-                picBottom.Visible = True
-                tsBottomOnOff.Visible = True
-                tsTopOnOff.Visible = True
-                tsFrontOnOff.Visible = True
-                Label1.Visible = True
-                Label2.Visible = True
-                Label4.Visible = True
-                Panel6.Visible = True
-                ' Columns 2 and 3 are fixed widths in the designer (261 and 244). Setting all four
-                ' to 25 percent splits the row evenly, so at 1010 wide each axis gets about 252
-                ' pixels.
-                For i = 0 To TableLayoutPanel4.ColumnCount - 1
-                    TableLayoutPanel4.ColumnStyles(i).SizeType = SizeType.Percent
-                    TableLayoutPanel4.ColumnStyles(i).Width = 25
-                Next
-                If FEED_LEFT_TO_RIGHT = True Then
-                    picSaw.Image = My.Resources.RF145_500_L
-                Else
-                    picSaw.Image = My.Resources.RF145_500_R
-                End If
-                ' A value of -1 selects the image that does not depend on feed direction. Any
-                ' other value picks the L or R image from FEED_LEFT_TO_RIGHT. The same rule
-                ' repeats for mFY, mBY and mBackY.
-                If mTY = -1 Then
-                    picTop.Image = My.Resources.RF1400_500_TP21
-                Else
-                    If FEED_LEFT_TO_RIGHT = True Then
-                        picTop.Image = My.Resources.RF1400_500_TP31L
-                    Else
-                        picTop.Image = My.Resources.RF1400_500_TP31R
-                    End If
-
-                End If
-                If mFY = -1 Then
-                    picFront.Image = My.Resources.RF1400_500_FT21
-                Else
-                    If FEED_LEFT_TO_RIGHT = True Then
-                        picFront.Image = My.Resources.RF1400_500_FT31L
-                    Else
-                        picFront.Image = My.Resources.RF1400_500_FT31R
-                    End If
-                End If
-
-                If mBY = -1 Then
-                    picBottom.Image = My.Resources.RF1400_500_BT21
-                Else
-                    If FEED_LEFT_TO_RIGHT = True Then
-                        picBottom.Image = My.Resources.RF1400_500_BT31L
-                    Else
-                        picBottom.Image = My.Resources.RF1400_500_BT31R
-                    End If
-                End If
-                If mBackY = -1 Then
-                    picBack.Image = My.Resources.RF1400_500_BK21
-                Else
-                    If FEED_LEFT_TO_RIGHT = True Then
-                        picBack.Image = My.Resources.RF1400_500_BK31L
-                    Else
-                        picBack.Image = My.Resources.RF1400_500_BK31R
-                    End If
-                End If
-            Case RV.Phd115S
-                picSaw.Visible = True
-                tsSawOnOff.Visible = True
-                picTop.Visible = True
-                picFront.Visible = True
-                picBottom.Visible = True
-                tsBottomOnOff.Visible = True
-                tsTopOnOff.Visible = True
-                tsFrontOnOff.Visible = True
-                Label1.Visible = True
-                Label2.Visible = True
-                Label4.Visible = True
-                Panel6.Visible = False
-                TableLayoutPanel4.ColumnStyles(3).Width = 0
         End Select
         ' This runs on every Load, after the layout is set.
         Yas1.TurnOffAllOutput()
@@ -205,11 +61,11 @@ Public Class ctlHomeAxis1400
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        ShowScreen(ShowScreenTypes.stStartup, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.stTPSCurrentSheetGrid, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 
 
@@ -217,6 +73,47 @@ Public Class ctlHomeAxis1400
     ''' Button1 is also captioned HOME but only calls ShowScreen. It does not run btnHome_Click.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ShowScreen(ShowScreenTypes.stHomeAxis, True, False, True)
+        ShowScreen(ShowScreenTypes.HomeAxis, True, False, True)
     End Sub
+    ''' <summary>
+    ''' Homes every axis group whose switch is on: the drill heads first (plunge axes before the
+    ''' others, so the drills are clear of the part), then the saw, then the pusher. A stop ends
+    ''' the sequence; when it completes the machine is marked homed.
+    ''' </summary>
+    Private Sub btnHome_Click(sender As Object, e As EventArgs)
+        On Error GoTo ErrHandler
+        Stop_Button(0) = False
+        SystemHalt = False
+        btnHome.Enabled = False
+        Me.Enabled = False
+        frmMain.Cursor = Cursors.WaitCursor
+
+        Dim Motors As New List(Of Integer)
+        If tsTopOnOff.Checked Then Motors.AddRange({mTZ, mTX, mTY})
+        If tsFrontOnOff.Checked Then Motors.AddRange({mFX, mFY, mFZ})
+        If tsBottomOnOff.Checked Then Motors.AddRange({mBZ, mBX, mBY})
+        If tsBackOnOFf.Checked Then Motors.AddRange({mBackX, mBackY, mBackZ})
+        If tsSawOnOff.Checked Then Motors.AddRange({mStroke, mMiter})
+        If tsPusherOnOff.Checked Then Motors.Add(mPusher)
+
+        For Each Motor As Integer In Motors
+            If Motor <> -1 Then
+                If SystemHalt Then SystemHalt = False
+                Yas1.SMHome(Motor)
+                If Stop_Button(0) Then Exit For
+            End If
+        Next
+        If Not Stop_Button(0) Then bMachine_Homed = True
+
+        frmMain.Cursor = Cursors.Default
+        Me.Enabled = True
+        btnHome.Enabled = True
+        Exit Sub
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        frmMain.Cursor = Cursors.Default
+        Me.Enabled = True
+        btnHome.Enabled = True
+    End Sub
+
 End Class

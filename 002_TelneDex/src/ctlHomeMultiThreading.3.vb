@@ -435,7 +435,7 @@ Hydraulic_retry:
         Else 'TRAVEL AXES TOGGLES CONTROL ARE OPERATIONAL
 
             'Start a new tread to perform the operation in the background
-            tHome = New Thread(AddressOf bh)
+            tHome = New Thread(AddressOf MultiThreadingHome)
             ' Runs bh in the background, while this handler waits on the status list.
             tHome.Start()
 
@@ -455,7 +455,7 @@ Hydraulic_retry:
             ' reached the outside position.
             Yas1.SMMove(GripperOutsidePos, mGripper)
             If Yas1.SMPosition(mGripper) >= GripperOutsidePos Then
-                Turn_Off_GripperVClamp()
+                Yas1.Turn_Off_GripperVClamp()
             End If
             If bHasMiter And Yas1.SMPosition(mGripper) >= GripperOutsidePos Then
                 Yas1.TurnOffOutput(BACKFENCE_STOPPER)
@@ -528,7 +528,7 @@ Hydraulic_retry:
 
         ' The main screen is shown only after homing, parking, conveyor start and warm-up are
         ' complete.
-        ShowScreen(ShowScreenTypes.ctlMain)
+        ShowScreen(ShowScreenTypes.MainMenu)
 
     End Sub
 

@@ -373,6 +373,6 @@ ErrHandler:
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.Home, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 End Class

@@ -1,6 +1,5 @@
 Imports System.Threading
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class ctlHomeMultiThreading
     Inherits BaseUC
 
@@ -48,19 +47,4 @@ Partial Public Class ctlHomeMultiThreading
     End Sub
 
     'UserControl overrides dispose to clean up the component list.
-    <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally makes sure MyBase.Dispose still runs even if disposing the components
-        ' throws. Without it, the base control's own cleanup would be skipped.
-        Try
-            ' Managed components are released only when disposing is True. On the finalizer path
-            ' they may already be collected. components is Nothing when the designer created no
-            ' components, hence the check.
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
-    End Sub
 End Class

@@ -71,7 +71,7 @@ Partial Public Class ctlHomeMultiThreading9700
         SetupToggleSwitches(tsGripperOn, False)
         ' Or evaluates both flags; the gripper row stays visible only when OffloaderSystem and
         ' bUseUnloader are both True. A hidden gripper switch is still Checked.
-        If OffloaderSystem = False Or modUnloader.bUseUnloader = False Then
+        If OffloaderSystem = False Or bUseUnloader = False Then
             tsGripperOn.Visible = False
             lblGripperStatus.Visible = False
             lblgrippertit.Visible = False

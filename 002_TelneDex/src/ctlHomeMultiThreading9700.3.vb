@@ -524,4 +524,55 @@ Err_:
         Call ShowScreen(ShowScreenTypes.HomeAxis, True, True, True)
     End Sub
 
+    ''' <summary>
+    ''' Homes the machine as ctlHomeMultithreadingDoor does: MultiThreadingHome runs on its own
+    ''' thread, starts one thread per axis group and waits for them; Timer1 shows each status.
+    ''' </summary>
+    Private Sub btnHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHome.Click
+        Dim i As Integer
+        Dim msg As String
+        Try
+            Stop_Button(0) = False
+            SystemHalt = False
+            If RhinoVersion <> RV.vRhinoPusher_1 And RhinoVersion <> RV.vRhinoStop_1 _
+                 And RhinoVersion <> RV.vRhinoPusher_2 And RhinoVersion <> RV.vRhinoStop_2 _
+                 And Yas1.check_oil() = True Then
+                msg = "CUTTING OIL IS LOW OR EMPTY - ADD OIL!"
+                OPTMSG(msg, False)
+            End If
+
+            btnHome.Enabled = False
+
+            For i = 0 To aHomeStatus.Count - 1
+                aHomeStatus(i) = ""
+            Next
+
+            If Yas1.SMStop(0, False) OrElse Stop_Button(0) Then
+                btnHome.Enabled = True
+                Exit Sub
+            End If
+
+            Me.Enabled = False
+            frmMain.Cursor = Cursors.WaitCursor
+            Timer1.Start()
+            bFinishedLoadingAllThreads = False
+            tHome = New Thread(AddressOf MultiThreadingHome)
+            tHome.Start()    'Start the thread
+            Do Until bFinishedLoadingAllThreads
+                Wait(0.25)  'Wait for homing to finish
+            Loop
+
+            frmMain.Cursor = Cursors.Default
+            Me.Enabled = True
+            btnHome.Enabled = True
+            If Stop_Button(0) Then Exit Sub
+            ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
+        Catch ex As Exception
+            SafelyDisplayError(ex.Message, "")
+            frmMain.Cursor = Cursors.Default
+            Me.Enabled = True
+            btnHome.Enabled = True
+        End Try
+    End Sub
+
 End Class

@@ -349,7 +349,7 @@ Partial Public Class ctlHomeMultithreadingDoor
         Me.Enabled = True
         btnHome.Enabled = True
         ' This is reached only when no stop or halt ended the run.
-        ShowScreen(ShowScreenTypes.Main, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
 
     End Sub
 
@@ -473,7 +473,127 @@ Partial Public Class ctlHomeMultithreadingDoor
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.Main, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the status labels, sets up the switches (every axis group on, multithreading as
+    ''' bMultiThreading), hides the groups this machine lacks and starts the status timer, as
+    ''' ctlHomeMultiThreading9700.LoadScreen does.
+    ''' </summary>
+    Public Sub LoadScreen()
+        On Error GoTo ErrorHandler
+        Dim n As Integer
+        lblTopXStatus.Text = ""
+        lblTopYStatus.Text = ""
+        lblTopZStatus.Text = ""
+        lblBottomXStatus.Text = ""
+        lblBottomYStatus.Text = ""
+        lblBottomZStatus.Text = ""
+        lblBackXStatus.Text = ""
+        lblBackYStatus.Text = ""
+        lblBackZStatus.Text = ""
+        lblPusherStatus.Text = ""
+        lblRoller1Status.Text = ""
+        lblRoller2Status.Text = ""
+        lblRoller3Status.Text = ""
+        lblRoller4Status.Text = ""
+
+        For Each ts As JCS.ToggleSwitch In {tsTopOn, tsBottomOn, tsBackOn, tsPusherOn, tsRollerOn, tsMultithreading}
+            ts.UseAnimation = False
+            SetupToggleSwitches(ts, False)
+            ts.Checked = True
+        Next
+
+        If mBZ = -1 Then
+            tsBottomOn.Checked = False
+            tsBottomOn.Enabled = False
+        End If
+        If mBackX = -1 Then
+            tsBackOn.Checked = False
+            tsBackOn.Enabled = False
+        End If
+        If mRoller1 = -1 Then
+            tsRollerOn.Checked = False
+            tsRollerOn.Enabled = False
+        End If
+        tsMultithreading.Checked = bMultiThreading
+
+        For n = 0 To aHomeStatus.Count() - 1
+            aHomeStatus(n) = ""
+        Next
+        btnHome.Enabled = True
+        Me.Enabled = True
+        Timer1.Enabled = True
+        Timer1.Start()
+        Exit Sub
+ErrorHandler:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    ''' <summary>
+    ''' The threaded path of btnHome_Click: the plunge axes of the switched-on heads and the
+    ''' rollers home together, then the pusher with the X axes, then the Y axes; each status reads
+    ''' "Homing..." while its thread runs and "Complete" once joined.
+    ''' </summary>
+    Public Sub MultiThreadingHome()
+        On Error GoTo Err_
+        InitializeHomeThreads()
+        InitializeRollerHomeThreads()
+        InitializePusherHomeThread()
+
+        If bHasDrills Then
+            If tsTopOn.Checked Then tTop.Start(mTZ) : aHomeStatus(mTZ) = "Homing..."
+            If tsBottomOn.Checked Then tBottom.Start(mBZ) : aHomeStatus(mBZ) = "Homing..."
+            If tsBackOn.Checked Then tBack.Start(mBackX) : aHomeStatus(mBackX) = "Homing..."
+        End If
+        If tsRollerOn.Checked Then
+            If mRoller1 <> -1 Then tRoller.Start(mRoller1) : aHomeStatus(mRoller1) = "Homing..."
+            If mRoller2 <> -1 Then tRoller2.Start(mRoller2) : aHomeStatus(mRoller2) = "Homing..."
+            If mRoller3 <> -1 Then tRoller3.Start(mRoller3) : aHomeStatus(mRoller3) = "Homing..."
+            If mRoller4 <> -1 Then tRoller4.Start(mRoller4) : aHomeStatus(mRoller4) = "Homing..."
+        End If
+        If bHasDrills Then
+            If tsTopOn.Checked Then tTop.Join() : aHomeStatus(mTZ) = "Complete"
+            If tsBottomOn.Checked Then tBottom.Join() : aHomeStatus(mBZ) = "Complete"
+            If tsBackOn.Checked Then tBack.Join() : aHomeStatus(mBackX) = "Complete"
+        End If
+        If tsRollerOn.Checked Then
+            If mRoller1 <> -1 Then tRoller.Join() : aHomeStatus(mRoller1) = "Complete"
+            If mRoller2 <> -1 Then tRoller2.Join() : aHomeStatus(mRoller2) = "Complete"
+            If mRoller3 <> -1 Then tRoller3.Join() : aHomeStatus(mRoller3) = "Complete"
+            If mRoller4 <> -1 Then tRoller4.Join() : aHomeStatus(mRoller4) = "Complete"
+        End If
+        If Stop_Button(0) Then Exit Sub
+
+        InitializeHomeThreads()
+        If tsPusherOn.Checked Then tPusher.Start(mPusher) : aHomeStatus(mPusher) = "Homing..."
+        If bHasDrills Then
+            If tsTopOn.Checked Then tTop.Start(mTX) : aHomeStatus(mTX) = "Homing..."
+            If tsBottomOn.Checked Then tBottom.Start(mBX) : aHomeStatus(mBX) = "Homing..."
+            If tsBackOn.Checked Then tBack.Start(mBackZ) : aHomeStatus(mBackZ) = "Homing..."
+            If tsTopOn.Checked Then tTop.Join() : aHomeStatus(mTX) = "Complete"
+            If tsBottomOn.Checked Then tBottom.Join() : aHomeStatus(mBX) = "Complete"
+            If tsBackOn.Checked Then tBack.Join() : aHomeStatus(mBackZ) = "Complete"
+        End If
+        If tsPusherOn.Checked Then tPusher.Join() : aHomeStatus(mPusher) = "Complete"
+        If Stop_Button(0) Then Exit Sub
+
+        InitializeHomeThreads()
+        If bHasDrills Then
+            If tsTopOn.Checked AndAlso mTY <> -1 Then tTop.Start(mTY) : aHomeStatus(mTY) = "Homing..."
+            If tsBottomOn.Checked AndAlso mBY <> -1 Then tBottom.Start(mBY) : aHomeStatus(mBY) = "Homing..."
+            If tsBackOn.Checked AndAlso mBackY <> -1 Then tBack.Start(mBackY) : aHomeStatus(mBackY) = "Homing..."
+            If tsTopOn.Checked AndAlso mTY <> -1 Then tTop.Join() : aHomeStatus(mTY) = "Complete"
+            If tsBottomOn.Checked AndAlso mBY <> -1 Then tBottom.Join() : aHomeStatus(mBY) = "Complete"
+            If tsBackOn.Checked AndAlso mBackY <> -1 Then tBack.Join() : aHomeStatus(mBackY) = "Complete"
+        End If
+        Exit Sub
+Err_:
+        SafelyDisplayError(Err.Description, "")
+        For n As Integer = 0 To aHomeStatus.Count() - 1
+            If aHomeStatus(n) = "Homing..." Then aHomeStatus(n) = ""
+        Next
     End Sub
 
 End Class

@@ -289,7 +289,7 @@ ErrHandler:
         ' screen is left.
         Timer1.Enabled = False
         ScreenStack.Pop()
-        ShowScreen(ShowScreenTypes.ScreenTesting, True, True, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
 
     Sub LoadScreen()
@@ -298,12 +298,8 @@ ErrHandler:
         ' The RPM panel shows only for the first list of versions. A version in neither list
         ' leaves Visible as it was.
         Select Case RhinoVersion
-            Case RV.yaskawa3v, RV.MSI1400, RV.MSI1400_Boom, RV.MSI1400_legs, RV.MSI1400_Boom2y, RV.MSI1400G2, RV.MSI_Y01, RV.MSI1800D, RV.MSI1800R, _
-                 RV.v145, RV.v145Tway, RV.v145_Sigma7, RV.v145_Sigma7Brivatia, RV.v241, RV.v241C, RV.v241_Chevy, RV.v241DE, RV.v241RD,
-                 RV.v35, RV.v35_Telvovia, RV.v35_MER, RV.v35_Sigma5
+            Case RV.v145, RV.v145_Sigma7, RV.v145_Sigma7Brivatia
                 PanelRPMTest.Visible = True
-            Case RV.HMIUndefined, RV.Testing, RV.in217, RV.fax, RV.v25, RV.v130350, RV.v135_Weld, RV.v135, RV.v241Sigma5, RV.v0, RV.v0_Link200
-                PanelRPMTest.Visible = False
         End Select
 
         ' Demo mode only shows a notice here. Labels, colours and the timer are still set up

@@ -851,14 +851,6 @@ Partial Public Class ctlIOTesting1400
         ' Drill_ON/Drill_OFF branch below.
         If RhinoVersion = RV.v214 Or RhinoVersion = RV.v645 Then
             Select Case RhinoVersion
-                Case RV.v120, RV.v142, RV.v152, RV.v153, RV.v159, RV.v163, RV.v164, RV.v169, RV.v170
-                    If bIs3_0 Then
-                        nFWD_SPeed = CInt(Val(txtTopDrill.Text) / 60)
-                    Else
-                        nFWD_SPeed = CInt(Val(txtTopDrill.Text) / 30)
-                    End If
-                Case RV.v44, RV.v305, RV.v307
-                    nFWD_SPeed = CInt(Val(txtTopDrill.Text) / 30)
                 Case Else
                     ' The entered value is divided by 23 and rounded by CInt, e.g. 2300 gives 100.
                     ' Entries below 11.5, or text Val cannot read, give 0.

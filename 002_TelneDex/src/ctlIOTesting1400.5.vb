@@ -119,7 +119,7 @@ ErrorHandler:
 
         ScreenStack.Pop()
 
-        ShowScreen(ShowScreenTypes.eshowScreenUserSelect, True, True, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
 
     End Sub
 
@@ -160,30 +160,6 @@ ErrorHandler:
 
         ' A version not listed leaves PanelRPMTest enabled or disabled as it already was.
         Select Case RhinoVersion
-            Case RV.v512,
-                RV.v516,
-                RV.v532,
-                RV.v64,
-                RV.v516B,
-                RV.v532B,
-                RV.v516MS,
-                RV.ROT516,
-                RV.R532B,
-                RV.IPMBR,
-                RV.v516_US,
-                RV.v516B_US
-                PanelRPMTest.Enabled = True
-            Case RV.v68,
-                RV.TEMP131,
-                RV.v512S63,
-                RV.v596
-                PanelRPMTest.Enabled = False
-            Case RV.v218,
-                RV.v649,
-                RV.R532BV3_5
-                PanelRPMTest.Enabled = True
-                btnMiterSaw.Visible = True
-                txtMiterRPM.Visible = True
         End Select
 
         If mBackX = -1 Then
@@ -324,21 +300,7 @@ ErrorHandler:
 
         ' Convert RPMs to pulses/second here
         Select Case RhinoVersion
-            Case RV.v512,
-            RV.v516MS,
-            RV.v64,
-            RV.v516B,
-            RV.v532B,
-            RV.v596,
-            RV.v649,
-            RV.v218,
-            RV.R532B,
-            RV.R532B_ET,
-            RV.R532BV3_5,
-            RV.R532BV3_5_EXT,
-            RV.v214,
-            RV.v645,
-            RV.R532BV3_0
+            Case RV.v214, RV.v645
                 'pulses/sec = RPM * 0.0333 (use for 532 3.5, dfx is no longer available on 532s)
                 If bIs3_0 Then
                     ' nSpeedConvertFactor is an Integer, so the pulses/sec value is rounded. On a
@@ -348,11 +310,6 @@ ErrorHandler:
                 Else
                     nSpeedConvertFactor = Val(Me.txtMiterRPM.Text) * 0.03333333333333333
                 End If
-            Case RV.v68,
-                RV.TEMP131,
-                RV.v512S63
-                nSpeedConvertFactor = Val(Me.txtMiterRPM.Text) * 0.03333333333333333
-
             Case Else
                 ' Versions not listed above use a third factor. For example, 1150 RPM x 0.01739
                 ' gives 20 pulses/sec.

@@ -28,16 +28,6 @@ Partial Public Class ctlIOTesting32
 
 
         Select Case RhinoVersion
-            Case ePROFAB, ePROFAB_AUX, eTC_FIBER, eTC_FIBER_AUX, eHPRxP, eHPRxP_AUX, eUBERXP, eUBERXP_AUX, ePRO_FAB_AUX_LONG, ePROFAB_LF, ePROFAB_TITAN, eMS_AUX, eNOTCHER, ePROFAB_AUX_DL, ePROFAB_AUX_T2
-                If bIs3_0 Then
-                    ' These machine types scale the saw reading by 60 when bIs3_0 is set and by 30
-                    ' otherwise, e.g. a reading of 2 shows 120 or 60.
-                    lblMiterRPM.Text = Yas1.YasReadVelocity(SAW_MOTOR) / (1 / 60)
-                Else
-                    lblMiterRPM.Text = Yas1.YasReadVelocity(SAW_MOTOR) / (1 / 30)
-                End If
-            Case eST_SS, eRI_FAB, eHPG
-                lblMiterRPM.Text = Yas1.YasReadVelocity(SAW_MOTOR) / (1 / 30)
             Case Else
                 ' Types not listed above use a factor of 57.5, e.g. a reading of 2 shows 115.
                 lblMiterRPM.Text = Yas1.YasReadVelocity(SAW_MOTOR) / (1 / 57.5)

@@ -270,7 +270,7 @@ ErrHandler:
         On Error GoTo ErrHandler
         Dim hz As Integer
         If RhinoVersion = RV.v214 Or RhinoVersion = RV.v645 Then  ' This is a control on the main screens for testing drill motors. was "s.." which is visuable control "sTop Drill"
-            Select Case RhinoVersion
+            Select Case CInt(RhinoVersion)
                 Case 1, 10, 11, 12, 18, 21, 22, 28, 29, 33, 34, 35, 37, 38, 40
                     If bIs3_0 Then
                         ' Val reads the leading number and gives 0 for text with none. CInt
@@ -411,6 +411,23 @@ ErrHandler:
         ' Stop the timer first so it does not tick after this screen is popped.
         Timer1.Enabled = False
         ScreenStack.Pop()
-        ShowScreen(ShowScreenTypes.MainButtons, True, True, True)
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
+    ''' <summary>
+    ''' Adds the started spindle's present torque to its list in TorqueBaseLine (keyed by the
+    ''' spindle's motor number).
+    ''' </summary>
+    Private Sub DrillTorqueBaseline(ByVal Spindle As Spindles)
+        Dim Motor As Integer
+        Select Case Spindle
+            Case Spindles.Top : Motor = DRILL_TOP
+            Case Spindles.Front : Motor = DRILL_FNT
+            Case Spindles.Bottom : Motor = DRILL_BTM
+            Case Spindles.Back : Motor = DRILL_BACK
+            Case Else : Exit Sub
+        End Select
+        If Not TorqueBaseLine.ContainsKey(Motor) Then TorqueBaseLine(Motor) = New List(Of Single)
+        TorqueBaseLine(Motor).Add(Yas1.YasReadTorque(Motor))
+    End Sub
+
 End Class

@@ -45,14 +45,6 @@ Partial Public Class ctlIOTesting32
 
         ' Models not listed here leave PanelRPMTest enabled or disabled as it was before.
         Select Case RhinoVersion
-            Case RV.v440, RV.v441, RV.v442, RV.v443, RV.v444, RV.v445, RV.v446, RV.v514, RV.v515, RV.v579, RV.v592, RV.v599
-                PanelRPMTest.Enabled = True
-            Case RV.v6511, RV.v6512, RV.v607, RV.v625
-                PanelRPMTest.Enabled = False
-            Case RV.v999, RV.vHGS84_2, RV.v9121
-                PanelRPMTest.Enabled = True
-                btnMiterSaw.Visible = True
-                txtMiterRPM.Visible = True
         End Select
 
         ' An axis value of -1 marks a missing back drill. The warm-up loop skips the same drill on
@@ -203,11 +195,9 @@ LoadScreen_Error:
         ' Integer rounds the result, so 1000 / 60 = 16.67 becomes 17. Text that is not a number
         ' gives 0.
         Select Case RhinoVersion
-            Case RV.v6512, RV.v444, RV.v445, RV.v446, RV.v999, RV.v515, RV.v003, RV.vHGS84_2, RV.v592, RV.v650, RV.v651, RV.v599, RV.v660, RV.v9121, RV.v645
+            Case RV.v645
                 If bIs3_0 Then RPM = Val(txtMiterRPM.Text) * 0.016666666666666666
                 If Not bIs3_0 Then RPM = Val(txtMiterRPM.Text) * 0.03333333333333333
-            Case RV.v6511, RV.v607, RV.v625
-                RPM = Val(txtMiterRPM.Text) * 0.03333333333333333
             Case Else
                 RPM = Val(txtMiterRPM.Text) * 0.017391304347826087
         End Select

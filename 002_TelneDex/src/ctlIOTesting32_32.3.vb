@@ -34,18 +34,6 @@ Partial Class ctlIOTesting32_32
         ' The saw scale depends on the machine version and, for the listed versions, also on
         ' bIs3_0. A version not named in any Case falls to Case Else.
         Select Case RhinoVersion
-            Case RhinoVersionType.RA, RhinoVersionType.RB, RhinoVersionType.RL, RhinoVersionType.RV, RhinoVersionType.RK, RhinoVersionType.RF, RhinoVersionType.RG, RhinoVersionType.Sabre, RhinoVersionType.RP, RhinoVersionType.RE, RhinoVersionType.RM, RhinoVersionType.RT, RhinoVersionType.RW, RhinoVersionType.RU, RhinoVersionType.RQ
-                If bIs3_0 Then
-                    ' Dividing by 1/60 is the same as multiplying by 60, so a reading of 10 shows
-                    ' 600. The branch below divides by 2/60 and shows 300.
-                    lblMiterRPM.Text = CStr(Yas1.YasReadVelocity(SAW_MOTOR) / (1.0 / 60))
-                Else
-                    lblMiterRPM.Text = CStr(Yas1.YasReadVelocity(SAW_MOTOR) / (2.0 / 60))
-                End If
-
-            Case RhinoVersionType.Rhino5, RhinoVersionType.None, RhinoVersionType.RY
-                lblMiterRPM.Text = CStr(Yas1.YasReadVelocity(SAW_MOTOR) / (2.0 / 60))
-
             Case Else
                 ' Dividing by 2/115 is the same as multiplying by 57.5, so a reading of 10 shows
                 ' 575.
@@ -230,7 +218,7 @@ Partial Class ctlIOTesting32_32
         ' Being Static, the count survives between ticks. It is not reset when the pump turns off,
         ' so counting resumes from where it stopped.
         Static iTemperatureCount As Integer
-        If (DrillType = DrillStyle.eUT_HEAT_PUMP) AndAlso (Output_Array(HEAT_PUMP)) Then
+        If (DrillType = 2) AndAlso (Output_Array(HEAT_PUMP)) Then
             ' The sensors are read once every 11 ticks while the pump output is on: ten ticks
             ' count the value up to 10, and the eleventh reads the sensors and resets it to 0.
             If (iTemperatureCount < 10) Then
@@ -245,7 +233,7 @@ Partial Class ctlIOTesting32_32
                 iTemperatureCount = 0
             End If
 
-        ElseIf (DrillType = DrillStyle.eUT_HEAT_PUMP) AndAlso (Output_Array(HEAT_PUMP) = False) Then
+        ElseIf (DrillType = 2) AndAlso (Output_Array(HEAT_PUMP) = False) Then
             ' With the pump output off, all four labels show "0". On drills that are not heat-pump
             ' types, the labels are left untouched.
             lblSpindleTempTop.Text = "0"

@@ -272,17 +272,6 @@ Error_proc:
         If RhinoVersion = RV.v214 Or RhinoVersion = RV.v645 Then
             Dim Value As Integer
             Select Case RhinoVersion
-                Case RV.v206, RV.v208UM, RV.v208UMDCF, RV.v209UM, RV.v209UMDCF, RV.v210, RV.v215UM, RV.v215UMCF, RV.v216UM, RV.v216UMCF, RV.v300, RV.v306, RV.v310, RV.Rhino7, RV.v3110, RV.v314, RV.v402, RV.v406, RV.v408
-                    If bIs3_0 Then
-                        ' Speed in the text box is scaled to a jog value. For example, 1800 gives
-                        ' 30 here and 60 on the 2/60 lines below. The Case Else scale turns 1150
-                        ' into 20. The result is rounded when it is stored in an Integer.
-                        Value = Val(txtTopDrill.Text) * 1 / 60
-                    Else
-                        Value = Val(txtTopDrill.Text) * 2 / 60
-                    End If
-                Case RV.v206CRC, RV.v301UM, RV.v306CF21mm
-                    Value = Val(txtTopDrill.Text) * 2 / 60
                 Case Else
                     Value = Val(txtTopDrill.Text) * (2 / 115)
             End Select

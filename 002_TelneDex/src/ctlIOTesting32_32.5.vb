@@ -45,14 +45,8 @@ Partial Public Class ctlIOTesting32_32
 
         ' Models not listed here leave PanelRPMTest in its current state.
         Select Case RhinoVersion
-            Case RV.v214, RV.v300single, RV.v500, RV.v800, RV.v600, RV.v700, RV.v700single, RV.v1000, RV.v645, RV.v1200, RV.v3000, RV.v3000single
+            Case RV.v214, RV.v645
                 PanelRPMTest.Enabled = True
-            Case RV.none, RV.LarryDrill, RV.v2500, RV.v2400
-                PanelRPMTest.Enabled = False
-            Case RV.v500THQ, RV.v800THQ, RV.v3500
-                PanelRPMTest.Enabled = True 'BackRail Saw
-                btnMiterSaw.Visible = True
-                txtMiterRPM.Visible = True
         End Select
 
         ' The back drill controls are only ever hidden here, never shown. They keep their current
@@ -203,7 +197,7 @@ ErrHandler:
         Dim dir As Integer
 
         Select Case RhinoVersion
-            Case RV.v1000, RV.LarryDrill, RV.v3000, RV.v3000single, RV.v3500, RV.v700, RV.v700single, RV.v645, RV.v500THQ, RV.v800THQ, RV.v1400, RV.v1500, RV.v2000, RV.v4000, RV.v5000
+            Case RV.v645, RV.v1400, RV.v1500
                 'RPM to Degrees Miter Saw 
                 If bIs3_0 Then
                     ' dir is an Integer, so the product is rounded. An entry of 3000 gives 3000 *
@@ -213,12 +207,10 @@ ErrHandler:
                 Else
                     dir = Val(txtMiterRPM.Text) * (60 / 1800) 'Deg/MIN TO Degrees per SEC
                 End If
-            Case RV.v300single, RV.v500, RV.v800, RV.v214
+            Case RV.v214
                 ' The same entry scales differently by model. 3450 * 60 / 3450 = 60 here, while
                 ' the Case Else also uses 3450.
                 dir = Val(txtMiterRPM.Text) * (60 / 3450) 'Deg/MIN TO Degrees per SEC
-            Case RV.none, RV.v2500, RV.v2400
-                dir = Val(txtMiterRPM.Text) * (60 / 1800) 'Deg/MIN TO Degrees per SEC
             Case Else
                 dir = Val(txtMiterRPM.Text) * (60 / 3450) 'Deg/MIN TO Degrees per SEC
         End Select

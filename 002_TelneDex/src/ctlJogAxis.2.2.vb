@@ -16,13 +16,4 @@ Partial Public Class ctlJogAxis
         ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' MsgBox is modal, so this screen and its jog buttons stay blocked until the box is
-        ' closed.
-        MsgBox(Yas1.YasControl2.xBaseReadConnected.ToString)
-    End Sub
-
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        MsgBox(Yas1.YasControl2.xBaseReadDLLError)
-    End Sub
 End Class

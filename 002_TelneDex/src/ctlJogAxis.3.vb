@@ -575,10 +575,6 @@ modErrHandler:
         tmrJog.Enabled = True
     End Sub
 
-    Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.frmJogAxis, True, True, True)
-    End Sub
-
     Private Sub btnVelocity_Click(sender As Object, e As EventArgs) Handles btnVelocity.Click
         On Error GoTo modErrHandler
         Dim dNew As Double
@@ -612,10 +608,6 @@ modErrHandler:
         ' The button is re-enabled on the error path as well, otherwise the speed could no longer
         ' be changed.
         btnVelocity.Enabled = True
-    End Sub
-
-    Private Sub btnMainMenu_Click(sender As Object, e As EventArgs)
-        ShowScreen(ShowScreenTypes.frmMain, True, False, True)
     End Sub
 
 

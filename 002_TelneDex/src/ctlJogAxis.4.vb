@@ -92,4 +92,115 @@ errHandler:
 
     End Sub
 
+    Private Sub btnTopXmove_Click(sender As Object, e As EventArgs) Handles btnTopXmove.Click
+        MoveAxisTo(btnTopXmove, lblTopXpos, mTX)
+    End Sub
+
+    Private Sub btnTopYmove_Click(sender As Object, e As EventArgs) Handles btnTopYmove.Click
+        MoveAxisTo(btnTopYmove, lblTopYpos, mTY)
+    End Sub
+
+    Private Sub btnTopZmove_Click(sender As Object, e As EventArgs) Handles btnTopZmove.Click
+        MoveAxisTo(btnTopZmove, lblTopZpos, mTZ)
+    End Sub
+
+    Private Sub btnFntXmove_Click(sender As Object, e As EventArgs) Handles btnFntXmove.Click
+        MoveAxisTo(btnFntXmove, lblFntXpos, mFX)
+    End Sub
+
+    Private Sub btnFntYmove_Click(sender As Object, e As EventArgs) Handles btnFntYmove.Click
+        MoveAxisTo(btnFntYmove, lblFntYpos, mFY)
+    End Sub
+
+    Private Sub btnFntZmove_Click(sender As Object, e As EventArgs) Handles btnFntZmove.Click
+        MoveAxisTo(btnFntZmove, lblFntZpos, mFZ)
+    End Sub
+
+    Private Sub btnBtmXmove_Click(sender As Object, e As EventArgs) Handles btnBtmXmove.Click
+        MoveAxisTo(btnBtmXmove, lblBtnXpos, mBX)
+    End Sub
+
+    Private Sub btnBtmYmove_Click(sender As Object, e As EventArgs) Handles btnBtmYmove.Click
+        MoveAxisTo(btnBtmYmove, lblBtnYpos, mBY)
+    End Sub
+
+    Private Sub btnBtmZmove_Click(sender As Object, e As EventArgs) Handles btnBtmZmove.Click
+        MoveAxisTo(btnBtmZmove, lblBtnZpos, mBZ)
+    End Sub
+
+    Private Sub btnPusherMove_Click(sender As Object, e As EventArgs) Handles btnPusherMove.Click
+        MoveAxisTo(btnPusherMove, lblPusherPos, mPusher)
+    End Sub
+
+    Private Sub btnAngleMove_Click(sender As Object, e As EventArgs) Handles btnAngleMove.Click
+        MoveAxisTo(btnAngleMove, lblAnglePos, mMiter)
+    End Sub
+
+    Private Sub btnHomePusher_Click(sender As Object, e As EventArgs) Handles btnHomePusher.Click
+        HomeAxes(btnHomePusher, mPusher)
+    End Sub
+
+    ''' <summary>
+    ''' The Z axes are homed first so the drills are clear of the part before X and Y move.
+    ''' </summary>
+    Private Sub btnHomeDrills_Click(sender As Object, e As EventArgs) Handles btnHomeDrills.Click
+        HomeAxes(btnHomeDrills, mTZ, mFZ, mBZ, mTX, mFX, mBX, mTY, mFY, mBY)
+    End Sub
+    ''' <summary>
+    ''' Opens the keypad at the shown position and moves the motor to the entered value, as
+    ''' btnStrokeMove does for the stroke.
+    ''' </summary>
+    Private Sub MoveAxisTo(btn As Button, txtPos As Control, Motor As Integer)
+        btn.Enabled = False
+        If SystemHalt Then SystemHalt = False
+        On Error GoTo errHandler
+
+        With frmKeypad
+            .sValue = txtPos.Text
+            .bPassCode = False
+            .ShowDialog()
+        End With 'frmKeypad
+        If frmKeypad.sValue <> txtPos.Text Then
+            txtPos.Text = frmKeypad.sValue
+            Yas1.SMMove(CSng(Val(frmKeypad.sValue)), Motor)
+            If Stop_Button(0) Then
+            ElseIf SystemHalt Then 'Any Motion Stops with System Halt TRUE
+                SystemHalt = False
+            End If
+        End If
+
+        btn.Enabled = True
+        Exit Sub
+errHandler:
+        SafelyDisplayError(Err.Description)
+        btn.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Homes the given motors one after another (a motor of -1 is not fitted and is skipped);
+    ''' a stop ends the sequence.
+    ''' </summary>
+    Private Sub HomeAxes(btn As Button, ParamArray Motors() As Integer)
+        On Error GoTo errHandler
+        btn.Enabled = False
+        Me.Enabled = False
+        frmMain.Cursor = Cursors.WaitCursor
+        For Each Motor As Integer In Motors
+            If Motor <> -1 Then
+                If SystemHalt Then SystemHalt = False
+                Yas1.SMHome(Motor)
+                If Stop_Button(0) Then Exit For
+            End If
+        Next
+        Me.Enabled = True
+        btn.Enabled = True
+        frmMain.Cursor = Cursors.Default
+        Exit Sub
+errHandler:
+        SafelyDisplayError(Err.Description)
+        Me.Enabled = True
+        btn.Enabled = True
+        frmMain.Cursor = Cursors.Default
+    End Sub
+
 End Class

@@ -50,59 +50,7 @@ Partial Class ctlJogAxis1400
         ' designer layout.
         Select Case RhinoVersion
             'Dwg 2P05105
-            Case RV.v2100, RV.v2120, RV.v2180
-                picSaw.Visible = True
-                TableLayoutPanel12.Visible = True
-                TableLayoutPanel9.Visible = True
-                TableLayoutPanel2.Enabled = True
-                btnHomeSaw.Visible = True   'show home miter button
-                btnHomeDrills.Visible = True  'show home drills button
-                TableLayoutPanel8.RowStyles(3).Height = 0
-                lblDoublePosZZLabel.Visible = 0
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-
                 '21P0190
-            Case RV.v2220, RV.v2290, RV.v2350
-                picSaw.Visible = True
-                TableLayoutPanel12.Visible = True
-                TableLayoutPanel9.Visible = True
-                TableLayoutPanel2.Enabled = True
-                btnHomeSaw.Visible = True   'show home miter button
-                btnHomeDrills.Visible = True  'show home drills button
-
-                TableLayoutPanel8.RowStyles(3).SizeType = SizeType.Percent
-                TableLayoutPanel8.RowStyles(3).Height = 0
-                lblDoublePosZZLabel.Visible = 0
-
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-
-                If FEED_LEFT_TO_RIGHT Then
-                    picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-            Case RV.v2060, RV.v2070, RV.v2080, RV.v2090, RV.v2200, RV.v2240
-                picSaw.Visible = False
-                TableLayoutPanel12.Visible = False
-                TableLayoutPanel9.Visible = False
-                TableLayoutPanel2.Enabled = True
-                btnHomeSaw.Visible = False
-                btnHomeDrills.Visible = True  'show home drills button
-                TableLayoutPanel8.RowStyles(3).Height = 0
-                lblDoublePosZZLabel.Visible = 0
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-                TableLayoutPanel10.Visible = 0
-
             Case RV.v1400
                 picSaw.Visible = True
                 TableLayoutPanel12.Visible = True
@@ -118,122 +66,7 @@ Partial Class ctlJogAxis1400
                 btnDoubleNeg.Visible = 0
                 btnDoublePos.Visible = 0
 
-            Case RV.v2010, RV.v2260, RV.v2300
-                picSaw.Visible = True
-                TableLayoutPanel12.Visible = True
-                TableLayoutPanel9.Visible = True
-                TableLayoutPanel2.Enabled = False
-                btnHomeSaw.Visible = True   'show home miter button
-                btnHomeDrills.Visible = False   'hide home drills button
-                If FEED_LEFT_TO_RIGHT Then
-                    picSaw.Image = My.Resources.RF145_500_L       'RF145 500L image
-                Else
-                    picSaw.Image = My.Resources.RF145_500_R
-                End If
-                lblDoublePosZZLabel.Visible = 0
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-                TableLayoutPanel8.RowStyles(3).Height = 0
-
-
                 '3P0115
-            Case RV.v2341
-                picSaw.Visible = True
-                TableLayoutPanel12.Visible = True
-                TableLayoutPanel9.Visible = True
-                TableLayoutPanel2.Enabled = True
-                btnHomeSaw.Visible = True   'show home miter button
-                btnHomeDrills.Visible = True   'show home drills button
-
-                TableLayoutPanel8.RowStyles(3).SizeType = SizeType.Percent
-                TableLayoutPanel8.RowStyles(3).Height = 0
-                lblDoublePosZZLabel.Visible = 0
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-                btnBack.Visible = 0
-
-                If FEED_LEFT_TO_RIGHT Then
-                    picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-                lblStroke.BackColor = Color.Green
-                lblStroke.Text = "Z"
-                btnBevelSaw.Enabled = True
-
-
-            Case RV.v2280
-
-                picSaw.Visible = True
-                TableLayoutPanel12.Visible = True
-                TableLayoutPanel9.Visible = True
-                TableLayoutPanel2.Enabled = True
-                btnHomeSaw.Visible = True   'show home miter button
-                btnHomeDrills.Visible = True   'show home drills button
-
-                TableLayoutPanel8.RowStyles(3).SizeType = SizeType.Percent
-                TableLayoutPanel8.RowStyles(3).Height = 0
-                lblDoublePosZZLabel.Visible = 0
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-                btnBack.Visible = 1
-
-                If FEED_LEFT_TO_RIGHT Then
-                    picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-                lblStroke.BackColor = Color.Green
-                lblStroke.Text = "Z"
-                btnBevelSaw.Enabled = True
-
-            Case RV.v2380, RV.v2680
-                picSaw.Visible = True
-                TableLayoutPanel12.Visible = True
-                TableLayoutPanel9.Visible = True
-                TableLayoutPanel2.Enabled = False
-
-                If RhinoVersion = RV.v345 Then  'Bevel is outside machine
-                    TableLayoutPanel2.Visible = False
-                    btnBevelSaw.Visible = False
-                End If
-
-
-
-                btnHomeSaw.Visible = True   'show home miter button
-                btnHomeDrills.Visible = False   'hide home drills button
-
-                TableLayoutPanel8.RowStyles(3).SizeType = SizeType.Percent
-                TableLayoutPanel8.RowStyles(3).Height = 0
-                lblDoublePosZZLabel.Visible = 0
-                lblDoublePos.Visible = 0
-                btnDoubleMoveTo.Visible = 0
-                btnDoubleNeg.Visible = 0
-                btnDoublePos.Visible = 0
-                btnBack.Visible = 0
-
-                If FEED_LEFT_TO_RIGHT Then
-                    picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-                lblStroke.BackColor = Color.Green
-                lblStroke.Text = "Z"
-
-                ' The bevel button is enabled only when a bevel axis exists.
-                If mBevel <> -1 Then
-                    btnBevelSaw.Enabled = True
-                End If
-
         End Select
         lblYPos.Enabled = True
         Label3.BackColor = Color.Red
@@ -723,7 +556,7 @@ errHandler:
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.frmMainMenu, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 
 #End Region

@@ -409,7 +409,7 @@ modErr:
             lblGripperPos.Text = frmKeypad.sValue
             ' Targets below GripperOutsidePos turn the gripper V clamp on before the move starts.
             If frmKeypad.sValue < GripperOutsidePos Then
-                Call Turn_On_GripperVClamp()
+                Call Yas1.Turn_On_GripperVClamp()
             End If
             'SMMove and check stop condition or halt condition
             Yas1.SMMove(Val(frmKeypad.sValue), mGripper, False)
@@ -424,7 +424,7 @@ modErr:
             End If
             'If no Stop and no Halt then turn off Gripper Vclamp
             If Yas1.SMPosition(mGripper, False) >= GripperOutsidePos Then
-                Turn_Off_GripperVClamp()
+                Yas1.Turn_Off_GripperVClamp()
             End If
         End If
 

@@ -495,8 +495,8 @@ IgnoreAll:
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ' Leaves this screen for the saw controls screen.
-        ShowScreen(ShowScreenTypes.ctlJogCut2_SawControls, True, True, True)
+        ' Leaves this screen for the machine setup menu.
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
 
 End Class

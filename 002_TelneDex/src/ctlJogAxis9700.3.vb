@@ -53,7 +53,7 @@ Partial Public Class ctlJogAxis9700
                 Me.btnHomeSaw.Visible = True
                 Me.btnHomeDrills.Visible = True
                 Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-            Case RV.v9600FS, RV.v9700x2, RV.v9950
+            Case RV.v9600FS
                 picSaw.Visible = True
                 Me.TableLayoutPanel12.Visible = True
                 Me.TableLayoutPanel9.Visible = True
@@ -70,117 +70,7 @@ Partial Public Class ctlJogAxis9700
                 Else
                     Me.picSaw.Image = My.Resources.RF345_500_R2
                 End If
-            ' These models have no saw, so the saw picture, panels 12 and 9 and Home Saw are
-            ' hidden, while drill homing stays available.
-            Case RV.v8600, RV.v8700, RV.v8750, RV.v8800, RV.v9500, RV.v9850
-                Me.picSaw.Visible = False
-                Me.TableLayoutPanel12.Visible = False
-                Me.TableLayoutPanel9.Visible = False
-                Me.TableLayoutPanel2.Enabled = True
-                Me.btnHomeSaw.Visible = False
-                Me.btnHomeDrills.Visible = True
-                Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-            Case RV.v30
-                Me.picSaw.Visible = True
-                Me.TableLayoutPanel12.Visible = True
-                Me.TableLayoutPanel9.Visible = True
-                Me.TableLayoutPanel2.Enabled = False
-                Me.btnHomeSaw.Visible = True
-                Me.btnHomeDrills.Visible = False
-                Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-            Case RV.v60, RV.v9600x2, RV.v99x2
-                Me.picSaw.Visible = True
-                Me.TableLayoutPanel12.Visible = True
-                Me.TableLayoutPanel9.Visible = True
-                Me.TableLayoutPanel2.Enabled = False
-                Me.btnHomeSaw.Visible = True
-                Me.btnHomeDrills.Visible = False
-
-                If FEED_LEFT_TO_RIGHT Then
-                    Me.picSaw.Image = My.Resources.RF145_500_L
-                Else
-                    Me.picSaw.Image = My.Resources.RF145_500_R
-                End If
-                Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-            Case RV.v9700L3
-                Me.picSaw.Visible = True
-                Me.TableLayoutPanel12.Visible = True
-                Me.TableLayoutPanel9.Visible = True
-                Me.TableLayoutPanel2.Enabled = True
-                Me.btnHomeSaw.Visible = True
-                Me.btnHomeDrills.Visible = True
-                Me.TableLayoutPanel8.RowStyles.Item(3).SizeType = SizeType.Percent
-                Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-                Me.btnBack.Visible = False
-
-                If FEED_LEFT_TO_RIGHT Then
-                    Me.picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    Me.picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-                Me.lblStroke.BackColor = System.Drawing.Color.Green
-                Me.lblStroke.Text = "Z"
-                Me.lblStrokeBevel.BackColor = System.Drawing.Color.Green
-                Me.lblStrokeBevel.Text = "Z"
-            Case RV.v9400
-                Me.picSaw.Visible = True
-                Me.TableLayoutPanel12.Visible = True
-                Me.TableLayoutPanel9.Visible = True
-                Me.TableLayoutPanel2.Enabled = True
-                Me.btnHomeSaw.Visible = True
-                Me.btnHomeDrills.Visible = True
-                Me.TableLayoutPanel8.RowStyles.Item(3).SizeType = SizeType.Percent
-                Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-                Me.btnBack.Visible = True
-
-                If FEED_LEFT_TO_RIGHT Then
-                    Me.picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    Me.picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-                Me.lblStroke.BackColor = System.Drawing.Color.Green
-                Me.lblStroke.Text = "Z"
-                Me.lblStrokeBevel.BackColor = System.Drawing.Color.Green
-                Me.lblStrokeBevel.Text = "Z"
-
-            Case RV.v9950FS
-                Me.picSaw.Visible = True
-                Me.TableLayoutPanel12.Visible = True
-                Me.TableLayoutPanel9.Visible = True
-                Me.TableLayoutPanel2.Enabled = False
-                Me.btnHomeSaw.Visible = True
-                Me.btnHomeDrills.Visible = False
-                Me.TableLayoutPanel8.RowStyles.Item(3).SizeType = SizeType.Percent
-                Me.TableLayoutPanel8.RowStyles.Item(3).Height = 0.0#
-                Me.btnBack.Visible = False
-
-                If FEED_LEFT_TO_RIGHT Then
-                    Me.picSaw.Image = My.Resources.RF345_500_L2
-                Else
-                    Me.picSaw.Image = My.Resources.RF345_500_R2
-                End If
-
-                Me.lblStroke.BackColor = System.Drawing.Color.Green
-                Me.lblStroke.Text = "Z"
-                Me.lblStrokeBevel.BackColor = System.Drawing.Color.Green
-                Me.lblStrokeBevel.Text = "Z"
-
-            ' These models always lose the Bevel tab, whatever mBevel holds.
-            Case RV.v9700x4, RV.v9400x2
-                Me.TabControl1.TabPages.Remove(Me.tabBevel)
-                If Not RhinoVersion = RV.v9600FS Then
-                    Me.TableLayoutPanel6.RowStyles.Item(1).SizeType = SizeType.Percent
-                    Me.TableLayoutPanel6.RowStyles.Item(1).Height = 0.0#
-                End If
-            Case RV.v9700_80, RV.v9700x3
-                If Not RhinoVersion = RV.v9700FS Then
-                    Me.TableLayoutPanel6.RowStyles.Item(1).SizeType = SizeType.Percent
-                    Me.TableLayoutPanel6.RowStyles.Item(1).Height = 0.0#
-                End If
-            ' 9300x2 and any version not listed keep the layout from the designer.
-            Case RV.v9300x2
+            ' Any version not listed keeps the layout from the designer.
         End Select
 
         ' A motor index of -1 means the motor is absent, so its tab is removed. This runs after

@@ -398,6 +398,6 @@ Err_Renamed:
         Resume
     End Sub
     Private Sub btnMainMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ShowScreen(ShowScreenTypes.ALIGNMENT, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
     End Sub
 End Class

@@ -487,8 +487,8 @@ Err:
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ' Leaving this panel returns to the jog motor screen.
-        ShowScreen(ShowScreenTypes.JOG_MOTOR_SCREEN, True, True, True)
+        ' Leaving this panel returns to the machine setup menu.
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, True, True)
     End Sub
 
     Private Sub btnHomeRollers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomeRollers.Click

@@ -131,7 +131,7 @@ ErrorHandler:
             ' is set.
             If frmKeypad.sValue < GripperOutsidePos Then
                 'Outside of the machine
-                Turn_On_GripperVClamp()
+                Yas1.Turn_On_GripperVClamp()
                 If bHasMiter Then
                     Yas1.TurnOnOutput(BACKFENCE_STOPPER)
                 End If
@@ -152,7 +152,7 @@ ErrorHandler:
             ' the keyed target. The clamp and stopper are switched off only at or beyond
             ' GripperOutsidePos.
             If Yas1.SMPosition(mGripper) >= GripperOutsidePos Then
-                Turn_Off_GripperVClamp()
+                Yas1.Turn_Off_GripperVClamp()
                 If bHasMiter Then
                     Yas1.TurnOffOutput(BACKFENCE_STOPPER)
                 End If

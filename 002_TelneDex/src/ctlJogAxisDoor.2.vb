@@ -4,6 +4,7 @@ Partial Public Class ctlJogAxisDoor
     Inherits BaseUC
 
     Private Sub ctlJogAxisDoor_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+        CurctlJogAxisDoor = Me
         LoadScreen()
     End Sub
     Public Sub LoadScreen()
@@ -191,7 +192,164 @@ Partial Public Class ctlJogAxisDoor
 
     End Sub
     Private Sub btnExit_Click(sender As Object, e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.Main, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
+    End Sub
+
+    Private Sub btnTopXmove_Click(sender As Object, e As EventArgs) Handles btnTopXmove.Click
+        MoveAxisTo(btnTopXmove, lblTopXpos, mTX)
+    End Sub
+
+    Private Sub btnTopYmove_Click(sender As Object, e As EventArgs) Handles btnTopYmove.Click
+        MoveAxisTo(btnTopYmove, lblTopYpos, mTY)
+    End Sub
+
+    Private Sub btnTopZmove_Click(sender As Object, e As EventArgs) Handles btnTopZmove.Click
+        MoveAxisTo(btnTopZmove, lblTopZpos, mTZ)
+    End Sub
+
+    Private Sub btnBackXmove_Click(sender As Object, e As EventArgs) Handles btnBackXmove.Click
+        MoveAxisTo(btnBackXmove, lblBackXpos, mBackX)
+    End Sub
+
+    Private Sub btnBackYmove_Click(sender As Object, e As EventArgs) Handles btnBackYmove.Click
+        MoveAxisTo(btnBackYmove, lblBackYpos, mBackY)
+    End Sub
+
+    Private Sub btnBackZmove_Click(sender As Object, e As EventArgs) Handles btnBackZmove.Click
+        MoveAxisTo(btnBackZmove, lblBackZpos, mBackZ)
+    End Sub
+
+    Private Sub btnBotXmove_Click(sender As Object, e As EventArgs) Handles btnBotXmove.Click
+        MoveAxisTo(btnBotXmove, lblBotXpos, mBX)
+    End Sub
+
+    Private Sub btnBotYmove_Click(sender As Object, e As EventArgs) Handles btnBotYmove.Click
+        MoveAxisTo(btnBotYmove, lblBotYpos, mBY)
+    End Sub
+
+    Private Sub btnBotZmove_Click(sender As Object, e As EventArgs) Handles btnBotZmove.Click
+        MoveAxisTo(btnBotZmove, lblBotZpos, mBZ)
+    End Sub
+
+    Private Sub btnPusherMove_Click(sender As Object, e As EventArgs) Handles btnPusherMove.Click
+        MoveAxisTo(btnPusherMove, lblPusherPos, mPusher)
+    End Sub
+
+    Private Sub btnRoller1Move_Click(sender As Object, e As EventArgs) Handles btnRoller1Move.Click
+        MoveAxisTo(btnRoller1Move, lblRoller1Pos, mRoller1)
+    End Sub
+
+    Private Sub btnRoller2Move_Click(sender As Object, e As EventArgs) Handles btnRoller2Move.Click
+        MoveAxisTo(btnRoller2Move, lblRoller2Pos, mRoller2)
+    End Sub
+
+    Private Sub btnRoller3Move_Click(sender As Object, e As EventArgs) Handles btnRoller3Move.Click
+        MoveAxisTo(btnRoller3Move, lblRoller3Pos, mRoller3)
+    End Sub
+
+    Private Sub btnRoller4Move_Click(sender As Object, e As EventArgs) Handles btnRoller4Move.Click
+        MoveAxisTo(btnRoller4Move, lblRoller4Pos, mRoller4)
+    End Sub
+
+    Private Sub btnHomePusher_Click(sender As Object, e As EventArgs) Handles btnHomePusher.Click
+        HomeAxes(btnHomePusher, mPusher)
+    End Sub
+
+    ''' <summary>
+    ''' The Z axes are homed first so the drills are clear of the part before X and Y move.
+    ''' </summary>
+    Private Sub btnHomeDrills_Click(sender As Object, e As EventArgs) Handles btnHomeDrills.Click
+        HomeAxes(btnHomeDrills, mTZ, mBackZ, mBZ, mTX, mBackX, mBX, mTY, mBackY, mBY)
+    End Sub
+
+    Private Sub btnHomeRollers_Click(sender As Object, e As EventArgs) Handles btnHomeRollers.Click
+        HomeAxes(btnHomeRollers, mRoller1, mRoller2, mRoller3, mRoller4)
+    End Sub
+
+    ''' <summary>
+    ''' The jog handlers read the velocity boxes through Val, so the keypad entry is stored as
+    ''' typed.
+    ''' </summary>
+    Private Sub SetVelocity(btn As Button, txtVelocity As TextBox)
+        On Error GoTo Err
+        btn.Enabled = False
+        frmKeypad.sValue = txtVelocity.Text
+        frmKeypad.bPassCode = False
+        frmKeypad.ShowDialog()
+        txtVelocity.Text = frmKeypad.sValue
+        btn.Enabled = True
+        Exit Sub
+Err:
+        SafelyDisplayError(Err.Description, "")
+        btn.Enabled = True
+    End Sub
+
+    Private Sub btnDrillVelocity_Click(sender As Object, e As EventArgs) Handles btnDrillVelocity.Click
+        SetVelocity(btnDrillVelocity, txtDrillVelocity)
+    End Sub
+
+    Private Sub btnPusherVelocity_Click(sender As Object, e As EventArgs) Handles btnPusherVelocity.Click
+        SetVelocity(btnPusherVelocity, txtPusherVelocity)
+    End Sub
+
+    Private Sub btnRollerVelocity_Click(sender As Object, e As EventArgs) Handles btnRollerVelocity.Click
+        SetVelocity(btnRollerVelocity, txtRollerVelocity)
+    End Sub
+    ''' <summary>
+    ''' Opens the keypad at the shown position and moves the motor to the entered value, as
+    ''' btnStrokeMove does for the stroke.
+    ''' </summary>
+    Private Sub MoveAxisTo(btn As Button, txtPos As Control, Motor As Integer)
+        btn.Enabled = False
+        If SystemHalt Then SystemHalt = False
+        On Error GoTo errHandler
+
+        With frmKeypad
+            .sValue = txtPos.Text
+            .bPassCode = False
+            .ShowDialog()
+        End With 'frmKeypad
+        If frmKeypad.sValue <> txtPos.Text Then
+            txtPos.Text = frmKeypad.sValue
+            Yas1.SMMove(CSng(Val(frmKeypad.sValue)), Motor)
+            If Stop_Button(0) Then
+            ElseIf SystemHalt Then 'Any Motion Stops with System Halt TRUE
+                SystemHalt = False
+            End If
+        End If
+
+        btn.Enabled = True
+        Exit Sub
+errHandler:
+        SafelyDisplayError(Err.Description)
+        btn.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Homes the given motors one after another (a motor of -1 is not fitted and is skipped);
+    ''' a stop ends the sequence.
+    ''' </summary>
+    Private Sub HomeAxes(btn As Button, ParamArray Motors() As Integer)
+        On Error GoTo errHandler
+        btn.Enabled = False
+        Me.Enabled = False
+        frmMain.Cursor = Cursors.WaitCursor
+        For Each Motor As Integer In Motors
+            If Motor <> -1 Then
+                If SystemHalt Then SystemHalt = False
+                Yas1.SMHome(Motor)
+                If Stop_Button(0) Then Exit For
+            End If
+        Next
+        Me.Enabled = True
+        btn.Enabled = True
+        frmMain.Cursor = Cursors.Default
+        Exit Sub
+errHandler:
+        SafelyDisplayError(Err.Description)
+        Me.Enabled = True
+        btn.Enabled = True
+        frmMain.Cursor = Cursors.Default
     End Sub
 
 End Class

@@ -288,7 +288,7 @@ Err_Handler:
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.HOME, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 
 End Class

@@ -19,7 +19,7 @@ Public Class ctlMachineSetupMenu
     ''' </summary>
     Private Sub btnCalibratePlunger_Click(sender As System.Object, e As System.EventArgs) Handles btnCalibrate.Click
         ' radical 2160 has calibrate machine as first option
-        If bHasDrills = False And RhinoVersion <> RV.V545_2 And RhinoVersion <> RV.V145_Sigma7CW Then
+        If bHasDrills = False And RhinoVersion <> RV.V545_2 And RhinoVersion <> RV.v145_Sigma7 Then
             'tps3000 - old handle
             ShowScreen(ShowScreenTypes.oldcalibrateplunger, True, False, True)
         Else
@@ -78,7 +78,7 @@ Public Class ctlMachineSetupMenu
                 btnChangeSawBlade.Enabled = True
                 btnCalibrate.Enabled = False
                 btnFABTest.Enabled = False
-            Case RV.V435, RV.V60245_2020, RV.V145_Sigma7CW
+            Case RV.V435, RV.V60245_2020, RV.v145_Sigma7
                 btnChangeSawBlade.Enabled = True
                 btnCalibrate.Enabled = True
                 btnFABTest.Enabled = False

@@ -235,41 +235,7 @@ Inherits BaseUC
 
         EngineProcess(0) = 0
 
-        ' Lead image: from 45 up to but not including 90 shows L135, exactly 90 shows A90, and
-        ' above 90 up to 135 shows L45. The sloped images are set only for right-to-left feed.
-        ' Angles outside 45–135 keep whatever image the box already had.
-        Select Case True
-            Case Val(txtLAngle.Text) >= 45 And Val(txtLAngle.Text) < 90
-                If FEED_LEFT_TO_RIGHT = True Then
-                Else
-                    picLead.Image = My.Resources.L135
-                End If
-
-            Case Val(txtLAngle.Text) = 90
-                picLead.Image = My.Resources.A90
-            Case Val(txtLAngle.Text) > 90 And Val(txtLAngle.Text) <= 135
-                If FEED_LEFT_TO_RIGHT = True Then
-                Else
-                    picLead.Image = My.Resources.L45
-                End If
-        End Select
-        ' The trail image follows the same ranges, but its sloped images are set only for
-        ' left-to-right feed. With the 90° defaults both boxes show A90.
-        Select Case True
-            Case Val(txtTAngle.Text) >= 45 And Val(txtTAngle.Text) < 90
-                If FEED_LEFT_TO_RIGHT = True Then
-                    picTrail.Image = My.Resources.L135
-                Else
-                End If
-
-            Case Val(txtTAngle.Text) = 90
-                picTrail.Image = My.Resources.A90
-            Case Val(txtTAngle.Text) > 90 And Val(txtTAngle.Text) <= 135
-                If FEED_LEFT_TO_RIGHT = True Then
-                    picTrail.Image = My.Resources.L45
-                Else
-                End If
-        End Select
+        SetAngleImages()
 
         ' These models replace the angle-based choice with fixed L45/L135 images and turn one of
         ' them 180° according to feed direction.
@@ -327,49 +293,7 @@ Inherits BaseUC
         ' Each model group sets its own visibility, enabling, saw feed label and default feed
         ' value. Models not listed keep the controls as they are.
         Select Case RhinoVersion
-            Case RV.Pacific, RV.PacificSigma7, RV.v410PAC, RV.v420PAC, RV.v425, RV.v545_2Pac, RV.PacificSigma7XPT, _
-                 RV.v545Sigma7XPT
-                Panel10.Visible = True
-                picDie2.Visible = True
-                optBevel.Visible = False
-                optMiter.Visible = True
-                panFenceSideLabel2.Visible = True
-                btnLeadAngle.Enabled = True
-                btnTrailAngle.Enabled = True
-                txtLAngle.Enabled = True
-                txtTAngle.Enabled = True
-                txtAngle.Enabled = True
-                btnClear.Visible = False
-                txtBarcode.Visible = False
-                btnSquareFeed.Text = "SAW FEED"
-                txtSquareFeed.Text = "1"
-            Case RV.M300, RV.v410M300
-                Panel10.Visible = True
-                picDie2.Visible = True
-                optBevel.Visible = True
-                optMiter.Visible = True
-                panFenceSideLabel2.Visible = True
-                btnLeadAngle.Enabled = False
-                btnTrailAngle.Enabled = False
-                txtLAngle.Enabled = False
-                txtTAngle.Enabled = False
-                txtAngle.Enabled = False
-                btnClear.Visible = False
-                txtBarcode.Visible = False
-                btnSquareFeed.Text = "SAW FEED"
-                txtSquareFeed.Text = "1"
-                txtPart.Text = "Ashford"
-                If RhinoVersion = RV.v645 Then
-                    txtPart.Text = "SAMPLE PART"
-                End If
-
-                ' SelectedPart is set from the part name just before UpdatePartParam runs; a False
-                ' result changes nothing here.
-                SelectedPart = txtPart.Text
-
-                If UpdatePartParam() = False Then
-                End If
-            Case RV.v340, RV.v345, RV.v414, RV.v416, RV.v425m, RV.v430m, RV.v425_345_Sigma7, RV.v445_545_415_445_Sigma7
+            Case RV.v345
                 Panel10.Visible = False
                 picDie2.Visible = False
                 optBevel.Visible = False
@@ -400,7 +324,7 @@ Inherits BaseUC
                 btnSquareFeed.Text = "SAW HEIGHT"
                 txtSquareFeed.Text = "1"
                 Panel8.Visible = False
-            Case RV.v214, RV.v645, RV.v545, RV.v545Sigma7XPT_miter, RV.PacificSigma7XPT_miter
+            Case RV.v214, RV.v645, RV.v545
                 Panel10.Visible = True
                 picDie2.Visible = True
                 optBevel.Visible = False
@@ -417,55 +341,6 @@ Inherits BaseUC
                 txtSquareFeed.Text = "3"
                 lblRecut.Visible = True
                 tsRecut.Visible = True
-            Case RV.v310MTR2, RV.v310mtr
-                TableLayoutPanel8.Visible = False
-                TableLayoutPanel10.Visible = False
-                TableLayoutPanelLead.Visible = False
-                TableLayoutPanelTrail.Visible = False
-                picLead.Visible = False
-                picTrail.Visible = False
-                Panel1.Visible = False
-            Case RV.v320, RV.v525
-                Panel10.Visible = False
-                picDie2.Visible = False
-                optBevel.Visible = False
-                optMiter.Visible = False
-                panFenceSideLabel2.Visible = False
-                btnLeadAngle.Enabled = False
-                btnTrailAngle.Enabled = False
-                txtLAngle.Enabled = False
-                txtTAngle.Enabled = False
-                txtAngle.Enabled = False
-                btnClear.Visible = False
-                txtBarcode.Visible = False
-                btnSquareFeed.Visible = False
-                txtSquareFeed.Visible = False
-                Label9.Visible = False
-                toggleOil.Visible = False
-                TableLayoutPanel5.Visible = False
-                TableLayoutPanel9.Visible = False
-            Case RV.v371Sigma7, RV.v371M400, _
-                RV.v425_Quantam, RV.v371M400_2, RV.v425_2
-                Panel10.Visible = True
-                picDie2.Visible = True
-                optBevel.Visible = True
-                optMiter.Visible = True
-                Panel8.Visible = False
-                panFenceSideLabel2.Visible = True
-                btnLeadAngle.Enabled = True
-                btnTrailAngle.Enabled = True
-                txtLAngle.Enabled = True
-                txtTAngle.Enabled = True
-                txtAngle.Enabled = True
-                btnClear.Visible = False
-                txtBarcode.Visible = False
-                btnSquareFeed.Text = "SAW FEED"
-                txtSquareFeed.Text = "1"
-                cboLeadType.Enabled = True
-                cboTrailType.Enabled = True
-                btnBevelFeed.Visible = True
-                txtBevelFeed.Visible = True
-
         End Select
 
         ' -1 means no miter axis, so the cut step field is hidden.
@@ -672,6 +547,47 @@ ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
+    End Sub
+
+    ''' <summary>
+    ''' Shows the lead and trail angle pictures for the angles in the angle boxes.
+    ''' </summary>
+    Public Sub SetAngleImages()
+        ' Lead image: from 45 up to but not including 90 shows L135, exactly 90 shows A90, and
+        ' above 90 up to 135 shows L45. The sloped images are set only for right-to-left feed.
+        ' Angles outside 45–135 keep whatever image the box already had.
+        Select Case True
+            Case Val(txtLAngle.Text) >= 45 And Val(txtLAngle.Text) < 90
+                If FEED_LEFT_TO_RIGHT = True Then
+                Else
+                    picLead.Image = My.Resources.L135
+                End If
+
+            Case Val(txtLAngle.Text) = 90
+                picLead.Image = My.Resources.A90
+            Case Val(txtLAngle.Text) > 90 And Val(txtLAngle.Text) <= 135
+                If FEED_LEFT_TO_RIGHT = True Then
+                Else
+                    picLead.Image = My.Resources.L45
+                End If
+        End Select
+        ' The trail image follows the same ranges, but its sloped images are set only for
+        ' left-to-right feed. With the 90° defaults both boxes show A90.
+        Select Case True
+            Case Val(txtTAngle.Text) >= 45 And Val(txtTAngle.Text) < 90
+                If FEED_LEFT_TO_RIGHT = True Then
+                    picTrail.Image = My.Resources.L135
+                Else
+                End If
+
+            Case Val(txtTAngle.Text) = 90
+                picTrail.Image = My.Resources.A90
+            Case Val(txtTAngle.Text) > 90 And Val(txtTAngle.Text) <= 135
+                If FEED_LEFT_TO_RIGHT = True Then
+                    picTrail.Image = My.Resources.L45
+                Else
+                End If
+        End Select
     End Sub
 
 End Class

@@ -44,7 +44,7 @@ PROC_ERR:
 
     Private Sub btnSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelect.Click
         SelectPartBool = True
-        ShowScreen(ShowScreenTypes.SelectPart_17, True, False, True)
+        ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
     End Sub
 
     ''' <summary>
@@ -128,17 +128,17 @@ PROC_ERR:
     End Function
 
     Private Sub ctlBackButton1_MouseClickCustom(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlBackButton1.MouseClickCustom
-        ShowScreen(ShowScreenTypes.MainMenu_1, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         ctlBackButton1.CancelMouseClick = True
     End Sub
     Private Sub ctlMainMenuButton1_MouseClickCustom(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlMainMenuButton1.MouseClickCustom
-        ShowScreen(ShowScreenTypes.MainMenu_1, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         ctlMainMenuButton1.CancelMouseClick = True
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
 
-        ShowScreen(ShowScreenTypes.MainMenu_1, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
 
     End Sub
 

@@ -24,7 +24,7 @@ Public Class ctlManualCuttingStop
         'THE MACHINE MUST BE LOADED BASED ON THE 'SPECIFIED STOCK LENGTH, NOT THE RT STOP!
         'PREVENTS ZERO LENGTH PARTS THAT CAN BE MADE INTO SHORTER LENGTH!
         sglStockLen = CSng(Val(txtStkLen.Text) + Backup)
-        LoadMachine(sglStockLen, txtStkLen.Text, False)
+        LOAD_MACHINE(sglStockLen, txtStkLen.Text, False)
 
         ' CInt rounds the stock length to a whole number before the positions are derived, so
         ' 100.4 becomes 100.

@@ -462,6 +462,6 @@ ErrorHandler:
     End Sub
     Private Sub btnExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExit.Click
         ScreenStack.Clear()
-        ShowScreen(ShowScreenTypes.frmMain, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
     End Sub
 End Class

@@ -319,7 +319,7 @@ errhandler:
 
         Me.Enabled = True
 
-        ShowScreen(ShowScreenTypes.MergeFormat, True, False, True)
+        ShowScreen(ShowScreenTypes.MergeFileFormatNew, True, False, True)
 
         Exit Sub
 errhandler:

@@ -22,7 +22,7 @@ Partial Public Class ctlPartsLibrary
             Next
         End With
     End Sub
-    Private Sub fg1_AfterAddRow(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fg1_AfterAddRow(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg1.AfterAddRow
         On Error GoTo PROC_ERR
 
         ' New rows start with OIL on, and UseUnloader follows OffloaderSystem.
@@ -44,7 +44,7 @@ PROC_ERR:
         Resume PROC_EXIT
     End Sub
 
-    Private Sub fg1_AfterEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fg1_AfterEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg1.AfterEdit
         On Error GoTo PROC_ERR
 
         ' Only the second-to-last grid row is checked here. A blank part name there keeps the
@@ -96,11 +96,11 @@ PROC_ERR:
         Resume PROC_EXIT
     End Sub
 
-    Private Sub fg1_AfterSort(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.SortColEventArgs)
+    Private Sub fg1_AfterSort(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.SortColEventArgs) Handles fg1.AfterSort
         MakeCellsYellow()
     End Sub
 
-    Private Sub fg1_RowColChange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fg1_RowColChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fg1.RowColChange
         On Error GoTo PROC_ERR
 
         Dim Ret As String
@@ -132,12 +132,9 @@ PROC_ERR:
             ' handle on the file that rotate and mirror later delete and rename.
             Dim fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & PartName & ".jpg")
             Dim img As Image
-            Try
-                img = Bitmap.FromStream(fs)
-                fs.Close()
-            Finally
-                If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
-            End Try
+            img = Bitmap.FromStream(fs)
+            fs.Close()
+            If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
             picDie.Image = img
         Else
             picDie.Image = Nothing
@@ -166,7 +163,7 @@ PROC_ERR:
         SafelyDisplayError(Err.Description, "")
         Resume PROC_EXIT
     End Sub
-    Private Sub btnRotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRotate.Click
         On Error GoTo PROC_ERR
 
         picDie.SizeMode = PictureBoxSizeMode.AutoSize
@@ -190,11 +187,8 @@ PROC_ERR:
 
         Dim fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
         Dim img As Image
-        Try
-            img = Bitmap.FromStream(fs)
-        Finally
-            If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
-        End Try
+        img = Bitmap.FromStream(fs)
+        If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
         picDie.Image = img
         My.Application.DoEvents()
 
@@ -205,7 +199,7 @@ PROC_ERR:
         SafelyDisplayError(Err.Description, "")
         Resume PROC_EXIT
     End Sub
-    Private Sub btnMirror_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMirror_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMirror.Click
         On Error GoTo PROC_ERR
 
         If picDie.Image Is Nothing Then Exit Sub
@@ -224,12 +218,9 @@ PROC_ERR:
 
         Dim fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
         Dim img As Image
-        Try
-            img = Bitmap.FromStream(fs)
-            fs.Close()
-        Finally
-            If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
-        End Try
+        img = Bitmap.FromStream(fs)
+        fs.Close()
+        If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
         picDie.Image = img
         My.Application.DoEvents()
 
@@ -240,18 +231,18 @@ PROC_ERR:
         SafelyDisplayError(Err.Description, "")
         Resume PROC_EXIT
     End Sub
-    Private Sub txtFilter_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtFilter_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFilter.Enter
         'SELECT ALL TEXT!
         txtFilter.SelectAll()
     End Sub
-    Private Sub txtFilter_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtFilter_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFilter.GotFocus
         'SELECT ALL TEXT!
         txtFilter.SelectAll()
     End Sub
-    Private Sub txtFilter_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtFilter_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFilter.Leave
         txtFilter.DeselectAll()
     End Sub
-    Private Sub txtFilter_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtFilter_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFilter.TextChanged
         Dim lRet As Integer
 
 
@@ -269,7 +260,7 @@ PROC_ERR:
             End If
         End With
     End Sub
-    Private Sub txtFilter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtFilter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFilter.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtFilter.Text.Trim = "" Then
                 Exit Sub
@@ -326,7 +317,7 @@ PROC_ERR:
         SafelyDisplayError(Err.Description, "")
         Resume PROC_EXIT
     End Sub
-    Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCopy.Click
         On Error GoTo PROC_ERR
 
         Dim r As DataRow
@@ -405,7 +396,7 @@ PROC_ERR:
         fg1.EndUpdate()
         Resume PROC_EXIT
     End Sub
-    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim r As Integer
 
         'Now delete the ROW FROM THE LIBRARY
@@ -421,7 +412,7 @@ PROC_ERR:
         DataChanged = True
     End Sub
 
-    Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
         btnSelect.Enabled = False
 
         ' The text box holds the PART_NAME of the last current row, so that row is the part
@@ -450,7 +441,7 @@ PROC_ERR:
         btnSelect.Enabled = True
 
         'MOVE INTO CONTROL SELECTION MODE
-        ShowScreen(ShowScreenTypes.ctlControlSelection, True, False, True)
+        ShowScreen(ShowScreenTypes.Back, True, False, True)
     End Sub
 
     Public Sub SetupScreen()

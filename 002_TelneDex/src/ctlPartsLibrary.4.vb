@@ -5,7 +5,7 @@ Partial Public Class ctlPartsLibrary
 	Inherits BaseUC
 
 #Region "Update Button"
-	Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
 		'Check to make sure the Part Name is not blank
 		Dim c As Integer
 		Dim r As Integer
@@ -158,9 +158,9 @@ Partial Public Class ctlPartsLibrary
 				ScreenStack.Push(ShowScreenTypes.Fab3SelectPart)
 				If Not bHasDrills Then
 					RunOptimization()
-					ShowScreen(ShowScreenTypes.Fab4Optimize, True, False, True)
+					ShowScreen(ShowScreenTypes.Fab5PullList, True, False, True)
 				Else
-					ShowScreen(ShowScreenTypes.Fab4CutList, True, False, True)
+					ShowScreen(ShowScreenTypes.Fab4LoadTools, True, False, True)
 				End If
 			Else
 				' When there is no stock entry, a stock row is added on the default stock rack.
@@ -186,7 +186,7 @@ Partial Public Class ctlPartsLibrary
 				dr("QTY") = 999
 				dc.AddRow(dr)
 				dc.UpdateTable()
-				ShowScreen(ShowScreenTypes.Fab1PickStock, True, False, True)
+				ShowScreen(ShowScreenTypes.StockInventory, True, False, True)
 			End If
 			dc.Dispose()
 			dc = Nothing
@@ -204,14 +204,14 @@ Partial Public Class ctlPartsLibrary
 				ScreenStack.Push(ShowScreenTypes.Fab1Job)
 				ScreenStack.Push(ShowScreenTypes.Fab2CutList)
 				ScreenStack.Push(ShowScreenTypes.Fab3SelectPart)
-				ShowScreen(ShowScreenTypes.Fab6DrillPart, True, False, True)
+				ShowScreen(ShowScreenTypes.Fab6FabJob, True, False, True)
 			Else
 				ScreenStack.Clear()
 				ScreenStack.Push(ShowScreenTypes.MainMenu)
 				ScreenStack.Push(ShowScreenTypes.Fab1Job)
 				ScreenStack.Push(ShowScreenTypes.Fab2CutList)
 				ScreenStack.Push(ShowScreenTypes.Fab3SelectPart)
-				ShowScreen(ShowScreenTypes.Fab4CutList, True, False, True)
+				ShowScreen(ShowScreenTypes.Fab4LoadTools, True, False, True)
 			End If
 		End If
 		' Edit tracking is cleared only after a save that ran to the end.
@@ -230,9 +230,9 @@ ERR_Handler:
 #End Region
 
 #Region "Exit Button"
-	Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
 		CheckiFDataChanged()
-		ShowScreen(ShowScreenTypes.GoBack, True, False, True)
+		ShowScreen(ShowScreenTypes.Back, True, False, True)
 	End Sub
 
 	Public Sub CheckiFDataChanged()
@@ -271,7 +271,7 @@ ERR_Handler:
 #End Region
 
 #Region "Add Button"
-	Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
 		bAdd = True
 
 		fg1.Row = fg1.Rows.Count - 1
@@ -326,11 +326,11 @@ ERR_Handler:
 
 	End Sub
 
-	Private Sub fg1_MouseEnter(sender As Object, e As EventArgs)
+	Private Sub fg1_MouseEnter(sender As Object, e As EventArgs) Handles fg1.MouseEnter
 		fg1.Focus()
 	End Sub
 
-	Private Sub fg1_BeforeDeleteRow(ByVal sender As Object, ByVal e As RowColEventArgs)
+	Private Sub fg1_BeforeDeleteRow(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fg1.BeforeDeleteRow
 		On Error GoTo ERR_Handler
 
 		' Row 0 is the header.
@@ -351,11 +351,11 @@ ERR_Handler:
 
 	End Sub
 
-	Private Sub fg1_AfterDeleteRow(ByVal sender As System.Object, ByVal e As RowColEventArgs)
+	Private Sub fg1_AfterDeleteRow(ByVal sender As System.Object, ByVal e As RowColEventArgs) Handles fg1.AfterDeleteRow
 		DataChanged = True
 	End Sub
 
-	Private Sub fg1_Resize(sender As Object, e As EventArgs)
+	Private Sub fg1_Resize(sender As Object, e As EventArgs) Handles fg1.Resize
 		' A missing column is skipped silently. The fractions add up to about 1.6, so at a width
 		' of 1000 the columns take about 1595 and the grid scrolls sideways.
 		On Error Resume Next
@@ -378,7 +378,7 @@ ERR_Handler:
 		End With
 	End Sub
 
-	Private Sub fg1_CellButtonClick(ByVal sender As Object, ByVal e As RowColEventArgs)
+	Private Sub fg1_CellButtonClick(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fg1.CellButtonClick
 		Dim PKey As Integer
 		' A row that has not been saved yet gives key 0.
 		PKey = NullCheckNum(fg1(e.Row, "PKey"), 0)

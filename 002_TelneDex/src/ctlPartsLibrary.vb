@@ -13,6 +13,10 @@ Partial Public Class ctlPartsLibrary
     ''' </summary>
     Private PKeyEdited As New List(Of Integer)
     Private ColumnEdited As New List(Of Integer)
+    ''' <summary>
+    ''' Part to jump to when the library opens (set by the load-tools screen's PARTS LIBRARY button).
+    ''' </summary>
+    Public Shared PullPart As String = ""
 #End Region
 
     ''' <summary>
@@ -20,6 +24,12 @@ Partial Public Class ctlPartsLibrary
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+    End Sub
+
+    Private Sub ctlPartsLibrary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        CurctlPartsLibrary = Me
+        BottomMenu = tlpBottomMenu
+        SetupScreen()
     End Sub
 
     'NOTE: The following procedure is required by the Component Designer

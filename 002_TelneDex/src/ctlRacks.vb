@@ -404,7 +404,7 @@ PROC_ERR:
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         CheckiFDataChanged()
 
-        ShowScreen(ShowScreenTypes.Nesting, True, False, True)
+        ShowScreen(ShowScreenTypes.Back, True, False, True)
 
     End Sub
 

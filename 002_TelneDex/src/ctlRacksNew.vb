@@ -345,7 +345,7 @@ ErrorHandler:
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.scrSettings, True, False, True)
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
     End Sub
 
     Private Sub btnDeleteRack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteRack.Click

@@ -294,7 +294,7 @@ EH:
         FabRun.OrderName = NullCheckStr(myOrders.DT.Rows(0)("NAME"))
         FabRun.IsCustom = False
         FabRun.IsRecut = True
-        ShowScreen(ShowScreenTypes.Run, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
 
 
     End Sub
@@ -306,7 +306,7 @@ EH:
         sWhere = ""
         ScreenStack.Clear()
         ScreenStack.Push(ShowScreenTypes.MainMenu)
-        ShowScreen(ShowScreenTypes.RunList, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, False, True)
     End Sub
 
     Private Sub btnShowUnit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowUnit.Click

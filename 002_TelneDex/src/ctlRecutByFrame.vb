@@ -565,7 +565,7 @@ errhandler:
         ' The order ID is set before the screen opens so the fabrication run opens on the new
         ' order.
         FabRun.OrderID = lNewOrderID
-        ShowScreen(ShowScreenTypes.MPE_ORDER_FAB_RUN, True, False, True)
+        ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
     End Sub
 
     Private Sub CheckForUniformChildren(ByVal currentNode As Node)

@@ -417,7 +417,7 @@ CATCH_EXCEPTION:
 
             ' Returning to the setup screen happens only after validation passes and either
             ' nothing changed or the save ran.
-            ShowScreen(ShowScreenTypes.ctlNurbsSetup, True, True, True)
+            ShowScreen(ShowScreenTypes.CalibrationMenu, True, True, True)
         End If
 
         Me.Enabled = True

@@ -13,7 +13,7 @@ Public Class ctlSecurity
                 MsgBox("PASSKEY HAS NOT BEEN CHANGED", vbOKOnly, "PASSWORD CHANGE FAILED")
             End If
         End If
-        ShowScreen(ShowScreenTypes.Maintenance, True, False, True)
+        ShowScreen(ShowScreenTypes.Back, True, False, True)
         Exit Sub
 L0:
         SafelyDisplayError(Err.Description, "")
@@ -55,6 +55,6 @@ L0:
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        ShowScreen(ShowScreenTypes.Maintenance, True, False, True)
+        ShowScreen(ShowScreenTypes.Back, True, False, True)
     End Sub
 End Class

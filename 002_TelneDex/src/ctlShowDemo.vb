@@ -305,7 +305,7 @@ ErrorHandler:
 
         frmMain.Cursor = Cursors.WaitCursor
         Me.Enabled = False
-        ShowScreen(ShowScreenTypes.SHOW_SCREEN_STARTUP, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
         Exit Sub

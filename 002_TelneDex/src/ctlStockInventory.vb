@@ -593,7 +593,7 @@ ErrorHandler:
         ' Counts rows in the table that match the edited row on all five fields: rack, bin, part,
         ' length and finish. Quotes are doubled for the filter expression, and a null bin or
         ' length is compared as 0.
-        Dim vw = New Data.DataView(dcStock.DT, "RACKNAME = '" & NullCheckStr(fg1.Item(e.Row, "RACKNAME")).Replace("'", "''") & "' AND BINNO = " & NullCheckNum(fg1.Item(e.Row, "BINNO"), 0) & " AND PARTNAME = '" & NullCheckStr(fg1.Item(e.Row, "PARTNAME")).Replace("'", "''") &
+        Dim vw = New DataView(dcStock.DT, "RACKNAME = '" & NullCheckStr(fg1.Item(e.Row, "RACKNAME")).Replace("'", "''") & "' AND BINNO = " & NullCheckNum(fg1.Item(e.Row, "BINNO"), 0) & " AND PARTNAME = '" & NullCheckStr(fg1.Item(e.Row, "PARTNAME")).Replace("'", "''") &
                     "' AND LENGTH = " & NullCheckNum(fg1.Item(e.Row, "LENGTH"), 0) & " AND FINISH = '" & NullCheckStr(fg1.Item(e.Row, "FINISH")).Replace("'", "''") & "'", "PARTNAME", DataViewRowState.CurrentRows)
 
         'if new added line and vw =1 then problem. If vw = 0 then don't worry about it

@@ -212,7 +212,7 @@ Partial Public Class ctlSystemSettings
         ' below is reached instead and this screen stays open.
         Me.Enabled = False
         Me.Visible = False
-        ShowScreen(ShowScreenTypes.SystemMain, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Exit Sub
 ' Any error in the save jumps here with some globals already changed and others not. The machine
 ' keeps the mixed state until the next successful save.
@@ -223,7 +223,7 @@ DbErrorHandler:
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.SystemMain, True, True, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 #End Region
 

@@ -17,7 +17,7 @@ Partial Public Class ctlSystemSettings
             ' The dialog is modal, so this handler blocks until the operator closes it.
             frmTorroLioSettings.ShowDialog()
         Else
-            ShowScreen(ShowScreenTypes.scnMergeFormatting, , , True)
+            ShowScreen(ShowScreenTypes.MergeFileFormat, , , True)
         End If
     End Sub
     ''' <summary>

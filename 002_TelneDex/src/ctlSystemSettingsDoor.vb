@@ -143,7 +143,7 @@ Err_Handler:
         ' stay saved even if that later call fails.
         ExecuteSQL("UPDATE Options SET MeasureTolerance = " & dMeasureTolerance, DataDB)
         Update_defaults()
-        ShowScreen(ShowScreenTypes.DefaultScreen, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
         Exit Sub
 Err_Handler:
         SafelyDisplayError(Err.Description, "")
@@ -216,7 +216,7 @@ Err_Handler:
     End Sub
 
     Private Sub btnMergeFormat_Click(sender As Object, e As EventArgs) Handles btnMergeFormat.Click
-        ShowScreen(ShowScreenTypes.MergeFormat, True, False, True)
+        ShowScreen(ShowScreenTypes.MergeFileFormatNew, True, False, True)
     End Sub
 
     Private Sub btnAdvancedSettings_Click(sender As Object, e As EventArgs) Handles btnAdvancedSettings.Click
@@ -231,6 +231,6 @@ Err_Handler:
     ''' Edits are discarded here, because nothing is copied back to the globals.
     ''' </summary>
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        ShowScreen(ShowScreenTypes.DefaultScreen, True, False, True)
+        ShowScreen(ShowScreenTypes.MainMenu, True, False, True)
     End Sub
 End Class

@@ -148,8 +148,8 @@ ErrorHandler:
         ' SelectToolBool is cleared so the next SetupScreen hides the Select button again.
         SelectedTool = txtToolName.Text
         SelectToolBool = False
-        CurCtlFABTest.UpdateTools()
-        modScreens.ShowScreen(modScreens.ShowScreenTypes.PreviousScreen, True, False, True)
+        CurctlFabTestNew.RefreshDrillList()
+        modScreens.ShowScreen(modScreens.ShowScreenTypes.Back, True, False, True)
     End Sub
     ''' <summary>
     ''' The Select button shows only in pick mode. SelectedTool is emptied so leaving without
@@ -316,7 +316,7 @@ ErrorHandler:
         If modScreens.ScreenStack.ElementAtOrDefault(1) = ShowScreenTypes.Fab4LoadTools Then
             CurctlFab4LoadToolsNew.RefreshToolInfo()
             ScreenStack.Pop()
-            ShowScreen(ShowScreenTypes.DrillLib, True, False, True)
+            ShowScreen(ShowScreenTypes.ToolLibrary, True, False, True)
         End If
 
         DataChanged = False
@@ -327,7 +327,7 @@ ErrorHandler:
 
     Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
         CheckIfDataChanged()
-        modScreens.ShowScreen(modScreens.ShowScreenTypes.PreviousScreen, True, False, True)
+        modScreens.ShowScreen(modScreens.ShowScreenTypes.Back, True, False, True)
     End Sub
 
 

@@ -40,7 +40,7 @@ Public NotInheritable Class frmAboutBox
         Me.lbl6.Text = "UMID: " & UMID
 
         ' The temperature check is offered only for the HyTorc high speed drill.
-        If DrillType = eDrillType.HyTorc_High_Speed_Drill Then
+        If DrillType = 2 Then
             btnCheckDrillTemps.Visible = True
         Else
             btnCheckDrillTemps.Visible = False
@@ -59,9 +59,9 @@ Public NotInheritable Class frmAboutBox
         Dim Diff1 As Single, Diff2 As Single, Diff3 As Single
 
 
-        ControllerIP = "192.168.42.1"
-        Dim Controller2IP As String = "192.168.42.2"
-        Dim Controller3IP As String = "192.168.42.3"
+        ControllerIP = My.Settings.ControllerIPAddress
+        Dim Controller2IP As String = My.Settings.ControllerIPAddress
+        Dim Controller3IP As String = My.Settings.ControllerIPAddress
         Dim Pinger As New Ping
         Dim reply1 As PingReply
         Dim reply2 As PingReply
@@ -124,7 +124,7 @@ ErrHandler:
             frmg.Text = "Machine Inputs"
             ' For the high speed drill, every row is listed, including the HighSpeedSpindleIO
             ' rows.
-            If DrillType = eDrillType.HyTorc_High_Speed_Drill Then
+            If DrillType = 2 Then
                 frmg.sSQL = "SELECT * FROM Inputs WHERE (MachineNumber = " & RhinoVersion & ")" & " ORDER BY InputName"
             Else    'Since the high speed drill uses a vfd, we wont want to enable the vfd enable inputs
                 ' A NULL HighSpeedSpindleIO never equals 0 in SQL, so the filter below would hide
@@ -140,7 +140,7 @@ ErrHandler:
         Using frmg As New frmGrid
 
             frmg.Text = "Machine Outputs"
-            If DrillType = eDrillType.HyTorc_High_Speed_Drill Then
+            If DrillType = 2 Then
                 frmg.sSQL = "SELECT * FROM Outputs WHERE (MachineNumber = " & RhinoVersion & ")" & " ORDER BY OutputName"
             Else    'Since the high speed drill uses a vfd, we wont want to enable the vfd enable outputs
                 ' A NULL HighSpeedSpindleIO never equals 0 in SQL, so the filter below would hide

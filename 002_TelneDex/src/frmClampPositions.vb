@@ -37,138 +37,8 @@ Public Class frmClampPositions
         ' Models not listed fall to Case Else, which hides both tension roller rows but leaves
         ' every distance row enabled.
         Select Case RhinoVersion
-            Case RV.v110_OmegaSquare
-                txtTensionRollerIn.Visible = True
-                btnTensionRollerIn.Visible = True
-                txtTensionRollerOut.Visible = False
-                btnTensionRollerOut.Visible = False
-                gb1.Visible = True
-                Exit Select
-            Case RV.v135_MegaPhi, RV.v175_Trillium1, RV.v320_Trillium2
-                txtTensionRollerIn.Visible = True
-                btnTensionRollerIn.Visible = True
-                btnHFabIn.Enabled = False
-                txtHFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabIn.Enabled = False
-                txtVFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabOut.Enabled = False
-                txtVFabOut.Enabled = False
-                btnBlackSawIn.Enabled = False
-                txtBlackSawIn.Enabled = False
-                btnBlackSawOut.Enabled = False
-                txtBlackSawOut.Enabled = False
-                btnVSawIn.Enabled = False
-                txtVSawIn.Enabled = False
-                btnVSawOut.Enabled = False
-                txtVSawOut.Enabled = False
-                txtTensionRollerOut.Visible = False
-                btnTensionRollerOut.Visible = False
-                Exit Select
-            Case RV.v120_Sigma7_Advantage_Angle, RV.v300_GantryHFab
-                txtTensionRollerIn.Visible = True
-                btnTensionRollerIn.Visible = True
-                txtTensionRollerOut.Visible = True
-                btnTensionRollerOut.Visible = True
-                btnHFabIn.Enabled = False
-                txtHFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabIn.Enabled = False
-                txtVFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabOut.Enabled = False
-                txtVFabOut.Enabled = False
-                btnBlackSawIn.Enabled = False
-                txtBlackSawIn.Enabled = False
-                btnBlackSawOut.Enabled = False
-                txtBlackSawOut.Enabled = False
-                btnVSawIn.Enabled = False
-                txtVSawIn.Enabled = False
-                btnVSawOut.Enabled = False
-                txtVSawOut.Enabled = False
-                Exit Select
-            Case RV.v21_ColorLiteTre
-                ' On this model the tension-roller-in row is relabelled and shows SawToVRollIn in
-                ' place of SawToTensionRollerIn.
-                btnTensionRollerIn.Text = "V Roll In"
-                txtTensionRollerIn.Text = SawToVRollIn
-                txtTensionRollerIn.Visible = True
-                btnTensionRollerIn.Visible = True
-                txtTensionRollerOut.Visible = True
-                btnTensionRollerOut.Visible = True
-                btnTensionRollerIn.Enabled = True
-                txtTensionRollerIn.Enabled = True
-
-                btnHFabIn.Enabled = False
-                txtHFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabIn.Enabled = False
-                txtVFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabOut.Enabled = False
-                txtVFabOut.Enabled = False
-                btnBlackSawIn.Enabled = False
-                txtBlackSawIn.Enabled = False
-                btnBlackSawOut.Enabled = False
-                txtBlackSawOut.Enabled = False
-                btnHSawIn.Enabled = False
-                btnHSawOut.Enabled = False
-                txtHSawIn.Enabled = False
-                txtHSawOut.Enabled = False
-                btnVSawIn.Enabled = True
-                txtVSawIn.Enabled = True
-                btnVSawOut.Enabled = True
-                txtVSawOut.Enabled = True
-            Case RV.v270_MyFab, RV.v75_Trillium
-                txtTensionRollerIn.Visible = False
-                btnTensionRollerIn.Visible = False
-                txtTensionRollerOut.Visible = False
-                btnTensionRollerOut.Visible = False
-                btnHFabIn.Enabled = False
-                txtHFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabIn.Enabled = False
-                txtVFabIn.Enabled = False
-                btnHFabOut.Enabled = False
-                txtHFabOut.Enabled = False
-                btnVFabOut.Enabled = False
-                txtVFabOut.Enabled = False
-                btnBlackSawIn.Enabled = False
-                txtBlackSawIn.Enabled = False
-                btnBlackSawOut.Enabled = False
-                txtBlackSawOut.Enabled = False
-                btnHSawIn.Enabled = False
-                btnHSawOut.Enabled = False
-                txtHSawIn.Enabled = False
-                txtHSawOut.Enabled = False
-                btnVSawIn.Enabled = True
-                txtVSawIn.Enabled = True
-                btnVSawOut.Enabled = True
-                txtVSawOut.Enabled = True
             ' This model hides the saw rows instead of disabling them, and leaves the tension
             ' roller rows at their designer visibility.
-            Case RV.v170_GeminiTrillium
-                btnHSawIn.Visible = False
-                txtHSawIn.Visible = False
-                btnVSawIn.Visible = False
-                txtVSawIn.Visible = False
-                btnHSawOut.Visible = False
-                txtHSawOut.Visible = False
-                btnVSawOut.Visible = False
-                txtVSawOut.Visible = False
-                btnBlackSawIn.Visible = False
-                txtBlackSawIn.Visible = False
-                btnBlackSawOut.Visible = False
-                txtBlackSawOut.Visible = False
-                Exit Select
             Case Else
                 txtTensionRollerIn.Visible = False
                 btnTensionRollerIn.Visible = False
@@ -194,7 +64,7 @@ Public Class frmClampPositions
         SawToVSawIn = txtVSawIn.Text
         SawToVSawOut = txtVSawOut.Text
 
-        If RhinoVersion = RV.v145_Sigma7CW Then
+        If RhinoVersion = RV.v145_Sigma7 Then
             SawToVRollIn = txtTensionRollerIn.Text
         Else
             SawToTensionRollerIn = txtTensionRollerIn.Text

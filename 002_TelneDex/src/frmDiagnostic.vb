@@ -185,7 +185,7 @@ L0:
 
     Private Sub btnFindMax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindMax.Click
         Dim dNewMaxDim As Double
-        Yas1.SMFindPart(iCurrentMotor, Home_Velocity(iCurrentMotor), dNewMaxDim, -1)
+        Yas1.SMFindPartNew(iCurrentMotor, Home_Velocity(iCurrentMotor), dNewMaxDim, -1)
         ' Rounds to two places; for example, 123.456 is saved and shown as 123.46.
         dNewMaxDim = Math.Round(dNewMaxDim, 2)
         ' MaxDim changes and is saved only if the operator confirms.

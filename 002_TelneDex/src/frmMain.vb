@@ -16,6 +16,18 @@ Public Class frmMain
         AddHandler Load, AddressOf frmMain_Load
     End Sub
 
+    ''' <summary>
+    ''' The database and settings are loaded by MyApplication_Startup before this form is made. Here
+    ''' the input blocks are set up, the controllers are connected (Demo when none answers) and the
+    ''' main menu is shown.
+    ''' </summary>
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs)
+        My.Application.SetupInputBlocks()
+        Yas1 = New YASKAWA
+        Yas1.InitializeYaskawa()
+        ShowScreen(ShowScreenTypes.MainMenu)
+    End Sub
+
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Outputs are switched off for every close reason, before the pull list display closes.
         Yas1.TurnOffAllOutput()

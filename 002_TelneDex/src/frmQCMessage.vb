@@ -108,4 +108,25 @@ Partial Public Class frmQCMessage
         End If
     End Sub
 
+    ''' <summary>
+    ''' Keystrokes from a measuring tool or scanner come quickly one after another: they are gathered
+    ''' while ScanTimer runs, and Enter puts a gathered number into the measured box.
+    ''' </summary>
+    Private Sub frmQCMessage_KeyPress(sender As Object, e As KeyPressEventArgs)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+            If ScannedBarcode IsNot Nothing AndAlso IsNumeric(ScannedBarcode) Then
+                dMeasuredValueFromTool = Val(ScannedBarcode)
+                bToolEnter = True
+                txtMeasured.Text = dMeasuredValueFromTool.ToString
+                e.Handled = True
+            End If
+            ScannedBarcode = ""
+            ScanTimer.Enabled = False
+        Else
+            ScannedBarcode &= e.KeyChar
+            ScanTimer.Enabled = False
+            ScanTimer.Enabled = True
+        End If
+    End Sub
+
 End Class

@@ -10,6 +10,9 @@ Friend Class frmServerLogin
     Public bCancelled As Boolean = True 'True means the user cancelled or did not login at startup
     Public bInitialLogin As Boolean = True
     Private bAllowChangeToLocal As Boolean = False
+    ' SQL server list (Chr(250)-separated) and the last user to log in.
+    Private sSQLServerList As String = ""
+    Private sLastLogin As String = ""
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Public Sub New()

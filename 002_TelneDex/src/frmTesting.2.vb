@@ -1,7 +1,7 @@
 Partial Public Class frmTesting
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnHomePusher_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnHomePusher_Click(sender As System.Object, e As System.EventArgs) Handles btnHomePusher.Click
         On Error GoTo BTN_ERROR
         btnHomePusher.Enabled = False
 
@@ -131,7 +131,7 @@ BTN_ERROR:
         Resume
     End Sub
 
-    Private Sub btnHomeSaw_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnHomeSaw_Click(sender As System.Object, e As System.EventArgs) Handles btnHomeSaw.Click
         On Error GoTo BTN_ERROR
         btnHomeSaw.Enabled = False
         ' This disables the whole form, not just the button, so no other test can start while the
@@ -174,7 +174,7 @@ BTN_ERROR:
         Resume
     End Sub
 
-    Private Sub btnHomeDrills_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnHomeDrills_Click(sender As System.Object, e As System.EventArgs) Handles btnHomeDrills.Click
         On Error GoTo BTN_ERROR
 
         Enabled = False
@@ -363,7 +363,7 @@ BTN_ERROR:
         Resume
     End Sub
 
-    Private Sub btnTestPusher_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnTestPusher_Click(sender As System.Object, e As System.EventArgs) Handles btnTestPusher.Click
         Dim i As Integer
         Dim sMsg As String
 

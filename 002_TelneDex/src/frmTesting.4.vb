@@ -5,7 +5,7 @@ Partial Public Class frmTesting
     ''' Front drill test: checks homing, parks every axis, then repeats a full FY, FX and FZ cycle
     ''' as many times as the front quantity asks.
     ''' </summary>
-    Private Sub btnTestFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTestFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestFront.Click
         On Error GoTo Err_Exit
         Dim n As Integer
 
@@ -239,7 +239,7 @@ Err_Exit:
     ''' Bottom drill test: same homing check and parking as the front test, then repeats a BX, BY
     ''' and BZ cycle as many times as the bottom quantity asks.
     ''' </summary>
-    Private Sub btnTestBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTestBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestBottom.Click
         On Error GoTo Err_Exit
         Dim n As Integer
 

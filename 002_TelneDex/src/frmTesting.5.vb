@@ -9,7 +9,7 @@ Partial Public Class frmTesting
     ''' Runs the back-head test: requires homed motors, parks the pusher and the other heads' axes,
     ''' then sweeps back X, Y and Z between their limits for the number of cycles in txtBackQty.
     ''' </summary>
-    Private Sub btnTestBack_Click(sender As Object, e As EventArgs)
+    Private Sub btnTestBack_Click(sender As Object, e As EventArgs) Handles btnTestBack.Click
         ' Any run-time error jumps to ErrorHandler, which restores the button, form and cursor
         ' before showing the error.
         On Error GoTo ErrorHandler

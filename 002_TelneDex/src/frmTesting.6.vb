@@ -10,7 +10,7 @@ Partial Public Class frmTesting
     ''' then makes txtDrillsQty full cycles of end-to-end strokes. The form is disabled and the
     ''' button shows "TESTING..." in red while it runs.
     ''' </summary>
-    Private Sub btnTestAllDrills_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnTestAllDrills_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnTestAllDrills.Click
         ' Any runtime error in the checks, moves or count update jumps to ExceptionHandler, which
         ' puts the button back to grey "TEST ALL DRILLS", re-enables the form and shows the error
         ' text.

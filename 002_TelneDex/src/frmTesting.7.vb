@@ -10,35 +10,6 @@ Partial Public Class frmTesting
 
 	
 	
-	Private Sub frmTesting_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-		
-		Load_Defaults(False)
-		
-		' With test run off, every test flag is reset whatever its toggle shows, so stale skip
-		' options cannot survive into a normal run.
-		If tsTestRun.Checked Then
-            TestSettings.bTestRun = True
-            TestSettings.bAutoStartNextPart = tsAutoStartNextPart.Checked
-            TestSettings.bSkipAutoloader = tsSkipAutoloader.Checked
-            TestSettings.bSkipEjectDrop = tsSkipEjectDrop.Checked
-            TestSettings.bSkipRemovePart = tsSkipRemovePart.Checked
-            TestSettings.bSkipSawStroke = tsSkipSawStroke.Checked
-        Else
-            TestSettings.bTestRun = False
-            TestSettings.bAutoStartNextPart = False
-            TestSettings.bSkipAutoloader = False
-            TestSettings.bSkipEjectDrop = False
-            TestSettings.bSkipRemovePart = False
-            TestSettings.bSkipSawStroke = False
-        End If
-        ' Skip pusher moves is saved on its own and applies even when test run is off.
-        If tsSkipPusherMoves.Checked Then
-            TestSettings.bSkipPusherMoves = True
-        Else
-            TestSettings.bSkipPusherMoves = False
-        End If
-    End Sub
-
 	Private Sub frmTesting_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         With Me
@@ -279,71 +250,8 @@ Partial Public Class frmTesting
 	End Sub
 	
 	
-	Private Sub btnPlunger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		Dim i As Integer
-		Dim q As Integer
-		
-		' Val returns 0 for non-numeric text, so the loop does not run. A fraction is rounded on
-		' the way into the Integer, so 2.7 gives 3 cycles.
-		q = Val(txtPlungerQty.Text)
-		' There is no stop check inside this loop, and each cycle waits 2 after the plunger call.
-		' A quantity of 5 therefore takes at least 10 plus the plunger time.
-		For i = 1 To q
-			Yas1.SetPlungerOffset()
-			Wait(2)
-			' The count shows cycles finished, not cycles requested.
-			lblPlungerCount.Text = CStr(i)
-		Next 
-	End Sub
 	
-	
-	Private Sub btnOilers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		Dim i As Integer
-		Dim q As Integer
-		
-		q = Val(txtFabOilerQty.Text)
-		For i = 1 To q
-			' The stop flag is only checked at the start of a cycle, so leaving here never strands
-			' an oiler output on.
-			If bStopAll Then
-				Exit Sub
-			End If
-			' Each cycle is a pulse of 1/8 on and 2/8 off, so 3/8 per cycle. A quantity of 8 takes
-			' at least 3.
-			Yas1.TurnOnOutput(OIL_TOP)
-			Yas1.TurnOnOutput(OIL_FNT)
-			Yas1.TurnOnOutput(OIL_BTM)
-			' OIL_BACK of -1 means there is no back oiler. The same test guards the turn-off
-			' below, so on and off stay paired.
-			If Not OIL_BACK = - 1 Then
-				Yas1.TurnOnOutput(OIL_BACK)
-			End If
-			Wait(1 / 8)
-			Yas1.TurnOffOutput(OIL_TOP)
-			Yas1.TurnOffOutput(OIL_FNT)
-			Yas1.TurnOffOutput(OIL_BTM)
-            If Not OIL_BACK = -1 Then
-                Yas1.TurnOffOutput(OIL_BACK)
-            End If
-			Wait(2 / 8)
-			lblFabOilerCount.Text = CStr(i)
-		Next 
-	End Sub
-	
-	Private Sub btnSawOiler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		
-		' The button colour is the only record of whether the saw oiler output is on. Anything
-		' else that changes this colour will invert the toggle.
-		If btnSawOiler.BackColor = Color.DimGray Then
-			btnSawOiler.BackColor = Color.Green
-			Yas1.TurnOnOutput(OIL_SAW)
-		Else
-			btnSawOiler.BackColor = Color.DimGray
-			Yas1.TurnOffOutput(OIL_SAW)
-		End If
-	End Sub
-	
-	Private Sub btnPusherVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnPusherVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPusherVel.Click
 		On Error GoTo ErrorHandler
 		
 		' The keypad is seeded with the current text and read back afterwards. The box gets
@@ -362,7 +270,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnPusherAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnPusherAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPusherAcc.Click
 		On Error GoTo ErrorHandler
 		
 		frmKeypad.sValue = txtPusherAcc.Text
@@ -377,7 +285,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnPlungeVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnPlungeVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXYVel.Click
 		On Error GoTo ErrorHandler
 		
 		' btnPlungeVel edits the XY velocity box.
@@ -393,7 +301,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnPlungeAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnPlungeAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXYAcc.Click
 		On Error GoTo ErrorHandler
 		
 		' btnPlungeAcc edits the XY acceleration box.
@@ -409,7 +317,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnIntVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnIntVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZVel.Click
 		On Error GoTo ErrorHandler
 		
 		' btnIntVel edits the Z velocity box.
@@ -425,7 +333,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnIntAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnIntAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZAcc.Click
 		On Error GoTo ErrorHandler
 		
 		' btnIntAcc edits the Z acceleration box.
@@ -444,7 +352,7 @@ ErrorHandler:
 	
 	
 	
-	Private Sub btnStrokeVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnStrokeVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStrokeVel.Click
 		On Error GoTo ErrorHandler
 		
 		frmKeypad.sValue = txtStrokeVel.Text
@@ -459,7 +367,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnStrokeAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnStrokeAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStrokeAcc.Click
 		On Error GoTo ErrorHandler
 		
 		frmKeypad.sValue = txtStrokeAcc.Text
@@ -474,7 +382,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnAngleVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnAngleVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAngleVel.Click
 		On Error GoTo ErrorHandler
 		
 		frmKeypad.sValue = txtAngleVel.Text
@@ -489,7 +397,7 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnAngleAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnAngleAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAngleAcc.Click
 		On Error GoTo ErrorHandler
 		
 		frmKeypad.sValue = txtAngleAcc.Text

@@ -12,6 +12,45 @@ Public Class frmTorroLioSettings
         AddHandler CheckedListBox1.ItemCheck, AddressOf CheckedListBox1_ItemCheck
     End Sub
 
+    ''' <summary>
+    ''' Shows the merge, label and pull list display options saved in Options. The display list
+    ''' holds this computer's monitors; the saved one (else the primary) is checked.
+    ''' </summary>
+    Private Sub frmTorroLioSettings_Load(sender As Object, e As EventArgs)
+        On Error GoTo Trap
+        dvOptions = GetDataView("SELECT * FROM Options", DataDB, "", True)
+        tsLJamb.Checked = NullCheckBool(dvOptions(0)("MergeLJamb"))
+        tsRJamb.Checked = NullCheckBool(dvOptions(0)("MergeRJamb"))
+        tsHead.Checked = NullCheckBool(dvOptions(0)("MergeHead"))
+        tsSill.Checked = NullCheckBool(dvOptions(0)("MergeSill"))
+        txtAutoloadCleats.Text = NullCheckNum(dvOptions(0)("AutoloadCleats"), 0)
+        tsSecondScreen.Checked = NullCheckBool(dvOptions(0)("UseSecondScreen"))
+        SetupdvLabels()
+        fgLabelSettings.DataSource = dvLabels
+        CheckedListBox1.Items.Clear()
+        For i As Integer = 0 To Screen.AllScreens.Count - 1
+            CheckedListBox1.Items.Add(Screen.AllScreens(i).DeviceName)
+            If Screen.AllScreens(i).DeviceName = NullCheckStr(dvOptions(0)("PLDLocation")) Then CheckedListBox1.SetItemChecked(i, True)
+        Next
+        If CheckedListBox1.CheckedItems.Count = 0 Then
+            CheckedListBox1.SetItemChecked(Array.IndexOf(Screen.AllScreens, Screen.PrimaryScreen), True)
+        End If
+        Exit Sub
+
+Trap:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    ''' <summary>
+    ''' Only one display location can be checked: checking one unchecks the others.
+    ''' </summary>
+    Private Sub CheckedListBox1_ItemCheck(sender As Object, e As ItemCheckEventArgs)
+        If e.NewValue <> CheckState.Checked Then Exit Sub
+        For i As Integer = 0 To CheckedListBox1.Items.Count - 1
+            If i <> e.Index Then CheckedListBox1.SetItemChecked(i, False)
+        Next
+    End Sub
+
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
 
         ' Any failure jumps to Trap before ExecuteSQL runs, so nothing is saved and the form stays

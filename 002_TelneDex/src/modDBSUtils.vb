@@ -309,6 +309,15 @@ ErrHandler:
         Exit Sub
     End Sub
 
+    ''' <summary>
+    ''' SafelyDisplayError for motion errors: the message names the motor unless Motor is -1.
+    ''' </summary>
+    Public Sub SafelyDisplayYasError(ByVal ErrDesc As String,
+                                     Optional ByVal Motor As Integer = -1)
+        If Motor <> -1 Then ErrDesc = GetMotorNameFromIndex(Motor) & " MOTOR - " & ErrDesc
+        SafelyDisplayError(ErrDesc, "")
+    End Sub
+
 #End Region
 
 #Region "-------------------CREATE AND WORK WITH DATAVIEW---------------------------------------------"
@@ -1301,6 +1310,27 @@ ErrHandler:
         CMD.CommandType = CommandType.Text
         RetValue = CMD.ExecuteNonQuery()
         CMD.Dispose() : CMD = Nothing
+
+        Exit Sub
+
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+
+    ''' <summary>
+    ''' Runs one statement (or batch) that returns no rows, under the same lock for all callers.
+    ''' </summary>
+    Public Sub ExecuteSQL(ByVal sSQL As String,
+                          ByVal DBase As SqlConnection)
+
+        On Error GoTo ErrHandler
+
+        SyncLock SyncObjectExecuteSQL
+            Dim CMD As New SqlCommand(sSQL, DBase)
+            CMD.CommandType = CommandType.Text
+            CMD.ExecuteNonQuery()
+            CMD.Dispose() : CMD = Nothing
+        End SyncLock
 
         Exit Sub
 

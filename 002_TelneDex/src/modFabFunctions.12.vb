@@ -298,5 +298,115 @@ Err_Handler:
 
     End Function
 
+    ''' <summary>
+    ''' The racks of Racks and RackDetails. Returns the first rack of RackType ("DROP" or "STOCK")
+    ''' with a RackDetails row that takes PartName, Finish and PieceLength ("ANY" takes every part,
+    ''' finish or order) and, for a drop rack, still has room as CheckForUsableDrop counts it:
+    ''' empty, or holding fewer DROPS pieces than its Capacity. Nothing when none does.
+    ''' </summary>
+    Private Function FindNewRack(ByVal RackType As String, ByVal PieceLength As Single, ByVal PartName As String, ByVal Finish As String) As DataRowView
+        Dim dvRacks As DataView = modDbsUtils.GetDataView("SELECT * FROM Racks", modDbsUtils.DataDB, "", True)
+        Dim dvDetails As DataView = modDbsUtils.GetDataView("SELECT * FROM RackDetails", modDbsUtils.DataDB, "", True)
+        Dim dvDrops As DataView = modDbsUtils.GetDataView("SELECT * FROM DROPS", modDbsUtils.DataDB, "", True)
+        Dim i As Integer, j As Integer, RackID As Integer, Held As Integer, bTakes As Boolean
+        Dim sPart As String, sFinish As String, sOrder As String
+
+        For i = 0 To dvRacks.Count - 1
+            If NullCheckStr(dvRacks(i)("Type")).ToUpper <> RackType Then Continue For
+            RackID = NullCheckLong(dvRacks(i)("ID"))
+            bTakes = False
+            For j = 0 To dvDetails.Count - 1
+                If NullCheckLong(dvDetails(j)("RackID")) <> RackID Then Continue For
+                sPart = NullCheckStr(dvDetails(j)("PartName"))
+                sFinish = NullCheckStr(dvDetails(j)("Finish"))
+                sOrder = ""
+                If dvDetails.Table.Columns.Contains("OrderName") Then sOrder = NullCheckStr(dvDetails(j)("OrderName"))
+                If sPart.ToUpper <> "ANY" AndAlso sPart <> PartName Then Continue For
+                If sFinish.ToUpper <> "ANY" AndAlso sFinish <> Finish Then Continue For
+                If sOrder <> "" AndAlso sOrder.ToUpper <> "ANY" AndAlso sOrder <> FabRun.OrderName Then Continue For
+                If PieceLength < NullCheckSingle(dvDetails(j)("MinLength"), 0) OrElse PieceLength > NullCheckSingle(dvDetails(j)("MaxLength"), 0) Then Continue For
+                bTakes = True
+                Exit For
+            Next
+            If Not bTakes Then Continue For
+            If RackType = "DROP" Then
+                Held = 0
+                For j = 0 To dvDrops.Count - 1
+                    If NullCheckLong(dvDrops(j)("RACKID")) = RackID Then Held += NullCheckLong(dvDrops(j)("QTY"))
+                Next
+                If Held > 0 AndAlso Held >= NullCheckLong(dvRacks(i)("Capacity")) Then Continue For
+            End If
+            Return dvRacks(i)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' True when a drop rack of Racks takes a drop of this length, part and finish.
+    ''' </summary>
+    Public Function CheckForUsableDropNewRacks(ByVal DropLength As Single, ByVal Qty As Integer, ByVal PartName As String, ByVal Finish As String) As Boolean
+        On Error GoTo Err_Handler
+        Return FindNewRack("DROP", DropLength, PartName, Finish) IsNot Nothing
+Err_Handler:
+        modDbsUtils.SafelyDisplayError(Err.Description, "")
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Puts Qty drops of DropLength into the first drop rack that takes them: adds them to the
+    ''' DROPS row of that rack, part, finish and length, or adds that row. An empty PartName or
+    ''' Finish means the part or finish of the current run. False when no rack takes them.
+    ''' </summary>
+    Public Function StoreDropNewRacks(ByVal DropLength As Single, ByVal Qty As Integer, ByVal PartName As String, ByVal Finish As String) As Boolean
+        On Error GoTo Err_Handler
+        Dim drvRack As DataRowView, dcDrops As DataCls, drDrop As DataRow, i As Integer
+
+        If PartName = "" Then PartName = FabRun.PartName
+        If Finish = "" Then Finish = FabRun.Finish
+        drvRack = FindNewRack("DROP", DropLength, PartName, Finish)
+        If drvRack Is Nothing Then Return False
+
+        dcDrops = New DataCls("SELECT * FROM DROPS", modDbsUtils.DataDB, True, True, False)
+        For i = 0 To dcDrops.DT.Rows.Count - 1
+            drDrop = dcDrops.DT.Rows(i)
+            If NullCheckLong(drDrop("RACKID")) = NullCheckLong(drvRack("ID")) AndAlso NullCheckStr(drDrop("PARTNAME")) = PartName AndAlso NullCheckStr(drDrop("FINISH")) = Finish AndAlso NullCheckSingle(drDrop("LENGTH"), 0).ToString("#.####") = DropLength.ToString("#.####") Then
+                drDrop("QTY") = NullCheckLong(drDrop("QTY")) + Qty
+                dcDrops.UpdateTable()
+                dcDrops.Dispose()
+                Return True
+            End If
+        Next
+        drDrop = dcDrops.DT.NewRow
+        drDrop("PARTNAME") = PartName
+        drDrop("FINISH") = Finish
+        drDrop("LENGTH") = CSng(DropLength.ToString("#.####"))
+        drDrop("QTY") = Qty
+        drDrop("RACKID") = NullCheckLong(drvRack("ID"))
+        drDrop("RACKNAME") = NullCheckStr(drvRack("Name"))
+        drDrop("BINNO") = 1
+        drDrop("QtyReserved") = 0
+        drDrop("DontUseFor") = ""
+        dcDrops.AddRow(drDrop)
+        dcDrops.Dispose()
+        Return True
+Err_Handler:
+        modDbsUtils.SafelyDisplayError(Err.Description, "")
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The name of the first stock rack of Racks that takes stock of this length, part and finish,
+    ''' or "" when none does.
+    ''' </summary>
+    Public Function GetStockRack(ByVal StockLength As Single, ByVal Qty As Integer, ByVal PartName As String, ByVal Finish As String) As String
+        On Error GoTo Err_Handler
+        Dim drvRack As DataRowView = FindNewRack("STOCK", StockLength, PartName, Finish)
+        If drvRack Is Nothing Then Return ""
+        Return NullCheckStr(drvRack("Name"))
+Err_Handler:
+        modDbsUtils.SafelyDisplayError(Err.Description, "")
+        Return ""
+    End Function
+
 
 End Module

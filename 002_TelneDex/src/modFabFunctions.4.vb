@@ -62,14 +62,14 @@ Partial Module modFabFunctions
 
                 BackUpMove = 0
                 bJustBackedUp = False 'Torrolio, Saw to clutch is less than 3"
-                ' Machines without drills hand off to the model-specific check and return, so the
+                ' Machines without drills hand off to the no-drills check and return, so the
                 ' clamping and roller handling below never runs for them.
                 If bHasDrills = False Then
                     If RhinoVersion = RV.v145 Or RhinoVersion = RV.v145_Sigma7 Or RhinoVersion = RV.v145_Sigma7Brivatia Then
-                        SafeZoneCheck145(TargetPosition)
+                        SafeZoneCheckNewNoDrills(TargetPosition)
                         Exit Sub
                     ElseIf RhinoVersion = RV.v545 Or RhinoVersion = RV.v545_2 Or RhinoVersion = RV.v345 Then
-                        SafeZoneCheck545(TargetPosition)
+                        SafeZoneCheckNewNoDrills(TargetPosition)
                         Exit Sub
                     Else
                         SafeZoneCheckNewNoDrills(TargetPosition)

@@ -269,6 +269,28 @@ errHandler:
 
     End Sub
     ''' <summary>
+    ''' For the old 1400 with bClampOnlyFurthest set: of the two saw clamps only the one furthest
+    ''' from the blade that may close is turned on, ROLL_F_IN (SawToHFabIn) before ROLL_F_OUT
+    ''' (SawToHFabOut). SMMove opens both again before the pusher moves.
+    ''' </summary>
+    Public Sub ClampOnlyFurthest()
+        On Error GoTo errHandler
+        Dim myPosition As Single
+        If modFenveTra.Demo Then
+            myPosition = modFenveTra.MASTER_POSITION(0)
+        Else
+            myPosition = modFenveTra.Yas1.SMPosition(modFenveTra.mPusher, False)
+        End If
+        If OKToApplyHorizontalClamp(modFenveTra.ROLL_F_IN, myPosition, 0.25) Then
+            modFenveTra.Yas1.TurnOnOutput(modFenveTra.ROLL_F_IN)
+        ElseIf OKToApplyHorizontalClamp(modFenveTra.ROLL_F_OUT, myPosition, 0.25) Then
+            modFenveTra.Yas1.TurnOnOutput(modFenveTra.ROLL_F_OUT)
+        End If
+        Exit Sub
+errHandler:
+        SafelyDisplayError(Err.Description, "")
+    End Sub
+    ''' <summary>
     ''' Returns False for unassigned outputs (negative numbers) and for any clamp whose saw distance
     ''' plus BufferDistance has not yet been cleared by the pusher, or by the last part's trailing
     ''' end when that is above zero. Output numbers that match no case return True.

@@ -51,7 +51,7 @@ BackToMeasure:
             End Select
 
 
-            MeasuredPart = PID_BELLENO.MeasureStock(False)
+            MeasuredPart = PID_TPS.MeasureStock()
 
             If Stop_Button(0) Then
                 Halt_ALL_Runs()
@@ -202,31 +202,8 @@ ErrorHandler:
         ' The target backs the pusher off the current position by a model-specific amount. For
         ' some models it is built from the saw distance plus the part length instead.
         Select Case RhinoVersion
-            Case RV.v215, RV.v40, RV.v215_1Clamp
-                If bIs3_0 Then
-                    MASTER_POSITION(0) = CurrentPos - 4 'x3
-                Else
-                    MASTER_POSITION(0) = CurrentPos - 2
-                End If
-
-            Case RV.v345_14FT
-                If bIs3_0 Then
-                    MASTER_POSITION(0) = CurrentPos - 4
-                Else
-                    MASTER_POSITION(0) = CurrentPos - 0.5
-                End If
-            Case RV.v545plus10FT
-                MASTER_POSITION(0) = SawToHSawIn + FabRun.CurrentPartLength - 1
-
-            Case RV.v214, RV.v345_16FT, RV.v545, RV.v545_2, RV.v345, RV.v145_Sigma7Brivatia, RV.vHSaw
+            Case RV.v214, RV.v545, RV.v545_2, RV.v345, RV.v145_Sigma7Brivatia
                 MASTER_POSITION(0) = CurrentPos - 4
-            Case RV.v10ft
-                MASTER_POSITION(0) = CurrentPos - 5
-                'L.Stops will change this, but for now go 3 in from current stock position 
-            Case RV.v1000, RV.v900
-                MASTER_POSITION(0) = CurrentPos - 3
-            Case RV.v545plus14FT, RV.v545_16ftSigma7
-                MASTER_POSITION(0) = SawToHFabIn + FabRun.CurrentPartLength - 2
             Case Else
                 If FabRun.DoorMachineMode = DoorMode.Door Then
                     MASTER_POSITION(0) = SawToHFabIn + FabRun.CurrentPartLength - 2

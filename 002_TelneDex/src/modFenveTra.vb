@@ -45,6 +45,7 @@ Module modFenveTra
     Public MOTOR_ON As Integer
 
     'Unloader settings
+    Public bUseUnloader As Boolean   'SystemSettings.UseUnloader: the unloader is used when the machine has one (OffloaderSystem)
     Public SawtoConveyorULOffset As Single
     Public GripperOutsidePos As Single
     Public GripperScrapPos As Single

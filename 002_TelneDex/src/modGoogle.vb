@@ -153,6 +153,104 @@ Module modGoogle
     End Sub
 
     ''' <summary>
+    ''' Reads one sheet into a view: the first row holds the column names, every later row is a
+    ''' record. A sheet with no data gives an empty view.
+    ''' </summary>
+    Private Function GetSheetDataView(ByVal range As String) As DataView
+        Dim dt As New DataTable
+        Dim values As IList(Of IList(Of Object))
+
+        If service Is Nothing Then service = New SheetsService
+        values = service.Spreadsheets.Values.Get(spreadsheetId, range).Execute().Values
+        If values IsNot Nothing AndAlso values.Count > 0 Then
+            For Each oName As Object In values(0)
+                dt.Columns.Add(oName.ToString)
+            Next
+            For r As Integer = 1 To values.Count - 1
+                Dim dr As DataRow = dt.NewRow
+                For c As Integer = 0 To Math.Min(values(r).Count, dt.Columns.Count) - 1
+                    dr(c) = values(r)(c)
+                Next
+                dt.Rows.Add(dr)
+            Next
+        End If
+        Return New DataView(dt)
+    End Function
+
+    ''' <summary>
+    ''' Reads this customer's row (by UMID) from the Customers sheet. After a new version has been
+    ''' started (bNewVersion) the running version is stored as SystemSettings.LastVersion, so the
+    ''' next start does not read it again. Any failure switches the update check off.
+    ''' </summary>
+    Public Sub GetCustomerData(ByVal bNewVersion As Boolean)
+        Try
+            dvCustomerData = GetSheetDataView("Customers")
+            If dvCustomerData.Table.Columns.Contains("UMID") Then
+                dvCustomerData.RowFilter = "UMID = '" & Replace(UMID, "'", "''") & "'"
+            End If
+
+            If bNewVersion Then
+                Using cmd As New SqlClient.SqlCommand("UPDATE SystemSettings SET LastVersion = @LastVersion WHERE MachineNumber = @MachineNumber", DataDB)
+                    cmd.Parameters.AddWithValue("@LastVersion", My.Application.Info.Version.ToString)
+                    cmd.Parameters.AddWithValue("@MachineNumber", CInt(RhinoVersion))
+                    SyncLock SyncObjectExecuteSQL
+                        cmd.ExecuteNonQuery()
+                    End SyncLock
+                End Using
+            End If
+        Catch ex As Exception
+            prevError = ex.Message
+            DisableGoogleSheets()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the version notes (VersionNumber, Date, Description, Urgency) and sets
+    ''' VersionAvailable to the newest version. Returns that version's urgency when it is newer
+    ''' than the running one, else "". Any failure switches the update check off.
+    ''' </summary>
+    Public Function CheckForUpdate() As String
+        Try
+            Dim verNewest As Version = My.Application.Info.Version
+            Dim sUrgency As String = ""
+
+            dvVersionNotes = GetSheetDataView("VersionNotes")
+            VersionAvailable = verNewest.ToString
+            If Not dvVersionNotes.Table.Columns.Contains("VersionNumber") Then Return ""
+            For i As Integer = 0 To dvVersionNotes.Count - 1
+                Dim verRow As Version = Nothing
+                If Version.TryParse(NullCheckStr(dvVersionNotes(i)("VersionNumber")), verRow) AndAlso verRow > verNewest Then
+                    verNewest = verRow
+                    If dvVersionNotes.Table.Columns.Contains("Urgency") Then sUrgency = NullCheckStr(dvVersionNotes(i)("Urgency"))
+                End If
+            Next
+            VersionAvailable = verNewest.ToString
+            Return sUrgency
+        Catch ex As Exception
+            prevError = ex.Message
+            DisableGoogleSheets()
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sends the StockLog table (rebuilt by UpdateStockUsageData) through the TelneDex service.
+    ''' Any failure switches the sending off.
+    ''' </summary>
+    Public Sub SendFabData()
+        Try
+            Dim dvStockLog As DataView = GetDataView("SELECT * FROM StockLog", DataDB, "", True)
+            dvStockLog.Table.TableName = "StockLog"
+            Using client As New ServiceReference1.Service1Client
+                client.SaveFabData(UMID, dvStockLog.Table)
+            End Using
+        Catch ex As Exception
+            prevError = ex.Message
+            DisableGoogleSheets()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The thread is created here but not started; GoogleStartup runs once Start is called on it.
     ''' </summary>
     Public Sub InitializeGoogleThread()

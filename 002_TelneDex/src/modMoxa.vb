@@ -1194,6 +1194,96 @@ Partial Module modMoxa
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Logs a failed Moxa call and tells the caller to try it once more.
+    ''' </summary>
+    Public Function RetryMXError(ByVal ErrText As String, ByVal ErrCode As Integer, ByVal Adapter As Integer) As Boolean
+        AppendError(ErrText & " Error: " & ErrCode & " Adapter: " & Adapter)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Reads one digital output back into Output_Array(Channel), eight channels per module in scan
+    ''' order as in MXReadInputChannel.
+    ''' </summary>
+    Public Sub MXReadOutputChannel(ByVal Channel As Integer)
+        Dim Value As Byte
+        Dim ModSize As Integer = 8
+        Dim ModIndex As Integer = Channel \ ModSize
+        Dim ChannelNo As Integer = Channel Mod ModSize
+        Dim Slot As Integer = DOutModule(ModIndex) Mod 100
+        Dim Adapter As Integer = DOutModule(ModIndex) \ 100
+        Dim Retried As Boolean = True
+
+        Do
+            Retried = Not Retried
+            Value = 0
+            nRet = DO_Read(iHConnection, Slot, ChannelNo, Value)
+            If nRet = 0 Then
+                modFenveTra.Output_Array(Channel) = (Value = 1)
+            ElseIf RetryMXError("MX DO Read Channel Failed.", nRet, Adapter) And Not Retried Then
+                Continue Do
+            End If
+            Exit Do
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Reads all digital inputs, eight per module in scan order, into Input_Array.
+    ''' </summary>
+    Public Sub MXReadInputs()
+        Dim ModIndex, Bit, Slot, Adapter As Integer
+        Dim InValue As UInteger
+        Dim Retried As Boolean
+
+        For ModIndex = 0 To UBound(DInpModule, 1) - 1
+            Retried = True
+            Slot = DInpModule(ModIndex) Mod 100
+            Adapter = DInpModule(ModIndex) \ 100
+            Do
+                Retried = Not Retried
+                InValue = 0
+                nRet = DI_Reads(iHConnection, Slot, 0, 8, InValue)
+                If nRet = 0 Then
+                    For Bit = 0 To 7
+                        If ModIndex * 8 + Bit <= UBound(modFenveTra.Input_Array) Then modFenveTra.Input_Array(ModIndex * 8 + Bit) = ((InValue >> Bit) And 1) = 1
+                    Next
+                ElseIf RetryMXError("MX DI Reads Failed.", nRet, Adapter) And Not Retried Then
+                    Continue Do
+                End If
+                Exit Do
+            Loop
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Reads all digital outputs back, eight per module in scan order, into Output_Array.
+    ''' </summary>
+    Public Sub MXReadOutputs()
+        Dim ModIndex, Bit, Slot, Adapter As Integer
+        Dim OutValue As UInteger
+        Dim Retried As Boolean
+
+        For ModIndex = 0 To UBound(DOutModule, 1) - 1
+            Retried = True
+            Slot = DOutModule(ModIndex) Mod 100
+            Adapter = DOutModule(ModIndex) \ 100
+            Do
+                Retried = Not Retried
+                OutValue = 0
+                nRet = DO_Reads(iHConnection, Slot, 0, 8, OutValue)
+                If nRet = 0 Then
+                    For Bit = 0 To 7
+                        If ModIndex * 8 + Bit <= UBound(modFenveTra.Output_Array) Then modFenveTra.Output_Array(ModIndex * 8 + Bit) = ((OutValue >> Bit) And 1) = 1
+                    Next
+                ElseIf RetryMXError("MX DO Reads Failed.", nRet, Adapter) And Not Retried Then
+                    Continue Do
+                End If
+                Exit Do
+            Loop
+        Next
+    End Sub
+
     Public Sub SetDrillRPM(ByVal MotorNumber As Integer, ByVal RPM As Double)
     End Sub
 

@@ -3,8 +3,6 @@ Imports System.Drawing.Printing
 
 Partial Module modOptimize
 
-    Dim Quan() As Short
-    Public bOptimizationFailed As Boolean
 
     Public Function GroupFabs(dv As DataView) As DataView
         On Error GoTo errHandler

@@ -609,7 +609,7 @@ NextDrop:
                     For i = 1 To UBound(ItemQuantityInList) - 1
                         If ItemQuantityInList(i).Trim = "" Then Continue For
                         If ItemQuantityInList(i).Contains("OUT") OrElse ItemQuantityInList(i).Contains("END") Then Continue For
-                        IDtoCheck = TEXTRACT(ItemQuantityInList(i_1), 1, "\")
+                        IDtoCheck = TEXTRACT(ItemQuantityInList(i), 1, "\")
 
                         ItemSpecificData = ItemQuantityInList(i).Split("\")
                         index = ItemSpecificData.Length - 1

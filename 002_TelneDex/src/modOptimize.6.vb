@@ -78,33 +78,6 @@ ErrorHandler:
     End Function
 
     ''' <summary>
-    ''' Returns the stock size closest to Value, rounded to four decimal places. With no sizes
-    ''' loaded, Value comes back unchanged. With one size, that size is returned however far off it
-    ''' is.
-    ''' </summary>
-    Private Function FindNearestMatch(ByVal Value As Single) As Single
-
-        Dim smallest As Single = 100 'Hopefully value never exceeds this!
-        Dim closestNum As Integer = 0
-        Dim common As Integer = 0
-
-        If OrigStockSizes Is Nothing OrElse OrigStockSizes.Count = 0 Then Return Value
-
-        If OrigStockSizes.Count = 1 Then Return OrigStockSizes(0)
-
-        For count As Integer = common To OrigStockSizes.Count - 1 'starting from the first number in array Numbers To the last...
-            ' Using >= sends a tie to the later entry: with sizes 144 and 192, a value of 168
-            ' returns 192.
-            If Math.Abs(OrigStockSizes(closestNum) - Value) >= Math.Abs(OrigStockSizes(count) - Value) Then 'If the difference between the current-Length count and the input number Then Is smaller than the last one...
-
-                closestNum = count 'set closestNum to count.
-            End If
-        Next
-
-        Return CSng(OrigStockSizes(closestNum).ToString("##.####"))
-
-    End Function
-    ''' <summary>
     ''' Packs cut sizes onto drops, shortest drop first. DROP_LIST is consumed, CUT_SIZES keeps only
     ''' the cuts that were not placed, and UsedPieces receives the placed sizes. When no drop
     ''' reaches the yield, both lists are restored and "" is returned.

@@ -6,7 +6,6 @@ Partial Module modOptimize
   Private sngTrim As Single
   Private optSAW_KERF As Single
   Private Useable_Drop As Single
-  Private Length() As Single
 
 #Region "Perimeter Optimization Methods"
 

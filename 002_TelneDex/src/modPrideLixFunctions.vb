@@ -206,6 +206,7 @@ AddMachineInfoError:
         ' The schema is written so that ReadSchema on the receiving side restores the column
         ' types.
         ds.WriteXml(FileOutput, XmlWriteMode.WriteSchema)
+        FileOutput.Close()
 
         Dim data As Byte() = BigOL.ToArray '<-- this gives us our binary data.
 

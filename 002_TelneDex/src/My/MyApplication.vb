@@ -1,5 +1,24 @@
 Option Strict Off
 Option Explicit On
+
+''' <summary>
+''' The error log writer: each call appends one time-stamped entry to Error.Log in the program folder.
+''' </summary>
+Module modErrorLog
+    Private SyncObjectAppendError As New Object
+
+    Public Sub AppendError(ByVal ErrorText As String)
+        Try
+            SyncLock SyncObjectAppendError
+                My.Computer.FileSystem.WriteAllText(GetAppPath() & "\Error.Log", Now.ToString("MM/dd/yyyy HH:mm:ss") & " " & ErrorText & vbCrLf, True)
+            End SyncLock
+        Catch ex As Exception
+            ' The log must never raise: SafelyDisplayError calls it from its own error handler.
+            Console.WriteLine(ErrorText)
+        End Try
+    End Sub
+End Module
+
 Namespace My
 Partial Class MyApplication
 
@@ -63,56 +82,9 @@ Partial Class MyApplication
         SAW_MID = 10
         SAW_UP = 11
 
-        ' Signal positions above apply to every version. Output names a version does not assign
-        ' keep their earlier values, e.g. SAW_EXTEND for RhinoV.
+        ' The Case lists of this old map named models (RhinoV, RhinoX, Rhino, Rhino2 to Rhino7)
+        ' that the RV enum no longer has, so no model reaches them.
         Select Case RhinoVersion
-
-            Case RV.RhinoV, RV.RhinoX
-                CLAMP_F_IN = 0
-                CLAMP_F_OUT = 1
-                CLAMP_SAW = 2
-                ROLL_F_IN = 3
-                ROLL_F_OUT = 4
-                ROLL_S_IN = 5
-                ROLL_S_OUT = 6
-                DUST = 7
-                OIL_SAW = 8
-                OIL_TOP = 9
-                OIL_FNT = 10
-                OIL_BTM = 11
-                PLUNGER = 12
-                CONV_LIFT = 13
-                YELLOW_LIGHT = 14
-                GREEN_LIGHT = 15
-
-            Case RV.Rhino
-                SAW_EXTEND = 0
-                CLAMP_SAW = 1
-                ROLL_S_IN = 2
-                ROLL_S_OUT = 3
-                DUST = 4
-                OIL_SAW = 5
-                CONV_LIFT = 6
-                YELLOW_LIGHT = 7
-                GREEN_LIGHT = 8
-
-            Case RV.Rhino2, RV.Rhino3, RV.Rhino4, RV.Rhino5, RV.Rhino6, RV.Rhino7
-                SAW_EXTEND = 0
-                CLAMP_F_IN = 1
-                CLAMP_F_OUT = 2
-                CLAMP_SAW = 3
-                ROLL_F_IN = 4
-                ROLL_F_OUT = 5
-                ROLL_S_IN = 6
-                ROLL_S_OUT = 7
-                DUST = 8
-                OIL_TOP = 9
-                OIL_FNT = 10
-                OIL_BTM = 11
-                PLUNGER = 12
-                CONV_LIFT = 13
-                YELLOW_LIGHT = 14
-                GREEN_LIGHT = 15
         End Select
 
     End Sub
@@ -122,6 +94,19 @@ Partial Class MyApplication
     ''' </summary>
     Private Sub MyApplication_UnhandledException(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
         AppendError("EXCEPTION: " & e.Exception.Message)
+    End Sub
+
+    ''' <summary>
+    ''' Runs behind the splash screen: opens the main database that the DataDBConnection setting names,
+    ''' brings its tables up to date and loads the settings. Without the database the program stops.
+    ''' </summary>
+    Private Sub MyApplication_Startup(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.StartupEventArgs)
+        If Not OpenDatabase(DataDB, My.Settings.DataDBConnection) Then
+            e.Cancel = True
+            Return
+        End If
+        CALTENIX.UpdateDatabaseTables()
+        Load_Defaults()
     End Sub
 End Class
 End Namespace

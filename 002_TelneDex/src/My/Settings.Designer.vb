@@ -43,6 +43,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,14330;Initial Catalog=TelneDex;User ID=sa;Password=TelneDex;")>  _
+        Public ReadOnly Property DataDBConnection() As String
+            Get
+                Return CType(Me("DataDBConnection"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property ControllerIPAddress() As String
+            Get
+                Return CType(Me("ControllerIPAddress"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -78,6 +78,31 @@ Namespace ServiceReference1
         End Sub
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ServiceModel.ServiceContractAttribute(ConfigurationName:="ServiceReference1.IService1")>  _
+    Public Interface IService1
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/GetData", ReplyAction:="http://tempuri.org/IService1/GetDataResponse")>  _
+        Function GetData(ByVal value As Integer) As String
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/GetData", ReplyAction:="http://tempuri.org/IService1/GetDataResponse")>  _
+        Function GetDataAsync(ByVal value As Integer) As System.Threading.Tasks.Task(Of String)
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/GetDataUsingDataContract", ReplyAction:="http://tempuri.org/IService1/GetDataUsingDataContractResponse")>  _
+        Function GetDataUsingDataContract(ByVal composite As TelneDex.ServiceReference1.CompositeType) As TelneDex.ServiceReference1.CompositeType
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/GetDataUsingDataContract", ReplyAction:="http://tempuri.org/IService1/GetDataUsingDataContractResponse")>  _
+        Function GetDataUsingDataContractAsync(ByVal composite As TelneDex.ServiceReference1.CompositeType) As System.Threading.Tasks.Task(Of TelneDex.ServiceReference1.CompositeType)
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/GetInfo", ReplyAction:="http://tempuri.org/IService1/GetInfoResponse")>  _
+        Function GetInfo(ByVal Ref4() As String) As String()
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/GetInfo", ReplyAction:="http://tempuri.org/IService1/GetInfoResponse")>  _
+        Function GetInfoAsync(ByVal Ref4() As String) As System.Threading.Tasks.Task(Of String())
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/ValidateAcct", ReplyAction:="http://tempuri.org/IService1/ValidateAcctResponse")>  _
+        Function ValidateAcct(ByVal Ref4() As String) As String()
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/ValidateAcct", ReplyAction:="http://tempuri.org/IService1/ValidateAcctResponse")>  _
+        Function ValidateAcctAsync(ByVal Ref4() As String) As System.Threading.Tasks.Task(Of String())
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/SaveFabData", ReplyAction:="http://tempuri.org/IService1/SaveFabDataResponse")>  _
+        Function SaveFabData(ByVal UMID As String, ByVal dt As System.Data.DataTable) As Object()
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IService1/SaveFabData", ReplyAction:="http://tempuri.org/IService1/SaveFabDataResponse")>  _
+        Function SaveFabDataAsync(ByVal UMID As String, ByVal dt As System.Data.DataTable) As System.Threading.Tasks.Task(Of Object())
+    End Interface
+    
     ''' <summary>
     ''' Each instance owns one channel, and every method forwards to it. Close the client after use.
     ''' If the channel has faulted, Abort it instead, because Close throws on a faulted channel.

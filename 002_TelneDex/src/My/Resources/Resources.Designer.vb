@@ -40,6 +40,41 @@ Namespace My.Resources
             End Set
         End Property
         
+        Friend ReadOnly Property TELNEDEX9600() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("TELNEDEX9600", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property TELNEDEX9700() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("TELNEDEX9700", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property TELNEDEX_345() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("TELNEDEX_345", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property UnloaderGripperRail() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("UnloaderGripperRail", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property UnloaderforHomingRoutine() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("UnloaderforHomingRoutine", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
         Friend ReadOnly Property _162001() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("_162001", resourceCulture)

@@ -1,0 +1,62 @@
+Imports TelneDex
+Imports TelneDex.modScreens
+Imports TelneDex.modFenveTra
+
+''' <summary>The start, the log in and the main menu's navigation.</summary>
+Public Class StartTests
+    Public Sub New()
+        TestHost.Start()
+    End Sub
+
+    <Fact>
+    Public Sub StartOpensTheDatabaseLoadsTheSettingsAndShowsTheMainMenu()
+        Assert.True(TestHost.MainForm().Visible)
+        Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+        Assert.Same(TestHost.MainForm().ctlMainMenu1, TestHost.Current())
+        Assert.Equal(ConnectionState.Open, modDbsUtils.DataDB.State)
+        Assert.NotNull(Yas1)
+        Assert.NotNull(dvGlobalInputs)
+        ' UpdateDatabaseTables made the Users table and its first user.
+        Dim dv As DataView = modDbsUtils.GetDataView("SELECT * FROM Users WHERE UserID = '11111'", modDbsUtils.DataDB, "", False)
+        Assert.Equal(1, dv.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LoginRefusesAWrongPasswordAndSetsTheUsersClearance()
+        CurrentClearanceLevel = ""
+        Dim f As New frmLogin
+        f.Show()
+        Application.DoEvents()
+        f.txtUserID.Text = "11111"
+        f.txtPassword.Text = "22222"
+        TestHost.Click(f.btnLogIn)
+        Assert.Contains("INVALID USER ID OR PASSWORD", TestHost.Messages)
+        Assert.True(f.Visible)
+        Assert.Equal("", CurrentClearanceLevel)
+
+        f.txtPassword.Text = "11111"
+        TestHost.Click(f.btnLogIn)
+        Assert.False(f.Visible)
+        Assert.Equal("11111", CurrentUserID)
+        Assert.Equal("5", CurrentClearanceLevel)
+    End Sub
+
+    <Fact>
+    Public Sub EachMainMenuButtonOpensItsScreenAndBackReturns()
+        Dim menu As ctlMainMenu = TestHost.MainForm().ctlMainMenu1
+        Dim expected As New Dictionary(Of Button, ShowScreenTypes) From {
+            {menu.btnFabJob, ShowScreenTypes.Fab1Job}, {menu.btnManual, ShowScreenTypes.Manual},
+            {menu.btnDatabases, ShowScreenTypes.Databases}, {menu.btnMachineSetup, ShowScreenTypes.MachineSetupMenu},
+            {menu.btnCalibration, ShowScreenTypes.CalibrationMenu}, {menu.btnHomeAxis, ShowScreenTypes.HomeMultithreading},
+            {menu.btnSystemSettings, ShowScreenTypes.SystemSettings}, {menu.btnSecurity, ShowScreenTypes.Security},
+            {menu.btnReports, ShowScreenTypes.Reports}}
+        For Each kv In expected
+            TestHost.Click(kv.Key)
+            Assert.Equal(kv.Value, CurScreen)
+            Dim back As ctlBackButton = TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First()
+            TestHost.Click(back.btnBack)
+            Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+            Assert.Same(TestHost.MainForm().ctlMainMenu1, TestHost.Current())
+        Next
+    End Sub
+End Class
