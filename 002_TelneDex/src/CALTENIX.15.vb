@@ -531,13 +531,6 @@ Partial Module CALTENIX
             ExecuteSQL("UPDATE Extrusion SET UseEyeToMeasure = 0", DataDB)
         End If
 
-        If Not dvCsv.Table.Columns.Contains("CustomLabel") Then
-            AlterDatabaseTable("ALTER TABLE [Extrusion] ADD CustomLabel nvarchar(50)", DataDB)
-        End If
-        If Not dvCsv.Table.Columns.Contains("MatchFinish") Then
-            AlterDatabaseTable("ALTER TABLE [Extrusion] ADD MatchFinish nvarchar(50)", DataDB)
-        End If
-
         If Not dvCsv.Table.Columns.Contains("UseUnloader") Then
             AlterDatabaseTable("ALTER TABLE [Extrusion] ADD UseUnloader bit", DataDB)
             ' Existing extrusions default to using the unloader.
@@ -1186,11 +1179,6 @@ Partial Module CALTENIX
         If Not dvSysSettings.Table.Columns.Contains("MiterBladeThickness") Then
             AlterDatabaseTable("ALTER TABLE [SystemSettings] ADD MiterBladeThickness real", DataDB)
             ExecuteSQL("UPDATE SystemSettings SET MiterBladeThickness = 0.135", DataDB)
-        End If
-
-        If Not dvSysSettings.Table.Columns.Contains("BevelBladeThickness") Then
-            AlterDatabaseTable("ALTER TABLE [SystemSettings] ADD BevelBladeThickness real", DataDB)
-            ExecuteSQL("UPDATE SystemSettings SET BevelBladeThickness = 0.1165", DataDB)
         End If
 
         If Not dvSysSettings.Table.Columns.Contains("BevelLeftSideAdjust") Then

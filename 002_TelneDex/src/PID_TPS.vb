@@ -24,7 +24,8 @@ Partial Module PID_TPS
     ''' <summary>
     ''' Fills the global settings from this machine's SystemSettings row and the OPTIONS row; the
     ''' machine (RhinoVersion) is the one the first SystemSettings row names. Unless bSettingsOnly,
-    ''' also opens the global views of this machine's inputs, outputs and motors, the drill and
+    ''' also sets the motor and I/O globals and the per-motor arrays, and opens the global views of
+    ''' this machine's inputs, outputs and motors, the drill and
     ''' chuck libraries and the clearance settings (tables UpdateDatabaseTables completes, so the
     ''' start calls it with bSettingsOnly before the update and without after). A column the table
     ''' does not have leaves its global as it was.
@@ -245,6 +246,65 @@ Partial Module PID_TPS
             End Select
         Next
         dvGlobalMotorSettings = GetDataView("SELECT * FROM MotorSettings WHERE MachineNumber = " & CInt(RhinoVersion), DataDB, "motor_number", True)
+
+        ' Each motor's number goes into the global of its name, and its settings into the per-motor
+        ' arrays at that number.
+        For i As Integer = 0 To dvGlobalMotorSettings.Count - 1
+            Dim iMotor As Integer = NullCheckLong(dvGlobalMotorSettings(i)("motor_number"))
+            Dim sMotorName As String = NullCheckStr(dvGlobalMotorSettings(i)("motor_name"))
+            Select Case sMotorName.ToLower
+                Case "pusher" : mPusher = iMotor
+                Case "pusher2" : mPusher2 = iMotor
+                Case "conveyor" : mConveyor = iMotor
+                Case "stroke" : mStroke = iMotor
+                Case "stroke2" : mStroke2 = iMotor
+                Case "angle" : mMiter = iMotor
+                Case "bevelangle" : mBevel = iMotor
+                Case "bevelstroke" : mBevelStroke = iMotor
+                Case "beveldrive" : mBevelDrive = iMotor
+                Case "topx" : mTX = iMotor
+                Case "topy" : mTY = iMotor
+                Case "topz" : mTZ = iMotor
+                Case "frontx" : mFX = iMotor
+                Case "fronty" : mFY = iMotor
+                Case "frontz" : mFZ = iMotor
+                Case "bottomx" : mBX = iMotor
+                Case "bottomy" : mBY = iMotor
+                Case "bottomz" : mBZ = iMotor
+                Case "backx" : mBackX = iMotor
+                Case "backy" : mBackY = iMotor
+                Case "backz" : mBackZ = iMotor
+                Case "drill_top" : DRILL_TOP = iMotor
+                Case "drill_front" : DRILL_FNT = iMotor
+                Case "drill_bottom" : DRILL_BTM = iMotor
+                Case "drill_back" : DRILL_BACK = iMotor
+                Case "saw_motor" : SAW_MOTOR = iMotor
+                Case "saw_motor2" : SAW_MOTOR2 = iMotor
+                Case "roller1" : mRoller1 = iMotor
+                Case "roller2" : mRoller2 = iMotor
+                Case "roller3" : mRoller3 = iMotor
+                Case "roller4" : mRoller4 = iMotor
+                Case "gripper" : mGripper = iMotor
+                Case "conveyorul" : mConveyorUL = iMotor
+                Case "carousel" : mCarousel = iMotor
+            End Select
+            AXIS_NAME(iMotor) = GetMotorName(sMotorName)
+            Home_Velocity(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("home_velocity"))
+            Vel(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("move_velocity"))
+            accel(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("acceleration"))
+            Move_Strength(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("torque_limit"))
+            Home_Strength(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("home_torque"))
+            MinDim(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("min_dim"))
+            MaxDim(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("max_dim"))
+            YasCalibration(iMotor) = NullCheckLong(dvGlobalMotorSettings(i)("calibration"))
+            ToolIndex(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("tool_index"))
+            AXIS_DIR(iMotor) = NullCheckShort(dvGlobalMotorSettings(i)("motor_direction"))
+            Tol(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("Tolerance"))
+            YOffset(iMotor) = NullCheckSingle(dvGlobalMotorSettings(i)("YOffset"))
+            CalibrationTorque(iMotor) = NullCheckNum(dvGlobalMotorSettings(i)("CalibrationTorque"))
+            HasAbsoluteEncoder(iMotor) = NullCheckBool(dvGlobalMotorSettings(i)("HasAbsoluteEncoder"))
+        Next
+        bHasDrills = (DRILL_TOP <> -1 OrElse DRILL_FNT <> -1 OrElse DRILL_BTM <> -1 OrElse DRILL_BACK <> -1)
         OpenGlobalDrillLibrary()
         dvGlobalChuckLib = GetDataView("SELECT * FROM ChuckLibrary2", DataDB, "ChuckName", True)
         dvGlobalClearanceSettings = GetDataView("SELECT * FROM ClearanceSettings", DataDB, "Level", True)
@@ -252,8 +312,9 @@ Partial Module PID_TPS
     End Sub
 
     ''' <summary>
-    ''' Writes the global settings back to this machine's SystemSettings row and the OPTIONS row
-    ''' (the pair of Load_Defaults), through the command builder of a DataCls.
+    ''' Writes the global settings back to this machine's SystemSettings row, its MotorSettings rows
+    ''' (the per-motor arrays) and the OPTIONS row (the pair of Load_Defaults), through the command
+    ''' builder of a DataCls.
     ''' </summary>
     Public Sub Update_defaults()
         On Error GoTo ErrHandler
@@ -408,6 +469,28 @@ Partial Module PID_TPS
             PutSetting(drSettings, "UseUnloader", bUseUnloader)
             dcSettings.UpdateTable()
         End If
+        dcSettings.Dispose()
+
+        dcSettings = New DataCls("SELECT * FROM MotorSettings WHERE MachineNumber = " & CInt(RhinoVersion), DataDB, True, False, False)
+        For Each drMotor As DataRow In dcSettings.DT.Rows
+            Dim iMotor As Integer = NullCheckLong(drMotor("motor_number"))
+            If iMotor < 0 OrElse iMotor > Vel.GetUpperBound(0) Then Continue For
+            PutSetting(drMotor, "home_velocity", Home_Velocity(iMotor))
+            PutSetting(drMotor, "move_velocity", Vel(iMotor))
+            PutSetting(drMotor, "acceleration", accel(iMotor))
+            PutSetting(drMotor, "torque_limit", Move_Strength(iMotor))
+            PutSetting(drMotor, "home_torque", Home_Strength(iMotor))
+            PutSetting(drMotor, "min_dim", MinDim(iMotor))
+            PutSetting(drMotor, "max_dim", MaxDim(iMotor))
+            PutSetting(drMotor, "calibration", YasCalibration(iMotor))
+            PutSetting(drMotor, "tool_index", ToolIndex(iMotor))
+            PutSetting(drMotor, "motor_direction", AXIS_DIR(iMotor))
+            PutSetting(drMotor, "Tolerance", Tol(iMotor))
+            PutSetting(drMotor, "YOffset", YOffset(iMotor))
+            PutSetting(drMotor, "CalibrationTorque", CalibrationTorque(iMotor))
+            PutSetting(drMotor, "HasAbsoluteEncoder", HasAbsoluteEncoder(iMotor))
+        Next
+        dcSettings.UpdateTable()
         dcSettings.Dispose()
 
         dcSettings = New DataCls("SELECT * FROM [OPTIONS]", DataDB, True, False, False)

@@ -89,7 +89,7 @@ PROC_ERR:
     Private Sub fg1_AfterEdit(sender As Object, e As RowColEventArgs) Handles fg1.AfterEdit
         ' Only one row may be the default, so ticking IsDefault unticks every other row. The loop
         ' starts at 1 to skip the header row.
-        If e.Col = fg1.Cols.IndexOf("IsDefault") And CBool(fg1(e.Row, e.Col)) Then
+        If e.Col = fg1.Cols.IndexOf("IsDefault") AndAlso CBool(fg1(e.Row, e.Col)) Then
             Dim i1 As Integer
             For i1 = 1 To fg1.Rows.Count - 1
                 If i1 <> e.Row Then fg1(i1, e.Col) = False

@@ -75,7 +75,7 @@ ErrorHandler:
         ' The job part and finish are used for one Add only.
         sJobPartName = ""
         sJobFinish = ""
-        fg1.Row = fg1.Rows.Count - 1
+        fg1.Row = fg1.Rows.Count - 2
         bChanged = True
         Exit Sub
 

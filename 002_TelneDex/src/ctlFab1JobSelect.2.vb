@@ -120,7 +120,7 @@ Partial Public Class ctlFab1JobSelect
                     ' apostrophes stay valid in the RowFilter expression.
                     dv1.RowFilter = "Name = '" & dv(i).Item("PartName").ToString.Replace("'", "''") & "' AND Finish = '" & dv(i).Item("Finish").ToString.Replace("'", "''") & "'"
                     ' The first ColorMenu part/finish pair found in this order's cut list sends
-                    ' the operator to the stock screen and ends the handler. In that case the
+                    ' the operator to the colour menu and ends the handler. In that case the
                     ' roller flags below are not cleared.
                     If dv1.Count Then
                         ShowScreen(ShowScreenTypes.ColorMenu, True, False, True)
@@ -130,8 +130,7 @@ Partial Public Class ctlFab1JobSelect
                 Next
 
                 ' When no colour match is found, the same screen choice applies as without the
-                ' colour menu. For these makers, clearance level "1" goes to the push screen and
-                ' everyone else goes to frame stock.
+                ' colour menu: the order's cut list.
                 If Mfg.ToUpper.Contains("EVLETIA") Or Mfg.ToUpper.Contains("BRIVATIA") Or Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("ELVOVIO") Then
                     If CurrentClearanceLevel = "1" Then
                         ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)

@@ -537,7 +537,6 @@ Partial Class ctlFab1JobSelect
         Me.cboMergeProfiles.Name = "cboMergeProfiles"
         Me.cboMergeProfiles.Size = New System.Drawing.Size(300, 30)
         Me.cboMergeProfiles.TabIndex = 36
-        Me.cboMergeProfiles.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Panel2
         '

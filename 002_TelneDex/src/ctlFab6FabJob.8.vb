@@ -185,6 +185,7 @@ EZError:
                                            "CUTLIST.OrderLineWindow, CUTLIST.ReinforcementCode, CUTLIST.QASetting1, CUTLIST.QASetting2 FROM PatternDetails INNER JOIN CUTLIST ON PatternDetails.CutlistID = CUTLIST.PKey " &
                                            "WHERE PatternDetails.OrderID = @p0 AND PatternDetails.PatternNumber = @p1 ORDER BY PatternDetails.PKey", DataDB, FabRun.OrderID, CInt(Val(txtCurrentPattern.Text)))
         End If
+        If dvPatternDetails Is Nothing Then Exit Sub
 
         With fgPatternDetails
             .DataSource = dvPatternDetails

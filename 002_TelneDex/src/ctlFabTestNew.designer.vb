@@ -151,7 +151,6 @@ Partial Class ctlFabTestNew
         Me.btnCutTest = New System.Windows.Forms.Button()
         Me.chkOil = New System.Windows.Forms.CheckBox()
         Me.SuspendLayout()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctlFabTestNew))
         Me.tlpBottom.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.TableLayoutPanel6.SuspendLayout()

@@ -157,7 +157,6 @@ Partial Class ctlJogAxis
         Me.Button1 = New Button()
         Me.Button2 = New Button()
         Me.SuspendLayout()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctlJogAxis))
         Me.TableLayoutPanel4.SuspendLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1.SuspendLayout()
@@ -352,7 +351,6 @@ Partial Class ctlJogAxis
         Me.btnHomeSaw.UseVisualStyleBackColor = False
         Me.picSaw.BackColor = System.Drawing.Color.White
         Me.picSaw.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.picSaw.Image = CType(resources.GetObject("picSaw.Image"), System.Drawing.Image)
         Me.picSaw.Location = New System.Drawing.Point(4, 4)
         Me.picSaw.Margin = New System.Windows.Forms.Padding(4)
         Me.picSaw.Name = "picSaw"
@@ -698,7 +696,6 @@ Partial Class ctlJogAxis
         Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.PictureBox5.BackColor = System.Drawing.Color.White
         Me.PictureBox5.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PictureBox5.Image = CType(resources.GetObject("PictureBox5.Image"), System.Drawing.Image)
         Me.PictureBox5.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox5.Margin = New System.Windows.Forms.Padding(4)
         Me.PictureBox5.Name = "PictureBox5"
@@ -735,7 +732,6 @@ Partial Class ctlJogAxis
         Me.tlpBottomMenu.TabIndex = 105
         Me.btnExit.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.btnExit.BackColor = System.Drawing.Color.Transparent
-        Me.btnExit.BackgroundImage = CType(resources.GetObject("btnExit.BackgroundImage"), System.Drawing.Image)
         Me.btnExit.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.btnExit.FlatAppearance.BorderSize = 0
         Me.btnExit.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Gray

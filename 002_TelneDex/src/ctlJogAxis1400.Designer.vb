@@ -169,7 +169,6 @@ Partial Class ctlJogAxis1400
         Me.btnBevelSaw = New System.Windows.Forms.Button()
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.SuspendLayout()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctlJogAxis1400))
         Me.TableLayoutPanel4.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -715,7 +714,6 @@ Partial Class ctlJogAxis1400
         Me.lblFabPosition.Text = "Top"
         Me.picFab.BackColor = System.Drawing.Color.White
         Me.picFab.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.picFab.Image = CType(resources.GetObject("picFab.Image"), System.Drawing.Image)
         Me.picFab.Location = New System.Drawing.Point(9, 9)
         Me.picFab.Margin = New System.Windows.Forms.Padding(4)
         Me.picFab.Name = "picFab"
@@ -767,7 +765,6 @@ Partial Class ctlJogAxis1400
         Me.btnHomeSaw.UseVisualStyleBackColor = False
         Me.picSaw.BackColor = System.Drawing.Color.White
         Me.picSaw.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.picSaw.Image = CType(resources.GetObject("picSaw.Image"), System.Drawing.Image)
         Me.picSaw.Location = New System.Drawing.Point(4, 4)
         Me.picSaw.Margin = New System.Windows.Forms.Padding(4)
         Me.picSaw.Name = "picSaw"
@@ -1228,7 +1225,6 @@ Partial Class ctlJogAxis1400
         Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.PictureBox5.BackColor = System.Drawing.Color.White
         Me.PictureBox5.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PictureBox5.Image = CType(resources.GetObject("PictureBox5.Image"), System.Drawing.Image)
         Me.PictureBox5.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox5.Margin = New System.Windows.Forms.Padding(4)
         Me.PictureBox5.Name = "PictureBox5"
@@ -1265,7 +1261,6 @@ Partial Class ctlJogAxis1400
         Me.tlpBottomMenu.TabIndex = 105
         Me.btnExit.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.btnExit.BackColor = System.Drawing.Color.Transparent
-        Me.btnExit.BackgroundImage = CType(resources.GetObject("btnExit.BackgroundImage"), System.Drawing.Image)
         Me.btnExit.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.btnExit.FlatAppearance.BorderSize = 0
         Me.btnExit.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Gray

@@ -288,7 +288,6 @@ Partial Class ctlJogAxisDoor
         Me.tbCarousel = New TabPage()
         Me.Label21 = New Label()
         Me.SuspendLayout()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctlJogAxisDoor))
         Me.TableLayoutPanel4.SuspendLayout()
         Me.TableLayoutPanel26.SuspendLayout()
         Me.TableLayoutPanel27.SuspendLayout()
@@ -1148,7 +1147,6 @@ Partial Class ctlJogAxisDoor
         Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.PictureBox5.BackColor = System.Drawing.Color.White
         Me.PictureBox5.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PictureBox5.Image = CType(resources.GetObject("PictureBox5.Image"), System.Drawing.Image)
         Me.PictureBox5.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox5.Margin = New System.Windows.Forms.Padding(4)
         Me.PictureBox5.Name = "PictureBox5"
@@ -1185,7 +1183,6 @@ Partial Class ctlJogAxisDoor
         Me.tlpBottomMenu.TabIndex = 105
         Me.btnExit.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.btnExit.BackColor = System.Drawing.Color.Transparent
-        Me.btnExit.BackgroundImage = CType(resources.GetObject("btnExit.BackgroundImage"), System.Drawing.Image)
         Me.btnExit.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.btnExit.FlatAppearance.BorderSize = 0
         Me.btnExit.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Gray

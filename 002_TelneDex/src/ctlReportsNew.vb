@@ -542,18 +542,18 @@ L0:
         Dim iCurrentYear As Integer
         If cboDates.Text = "This Year" Then
             iCurrentYear = Now.Year
-            dtFromDate.Text = "1/1/" & iCurrentYear.ToString
+            dtFromDate.Value = "1/1/" & iCurrentYear.ToString
             bAnyDate = False
         ElseIf cboDates.Text = "Today" Then
-            dtFromDate.Text = Now
+            dtFromDate.Value = Now
             bAnyDate = False
         ElseIf cboDates.Text = "Yesterday" Then
             dTo = Date.Today
             dFrom = dTo.AddDays(-1)
-            dtFromDate.Text = dFrom
+            dtFromDate.Value = dFrom
             ' Both pickers are set to the same day. The whole-day bounds in the query then cover
             ' that day only.
-            dtToDate.Text = dFrom
+            dtToDate.Value = dFrom
             bAnyDate = False
         ElseIf cboDates.Text = "This Week" Then
             dTo = Date.Today
@@ -561,24 +561,24 @@ L0:
             ' starts two days earlier.
             Dim iDay As Integer = dTo.DayOfWeek - 1
             dFrom = dTo.AddDays(0 - iDay)
-            dtFromDate.Text = dFrom
+            dtFromDate.Value = dFrom
             bAnyDate = False
         ElseIf cboDates.Text = "This Month" Then
             Dim iDay As Integer = 1
             iCurrentMonth = Now.Month
             iCurrentYear = Now.Year
-            dtFromDate.Text = iCurrentMonth.ToString & "/" & iDay.ToString & "/" & iCurrentYear.ToString
+            dtFromDate.Value = iCurrentMonth.ToString & "/" & iDay.ToString & "/" & iCurrentYear.ToString
         ElseIf cboDates.Text = "Past Week" Then
-            dtFromDate.Text = Now.AddDays(-7)
+            dtFromDate.Value = Now.AddDays(-7)
             bAnyDate = False
         ElseIf cboDates.Text = "Past Month" Then
-            dtFromDate.Text = Now.AddMonths(-1)
+            dtFromDate.Value = Now.AddMonths(-1)
             bAnyDate = False
         ElseIf cboDates.Text = "Past 6 Months" Then
-            dtFromDate.Text = Now.AddMonths(-6)
+            dtFromDate.Value = Now.AddMonths(-6)
             bAnyDate = False
         ElseIf cboDates.Text = "Past Year" Then
-            dtFromDate.Text = Now.AddYears(-1)
+            dtFromDate.Value = Now.AddYears(-1)
             bAnyDate = False
         ElseIf cboDates.Text = "Any Date" Then
             bAnyDate = True
@@ -588,7 +588,7 @@ L0:
 
         ' Every choice except "Yesterday" moves the end of the range to now.
         If cboDates.Text <> "Yesterday" Then
-            dtToDate.Text = Now
+            dtToDate.Value = Now
         End If
 
     End Sub

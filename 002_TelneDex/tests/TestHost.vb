@@ -38,7 +38,7 @@ Friend Module TestHost
     ''' </summary>
     Private Sub Dismisser_Tick(sender As Object, e As EventArgs) Handles Dismisser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If TypeOf f Is Global.TelneDex.frmOPTMSG AndAlso f.Visible Then
+            If TypeOf f Is Global.TelneDex.frmOPTMSG AndAlso f.Visible AndAlso f.Modal Then
                 Dim m As Global.TelneDex.frmOPTMSG = f
                 Messages.Add(m.lblMessageLabel.Text)
                 m.btnAffirmative.PerformClick()

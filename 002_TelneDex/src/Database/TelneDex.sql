@@ -31,7 +31,7 @@ CREATE TABLE [dbo].[Patterns] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [O
 
 CREATE TABLE [dbo].[PatternDetails] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [OrderID] int NULL, [PatternID] int NULL,
     [PatternNumber] int NULL, [CutlistID] int NULL, [NAME] nvarchar(50) NULL, [FINISH] nvarchar(50) NULL, [LENGTH] real NULL,
-    [Cutlength] real NULL, [QTY] int NULL, [POSITION] int NULL, [LeadAngle] real NULL, [TrailAngle] real NULL,
+    [Cutlength] real NULL, [QTY] int NULL, [POSITION] real NULL, [LeadAngle] real NULL, [TrailAngle] real NULL,
     [PartFunction] nvarchar(50) NULL, [FrameName] nvarchar(50) NULL, [FrameSetName] nvarchar(50) NULL, [StickID] nvarchar(50) NULL,
     [PartDepth] real NULL, [PartHeight] real NULL, [BlockAdd] real NULL, [Barcode] nvarchar(50) NULL)
 

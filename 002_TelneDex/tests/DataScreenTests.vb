@@ -1,0 +1,272 @@
+Imports TelneDex
+Imports TelneDex.modScreens
+Imports TelneDex.modFenveTra
+
+''' <summary>
+''' The database menu's libraries, the system settings and their dialogs, security and users: each
+''' opened the way the program opens it, its buttons clicked, the database read back.
+''' </summary>
+Public Class DataScreenTests
+    ''' <summary>
+    ''' Answers the program's own dialogs (keypad, settings dialogs) while they are shown modally:
+    ''' each entry gets every open form and returns True once it has answered one.
+    ''' </summary>
+    Private Shared Answers As New List(Of Func(Of Form, Boolean))
+    Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        TestHost.Start()
+        Answerer.Start()
+    End Sub
+
+    Private Shared Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible Then Continue For
+            For Each a In Answers.ToList()
+                If a(f) Then Answers.Remove(a) : Exit For
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Types Value on the next keypad shown and presses its Enter.</summary>
+    Private Shared Sub AnswerKeypad(Value As String)
+        Answers.Add(Function(f)
+                        If TypeOf f IsNot frmKeypad Then Return False
+                        Dim k As frmKeypad = f
+                        k.ctlKeypad21.sKeypadValue = Value
+                        k.ctlKeypad21.bEnter = True
+                        k.Close()
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Runs Act on the next dialog of type T shown, then closes it.</summary>
+    Private Shared Sub AnswerDialog(Of T As Form)(Act As Action(Of T))
+        Answers.Add(Function(f)
+                        If TypeOf f IsNot T Then Return False
+                        Act(DirectCast(f, T))
+                        Application.DoEvents()
+                        If f.Visible Then f.Close()
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Clicks a button that opens a modal dialog and waits until the answers are used.</summary>
+    Private Shared Sub ClickAndAnswer(b As Button)
+        TestHost.Click(b)
+        Dim t As Date = Now
+        While Answers.Count > 0 AndAlso (Now - t).TotalSeconds < 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.Empty(Answers)
+    End Sub
+
+    Private Shared Function Rows(sql As String) As Integer
+        Return modDbsUtils.GetDataView(sql, modDbsUtils.DataDB, "", False).Count
+    End Function
+
+    <Fact>
+    Public Sub DatabaseMenuOpensTheDropLibraryWhichAddsEditsAndDeletesDrops()
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = TestHost.Current()
+        TestHost.Click(menu.btnDropInventory)
+        Assert.Equal(ShowScreenTypes.DropInventory, CurScreen)
+        Dim drops As ctlDropInventory = TestHost.Current()
+
+        ' The pull list hands its part on: ADD fills it in.
+        drops.sJobPartName = "DROP TEST"
+        drops.sJobFinish = "MILL"
+        TestHost.Click(drops.btnAdd)
+        drops.fg1(drops.fg1.Row, "LENGTH") = 48
+        TestHost.Click(drops.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM DROPS WHERE PARTNAME = 'DROP TEST' AND FINISH = 'MILL' AND LENGTH = 48"))
+
+        Dim r As Integer = drops.fg1.FindRow("DROP TEST", 1, drops.fg1.Cols.IndexOf("PARTNAME"), False)
+        drops.fg1.Select(r, 1)
+        TestHost.Click(drops.btnDelete)
+        TestHost.Click(drops.btnUpdate)
+        Assert.Equal(0, Rows("SELECT * FROM DROPS WHERE PARTNAME = 'DROP TEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub AcceptableItemsOfARackAreSavedForThatRack()
+        ' As the racks screen's "Acceptable Items" button does.
+        ShowScreen(ShowScreenTypes.AcceptableParts, True, False, True)
+        CurctlAcceptableParts.Rackname = "RACK 7"
+        CurctlAcceptableParts.RackID = 7
+        CurctlAcceptableParts.SetupScreen()
+        Dim scr As ctlAcceptableParts = TestHost.Current()
+        Assert.Same(CurctlAcceptableParts, scr)
+
+        Dim r As Integer = scr.fg1.Rows.Add().Index
+        scr.fg1(r, "AcceptCategory") = "FINISH"
+        scr.fg1(r, "AcceptItem") = "ANOD"
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM AcceptRackItems WHERE RACKID = 7 AND AcceptCategory = 'FINISH' AND AcceptItem = 'ANOD'"))
+    End Sub
+
+    <Fact>
+    Public Sub SystemSettingsAreSavedAndReadBackAtTheNextLoad()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim oldMachineID As String = MachineIdentifier
+        Try
+            scr.txtCompanyName.Text = "TEST COMPANY"
+            scr.txtSawRPM.Text = "2800"
+            scr.txtMachineID.Text = "M-42"
+            scr.tsMotionLog.Checked = True
+            TestHost.Click(scr.btnUpdate)
+            Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+
+            MachineIdentifier = "" : SawRPM = 0 : bMotionLog = False
+            PID_TPS.Load_Defaults()
+            Assert.Equal("M-42", MachineIdentifier)
+            Assert.Equal(2800, SawRPM)
+            Assert.True(bMotionLog)
+            Assert.Equal("TEST COMPANY", Mfg)
+
+            ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+            scr = TestHost.Current()
+            Assert.Equal("M-42", scr.txtMachineID.Text)
+        Finally
+            MachineIdentifier = oldMachineID
+            PID_TPS.Update_defaults()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SystemSettingsRefuseASawRpmOutOfRangeAndSaveNothing()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim kerf As Single = Saw_Kerf
+        scr.txtCompanyName.Text = "TEST COMPANY"
+        scr.txtSawRPM.Text = "5000"
+        scr.txtSawKerf.Text = "0.5"
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnUpdate)
+        Assert.Contains("SAW RPM MUST BE BETWEEN 2550 and 3000", TestHost.Messages)
+        Assert.Equal(ShowScreenTypes.SystemSettings, CurScreen)
+        Assert.Equal(kerf, Saw_Kerf)
+    End Sub
+
+    <Fact>
+    Public Sub SecurityChangesThePasskeyOnlyWithTheOldOne()
+        Dim old As Integer = MainPasscode
+        Try
+            ShowScreen(ShowScreenTypes.Security, True, False, True)
+            Dim scr As ctlSecurity = TestHost.Current()
+            scr.txtOldPasskey.Text = (old + 1).ToString
+            scr.txtNewPasskey.Text = "4321"
+            TestHost.Messages.Clear()
+            TestHost.Click(scr.btnUpdate)
+            Assert.Contains("PASSKEY HAS NOT BEEN CHANGED", TestHost.Messages)
+            Assert.Equal(old, CInt(MainPasscode))
+
+            ShowScreen(ShowScreenTypes.Security, True, False, True)
+            scr = TestHost.Current()
+            scr.txtOldPasskey.Text = old.ToString
+            scr.txtNewPasskey.Text = "4321"
+            TestHost.Click(scr.btnUpdate)
+            Assert.Contains("PASSKEY HAS BEEN CHANGED", TestHost.Messages)
+            MainPasscode = 0
+            PID_TPS.Load_Defaults()
+            Assert.Equal(4321, CInt(MainPasscode))
+        Finally
+            MainPasscode = old
+            PID_TPS.Update_defaults()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedSettingsOpenOnlyWithThePasscode()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim opened As Boolean = False
+
+        AnswerKeypad((MainPasscode + 1).ToString)
+        ClickAndAnswer(scr.btnAdvancedSettings)
+        Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmAdvancedSettings)
+
+        AnswerKeypad(MainPasscode.ToString)
+        AnswerDialog(Of frmAdvancedSettings)(Sub(f)
+                                                 opened = True
+                                                 f.tsAddPartsOnMerge.Checked = False
+                                                 f.btnUpdate.PerformClick()
+                                             End Sub)
+        ClickAndAnswer(scr.btnAdvancedSettings)
+        Assert.True(opened)
+        Assert.Equal(1, Rows("SELECT * FROM Options WHERE AddPartsOnMerge = 0"))
+    End Sub
+
+    <Fact>
+    Public Sub QcAndExternalDatabaseSettingsAreSaved()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = TestHost.Current()
+        AnswerDialog(Of frmQCSettings)(Sub(f)
+                                           f.tsQCEnabled.Checked = True
+                                           f.cboQCType.Text = "TIME"
+                                           f.txtQCAmount.Text = "15"
+                                           f.btnUpdate.PerformClick()
+                                       End Sub)
+        ClickAndAnswer(scr.btnQCSettings)
+        AnswerDialog(Of frmExternalDBSettings)(Sub(f)
+                                                   f.txtExtServerName.Text = "EXTSERVER"
+                                                   f.txtExtDatabaseName.Text = "EXTDB"
+                                                   f.txtExtUserID.Text = "user"
+                                                   f.txtExtPassword.Text = "pass"
+                                                   f.btnUpdate.PerformClick()
+                                               End Sub)
+        ClickAndAnswer(scr.btnExtDBSettings)
+
+        bQCEnabled = False : QCType = "" : QCAmount = 0 : sExtServerName = "" : sExtDatabaseName = ""
+        PID_TPS.Load_Defaults()
+        Assert.True(bQCEnabled)
+        Assert.Equal("TIME", QCType)
+        Assert.Equal(15.0!, QCAmount)
+        Assert.Equal("EXTSERVER", sExtServerName)
+        Assert.Equal("EXTDB", sExtDatabaseName)
+    End Sub
+
+    <Fact>
+    Public Sub AUserAddedInTheUserListLogsInWithItsClearance()
+        Dim oldForce As Boolean = bForceLogin
+        Dim oldLevel As String = CurrentClearanceLevel
+        Try
+            ' The user list is offered when the log in is forced (a saved setting).
+            bForceLogin = True
+            PID_TPS.Update_defaults()
+            ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+            Dim scr As ctlSystemSettings = TestHost.Current()
+            Assert.True(scr.btnUserList.Visible)
+            AnswerDialog(Of frmUsers)(Sub(f)
+                                          f.txtUserID.Text = "3030"
+                                          f.txtPassword.Text = "4040"
+                                          f.txtConfirmPassword.Text = "4040"
+                                          f.cboLevel.Text = "1"
+                                          f.btnNewUser.PerformClick()
+                                      End Sub)
+            ClickAndAnswer(scr.btnUserList)
+            Assert.Equal(1, Rows("SELECT * FROM Users WHERE UserID = '3030' AND ClearanceLevel = '1'"))
+
+            Dim login As New frmLogin
+            login.Show()
+            Application.DoEvents()
+            login.txtUserID.Text = "3030"
+            login.txtPassword.Text = "4040"
+            TestHost.Click(login.btnLogIn)
+            Assert.Equal("3030", CurrentUserID)
+            Assert.Equal("1", CurrentClearanceLevel)
+
+            ' Clearance 1 locks the libraries on the database menu.
+            ShowScreen(ShowScreenTypes.Databases, True, False, True)
+            Dim menu As ctlDatabaseMenu = TestHost.Current()
+            Assert.False(menu.btnPartsLibrary.Enabled)
+            Assert.False(menu.btnToolLibrary.Enabled)
+        Finally
+            bForceLogin = oldForce
+            PID_TPS.Update_defaults()
+            CurrentClearanceLevel = oldLevel
+        End Try
+    End Sub
+End Class

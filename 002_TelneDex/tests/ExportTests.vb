@@ -1,0 +1,83 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports TelneDex
+Imports TelneDex.modScreens
+Imports NPOI.SS.UserModel
+
+''' <summary>The report export: the fab log and its totals written to a workbook that reads back.</summary>
+Public Class ExportTests
+    Public Sub New()
+        TestHost.Start()
+    End Sub
+
+    Private Shared Sub AddFabLog(type As String, location As String, part As String, job As String, start As Date, taken As TimeSpan)
+        Using cmd As New SqlCommand("INSERT INTO FabLog (Type, Location, PartName, PartFinish, JobName, StartTime, EndTime, TimeTaken, IsComplete) " &
+                                    "VALUES (@Type, @Location, @PartName, @PartFinish, @JobName, @StartTime, @EndTime, @TimeTaken, 1)", modDbsUtils.DataDB)
+            cmd.Parameters.AddWithValue("@Type", type)
+            cmd.Parameters.AddWithValue("@Location", location)
+            cmd.Parameters.AddWithValue("@PartName", part)
+            cmd.Parameters.AddWithValue("@PartFinish", "WHITE")
+            cmd.Parameters.AddWithValue("@JobName", job)
+            cmd.Parameters.AddWithValue("@StartTime", start.ToString("MM/dd/yyyy HH:mm:ss"))
+            cmd.Parameters.AddWithValue("@EndTime", (start + taken).ToString("MM/dd/yyyy HH:mm:ss"))
+            cmd.Parameters.AddWithValue("@TimeTaken", taken)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function SheetText(sheet As ISheet) As String
+        Dim sb As New Text.StringBuilder
+        For r As Integer = sheet.FirstRowNum To sheet.LastRowNum
+            Dim row As IRow = sheet.GetRow(r)
+            If row Is Nothing Then Continue For
+            For Each c As ICell In row.Cells
+                sb.Append(c.ToString()).Append("|")
+            Next
+            sb.AppendLine()
+        Next
+        Return sb.ToString()
+    End Function
+
+    <Fact>
+    Public Sub ReportsExportWritesTheFabLogAndItsTotalsToOneWorkbook()
+        Dim job As String = "EXPORT " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
+        Dim t0 As Date = Now.AddMinutes(-30)
+        AddFabLog("LOAD STICK", "STOCK", "EXT-100", job, t0, TimeSpan.FromSeconds(20))
+        AddFabLog("CUT", "LEAD", "EXT-100", job, t0.AddMinutes(1), TimeSpan.FromSeconds(5))
+        AddFabLog("DRILL", "TOP", "EXT-100", job, t0.AddMinutes(2), TimeSpan.FromSeconds(7))
+        AddFabLog("CUT", "TRAIL", "EXT-100", job, t0.AddMinutes(3), TimeSpan.FromSeconds(5))
+
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telnedex-export-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnReports)
+            Assert.Equal(ShowScreenTypes.Reports, CurScreen)
+            Dim scr As ctlReportsNew = TestHost.Current()
+            scr.txtExportLocation.Text = dir
+            scr.chkRawOnly.Checked = False
+            TestHost.Click(scr.btnExport)
+            ' The totals are added to the same workbook by a background thread.
+            Dim t As Threading.Thread = GetType(ctlReportsNew).GetField("tExportReport", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scr)
+            Assert.NotNull(t)
+            Assert.True(t.Join(60000), "the totals export did not finish")
+
+            Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
+            Assert.Single(files)
+            Using fs As New FileStream(files(0), FileMode.Open, FileAccess.Read)
+                Dim wb As IWorkbook = WorkbookFactory.Create(fs)
+                Assert.Equal({"Summary", "Job Summary", "Part Summary", "Raw Data"},
+                             Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray())
+                ' The raw sheet is the report grid: its header row, then one row per fab log row.
+                Dim raw As String = SheetText(wb.GetSheet("Raw Data"))
+                Assert.Contains("JobName", raw, StringComparison.OrdinalIgnoreCase)
+                Assert.Equal(4, raw.Split({vbCrLf, vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains(job)))
+                Assert.Contains(job, SheetText(wb.GetSheet("Job Summary")))
+                Assert.Contains("EXT-100", SheetText(wb.GetSheet("Part Summary")))
+            End Using
+            TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+End Class
