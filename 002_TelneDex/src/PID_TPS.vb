@@ -25,10 +25,9 @@ Partial Module PID_TPS
     ''' Fills the global settings from this machine's SystemSettings row and the OPTIONS row; the
     ''' machine (RhinoVersion) is the one the first SystemSettings row names. Unless bSettingsOnly,
     ''' also sets the motor and I/O globals and the per-motor arrays, and opens the global views of
-    ''' this machine's inputs, outputs and motors, the drill and
-    ''' chuck libraries and the clearance settings (tables UpdateDatabaseTables completes, so the
-    ''' start calls it with bSettingsOnly before the update and without after). A column the table
-    ''' does not have leaves its global as it was.
+    ''' this machine's inputs, outputs and motors, the drill and chuck libraries and the clearance
+    ''' settings (tables UpdateDatabaseTables completes: before it has run on a new database, only
+    ''' bSettingsOnly works). A column the table does not have leaves its global as it was.
     ''' </summary>
     Public Sub Load_Defaults(Optional ByVal bSettingsOnly As Boolean = False)
         On Error Resume Next
@@ -215,9 +214,12 @@ Partial Module PID_TPS
         Max_Outputs = dvGlobalOutputs.Count
 
         ' The I/O point globals hold the index (number - 1) of this machine's input or output of
-        ' that name, the index Input_Array and TurnOnOutput use.
+        ' that name, the index Input_Array and TurnOnOutput use; the names go into INPUT_NAME and
+        ' OUTPUT_NAME at that index, and an input's State (1 = inverted sense) into INPUT_DIR.
         For i As Integer = 0 To dvGlobalInputs.Count - 1
             Dim iInput As Integer = NullCheckLong(dvGlobalInputs(i)("InputNumber")) - 1
+            INPUT_NAME(iInput) = NullCheckStr(dvGlobalInputs(i)("InputName"))
+            INPUT_DIR(iInput) = NullCheckShort(dvGlobalInputs(i)("State"))
             Select Case NullCheckStr(dvGlobalInputs(i)("InputName")).ToUpper
                 Case "CONTINUE" : CONTINU = iInput
                 Case "ADVANCE" : ADVANCE = iInput
@@ -231,6 +233,7 @@ Partial Module PID_TPS
         Next
         For i As Integer = 0 To dvGlobalOutputs.Count - 1
             Dim iOutput As Integer = NullCheckLong(dvGlobalOutputs(i)("OutputNumber")) - 1
+            OUTPUT_NAME(iOutput) = NullCheckStr(dvGlobalOutputs(i)("OutputName"))
             Select Case NullCheckStr(dvGlobalOutputs(i)("OutputName")).ToUpper
                 Case "OIL SAW" : OIL_SAW = iOutput
                 Case "OIL TOP" : OIL_TOP = iOutput

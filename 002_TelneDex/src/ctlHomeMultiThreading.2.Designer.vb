@@ -934,6 +934,44 @@ Partial Class ctlHomeMultiThreading
         Me.lblBevelStatus.Text = "X"
         Me.lblBevelStatus.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
+        'TableLayoutPanel4 (gripper row: shown with an offloader, see LoadScreen)
+        '
+        Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel()
+        Me.lblgrippertit = New System.Windows.Forms.Label()
+        Me.tsGripperOn = New JCS.ToggleSwitch()
+        Me.lblGripperStatus = New System.Windows.Forms.Label()
+        Me.PicGripper = New System.Windows.Forms.PictureBox()
+        Me.TableLayoutPanel4.ColumnCount = 2
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel4.Controls.Add(Me.lblgrippertit, 0, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.tsGripperOn, 1, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.lblGripperStatus, 1, 1)
+        Me.TableLayoutPanel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
+        Me.TableLayoutPanel4.RowCount = 2
+        Me.lblgrippertit.AutoSize = True
+        Me.lblgrippertit.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblgrippertit.Name = "lblgrippertit"
+        Me.lblgrippertit.Text = "GRIPPER"
+        Me.tsGripperOn.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.tsGripperOn.Name = "tsGripperOn"
+        Me.tsGripperOn.Size = New System.Drawing.Size(50, 19)
+        Me.lblGripperStatus.AutoSize = True
+        Me.lblGripperStatus.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblGripperStatus.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblGripperStatus.Name = "lblGripperStatus"
+        Me.lblGripperStatus.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.PicGripper.BackColor = System.Drawing.Color.White
+        Me.PicGripper.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.PicGripper.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PicGripper.Name = "PicGripper"
+        Me.PicGripper.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.TableLayoutPanel8.RowCount = 4
+        Me.TableLayoutPanel8.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
+        Me.TableLayoutPanel8.Controls.Add(Me.TableLayoutPanel4, 0, 3)
+        Me.TableLayoutPanel8.Controls.Add(Me.PicGripper, 1, 3)
+        '
         'picPusher
         '
         Me.picPusher.BackColor = System.Drawing.Color.White

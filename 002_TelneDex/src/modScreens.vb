@@ -407,6 +407,7 @@ Module modScreens
                           Optional ByVal bReload As Boolean = True)
 
         Dim ctl As BaseUC = Nothing
+        Dim ctlOld As BaseUC = Nothing
 
         If ScreenForm Is Nothing Then ScreenForm = frmMain
         If ScreenForm.InvokeRequired Then
@@ -430,7 +431,8 @@ Module modScreens
             Else
                 If ScreenList.ContainsKey(ScreenType) Then
                     If bReload Then
-                        CloseScreen(ScreenType)
+                        ctlOld = ScreenList(ScreenType)
+                        ScreenList.Remove(ScreenType)
                     Else
                         ctl = ScreenList(ScreenType)
                     End If
@@ -466,21 +468,24 @@ Module modScreens
             End If
             ctl.Visible = True
 
+            ' The old control goes once the caller's event is over: the call may come from it.
+            If ctlOld IsNot Nothing Then ScreenForm.BeginInvoke(New Action(Of BaseUC)(AddressOf CloseScreen), ctlOld)
+
         Catch ex As Exception
             SafelyDisplayError(ex.Message, "")
         Finally
+            ' A screen that could not be made again keeps its old control.
+            If ctlOld IsNot Nothing AndAlso Not ScreenList.ContainsKey(ScreenType) Then ScreenList.Add(ScreenType, ctlOld)
             bLoadingScreen = False
         End Try
     End Sub
 
     ''' <summary>
-    ''' Takes a kept screen out of ScreenList and disposes it with its tab page.
+    ''' Disposes a screen control that was made again, with its tab page.
     ''' </summary>
-    Private Sub CloseScreen(ByVal ScreenType As ShowScreenTypes)
-        Dim ctl As BaseUC = ScreenList(ScreenType)
+    Private Sub CloseScreen(ByVal ctl As BaseUC)
         Dim pg As C1.Win.C1Command.C1DockingTabPage = ctl.CurTabPage
 
-        ScreenList.Remove(ScreenType)
         If pg IsNot Nothing Then ScreenForm.C1TabCenter.TabPages.Remove(pg)
         ctl.Dispose()
         If pg IsNot Nothing Then pg.Dispose()

@@ -62,6 +62,20 @@ Public Class DataScreenTests
         Assert.Empty(Answers)
     End Sub
 
+    ''' <summary>Types Text into a grid cell as the operator does: the cell editor opens, takes the text, closes.</summary>
+    Private Shared Sub TypeIn(g As C1.Win.C1FlexGrid.C1FlexGrid, r As Integer, col As String, text As String)
+        g.Select(r, g.Cols.IndexOf(col))
+        Assert.True(g.StartEditing())
+        g.Controls.Cast(Of Control).First(Function(c) TypeOf c IsNot ScrollBar).Text = text
+        g.FinishEditing()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The screen's grid fg1 (private in some designers).</summary>
+    Private Shared Function Grid(scr As Control) As C1.Win.C1FlexGrid.C1FlexGrid
+        Return DirectCast(scr.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+    End Function
+
     Private Shared Function Rows(sql As String) As Integer
         Return modDbsUtils.GetDataView(sql, modDbsUtils.DataDB, "", False).Count
     End Function
@@ -69,10 +83,10 @@ Public Class DataScreenTests
     <Fact>
     Public Sub DatabaseMenuOpensTheDropLibraryWhichAddsEditsAndDeletesDrops()
         ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = TestHost.Current()
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
         TestHost.Click(menu.btnDropInventory)
         Assert.Equal(ShowScreenTypes.DropInventory, CurScreen)
-        Dim drops As ctlDropInventory = TestHost.Current()
+        Dim drops As ctlDropInventory = ScreenList(CurScreen)
 
         ' The pull list hands its part on: ADD fills it in.
         drops.sJobPartName = "DROP TEST"
@@ -96,7 +110,7 @@ Public Class DataScreenTests
         CurctlAcceptableParts.Rackname = "RACK 7"
         CurctlAcceptableParts.RackID = 7
         CurctlAcceptableParts.SetupScreen()
-        Dim scr As ctlAcceptableParts = TestHost.Current()
+        Dim scr As ctlAcceptableParts = ScreenList(CurScreen)
         Assert.Same(CurctlAcceptableParts, scr)
 
         Dim r As Integer = scr.fg1.Rows.Add().Index
@@ -109,8 +123,10 @@ Public Class DataScreenTests
     <Fact>
     Public Sub SystemSettingsAreSavedAndReadBackAtTheNextLoad()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         Dim oldMachineID As String = MachineIdentifier
+        Dim oldMfg As String = Mfg
+        Dim oldRPM As Single = SawRPM
         Try
             scr.txtCompanyName.Text = "TEST COMPANY"
             scr.txtSawRPM.Text = "2800"
@@ -127,10 +143,12 @@ Public Class DataScreenTests
             Assert.Equal("TEST COMPANY", Mfg)
 
             ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-            scr = TestHost.Current()
+            scr = ScreenList(CurScreen)
             Assert.Equal("M-42", scr.txtMachineID.Text)
         Finally
             MachineIdentifier = oldMachineID
+            Mfg = oldMfg
+            SawRPM = oldRPM
             PID_TPS.Update_defaults()
         End Try
     End Sub
@@ -138,7 +156,7 @@ Public Class DataScreenTests
     <Fact>
     Public Sub SystemSettingsRefuseASawRpmOutOfRangeAndSaveNothing()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         Dim kerf As Single = Saw_Kerf
         scr.txtCompanyName.Text = "TEST COMPANY"
         scr.txtSawRPM.Text = "5000"
@@ -155,7 +173,7 @@ Public Class DataScreenTests
         Dim old As Integer = MainPasscode
         Try
             ShowScreen(ShowScreenTypes.Security, True, False, True)
-            Dim scr As ctlSecurity = TestHost.Current()
+            Dim scr As ctlSecurity = ScreenList(CurScreen)
             scr.txtOldPasskey.Text = (old + 1).ToString
             scr.txtNewPasskey.Text = "4321"
             TestHost.Messages.Clear()
@@ -164,7 +182,7 @@ Public Class DataScreenTests
             Assert.Equal(old, CInt(MainPasscode))
 
             ShowScreen(ShowScreenTypes.Security, True, False, True)
-            scr = TestHost.Current()
+            scr = ScreenList(CurScreen)
             scr.txtOldPasskey.Text = old.ToString
             scr.txtNewPasskey.Text = "4321"
             TestHost.Click(scr.btnUpdate)
@@ -181,28 +199,30 @@ Public Class DataScreenTests
     <Fact>
     Public Sub AdvancedSettingsOpenOnlyWithThePasscode()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         Dim opened As Boolean = False
 
         AnswerKeypad((MainPasscode + 1).ToString)
         ClickAndAnswer(scr.btnAdvancedSettings)
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmAdvancedSettings)
 
+        Dim wasOn As Boolean = (Rows("SELECT * FROM Options WHERE AddPartsOnMerge = 1") = 1)
         AnswerKeypad(MainPasscode.ToString)
         AnswerDialog(Of frmAdvancedSettings)(Sub(f)
                                                  opened = True
-                                                 f.tsAddPartsOnMerge.Checked = False
+                                                 f.tsAddPartsOnMerge.Checked = Not wasOn
                                                  f.btnUpdate.PerformClick()
                                              End Sub)
         ClickAndAnswer(scr.btnAdvancedSettings)
         Assert.True(opened)
-        Assert.Equal(1, Rows("SELECT * FROM Options WHERE AddPartsOnMerge = 0"))
+        Assert.Equal(1, Rows("SELECT * FROM Options WHERE AddPartsOnMerge = " & If(wasOn, 0, 1)))
+        modDbsUtils.ExecuteSQL("UPDATE Options SET AddPartsOnMerge = " & If(wasOn, 1, 0), modDbsUtils.DataDB)
     End Sub
 
     <Fact>
     Public Sub QcAndExternalDatabaseSettingsAreSaved()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-        Dim scr As ctlSystemSettings = TestHost.Current()
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         AnswerDialog(Of frmQCSettings)(Sub(f)
                                            f.tsQCEnabled.Checked = True
                                            f.cboQCType.Text = "TIME"
@@ -237,7 +257,7 @@ Public Class DataScreenTests
             bForceLogin = True
             PID_TPS.Update_defaults()
             ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-            Dim scr As ctlSystemSettings = TestHost.Current()
+            Dim scr As ctlSystemSettings = ScreenList(CurScreen)
             Assert.True(scr.btnUserList.Visible)
             AnswerDialog(Of frmUsers)(Sub(f)
                                           f.txtUserID.Text = "3030"
@@ -260,7 +280,7 @@ Public Class DataScreenTests
 
             ' Clearance 1 locks the libraries on the database menu.
             ShowScreen(ShowScreenTypes.Databases, True, False, True)
-            Dim menu As ctlDatabaseMenu = TestHost.Current()
+            Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
             Assert.False(menu.btnPartsLibrary.Enabled)
             Assert.False(menu.btnToolLibrary.Enabled)
         Finally
@@ -268,5 +288,65 @@ Public Class DataScreenTests
             PID_TPS.Update_defaults()
             CurrentClearanceLevel = oldLevel
         End Try
+    End Sub
+    <Fact>
+    Public Sub PartsLibraryAddsAPartToTheLibrary()
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        TestHost.Click(menu.btnPartsLibrary)
+        Assert.Equal(ShowScreenTypes.PartsLibrary, CurScreen)
+        Dim scr As ctlPartsLibrary = ScreenList(CurScreen)
+        Assert.Same(CurctlPartsLibrary, scr)
+
+        TestHost.Click(scr.btnAdd)
+        TypeIn(Grid(scr), Grid(scr).Row, "PART_NAME", "LIB PART 1")
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = 'LIB PART 1'"))
+    End Sub
+
+    <Fact>
+    Public Sub StockInventoryAddsStockWithTheDefaultLengthAndQuantity()
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        TestHost.Click(menu.btnStockInventory)
+        Assert.Equal(ShowScreenTypes.StockInventory, CurScreen)
+        Dim stock As ctlStockInventory = ScreenList(CurScreen)
+
+        TestHost.Click(stock.btnAdd)
+        TypeIn(Grid(stock), Grid(stock).Row, "PARTNAME", "STOCK PART 1")
+        TestHost.Click(stock.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = 'STOCK PART 1' AND QTY = 999 AND LENGTH = " & dDefaultStockLength))
+    End Sub
+
+    <Fact>
+    Public Sub ChuckLibraryTakesAChuckTypedIntoItsNewRow()
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        TestHost.Click(menu.btnChuckLibrary)
+        Assert.Equal(ShowScreenTypes.ChuckLibrary, CurScreen)
+        Dim scr As ctlChuckLibrary = ScreenList(CurScreen)
+
+        ' Typing a name (not a Yes/No) into the new row must not stop the program.
+        TypeIn(Grid(scr), Grid(scr).Rows.Count - 1, "ChuckName", "CHUCK A")
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM ChuckLibrary2 WHERE ChuckName = 'CHUCK A'"))
+    End Sub
+    <Fact>
+    Public Sub ToolLibraryAddsAToolAndNamesItsTypeFromTheName()
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        TestHost.Click(menu.btnToolLibrary)
+        Assert.Equal(ShowScreenTypes.ToolLibrary, CurScreen)
+        Dim scr As ctlToolLibrary = ScreenList(CurScreen)
+
+        TestHost.Click(scr.btnAdd)
+        For Each t As TextBox In {scr.txtDim1, scr.txtDim2, scr.txtDim3, scr.txtDim4, scr.txtFeed, scr.txtRPM, scr.txtStepFeed,
+                                  scr.txtStepRPM, scr.txtCSAngle, scr.txtCollet, scr.txtCSOffset}
+            t.Text = "1"
+        Next
+        scr.txtToolName.Text = "D TEST 1"
+        TestHost.Click(scr.btnUpdate)
+        ' A name starting with D is a drill.
+        Assert.Equal(1, Rows("SELECT * FROM DrillLib WHERE DrillName = 'D TEST 1' AND DrillType = 'Drill'"))
     End Sub
 End Class

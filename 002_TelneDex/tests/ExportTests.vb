@@ -80,4 +80,33 @@ Public Class ExportTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+    <Fact>
+    Public Sub ReportsExportWithRawDataOnlyWritesJustTheGrid()
+        Dim job As String = "RAW " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
+        AddFabLog("CUT", "LEAD", "EXT-200", job, Now.AddMinutes(-20), TimeSpan.FromSeconds(4))
+        AddFabLog("CUT", "TRAIL", "EXT-200", job, Now.AddMinutes(-19), TimeSpan.FromSeconds(4))
+
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telnedex-export-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnReports)
+            Dim scr As ctlReportsNew = TestHost.Current()
+            scr.txtExportLocation.Text = dir
+            scr.chkRawOnly.Checked = True
+            TestHost.Click(scr.btnExport)
+
+            Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
+            Assert.Single(files)
+            Using fs As New FileStream(files(0), FileMode.Open, FileAccess.Read)
+                Dim wb As IWorkbook = WorkbookFactory.Create(fs)
+                Assert.Equal(1, wb.NumberOfSheets)
+                Dim raw As String = SheetText(wb.GetSheetAt(0))
+                Assert.Equal(2, raw.Split({vbCrLf, vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains(job)))
+            End Using
+            scr.chkRawOnly.Checked = False
+            TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class

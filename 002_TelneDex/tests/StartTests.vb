@@ -53,10 +53,11 @@ Public Class StartTests
         For Each kv In expected
             TestHost.Click(kv.Key)
             Assert.Equal(kv.Value, CurScreen)
-            Dim back As ctlBackButton = TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First()
+            Dim back As ctlBackButton = TestHost.Find(Of ctlBackButton)(TestHost.Current()).First()
             TestHost.Click(back.btnBack)
             Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
             Assert.Same(TestHost.MainForm().ctlMainMenu1, TestHost.Current())
         Next
     End Sub
+
 End Class

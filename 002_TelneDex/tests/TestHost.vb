@@ -65,4 +65,14 @@ Friend Module TestHost
     Public Function Current() As Control
         Return MainForm.C1TabCenter.SelectedTab.Controls(0)
     End Function
+
+    ''' <summary>Every control of type T inside parent, at any depth.</summary>
+    Public Function Find(Of T As Control)(parent As Control) As List(Of T)
+        Dim found As New List(Of T)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then found.Add(CType(c, T))
+            found.AddRange(Find(Of T)(c))
+        Next
+        Return found
+    End Function
 End Module

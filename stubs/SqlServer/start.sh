@@ -15,7 +15,7 @@ mkdir -p "$(dirname "$db")"
 nohup mono "$exe" "$db" "$port" "$schema" >"$db.log" 2>&1 &
 pid=$!
 for i in $(seq 1 100); do
-  if (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; then echo "$pid"; exit 0; fi
+  if grep -q "listening on" "$db.log" && (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; then echo "$pid"; exit 0; fi
   if ! kill -0 "$pid" 2>/dev/null; then echo "SQL Server stand-in exited:" >&2; cat "$db.log" >&2; exit 1; fi
   sleep 0.2
 done

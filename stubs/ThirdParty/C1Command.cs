@@ -57,7 +57,7 @@ namespace C1.Win.C1Command
         protected override void OnSelectedIndexChanged(EventArgs e)
         {
             base.OnSelectedIndexChanged(e);
-            if (!_showTabs && SelectedTab != null) { SelectedTab.Bounds = ClientRectangle; SelectedTab.BringToFront(); }
+            if (!_showTabs && SelectedTab != null) SelectedTab.Bounds = ClientRectangle;
         }
 
         public void BeginInit() { }

@@ -27,11 +27,11 @@ CREATE TABLE [dbo].[FAB_SEQ] ([PKey] int primary key IDENTITY(1,1) NOT NULL)
 CREATE TABLE [dbo].[Patterns] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [OrderID] int NULL, [ORDER] nvarchar(50) NULL,
     [DateCreated] datetime NULL, [BATCH] nvarchar(50) NULL, [PatternNumber] int NULL, [PatternLength] real NULL, [MinLength] real NULL,
     [TotalYield] real NULL, [Yield] real NULL, [Trim] real NULL, [Drop] real NULL, [SawKerf] real NULL, [UsableDrop] real NULL,
-    [TotalQty] int NULL, [TempID] uniqueidentifier NULL)
+    [TotalQty] int NULL)
 
 CREATE TABLE [dbo].[PatternDetails] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [OrderID] int NULL, [PatternID] int NULL,
     [PatternNumber] int NULL, [CutlistID] int NULL, [NAME] nvarchar(50) NULL, [FINISH] nvarchar(50) NULL, [LENGTH] real NULL,
-    [Cutlength] real NULL, [QTY] int NULL, [POSITION] real NULL, [LeadAngle] real NULL, [TrailAngle] real NULL,
+    [PATTERN_LENGTH] real NULL, [Cutlength] real NULL, [QTY] int NULL, [POSITION] real NULL, [LeadAngle] real NULL, [TrailAngle] real NULL,
     [PartFunction] nvarchar(50) NULL, [FrameName] nvarchar(50) NULL, [FrameSetName] nvarchar(50) NULL, [StickID] nvarchar(50) NULL,
     [PartDepth] real NULL, [PartHeight] real NULL, [BlockAdd] real NULL, [Barcode] nvarchar(50) NULL)
 
@@ -110,7 +110,8 @@ CREATE TABLE [dbo].[SystemSettings] ([PKey] int primary key IDENTITY(1,1) NOT NU
 CREATE TABLE [dbo].[OPTIONS] ([PKey] int primary key IDENTITY(1,1) NOT NULL)
 
 -- seed rows: one settings row (it becomes machine 0 when UpdateDatabaseTables adds MachineNumber), the options row,
--- and the motors, inputs and outputs the code's own test routine (CALTENIX.AddTest1400ToDatabase) gives a machine
+-- and the motors, inputs and outputs the code's own test routine (CALTENIX.AddTest1400ToDatabase) gives a machine,
+-- less the back drill's axes, which the controllers of machine 0 do not drive (YASKAWA.YasReadStatus)
 INSERT INTO SystemSettings (Mfg_name, Machine_Number, Demo, Metric, Hidden_Menu, Conveyor_Enabled, PulseOil, Optimize,
     Inventory_Control, Drop_Tracking, Drops_First, Enable_Reporting, Print_Tags, PrintBarcode, Canibalize, Canibal_Max_Len,
     Canibal_Min_Yield, BackupDim, Tolerance, JigTool, Saw_Kerf, TotalTrim, LeadTrim, TrailTrim, PlungerOffset, PreDrillOffset,
@@ -136,9 +137,7 @@ INSERT INTO MotorSettings (motor_name,home_velocity,move_velocity,acceleration,t
     ('topx',2,15,50,70,30,0,5.9,1,0.415,-1,7,0.005),('topy',2,30,50,100,30,0,5.9,1,.198,-1,8,0.005),
     ('bottomx',2,15,50,70,50,0,5.9,1,0.432,-1,9,0.005),('bottomy',2,30,50,100,30,0,5.9,1,.197,-1,10,0.005),
     ('frontz',2,15,50,70,30,0,5.9,1,0.266,-1,11,0.005),('fronty',2,15,50,70,30,0,5.9,1,.163,-1,12,0.005),
-    ('backz',2,15,50,70,30,0,5.9,1,0.262,-1,13,0.005),('backy',2,15,50,70,30,0,5.9,1,.167,-1,14,0.005),
     ('topz',2,15,50,70,30,0,5.9,1,9.365565,-1,15,0.005),('bottomz',2,15,50,70,30,0,5.9,1,8.200468,-1,16,0.005),
-    ('frontx',2,15,50,70,30,0,5.9,1,9.341216,-1,17,0.005),('backx',2,15,50,70,30,0,5.9,1,6.678852844,-1,18,0.005),
+    ('frontx',2,15,50,70,30,0,5.9,1,9.341216,-1,17,0.005),
     ('saw_motor',0,0,0,0,0,0,0,1,0,1,30,0.015),('drill_top',0,0,0,0,0,0,0,1,0,1,31,0.015),
-    ('drill_bottom',0,0,0,0,0,0,0,1,0,1,32,0.015),('drill_front',0,0,0,0,0,0,0,1,0,1,33,0.015),
-    ('drill_back',0,0,0,0,0,0,0,1,0,1,34,0.015)
+    ('drill_bottom',0,0,0,0,0,0,0,1,0,1,32,0.015),('drill_front',0,0,0,0,0,0,0,1,0,1,33,0.015)

@@ -1,0 +1,274 @@
+Imports System.Reflection
+Imports TelneDex
+Imports TelneDex.modScreens
+Imports TelneDex.modFenveTra
+
+''' <summary>
+''' The machine setup and calibration screens and frmMain's function-key windows, on the started
+''' program with the simulated controllers: each opened the way the program opens it, its buttons
+''' clicked, the axes, outputs and database read back.
+''' </summary>
+Public Class MachineTests
+    ''' <summary>
+    ''' Answers the program's own dialogs (keypad, calibration dialogs) while they are shown modally:
+    ''' each entry gets every open form and returns True once it has answered one.
+    ''' </summary>
+    Private Shared Answers As New List(Of Func(Of Form, Boolean))
+    Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        TestHost.Start()
+        Answerer.Start()
+    End Sub
+
+    Private Shared Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible Then Continue For
+            For Each a In Answers.ToList()
+                If a(f) Then Answers.Remove(a) : Exit For
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Types Value on the next keypad shown and presses its Enter.</summary>
+    Private Shared Sub AnswerKeypad(Value As String)
+        Answers.Add(Function(f)
+                        If TypeOf f IsNot frmKeypad Then Return False
+                        Dim k As frmKeypad = f
+                        k.ctlKeypad21.sKeypadValue = Value
+                        k.ctlKeypad21.bEnter = True
+                        k.Close()
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Runs Act on the next dialog of type T shown, then closes it if still open.</summary>
+    Private Shared Sub AnswerDialog(Of T As Form)(Act As Action(Of T))
+        Answers.Add(Function(f)
+                        If TypeOf f IsNot T Then Return False
+                        Act(DirectCast(f, T))
+                        Application.DoEvents()
+                        If f.Visible Then f.Close()
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Clicks a button that opens modal dialogs and waits until the answers are used.</summary>
+    Private Shared Sub ClickAndAnswer(b As Button)
+        TestHost.Click(b)
+        Dim t As Date = Now
+        While Answers.Count > 0 AndAlso (Now - t).TotalSeconds < 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.Empty(Answers)
+    End Sub
+
+    Private Shared Function MotorValue(Motor As Integer, Column As String) As Double
+        Dim dv As DataView = modDbsUtils.GetDataView("SELECT " & Column & " FROM MotorSettings WHERE MachineNumber = " &
+                                                     CInt(RhinoVersion) & " AND motor_number = " & Motor, modDbsUtils.DataDB, "", False)
+        Return CDbl(dv(0)(0))
+    End Function
+
+    Private Shared Sub PressKey(k As Keys)
+        Dim onKeyDown As MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        onKeyDown.Invoke(TestHost.MainForm(), New Object() {New KeyEventArgs(k)})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function OpenForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>The screen frmMain shows now, as the screen class the test expects.</summary>
+    Private Shared Function Shown(Of T As Control)() As T
+        Dim c As Control = TestHost.Current()
+        Assert.True(TypeOf c Is T, "shown: " & c.GetType().Name & ", CurScreen " & CurScreen.ToString() & ", messages: " & String.Join(" | ", TestHost.Messages))
+        Return DirectCast(c, T)
+    End Function
+
+    <Fact>
+    Public Sub FunctionKeysOpenAboutMotionLogTestPanelToolIndexLogAndDiagnostic()
+        Dim keys As New List(Of Tuple(Of Keys, Func(Of Form))) From {
+            Tuple.Create(Of Keys, Func(Of Form))(Windows.Forms.Keys.F1, Function() OpenForm(Of frmAboutBox)()),
+            Tuple.Create(Of Keys, Func(Of Form))(Windows.Forms.Keys.F2, Function() OpenForm(Of frmMotionLog)()),
+            Tuple.Create(Of Keys, Func(Of Form))(Windows.Forms.Keys.F3, Function() OpenForm(Of frmTesting)()),
+            Tuple.Create(Of Keys, Func(Of Form))(Windows.Forms.Keys.F5, Function() OpenForm(Of frmToolIndexLog)()),
+            Tuple.Create(Of Keys, Func(Of Form))(Windows.Forms.Keys.F6, Function() OpenForm(Of frmDiagnostic)())}
+        For Each k In keys
+            Dim before As Integer = TestHost.Messages.Count
+            PressKey(k.Item1)
+            Dim f As Form = k.Item2.Invoke()
+            Assert.True(f IsNot Nothing, k.Item1.ToString() & " opened no window")
+            Assert.Equal(before, TestHost.Messages.Count)
+            f.Close()
+            Application.DoEvents()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MachineSetupMenuOpensTheModelsScreens()
+        Dim expected As New List(Of Tuple(Of String, ShowScreenTypes, Type)) From {
+            Tuple.Create("btnJogAxis", ShowScreenTypes.JogAxis, GetType(ctlJogAxis)),
+            Tuple.Create("btnIOTesting", ShowScreenTypes.IOTesting, GetType(ctlIOTesting)),
+            Tuple.Create("btnAxisParameter", ShowScreenTypes.AxisParameters, GetType(ctlAxisParameter1)),
+            Tuple.Create("btnFABTest", ShowScreenTypes.FabTestNew, GetType(ctlFabTestNew)),
+            Tuple.Create("btnDiagnostic", ShowScreenTypes.FABTest, GetType(ctlFabTestNew)),
+            Tuple.Create("btnCalibrate", ShowScreenTypes.CalibrationMenu, GetType(ctlCalibrationMenu))}
+        For Each x In expected
+            ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+            Dim menu As ctlMachineSetupMenu = Shown(Of ctlMachineSetupMenu)()
+            TestHost.Click(menu.Controls.Find(x.Item1, True).OfType(Of Button).First())
+            Assert.Equal(x.Item2, CurScreen)
+            Assert.IsType(x.Item3, TestHost.Current())
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub JogMovesThePusherToTheKeyedPositionAndHomesIt()
+        ShowScreen(ShowScreenTypes.JogAxis, True, False, True)
+        Dim jog As ctlJogAxis = Shown(Of ctlJogAxis)()
+        AnswerKeypad("50")
+        ClickAndAnswer(jog.btnPusherMove)
+        Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
+        TestHost.Click(jog.btnHomePusher)
+        Assert.NotEqual(50.0, Math.Round(Yas1.YasReadPosition(mPusher), 2))
+    End Sub
+
+    <Fact>
+    Public Sub IOTestingOutputButtonSwitchesItsOutputOnAndOff()
+        ShowScreen(ShowScreenTypes.IOTesting, True, False, True)
+        Dim io As ctlIOTesting = Shown(Of ctlIOTesting)()
+        ' Button 1 drives output 0; on this Sigma 5 machine the whole output block goes to the
+        ' controller from DigitalOutputBCD.
+        Dim was As Boolean = (Yas1.DigitalOutputBCD And 1) <> 0
+        TestHost.Click(io.btnOUTPUT1)
+        Assert.Equal(Not was, (Yas1.DigitalOutputBCD And 1) <> 0)
+        Assert.Equal(Not was, Output_Array(0))
+        TestHost.Click(io.btnOUTPUT1)
+        Assert.Equal(was, (Yas1.DigitalOutputBCD And 1) <> 0)
+    End Sub
+
+    <Fact>
+    Public Sub AxisParametersStoresThePushersMaximumInMotorSettings()
+        ShowScreen(ShowScreenTypes.AxisParameters, True, False, True)
+        Dim ap As ctlAxisParameter1 = Shown(Of ctlAxisParameter1)()
+        TestHost.Click(ap.btnPusher)
+        AnswerKeypad("111.5")
+        ClickAndAnswer(ap.btnMaximum)
+        TestHost.Click(ap.btnUpdate)
+        Assert.Equal(111.5, MaxDim(mPusher), 3)
+        Assert.Equal(111.5, MotorValue(mPusher, "max_dim"), 3)
+    End Sub
+
+    <Fact>
+    Public Sub AxisParametersRefusesAMiterMinimumBelow40()
+        ShowScreen(ShowScreenTypes.AxisParameters, True, False, True)
+        Dim ap As ctlAxisParameter1 = Shown(Of ctlAxisParameter1)()
+        TestHost.Click(ap.btnMiter)
+        TestHost.Click(ap.btnR)
+        Dim stored As Double = MotorValue(mMiter, "min_dim")
+        AnswerKeypad("39.9")
+        ClickAndAnswer(ap.btnMinimum)
+        TestHost.Click(ap.btnUpdate)
+        Assert.Contains("Minimum cannot be less than 40", TestHost.Messages)
+        Assert.Equal("40", ap.txtMinimum.Text)
+        Assert.Equal(stored, MotorValue(mMiter, "min_dim"), 3)
+    End Sub
+
+    <Fact>
+    Public Sub CalibrateDrillsAsksForTheMissingCalibrationTorquesFirstAndSavesThem()
+        modDbsUtils.ExecuteSQL("UPDATE MotorSettings SET CalibrationTorque = 0 WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB)
+        ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
+        Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
+        AnswerDialog(Of frmCalibrationTorque)(Sub(f)
+                                                  f.txtTopTorque.Text = "12"
+                                                  f.txtFrontTorque.Text = "14"
+                                                  f.txtBottomTorque.Text = "16"
+                                                  f.txtBackTorque.Text = "18"
+                                                  f.btnUpdateTorques.PerformClick()
+                                              End Sub)
+        ClickAndAnswer(menu.btnCalibrateDrills)
+        Assert.Equal(ShowScreenTypes.CalibrateDrills, CurScreen)
+        Assert.Equal(12.0, MotorValue(mTZ, "CalibrationTorque"), 3)
+        Assert.Equal(14.0, MotorValue(mFX, "CalibrationTorque"), 3)
+        Assert.Equal(16.0, MotorValue(mBZ, "CalibrationTorque"), 3)
+        Assert.Equal(12.0, CalibrationTorque(mTZ), 3)
+    End Sub
+
+    <Fact>
+    Public Sub CalibrationMenuKeepsTheMiterSawCalibrationBehindThePasscode()
+        ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
+        Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
+        AnswerKeypad(CStr(MainPasscode + 1))
+        ClickAndAnswer(menu.btnCalibrateMiterSaw)
+        Assert.Equal(ShowScreenTypes.CalibrationMenu, CurScreen)
+        Assert.Same(menu, TestHost.Current())
+    End Sub
+
+    <Fact>
+    Public Sub PusherCalibrationScalesTheCalibrationByTheMeasuredTravel()
+        ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
+        Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
+        TestHost.Click(menu.btnCalibratePusher)
+        Assert.Equal(ShowScreenTypes.CalibratePusher, CurScreen)
+        Dim cal As ctlCalibratePusher = Shown(Of ctlCalibratePusher)()
+        TestHost.Click(cal.btnMoveTo1)
+        Assert.Equal(CDbl(Val(cal.txtMoveTo1.Text)), Yas1.YasReadPosition(mPusher), 2)
+        TestHost.Click(cal.btnMoveTo)
+        Assert.Equal(CDbl(Val(cal.txtMoveTo2.Text)), Yas1.YasReadPosition(mPusher), 2)
+        Dim expected As Double = Val(cal.txtMoveTo2.Text) - Val(cal.txtMoveTo1.Text)
+        Dim before As Double = YasCalibration(mPusher)
+        ' The pusher travelled half as far as it was told: the calibration doubles.
+        cal.txtMeasuredMove.Text = CStr(expected / 2)
+        cal.btnAdjustCalibration.Enabled = True
+        TestHost.Click(cal.btnAdjustCalibration)
+        Assert.Equal(CInt(before * 2), CInt(YasCalibration(mPusher)))
+        Assert.Equal(CDbl(CInt(before * 2)), MotorValue(mPusher, "calibration"), 3)
+    End Sub
+
+    <Fact>
+    Public Sub ClampPositionsFromSystemSettingsSavesTheDistances()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim btn As Button = Shown(Of ctlSystemSettings)().btnClampPositions
+        AnswerDialog(Of frmClampPositions)(Sub(f)
+                                               f.txtHFabIn.Text = "7.25"
+                                               f.btnUpdate.PerformClick()
+                                           End Sub)
+        ClickAndAnswer(btn)
+        Assert.Equal(7.25, CDbl(SawToHFabIn), 3)
+        Dim dv As DataView = modDbsUtils.GetDataView("SELECT SawToHFabIn FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", False)
+        Assert.Equal(7.25, CDbl(dv(0)(0)), 3)
+    End Sub
+    <Fact>
+    Public Sub HomeAxisHomesThePusherAndReturnsToTheMainMenu()
+        Yas1.SMMove(50, mPusher)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
+        Dim home As ctlHomeMultiThreading = Shown(Of ctlHomeMultiThreading)()
+        ' One axis after another on the program's controller (the threaded homing needs the
+        ' per-axis controllers, which the start does not make).
+        home.tsMultithreading.Checked = False
+        TestHost.Click(home.btnHome)
+        Dim t As Date = Now
+        While CurScreen <> ShowScreenTypes.MainMenu AndAlso (Now - t).TotalSeconds < 60
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+        ' Homing ends with the pusher parked just off its home, not where it was left.
+        Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
+    End Sub
+
+    <Fact>
+    Public Sub CutTestMovesTheMiterToTheKeyedAngle()
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+        Dim menu As ctlMachineSetupMenu = Shown(Of ctlMachineSetupMenu)()
+        AnswerDialog(Of frmCutTest)(Sub(f)
+                                        f.txtAngle.Text = "60"
+                                        f.btnMoveToAngle.PerformClick()
+                                    End Sub)
+        ClickAndAnswer(menu.btnCutTest)
+        Assert.Equal(60.0, Yas1.YasReadPosition(mMiter), 2)
+    End Sub
+End Class
