@@ -45,7 +45,7 @@ Partial Module CALTENIX
                 For j As Integer = 0 To BTDV.Count - 1
                     ' A combination with all four tools blank adds no batch. Its parts get
                     ' whatever batch the fallback below gives them.
-                    If BTDV(j)("TopTool") <> "" Or BTDV(j)("FrontTool") <> "" Or BTDV(j)("BottomTool") <> "" Or BTDV(j)("BackTool") <> "" Then
+                    If NullCheckStr(BTDV(j)("TopTool")) <> "" Or NullCheckStr(BTDV(j)("FrontTool")) <> "" Or NullCheckStr(BTDV(j)("BottomTool")) <> "" Or NullCheckStr(BTDV(j)("BackTool")) <> "" Then
                         ToolFilter = ""
                         BTDVFabOnly.RowFilter = ""
                         If NullCheckStr(BTDV(j)("TopTool")) <> "" Then
@@ -147,7 +147,7 @@ Partial Module CALTENIX
                 ' Get distinct tool combos from parts. If parts have no tools then just assign to ANY 
                 ASCINum = 65
                 For j As Integer = 0 To BTDV.Count - 1
-                    If BTDV(j)("TopTool") <> "" Or BTDV(j)("FrontTool") <> "" Or BTDV(j)("BottomTool") <> "" Or BTDV(j)("BackTool") <> "" Then
+                    If NullCheckStr(BTDV(j)("TopTool")) <> "" Or NullCheckStr(BTDV(j)("FrontTool")) <> "" Or NullCheckStr(BTDV(j)("BottomTool")) <> "" Or NullCheckStr(BTDV(j)("BackTool")) <> "" Then
                         Dim ToolFilterFab As String = ""
                         BTDVFabOnly.RowFilter = ""
                         If NullCheckStr(BTDV(j)("TopTool")) <> "" Then

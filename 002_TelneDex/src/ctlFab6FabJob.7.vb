@@ -144,7 +144,7 @@ RunEngines:
                         ' Any priority frame still in this pattern's details means priority
                         ' work is not finished.
                         For iCounts = 0 To dvPatternDetails.Count - 1
-                            If FabRun.lPriorityFrames.Contains(dvPatternDetails.Item(iCounts).Item("FrameName")) Then
+                            If FabRun.lPriorityFrames.Contains(NullCheckStr(dvPatternDetails.Item(iCounts).Item("FrameName"))) Then
                                 bValid = False
                                 Exit For
                             End If

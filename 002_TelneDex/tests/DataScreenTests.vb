@@ -7,6 +7,7 @@ Imports TelneDex.modFenveTra
 ''' opened the way the program opens it, its buttons clicked, the database read back.
 ''' </summary>
 Public Class DataScreenTests
+    Implements IDisposable
     ''' <summary>
     ''' Answers the program's own dialogs (keypad, settings dialogs) while they are shown modally:
     ''' each entry gets every open form and returns True once it has answered one.
@@ -17,6 +18,13 @@ Public Class DataScreenTests
     Public Sub New()
         TestHost.Start()
         Answerer.Start()
+    End Sub
+
+    ''' <summary>Each test ends back on the main menu, where the operator starts.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answers.Clear()
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        Application.DoEvents()
     End Sub
 
     Private Shared Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
@@ -50,6 +58,32 @@ Public Class DataScreenTests
                         Return True
                     End Function)
     End Sub
+
+    ''' <summary>
+    ''' Answers the next file dialog as the operator does: types FileName into its name box and presses
+    ''' the button named Button ("Save" or "Open").
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(FileName As String, Button As String)
+        Answers.Add(Function(f)
+                        If f.GetType().Assembly Is GetType(frmMain).Assembly Then Return False
+                        Dim all As List(Of Control) = AllControls(f)
+                        Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "").Trim = Button)
+                        Dim box = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                        If ok Is Nothing OrElse box Is Nothing Then Return False
+                        box.Text = FileName
+                        ok.PerformClick()
+                        Return True
+                    End Function)
+    End Sub
+
+    Private Shared Function AllControls(c As Control) As List(Of Control)
+        Dim l As New List(Of Control)
+        For Each ch As Control In c.Controls
+            l.Add(ch)
+            l.AddRange(AllControls(ch))
+        Next
+        Return l
+    End Function
 
     ''' <summary>Clicks a button that opens a modal dialog and waits until the answers are used.</summary>
     Private Shared Sub ClickAndAnswer(b As Button)
@@ -127,6 +161,7 @@ Public Class DataScreenTests
         Dim oldMachineID As String = MachineIdentifier
         Dim oldMfg As String = Mfg
         Dim oldRPM As Single = SawRPM
+        Dim oldMotionLog As Boolean = bMotionLog
         Try
             scr.txtCompanyName.Text = "TEST COMPANY"
             scr.txtSawRPM.Text = "2800"
@@ -149,6 +184,7 @@ Public Class DataScreenTests
             MachineIdentifier = oldMachineID
             Mfg = oldMfg
             SawRPM = oldRPM
+            bMotionLog = oldMotionLog
             PID_TPS.Update_defaults()
         End Try
     End Sub
@@ -348,5 +384,28 @@ Public Class DataScreenTests
         TestHost.Click(scr.btnUpdate)
         ' A name starting with D is a drill.
         Assert.Equal(1, Rows("SELECT * FROM DrillLib WHERE DrillName = 'D TEST 1' AND DrillType = 'Drill'"))
+    End Sub
+
+    <Fact>
+    Public Sub StockInventoryExportsItsStockToCsvAndImportsItBack()
+        ShowScreen(ShowScreenTypes.StockInventory, True, False, True)
+        Dim stock As ctlStockInventory = ScreenList(CurScreen)
+        TestHost.Click(stock.btnAdd)
+        TypeIn(Grid(stock), Grid(stock).Row, "PARTNAME", "CSV PART")
+        TestHost.Click(stock.btnUpdate)
+        stock = ScreenList(CurScreen)
+
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexStock.csv")
+        IO.File.Delete(file)
+        AnswerFileDialog(file, "Save")
+        ClickAndAnswer(stock.btnExport)
+        Assert.Contains(IO.File.ReadAllLines(file), Function(l) l.Contains("CSV PART"))
+
+        ' The import reads rack, bin, part, length, finish and quantity by position, after a header line.
+        IO.File.WriteAllLines(file, {"RACK,BIN,PART,LENGTH,FINISH,QTY", "R1,2,CSV IMPORTED,144,ANOD,5"})
+        AnswerFileDialog(file, "Open")
+        ClickAndAnswer(stock.btnImport)
+        TestHost.Click(stock.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = 'CSV IMPORTED' AND LENGTH = 144 AND QTY = 5"))
     End Sub
 End Class

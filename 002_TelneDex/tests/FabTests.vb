@@ -70,8 +70,10 @@ Public Class FabTests
             modDbsUtils.ExecuteSQL("INSERT INTO MergeProfileDetails (MergeProfileID, ColumnName, ColumnNumber) VALUES (" & id & ", '" & cols(i) & "', '" & (i + 1) & "')", modDbsUtils.DataDB)
         Next
         modDbsUtils.ExecuteSQL("UPDATE Options SET MergeProfile = 'TEST'", modDbsUtils.DataDB)
-        ' Stock of the part to cut from: two 144" lengths.
-        modDbsUtils.ExecuteSQL("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY) VALUES ('PARTA', 'WHITE', 144, 2)", modDbsUtils.DataDB)
+        ' Stock of the part to cut from: three 100" lengths (the pusher reaches 120").
+        modDbsUtils.ExecuteSQL("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY) VALUES ('PARTA', 'WHITE', 100, 3)", modDbsUtils.DataDB)
+        ' The part in the parts library.
+        modDbsUtils.ExecuteSQL("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH) VALUES ('PARTA', 'WHITE', 2, 2)", modDbsUtils.DataDB)
         ' The job file is dropped in the merge folder.
         MergeLocation = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexMerge" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(MergeLocation)
@@ -132,7 +134,99 @@ Public Class FabTests
         TestHost.Click(pl.btnNext)
         Assert.True(TypeOf Shown() Is ctlFab6FabJob, Said())
         Dim fj As ctlFab6FabJob = Shown()
+        TestHost.Click(fj.btnStart)
+        Dim sw = Stopwatch.StartNew()
+        Do While sw.ElapsedMilliseconds < 20000
+            Application.DoEvents()
+            Dim dvCut As DataView = modDbsUtils.GetDataView("SELECT SUM(QTY_CUT) AS N FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True)
+            If modDbsUtils.NullCheckNum(dvCut(0)("N"), 0) >= 3 Then Exit Do
+            Threading.Thread.Sleep(50)
+        Loop
+        Dim dvDone As DataView = modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True)
+        For Each row As DataRowView In dvDone
+            Assert.True(CInt(row("QTY")) = CInt(row("QTY_CUT")), Said())
+        Next
     End Sub
+    <Fact>
+    Public Sub AJobIsRenamedMarkedCompleteAndDeletedFromTheJobList()
+        Dim cmd As New SqlClient.SqlCommand("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES ('JOBR', @d, 0, 0)", modDbsUtils.DataDB)
+        cmd.Parameters.AddWithValue("@d", Now.ToString)
+        cmd.ExecuteNonQuery()
+        Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBR'", modDbsUtils.DataDB, "", True)(0)("PKey")
+        modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (" & lOrder & ", 'JOBR', 'PARTR', 'WHITE', 1, 0, 20, 'A')", modDbsUtils.DataDB)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        Dim FindJob = Function(sName As String) jobs.FindRow(sName, 1, jobs.Cols.IndexOf("NAME"), False)
+
+        ' RENAME: the order and its cut lines take the name typed.
+        jobs.Row = FindJob("JOBR")
+        jobs.Select(jobs.Row, jobs.Cols.IndexOf("NAME"))
+        AnswerDialog("OK", "JOBR2")
+        TestHost.Click(js.btnRename)
+        Assert.Equal("JOBR2", modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE PKey = " & lOrder, modDbsUtils.DataDB, "", True)(0)("NAME").ToString)
+        Assert.Equal("JOBR2", modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True)(0)("OrderName").ToString)
+
+        ' MARK COMPLETE (confirmed): stored, and the job leaves the list of open jobs.
+        jobs.Row = FindJob("JOBR2")
+        TestHost.Click(js.btnMarkComplete)
+        Assert.True(CBool(modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE PKey = " & lOrder, modDbsUtils.DataDB, "", True)(0)("IsComplete")), Said())
+        Assert.True(FindJob("JOBR2") < 0)
+
+        ' DELETE (answered Yes) removes the order and its cut list.
+        js.chkShowComplete.Checked = True
+        jobs.Row = FindJob("JOBR2")
+        Assert.True(jobs.Row > 0)
+        AnswerDialog("Yes")
+        TestHost.Click(js.btnDelete)
+        Assert.Equal(0, modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE PKey = " & lOrder, modDbsUtils.DataDB, "", True).Count)
+        Assert.Equal(0, modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True).Count)
+        js.chkShowComplete.Checked = False
+    End Sub
+
+    <Fact>
+    Public Sub ARecutOfAJobsLinesMakesARecutOrderWithNothingCut()
+        Dim cmd As New SqlClient.SqlCommand("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES ('JOBC', @d, 0, 0)", modDbsUtils.DataDB)
+        cmd.Parameters.AddWithValue("@d", Now.ToString)
+        cmd.ExecuteNonQuery()
+        Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBC'", modDbsUtils.DataDB, "", True)(0)("PKey")
+        modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH, OrderLineWindow, IsRecut) VALUES (" & lOrder & ", 'JOBC', 'PARTC', 'WHITE', 2, 2, 33.5, 'A', 'JOBC.1.1', 0)", modDbsUtils.DataDB)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow("JOBC", 1, jobs.Cols.IndexOf("NAME"), False)
+
+        ' RECUT lists the job's lines; REDO ALL and DONE make the recut order and open its cut list.
+        TestHost.Click(js.btnRecut)
+        Assert.True(TypeOf Shown() Is ctlRecut, Said())
+        Dim rc As ctlRecut = Shown()
+        Assert.Equal(2, Grid(rc, "fg1").Rows.Count)
+        TestHost.Click(rc.btnRedoAll)
+        TestHost.Click(rc.btnDone)
+        Assert.True(FabRun.IsRecut)
+        Assert.Equal(ShowScreenTypes.Fab2CutList, CurScreen)
+        Dim dvRecut As DataView = modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & FabRun.OrderID, modDbsUtils.DataDB, "", True)
+        Assert.NotEqual(lOrder, FabRun.OrderID)
+        Assert.StartsWith("RECUT-", FabRun.OrderName)
+        Assert.Equal(1, dvRecut.Count)
+        Assert.Equal("PARTC", dvRecut(0)("NAME").ToString)
+        Assert.Equal(2, CInt(dvRecut(0)("QTY")))
+        Assert.Equal(0, CInt(dvRecut(0)("QTY_CUT")))
+        Assert.True(CBool(dvRecut(0)("IsRecut")))
+    End Sub
+
+    <Fact>
+    Public Sub MergeWithAnUnknownProfileSaysSoAndMakesNoJob()
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown()
+        Dim iOrders As Integer = modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True).Count
+        js.cboMergeProfiles.Text = "NO SUCH PROFILE"
+        TestHost.Click(js.btnMergeList)
+        Assert.Contains("MERGE PROFILE NO SUCH PROFILE NOT FOUND", TestHost.Messages)
+        Assert.Equal(iOrders, modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True).Count)
+        Assert.True(js.btnMergeList.Enabled)
+    End Sub
+
     Private Shared Function OpenManualCutting() As ctlManualCutting
         ' The main menu's MANUAL button makes this call.
         ShowScreen(ShowScreenTypes.Manual, True, True, True)

@@ -9,6 +9,7 @@ Imports TelneDex.modFenveTra
 ''' clicked, the axes, outputs and database read back.
 ''' </summary>
 Public Class MachineTests
+    Implements IDisposable
     ''' <summary>
     ''' Answers the program's own dialogs (keypad, calibration dialogs) while they are shown modally:
     ''' each entry gets every open form and returns True once it has answered one.
@@ -19,6 +20,13 @@ Public Class MachineTests
     Public Sub New()
         TestHost.Start()
         Answerer.Start()
+    End Sub
+
+    ''' <summary>Each test ends on the main menu, where the program returns after a job.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answers.Clear()
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        Application.DoEvents()
     End Sub
 
     Private Shared Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
@@ -132,7 +140,7 @@ Public Class MachineTests
         ClickAndAnswer(jog.btnPusherMove)
         Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
         TestHost.Click(jog.btnHomePusher)
-        Assert.NotEqual(50.0, Math.Round(Yas1.YasReadPosition(mPusher), 2))
+        Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
     End Sub
 
     <Fact>
@@ -151,14 +159,21 @@ Public Class MachineTests
 
     <Fact>
     Public Sub AxisParametersStoresThePushersMaximumInMotorSettings()
-        ShowScreen(ShowScreenTypes.AxisParameters, True, False, True)
-        Dim ap As ctlAxisParameter1 = Shown(Of ctlAxisParameter1)()
-        TestHost.Click(ap.btnPusher)
-        AnswerKeypad("111.5")
-        ClickAndAnswer(ap.btnMaximum)
-        TestHost.Click(ap.btnUpdate)
-        Assert.Equal(111.5, MaxDim(mPusher), 3)
-        Assert.Equal(111.5, MotorValue(mPusher, "max_dim"), 3)
+        ' The settings are put back afterwards: the other tests run on the same machine.
+        Dim was As Single = MaxDim(mPusher)
+        Try
+            ShowScreen(ShowScreenTypes.AxisParameters, True, False, True)
+            Dim ap As ctlAxisParameter1 = Shown(Of ctlAxisParameter1)()
+            TestHost.Click(ap.btnPusher)
+            AnswerKeypad("111.5")
+            ClickAndAnswer(ap.btnMaximum)
+            TestHost.Click(ap.btnUpdate)
+            Assert.Equal(111.5, MaxDim(mPusher), 3)
+            Assert.Equal(111.5, MotorValue(mPusher, "max_dim"), 3)
+        Finally
+            MaxDim(mPusher) = was
+            PID_TPS.Update_defaults()
+        End Try
     End Sub
 
     <Fact>
@@ -178,22 +193,28 @@ Public Class MachineTests
 
     <Fact>
     Public Sub CalibrateDrillsAsksForTheMissingCalibrationTorquesFirstAndSavesThem()
-        modDbsUtils.ExecuteSQL("UPDATE MotorSettings SET CalibrationTorque = 0 WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB)
-        ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
-        Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
-        AnswerDialog(Of frmCalibrationTorque)(Sub(f)
-                                                  f.txtTopTorque.Text = "12"
-                                                  f.txtFrontTorque.Text = "14"
-                                                  f.txtBottomTorque.Text = "16"
-                                                  f.txtBackTorque.Text = "18"
-                                                  f.btnUpdateTorques.PerformClick()
-                                              End Sub)
-        ClickAndAnswer(menu.btnCalibrateDrills)
-        Assert.Equal(ShowScreenTypes.CalibrateDrills, CurScreen)
-        Assert.Equal(12.0, MotorValue(mTZ, "CalibrationTorque"), 3)
-        Assert.Equal(14.0, MotorValue(mFX, "CalibrationTorque"), 3)
-        Assert.Equal(16.0, MotorValue(mBZ, "CalibrationTorque"), 3)
-        Assert.Equal(12.0, CalibrationTorque(mTZ), 3)
+        Dim was() As Double = {CalibrationTorque(mTZ), CalibrationTorque(mFX), CalibrationTorque(mBZ)}
+        Try
+            modDbsUtils.ExecuteSQL("UPDATE MotorSettings SET CalibrationTorque = 0 WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB)
+            ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
+            Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
+            AnswerDialog(Of frmCalibrationTorque)(Sub(f)
+                                                      f.txtTopTorque.Text = "12"
+                                                      f.txtFrontTorque.Text = "14"
+                                                      f.txtBottomTorque.Text = "16"
+                                                      f.txtBackTorque.Text = "18"
+                                                      f.btnUpdateTorques.PerformClick()
+                                                  End Sub)
+            ClickAndAnswer(menu.btnCalibrateDrills)
+            Assert.Equal(ShowScreenTypes.CalibrateDrills, CurScreen)
+            Assert.Equal(12.0, MotorValue(mTZ, "CalibrationTorque"), 3)
+            Assert.Equal(14.0, MotorValue(mFX, "CalibrationTorque"), 3)
+            Assert.Equal(16.0, MotorValue(mBZ, "CalibrationTorque"), 3)
+            Assert.Equal(12.0, CalibrationTorque(mTZ), 3)
+        Finally
+            CalibrationTorque(mTZ) = was(0) : CalibrationTorque(mFX) = was(1) : CalibrationTorque(mBZ) = was(2)
+            PID_TPS.Update_defaults()
+        End Try
     End Sub
 
     <Fact>
@@ -208,38 +229,50 @@ Public Class MachineTests
 
     <Fact>
     Public Sub PusherCalibrationScalesTheCalibrationByTheMeasuredTravel()
-        ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
-        Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
-        TestHost.Click(menu.btnCalibratePusher)
-        Assert.Equal(ShowScreenTypes.CalibratePusher, CurScreen)
-        Dim cal As ctlCalibratePusher = Shown(Of ctlCalibratePusher)()
-        TestHost.Click(cal.btnMoveTo1)
-        Assert.Equal(CDbl(Val(cal.txtMoveTo1.Text)), Yas1.YasReadPosition(mPusher), 2)
-        TestHost.Click(cal.btnMoveTo)
-        Assert.Equal(CDbl(Val(cal.txtMoveTo2.Text)), Yas1.YasReadPosition(mPusher), 2)
-        Dim expected As Double = Val(cal.txtMoveTo2.Text) - Val(cal.txtMoveTo1.Text)
-        Dim before As Double = YasCalibration(mPusher)
-        ' The pusher travelled half as far as it was told: the calibration doubles.
-        cal.txtMeasuredMove.Text = CStr(expected / 2)
-        cal.btnAdjustCalibration.Enabled = True
-        TestHost.Click(cal.btnAdjustCalibration)
-        Assert.Equal(CInt(before * 2), CInt(YasCalibration(mPusher)))
-        Assert.Equal(CDbl(CInt(before * 2)), MotorValue(mPusher, "calibration"), 3)
+        Dim was As Integer = YasCalibration(mPusher)
+        Try
+            ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
+            Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
+            TestHost.Click(menu.btnCalibratePusher)
+            Assert.Equal(ShowScreenTypes.CalibratePusher, CurScreen)
+            Dim cal As ctlCalibratePusher = Shown(Of ctlCalibratePusher)()
+            TestHost.Click(cal.btnMoveTo1)
+            Assert.Equal(CDbl(Val(cal.txtMoveTo1.Text)), Yas1.YasReadPosition(mPusher), 2)
+            TestHost.Click(cal.btnMoveTo)
+            Assert.Equal(CDbl(Val(cal.txtMoveTo2.Text)), Yas1.YasReadPosition(mPusher), 2)
+            Dim expected As Double = Val(cal.txtMoveTo2.Text) - Val(cal.txtMoveTo1.Text)
+            Dim before As Double = YasCalibration(mPusher)
+            ' The pusher travelled half as far as it was told: the calibration doubles.
+            cal.txtMeasuredMove.Text = CStr(expected / 2)
+            TestHost.Click(cal.btnAdjustCalibration)
+            Assert.Equal(CInt(before * 2), CInt(YasCalibration(mPusher)))
+            Assert.Equal(CDbl(CInt(before * 2)), MotorValue(mPusher, "calibration"), 3)
+        Finally
+            YasCalibration(mPusher) = was
+            PID_TPS.Update_defaults()
+        End Try
     End Sub
 
     <Fact>
     Public Sub ClampPositionsFromSystemSettingsSavesTheDistances()
-        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
-        Dim btn As Button = Shown(Of ctlSystemSettings)().btnClampPositions
-        AnswerDialog(Of frmClampPositions)(Sub(f)
-                                               f.txtHFabIn.Text = "7.25"
-                                               f.btnUpdate.PerformClick()
-                                           End Sub)
-        ClickAndAnswer(btn)
-        Assert.Equal(7.25, CDbl(SawToHFabIn), 3)
-        Dim dv As DataView = modDbsUtils.GetDataView("SELECT SawToHFabIn FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", False)
-        Assert.Equal(7.25, CDbl(dv(0)(0)), 3)
+        Dim was As Single = SawToHFabIn
+        Try
+            ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+            Dim btn As Button = Shown(Of ctlSystemSettings)().btnClampPositions
+            AnswerDialog(Of frmClampPositions)(Sub(f)
+                                                   f.txtHFabIn.Text = "7.25"
+                                                   f.btnUpdate.PerformClick()
+                                               End Sub)
+            ClickAndAnswer(btn)
+            Assert.Equal(7.25, CDbl(SawToHFabIn), 3)
+            Dim dv As DataView = modDbsUtils.GetDataView("SELECT SawToHFabIn FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", False)
+            Assert.Equal(7.25, CDbl(dv(0)(0)), 3)
+        Finally
+            SawToHFabIn = was
+            PID_TPS.Update_defaults()
+        End Try
     End Sub
+
     <Fact>
     Public Sub HomeAxisHomesThePusherAndReturnsToTheMainMenu()
         Yas1.SMMove(50, mPusher)
@@ -249,6 +282,11 @@ Public Class MachineTests
         ' One axis after another on the program's controller (the threaded homing needs the
         ' per-axis controllers, which the start does not make).
         home.tsMultithreading.Checked = False
+        ' Only the pusher is homed (the toggles of the other groups off), to keep the test short.
+        For Each ts In {home.tsTopOn, home.tsFrontOn, home.tsBottomOn, home.tsBackOn, home.tsSawOn, home.tsBevelOn}
+            ts.Checked = False
+        Next
+        home.tsPusherOn.Checked = True
         TestHost.Click(home.btnHome)
         Dim t As Date = Now
         While CurScreen <> ShowScreenTypes.MainMenu AndAlso (Now - t).TotalSeconds < 60
@@ -270,5 +308,113 @@ Public Class MachineTests
                                     End Sub)
         ClickAndAnswer(menu.btnCutTest)
         Assert.Equal(60.0, Yas1.YasReadPosition(mMiter), 2)
+    End Sub
+    <Fact>
+    Public Sub DrillCalibrationMovesTheToolIndexByTheMeasuredErrorAndRefusesATooLargeOne()
+        Dim was As Single = ToolIndex(mTX)
+        Try
+            ShowScreen(ShowScreenTypes.CalibrateDrills, True, False, True)
+            Dim cal As ctlCalibrateDrills = Shown(Of ctlCalibrateDrills)()
+            cal.tsTopON.Checked = True
+            cal.tsFrontON.Checked = False
+            cal.tsBottomON.Checked = False
+            cal.tsBackON.Checked = False
+            Dim before As Single = ToolIndex(mTX)
+
+            ' More than 1/8" off is refused and changes nothing.
+            cal.txtTopX.Text = "2"
+            cal.txtTopY.Text = "1"
+            cal.txtTopMeasuredX.Text = "1.8"
+            TestHost.Click(cal.btnUpdateSettings)
+            Assert.Contains(TestHost.Messages, Function(m) m.StartsWith("TOP X: THE DIFFERENCE"))
+            Assert.Equal(before, ToolIndex(mTX))
+
+            cal.txtTopMeasuredX.Text = "1.95"
+            cal.txtTopDimpleDepth.Text = "0.02"
+            TestHost.Click(cal.btnUpdateSettings)
+            Assert.Contains("TOOL INDEXES CALIBRATED", TestHost.Messages)
+            Assert.Equal(before + 0.05, ToolIndex(mTX), 3)
+            Assert.Equal(before + 0.05, MotorValue(mTX, "tool_index"), 3)
+        Finally
+            ToolIndex(mTX) = was
+            PID_TPS.Update_defaults()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MiterSawCalibrationAddsTheMeasuredShortfallToTheKerf()
+        Dim was As Single = Saw_Kerf
+        Try
+            ShowScreen(ShowScreenTypes.CalibrateMiterSaw, True, False, True)
+            Dim cal As ctlCalibrateMiterSaw = Shown(Of ctlCalibrateMiterSaw)()
+            Dim before As Double = Saw_Kerf
+            cal.cb1.SelectedIndex = 0
+            ' The values are entered once the test cut is made.
+            cal.tlpEnterValues.Enabled = True
+            cal.txtCutLength.Text = "5"
+            cal.txtMeasuredValue.Text = "4.98"
+            TestHost.Click(cal.btnUpdate)
+            Assert.Equal(Math.Round(before + 0.02, 4), CDbl(Saw_Kerf), 4)
+            Dim dv As DataView = modDbsUtils.GetDataView("SELECT Saw_Kerf FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", False)
+            Assert.Equal(Math.Round(before + 0.02, 4), CDbl(dv(0)(0)), 4)
+            ' 0.02 off is not yet within 0.01: the kerf step stays chosen for another cut.
+            Assert.Equal(0, cal.cb1.SelectedIndex)
+        Finally
+            Saw_Kerf = was
+            PID_TPS.Update_defaults()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub FabTestMovesThePusherToTheKeyedPositionAndReplacesAnOutOfRangeOne()
+        ShowScreen(ShowScreenTypes.FabTestNew, True, False, True)
+        Dim ft As ctlFabTestNew = Shown(Of ctlFabTestNew)()
+        ft.chkPosFromDrills.Checked = False
+        AnswerKeypad("40")
+        ClickAndAnswer(ft.btnPusherPos)
+        Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
+
+        ' Beyond the pusher's maximum the position falls back to 50.
+        AnswerKeypad(CStr(MaxDim(mPusher) + 10))
+        ClickAndAnswer(ft.btnPusherPos)
+        Assert.Contains("POSITION TOO LARGE!", TestHost.Messages)
+        Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
+    End Sub
+
+    <Fact>
+    Public Sub CalibrationMenuOffersOnlyTheCalibrationsOfTheMachinesAxes()
+        ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
+        Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
+        ' This machine has drills and a miter axis, no bevel, robot, rollers or unloader, and is
+        ' no Sigma 7 (whose saw calibration has its own button).
+        Assert.True(menu.btnCalibrateDrills.Enabled)
+        Assert.True(menu.btnCalibrateMiterSaw.Visible)
+        Assert.Equal(mBevel <> -1, menu.btnCalibrateBevel.Visible)
+        Assert.Equal(bRobot, menu.btnCalibrateRobot.Visible)
+        Assert.False(menu.btnCalibrateRollers.Visible)
+        Assert.Equal(OffloaderSystem AndAlso bUseUnloader, menu.btnCalibrateUnloader.Visible)
+        Assert.Equal(bIsSigma7, menu.btnCalibrateSaw.Visible)
+    End Sub
+    <Fact>
+    Public Sub DiagnosticMovesTheChosenMotorAndShowsItsPosition()
+        PressKey(Keys.F6)
+        Dim diag As frmDiagnostic = OpenForm(Of frmDiagnostic)()
+        Assert.NotNull(diag)
+        Try
+            diag.cbMotors.SelectedItem = "pusher"
+            Assert.Equal("Motor #" & mPusher, diag.lblMotor.Text)
+            AnswerKeypad("30")
+            ClickAndAnswer(diag.btnMoveTo)
+            Assert.Equal(30.0, Yas1.YasReadPosition(mPusher), 2)
+            ' The timer shows where the chosen motor is.
+            Dim t As Date = Now
+            While Val(diag.txtCurrentPos.Text) <> 30 AndAlso (Now - t).TotalSeconds < 3
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            Assert.Equal(30.0, Val(diag.txtCurrentPos.Text), 2)
+        Finally
+            diag.Close()
+            Application.DoEvents()
+        End Try
     End Sub
 End Class

@@ -16,11 +16,11 @@ Public Class OptimiseTests
     ''' and load tools screens leave FabRun.
     ''' </summary>
     Private Function NewJob(part As String, ParamArray lines()() As Single) As Integer
-        ExecuteSQL("INSERT INTO Orders (NAME) VALUES ('" & part & "')", DataDB)
-        Dim OrderID As Integer = GetDataView("SELECT MAX(PKey) AS M FROM Orders", DataDB, "", False)(0)("M")
+        Sql("INSERT INTO Orders (NAME) VALUES (@p0)", part)
+        Dim OrderID As Integer = Rows("SELECT MAX(PKey) AS M FROM Orders")(0)("M")
         For Each l In lines
-            ExecuteSQL("INSERT INTO Cutlist (OrderID, OrderName, NAME, FINISH, LENGTH, OPTLength, CutLength, QTY, QTY_CUT, QtyUsed, BATCH, BIN_INFO, LeadAngle, TrailAngle) VALUES (" &
-                       OrderID & ", '" & part & "', '" & part & "', 'WHITE', " & l(0) & ", " & l(0) & ", " & l(0) & ", " & l(1) & ", 0, 0, 'A', '1', 90, 90)", DataDB)
+            Sql("INSERT INTO Cutlist (OrderID, OrderName, NAME, FINISH, LENGTH, OPTLength, CutLength, QTY, QTY_CUT, QtyUsed, BATCH, BIN_INFO, LeadAngle, TrailAngle) " &
+                "VALUES (@p0, @p1, @p1, 'WHITE', @p2, @p2, @p2, @p3, 0, 0, 'A', '1', 90, 90)", OrderID, part, l(0), CInt(l(1)))
         Next
         FabRun = New FabParams With {.OrderID = OrderID, .OrderName = part, .PartName = part, .Finish = "WHITE", .Batch = "A",
             .LeadTrim = 0.5, .TrailTrim = 0.5, .lPriorityFrames = New List(Of String)}
@@ -30,12 +30,31 @@ Public Class OptimiseTests
 
     Private Sub AddStock(table As String, part As String, length As Single, qty As Integer, rack As String)
         ' A drop is stored as StoreDropNewRacks stores one: nothing reserved, no part it may not be used for.
-        ExecuteSQL("INSERT INTO " & table & " (PARTNAME, FINISH, LENGTH, QTY, RACKNAME, BINNO" & If(table = "Drops", ", QtyReserved, DontUseFor", "") & ") VALUES ('" &
-                   part & "', 'WHITE', " & length & ", " & qty & ", '" & rack & "', '1'" & If(table = "Drops", ", 0, ''", "") & ")", DataDB)
+        Sql("INSERT INTO " & table & " (PARTNAME, FINISH, LENGTH, QTY, RACKNAME, BINNO" & If(table = "Drops", ", QtyReserved, DontUseFor", "") &
+            ") VALUES (@p0, 'WHITE', @p1, @p2, @p3, '1'" & If(table = "Drops", ", 0, ''", "") & ")", part, length, qty, rack)
     End Sub
 
-    Private Function Rows(sql As String) As DataView
-        Return GetDataView(sql, DataDB, "", False)
+    ''' <summary>A command on the program's database with the values as parameters @p0, @p1, ...</summary>
+    Private Function Command(sql As String, values() As Object) As Data.SqlClient.SqlCommand
+        Dim cmd As New Data.SqlClient.SqlCommand(sql, DataDB)
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return cmd
+    End Function
+
+    Private Sub Sql(sql As String, ParamArray values() As Object)
+        Using cmd = Command(sql, values)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Function Rows(sql As String, ParamArray values() As Object) As DataView
+        Dim dt As New DataTable
+        Using cmd = Command(sql, values), da As New Data.SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        Return dt.DefaultView
     End Function
 
     <Fact>
@@ -47,8 +66,8 @@ Public Class OptimiseTests
         modOptimize.RunOptimization()
 
         Assert.False(modOptimize.bOptimizationFailed)
-        Assert.Equal(nMessages, TestHost.Messages.Count)
-        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID & " ORDER BY PatternNumber")
+        Assert.Empty(TestHost.Messages.Skip(nMessages))
+        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = @p0 ORDER BY PatternNumber", OrderID)
         Assert.True(dvPatterns.Count > 0)
         Dim pieces As New List(Of Single)
         ' Taken off each bar before the optimiser sees it: the lead trim and the pusher's reach.
@@ -56,22 +75,22 @@ Public Class OptimiseTests
         For i As Integer = 0 To dvPatterns.Count - 1
             Assert.Equal(i + 1, CInt(dvPatterns(i)("PatternNumber")))
             Assert.Equal(288.0F, CSng(dvPatterns(i)("PatternLength")))
-            Dim dv As DataView = Rows("SELECT * FROM PatternDetails WHERE PatternID = " & dvPatterns(i)("PKey") & " ORDER BY PKey")
+            Dim dv As DataView = Rows("SELECT * FROM PatternDetails WHERE PatternID = @p0 ORDER BY PKey", dvPatterns(i)("PKey"))
             Dim used As Single = 0
             For Each d As DataRowView In dv
                 pieces.Add(d("LENGTH"))
                 used += CSng(d("LENGTH")) + Saw_Kerf
                 ' Each cut leaves the stock less the pieces and kerfs so far (as POSITION, with its fraction).
                 Assert.Equal(CDbl(288 - deduction - used), CDbl(d("POSITION")), 2)
-                Assert.Equal(CSng(d("LENGTH")), CSng(Rows("SELECT LENGTH FROM Cutlist WHERE PKey = " & d("CutlistID"))(0)(0)))
+                Assert.Equal(CSng(d("LENGTH")), CSng(Rows("SELECT LENGTH FROM Cutlist WHERE PKey = @p0", d("CutlistID"))(0)(0)))
             Next
             Assert.True(used - Saw_Kerf <= 288 - deduction + 0.001, "pattern " & (i + 1) & " holds more than its bar")
         Next
         pieces.Sort()
         Assert.Equal({12.25F, 12.25F, 12.25F, 12.25F, 12.25F, 12.25F, 48.0F, 48.0F, 60.5F, 60.5F, 60.5F, 60.5F}, pieces.ToArray())
-        Assert.Equal(0, Rows("SELECT * FROM Cutlist WHERE OrderID = " & OrderID & " AND QtyUsed <> QTY").Count)
+        Assert.Equal(0, Rows("SELECT * FROM Cutlist WHERE OrderID = @p0 AND QtyUsed <> QTY", OrderID).Count)
         ' The pull list takes one bar a pattern from the stock rack.
-        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = " & OrderID)
+        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = @p0", OrderID)
         Assert.Equal(1, dvPull.Count)
         Assert.Equal(dvPatterns.Count, CInt(dvPull(0)("QTY")))
         Assert.Equal("STOCK", dvPull(0)("RackType"))
@@ -87,8 +106,8 @@ Public Class OptimiseTests
 
         Assert.True(modOptimize.bOptimizationFailed)
         Assert.Contains(TestHost.Messages, Function(m) m.StartsWith("There is not enough stock to optimize this run."))
-        Assert.Equal(0, Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID).Count)
-        Assert.Equal(0, Rows("SELECT * FROM PullList WHERE OrderID = " & OrderID).Count)
+        Assert.Equal(0, Rows("SELECT * FROM Patterns WHERE OrderID = @p0", OrderID).Count)
+        Assert.Equal(0, Rows("SELECT * FROM PullList WHERE OrderID = @p0", OrderID).Count)
     End Sub
 
     <Fact>
@@ -105,10 +124,10 @@ Public Class OptimiseTests
         modOptimize.RunOptimization()
 
         Assert.False(modOptimize.bOptimizationFailed)
-        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID & " ORDER BY PatternNumber")
+        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = @p0 ORDER BY PatternNumber", OrderID)
         Assert.Equal({288.0F, 110.0F}, dvPatterns.Cast(Of DataRowView).Select(Function(r) CSng(r("PatternLength"))).ToArray())
-        Assert.Equal(3, Rows("SELECT * FROM PatternDetails WHERE OrderID = " & OrderID).Count)
-        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = " & OrderID & " ORDER BY LENGTH")
+        Assert.Equal(3, Rows("SELECT * FROM PatternDetails WHERE OrderID = @p0", OrderID).Count)
+        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = @p0 ORDER BY LENGTH", OrderID)
         Assert.Equal(2, dvPull.Count)
         Assert.Equal("DROP", dvPull(0)("RackType"))
         Assert.Equal("D1", dvPull(0)("RACK"))
@@ -121,7 +140,7 @@ Public Class OptimiseTests
         Finally
             Drops_First = False
         End Try
-        dvPatterns = Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID & " ORDER BY PatternNumber")
+        dvPatterns = Rows("SELECT * FROM Patterns WHERE OrderID = @p0 ORDER BY PatternNumber", OrderID)
         Assert.Equal({110.0F, 288.0F}, dvPatterns.Cast(Of DataRowView).Select(Function(r) CSng(r("PatternLength"))).ToArray())
     End Sub
 
@@ -142,13 +161,13 @@ Public Class OptimiseTests
         End Try
 
         Assert.False(modOptimize.bOptimizationFailed)
-        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID)
+        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = @p0", OrderID)
         Assert.Equal({100.0F, 100.0F}, dvPatterns.Cast(Of DataRowView).Select(Function(r) CSng(r("PatternLength"))).ToArray())
         For Each p As DataRowView In dvPatterns
-            Assert.Equal(2, Rows("SELECT * FROM PatternDetails WHERE PatternID = " & p("PKey")).Count)
+            Assert.Equal(2, Rows("SELECT * FROM PatternDetails WHERE PatternID = @p0", p("PKey")).Count)
         Next
-        Assert.Equal(4, CInt(Rows("SELECT QtyUsed FROM Cutlist WHERE OrderID = " & OrderID)(0)(0)))
-        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = " & OrderID)
+        Assert.Equal(4, CInt(Rows("SELECT QtyUsed FROM Cutlist WHERE OrderID = @p0", OrderID)(0)(0)))
+        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = @p0", OrderID)
         Assert.Equal(1, dvPull.Count)
         Assert.Equal("DROP", dvPull(0)("RackType"))
         Assert.Equal(2, CInt(dvPull(0)("QTY")))
@@ -159,7 +178,7 @@ Public Class OptimiseTests
         ' As the two-track batch select does: empty views of the pattern tables with the trial keys.
         Dim OrderID As Integer = NewJob("OPT-E", {60.5, 3}, {30, 2})
         AddStock("Stock", "OPT-E", 144, 5, "R1")
-        ExecuteSQL("INSERT INTO Patterns (OrderID, PatternNumber, PatternLength) VALUES (-5, 1, 99)", DataDB)
+        Sql("INSERT INTO Patterns (OrderID, PatternNumber, PatternLength) VALUES (-5, 1, 99)")
         Dim dvP As DataView = GetDataView("SELECT * FROM Patterns WHERE PKey = -1", DataDB, "", True)
         AddDataViewColumns(dvP, "TempID", "I", "", "")
         Dim dvD As DataView = GetDataView("SELECT * FROM PatternDetails WHERE PKey = -1", DataDB, "", True)
@@ -179,7 +198,7 @@ Public Class OptimiseTests
         Next
         ' Nothing stored is touched: the earlier pattern stays, none of this order is saved.
         Assert.Equal(1, Rows("SELECT * FROM Patterns WHERE OrderID = -5").Count)
-        Assert.Equal(0, Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID).Count)
+        Assert.Equal(0, Rows("SELECT * FROM Patterns WHERE OrderID = @p0", OrderID).Count)
     End Sub
 
     <Fact>
@@ -192,13 +211,13 @@ Public Class OptimiseTests
         modOptimize.RunOptimization()
 
         Assert.False(modOptimize.bOptimizationFailed)
-        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID)
+        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = @p0", OrderID)
         Assert.Equal(2, dvPatterns.Count)
         For Each p As DataRowView In dvPatterns
             Assert.Equal(288.0F, CSng(p("PatternLength")))
-            Assert.Equal(1, Rows("SELECT * FROM PatternDetails WHERE PatternID = " & p("PKey")).Count)
+            Assert.Equal(1, Rows("SELECT * FROM PatternDetails WHERE PatternID = @p0", p("PKey")).Count)
         Next
-        Assert.Equal(2, CInt(Rows("SELECT QTY FROM PullList WHERE OrderID = " & OrderID)(0)(0)))
+        Assert.Equal(2, CInt(Rows("SELECT QTY FROM PullList WHERE OrderID = @p0", OrderID)(0)(0)))
 
         ' With one bar only, the repeat runs out of stock: the optimisation fails, nothing is kept.
         OrderID = NewJob("OPT-G2", {143.1, 2})
@@ -215,8 +234,8 @@ Public Class OptimiseTests
         ' The 250 (frame F2) is the longer bar and comes first, until frame F1 has priority.
         Dim OrderID As Integer = NewJob("OPT-H", {200, 1}, {250, 1})
         AddStock("Stock", "OPT-H", 288, 5, "R1")
-        ExecuteSQL("UPDATE Cutlist SET FrameName = CASE WHEN LENGTH = 200 THEN 'F1' ELSE 'F2' END WHERE OrderID = " & OrderID, DataDB)
-        Dim firstFrame = Function() Rows("SELECT FrameName FROM PatternDetails WHERE OrderID = " & OrderID & " AND PatternNumber = 1")(0)(0).ToString
+        Sql("UPDATE Cutlist SET FrameName = CASE WHEN LENGTH = 200 THEN 'F1' ELSE 'F2' END WHERE OrderID = @p0", OrderID)
+        Dim firstFrame = Function() Rows("SELECT FrameName FROM PatternDetails WHERE OrderID = @p0 AND PatternNumber = 1", OrderID)(0)(0).ToString
 
         modOptimize.RunOptimization()
         Assert.Equal("F2", firstFrame())
@@ -224,7 +243,7 @@ Public Class OptimiseTests
         FabRun.lPriorityFrames.Add("F1")
         modOptimize.RunOptimization()
         Assert.Equal("F1", firstFrame())
-        Assert.True(CBool(Rows("SELECT IsPriority FROM Patterns WHERE OrderID = " & OrderID & " AND PatternNumber = 1")(0)(0)))
+        Assert.True(CBool(Rows("SELECT IsPriority FROM Patterns WHERE OrderID = @p0 AND PatternNumber = 1", OrderID)(0)(0)))
         ' Details follow their pattern's new number.
         Assert.Equal(0, Rows("SELECT * FROM PatternDetails d INNER JOIN Patterns p ON d.PatternID = p.PKey WHERE d.PatternNumber <> p.PatternNumber").Count)
     End Sub
@@ -241,26 +260,26 @@ Public Class OptimiseTests
         Finally
             bOptimize = True
         End Try
-        Dim bars = Rows("SELECT PatternNumber, LENGTH FROM PatternDetails WHERE OrderID = " & OrderID & " ORDER BY PKey").Cast(Of DataRowView).Select(Function(r) r(0).ToString & ":" & CSng(r(1)).ToString).ToArray()
+        Dim bars = Rows("SELECT PatternNumber, LENGTH FROM PatternDetails WHERE OrderID = @p0 ORDER BY PKey", OrderID).Cast(Of DataRowView).Select(Function(r) r(0).ToString & ":" & CSng(r(1)).ToString).ToArray()
         Assert.Equal({"1:100", "1:150", "2:100"}, bars)
-        Assert.Equal({288.0F, 288.0F}, Rows("SELECT PatternLength FROM Patterns WHERE OrderID = " & OrderID).Cast(Of DataRowView).Select(Function(r) CSng(r(0))).ToArray())
+        Assert.Equal({288.0F, 288.0F}, Rows("SELECT PatternLength FROM Patterns WHERE OrderID = @p0", OrderID).Cast(Of DataRowView).Select(Function(r) CSng(r(0))).ToArray())
     End Sub
 
     <Fact>
     Public Sub AFabOnlyRunMakesOneBarForEachPieceStillToFabricate()
         ' Pieces already cut to length: each uncut one of the fab-only lines with fab data is its own bar.
         Dim OrderID As Integer = NewJob("OPT-J", {40, 2}, {30, 1}, {20, 1})
-        ExecuteSQL("UPDATE Cutlist SET FabOnly = 1, FabData = 'TOP' WHERE OrderID = " & OrderID & " AND LENGTH <> 20", DataDB)
-        ExecuteSQL("UPDATE Cutlist SET QTY_CUT = 1 WHERE OrderID = " & OrderID & " AND LENGTH = 30", DataDB)
+        Sql("UPDATE Cutlist SET FabOnly = 1, FabData = 'TOP' WHERE OrderID = @p0 AND LENGTH <> 20", OrderID)
+        Sql("UPDATE Cutlist SET QTY_CUT = 1 WHERE OrderID = @p0 AND LENGTH = 30", OrderID)
 
         modOptimize.CreateFabOnlyPatterns("")
 
-        Dim cl40 As Integer = Rows("SELECT PKey FROM Cutlist WHERE OrderID = " & OrderID & " AND LENGTH = 40")(0)(0)
-        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = " & OrderID & " ORDER BY PatternNumber")
+        Dim cl40 As Integer = Rows("SELECT PKey FROM Cutlist WHERE OrderID = @p0 AND LENGTH = 40", OrderID)(0)(0)
+        Dim dvPatterns As DataView = Rows("SELECT * FROM Patterns WHERE OrderID = @p0 ORDER BY PatternNumber", OrderID)
         Assert.Equal({1, 2}, dvPatterns.Cast(Of DataRowView).Select(Function(r) CInt(r("PatternNumber"))).ToArray())
         Assert.True(dvPatterns.Cast(Of DataRowView).All(Function(r) CSng(r("PatternLength")) = 40))
-        Assert.True(Rows("SELECT * FROM PatternDetails WHERE OrderID = " & OrderID).Cast(Of DataRowView).All(Function(r) CInt(r("CutlistID")) = cl40))
-        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = " & OrderID)
+        Assert.True(Rows("SELECT * FROM PatternDetails WHERE OrderID = @p0", OrderID).Cast(Of DataRowView).All(Function(r) CInt(r("CutlistID")) = cl40))
+        Dim dvPull As DataView = Rows("SELECT * FROM PullList WHERE OrderID = @p0", OrderID)
         Assert.Equal(2, dvPull.Count)
         Assert.True(dvPull.Cast(Of DataRowView).All(Function(r) r("RackType").ToString = "FAB ONLY" AndAlso CInt(r("CutlistID")) = cl40))
     End Sub
@@ -271,8 +290,8 @@ Public Class OptimiseTests
         Dim OrderID As Integer = NewJob("OPT-F", {60.5, 2}, {48, 1})
         AddStock("Stock", "OPT-F", 288, 5, "R1")
         modOptimize.RunOptimization()
-        Dim dvDetails As DataView = GetDataView("SELECT PatternDetails.*, CUTLIST.REMARKS FROM PatternDetails INNER JOIN CUTLIST ON PatternDetails.CutlistID = CUTLIST.PKey " &
-                                                "WHERE PatternDetails.OrderID = " & OrderID & " AND PatternDetails.PatternNumber = 1 ORDER BY PatternDetails.PKey", DataDB, "", True)
+        Dim dvDetails As DataView = Rows("SELECT PatternDetails.*, CUTLIST.REMARKS FROM PatternDetails INNER JOIN CUTLIST ON PatternDetails.CutlistID = CUTLIST.PKey " &
+                                         "WHERE PatternDetails.OrderID = @p0 AND PatternDetails.PatternNumber = 1 ORDER BY PatternDetails.PKey", OrderID)
         Assert.Equal(3, dvDetails.Count)
 
         Dim dvSeq As DataView = modOptimize.CalculateFabRun(dvDetails, 288, "OPT-F")
@@ -287,6 +306,24 @@ Public Class OptimiseTests
             Assert.Equal(CDbl(expected(i).Item2), CDbl(dvFabList(i)("Pusher Position")), 2)
         Next
         Assert.Equal(dvDetails(2)("CutlistID"), dvFabList(4)("CutlistID"))
+    End Sub
+
+    <Fact>
+    Public Sub SortingIntoBatchesGroupsTheLinesByTheirToolsAndGivesUntooledLinesTheFirst()
+        ' After a merge: two lines need top tool T1, one T2, one none (its tools left empty).
+        Dim OrderID As Integer = NewJob("OPT-K", {50, 1}, {60, 1}, {70, 1}, {80, 1})
+        Sql("UPDATE Cutlist SET BATCH = 'X', TopTool = CASE WHEN LENGTH < 70 THEN 'T1' ELSE 'T2' END WHERE OrderID = @p0 AND LENGTH < 80", OrderID)
+        Sql("UPDATE Cutlist SET BATCH = 'X' WHERE OrderID = @p0 AND LENGTH = 80", OrderID)
+        Dim nMessages As Integer = TestHost.Messages.Count
+
+        CALTENIX.SortIntoBatches(OrderID)
+
+        Assert.Empty(TestHost.Messages.Skip(nMessages))
+        Dim batch = Rows("SELECT LENGTH, BATCH FROM Cutlist WHERE OrderID = @p0", OrderID).Cast(Of DataRowView).ToDictionary(Function(r) CSng(r(0)), Function(r) r(1).ToString)
+        Assert.Equal(batch(50), batch(60))
+        Assert.NotEqual(batch(50), batch(70))
+        Assert.Equal({"A", "B"}, {batch(50), batch(70)}.OrderBy(Function(b) b).ToArray())
+        Assert.Equal("A", batch(80))
     End Sub
 
     <Fact>
@@ -308,7 +345,7 @@ Public Class OptimiseTests
         Dim nMessages As Integer = TestHost.Messages.Count
         Dim nUsers As Integer = Rows("SELECT * FROM Users").Count
         CALTENIX.UpdateDatabaseTables()
-        Assert.Equal(nMessages, TestHost.Messages.Count)
+        Assert.Empty(TestHost.Messages.Skip(nMessages))
         Assert.Equal(nUsers, Rows("SELECT * FROM Users").Count)
     End Sub
 End Class

@@ -11,8 +11,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartOpensTheDatabaseLoadsTheSettingsAndShowsTheMainMenu()
         Assert.True(TestHost.MainForm().Visible)
-        Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
-        Assert.Same(TestHost.MainForm().ctlMainMenu1, TestHost.Current())
+        Assert.Equal(ShowScreenTypes.MainMenu, TestHost.StartScreen)
         Assert.Equal(ConnectionState.Open, modDbsUtils.DataDB.State)
         Assert.NotNull(Yas1)
         Assert.NotNull(dvGlobalInputs)
@@ -43,6 +42,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub EachMainMenuButtonOpensItsScreenAndBackReturns()
+        ShowScreen(ShowScreenTypes.MainMenu, True, True)
         Dim menu As ctlMainMenu = TestHost.MainForm().ctlMainMenu1
         Dim expected As New Dictionary(Of Button, ShowScreenTypes) From {
             {menu.btnFabJob, ShowScreenTypes.Fab1Job}, {menu.btnManual, ShowScreenTypes.Manual},
@@ -53,8 +53,13 @@ Public Class StartTests
         For Each kv In expected
             TestHost.Click(kv.Key)
             Assert.Equal(kv.Value, CurScreen)
-            Dim back As ctlBackButton = TestHost.Find(Of ctlBackButton)(TestHost.Current()).First()
-            TestHost.Click(back.btnBack)
+            ' System settings keep Back off until the settings are saved or cancelled; Cancel shows the menu.
+            Dim back As ctlBackButton = TestHost.Find(Of ctlBackButton)(TestHost.Current()).FirstOrDefault(Function(b) b.Enabled)
+            If back Is Nothing Then
+                ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+            Else
+                TestHost.Click(back.btnBack)
+            End If
             Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
             Assert.Same(TestHost.MainForm().ctlMainMenu1, TestHost.Current())
         Next

@@ -30,7 +30,11 @@ Friend Module TestHost
         Assert.False(args.Cancel, "the database did not open")
         MainForm.Show()
         Application.DoEvents()
+        StartScreen = Global.TelneDex.modScreens.CurScreen
     End Sub
+
+    ''' <summary>The screen shown when the start had ended.</summary>
+    Public StartScreen As Global.TelneDex.modScreens.ShowScreenTypes
 
     ''' <summary>
     ''' Answers each message window the program opens, as an operator would press OK: frmOPTMSG with

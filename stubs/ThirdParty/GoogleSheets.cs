@@ -9,7 +9,7 @@ namespace Google.Apis.Sheets.v4
     {
         public static class Scope
         {
-            public const string Spreadsheets = "https://www.googleapis.com/auth/spreadsheets";
+            public const string Spreadsheets = "spreadsheets";
         }
 
         public SpreadsheetsResource Spreadsheets { get; } = new SpreadsheetsResource();

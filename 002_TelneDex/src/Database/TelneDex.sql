@@ -17,7 +17,7 @@ CREATE TABLE [dbo].[Cutlist] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [Or
     [FabOnly] bit NULL, [Sequence] int NULL, [Used] bit NULL, [LoadDate] datetime NULL, [FabData] nvarchar(MAX) NULL)
 
 CREATE TABLE [dbo].[FabData] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [OrderID] int NULL, [CutListID] int NULL,
-    [FabLocation] nvarchar(25) NULL, [ActionDescriptor] nvarchar(50) NULL, [Tool] nvarchar(50) NULL, [XLocation] real NULL,
+    [FabLocation] nvarchar(25) NULL, [ActionDescriptor] nvarchar(50) NULL, [FabCode] nvarchar(50) NULL, [Tool] nvarchar(50) NULL, [ToolDia] real NULL, [XLocation] real NULL,
     [YLocation] real NULL, [ZLocation] real NULL, [Depth] real NULL, [Width] real NULL, [Height] real NULL, [Diameter] real NULL,
     [MaterialWidth] real NULL, [MaterialHeight] real NULL, [CenterX] real NULL, [CenterY] real NULL, [FrontIPlane] real NULL,
     [TopIPlane] real NULL, [MaxDepth] real NULL, [UniqueFabName] nvarchar(250) NULL, [PatternData] nvarchar(250) NULL)

@@ -105,6 +105,9 @@ Partial Class MyApplication
             e.Cancel = True
             Return
         End If
+        ' The settings are read once before the tables are brought up to date, so that the update
+        ' knows the machine model, and again after it.
+        Load_Defaults(True)
         CALTENIX.UpdateDatabaseTables()
         Load_Defaults()
     End Sub
