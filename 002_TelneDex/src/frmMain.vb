@@ -25,6 +25,20 @@ Public Class frmMain
         My.Application.SetupInputBlocks()
         Yas1 = New YASKAWA
         Yas1.InitializeYaskawa()
+        ' Each axis group that runs on a thread of its own (homing, fab test, dual moves) has its own
+        ' controller object, as the pull list display has YasPLD.
+        YasSawDLL = New YASKAWA : YasSawDLL.InitializeYaskawa()
+        YasTopDLL = New YASKAWA : YasTopDLL.InitializeYaskawa()
+        YasFrontDLL = New YASKAWA : YasFrontDLL.InitializeYaskawa()
+        YasBottomDLL = New YASKAWA : YasBottomDLL.InitializeYaskawa()
+        YasBackDLL = New YASKAWA : YasBackDLL.InitializeYaskawa()
+        YasBevelDLL = New YASKAWA : YasBevelDLL.InitializeYaskawa()
+        YasPusherDLL = New YASKAWA : YasPusherDLL.InitializeYaskawa()
+        YasGripperDLL = New YASKAWA : YasGripperDLL.InitializeYaskawa()
+        YasRoller1DLL = New YASKAWA : YasRoller1DLL.InitializeYaskawa()
+        YasRoller2DLL = New YASKAWA : YasRoller2DLL.InitializeYaskawa()
+        YasRoller3DLL = New YASKAWA : YasRoller3DLL.InitializeYaskawa()
+        YasRoller4DLL = New YASKAWA : YasRoller4DLL.InitializeYaskawa()
         ShowScreen(ShowScreenTypes.MainMenu)
     End Sub
 

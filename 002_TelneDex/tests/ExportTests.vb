@@ -43,6 +43,8 @@ Public Class ExportTests
     Public Sub ReportsExportWritesTheFabLogAndItsTotalsToOneWorkbook()
         Dim job As String = "EXPORT " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
         Dim t0 As Date = Now.AddMinutes(-30)
+        ' The totals are of the whole log: only this job's rows are in it.
+        modDbsUtils.ExecuteSQL("DELETE FROM FabLog", modDbsUtils.DataDB)
         AddFabLog("LOAD STICK", "STOCK", "EXT-100", job, t0, TimeSpan.FromSeconds(20))
         AddFabLog("CUT", "LEAD", "EXT-100", job, t0.AddMinutes(1), TimeSpan.FromSeconds(5))
         AddFabLog("DRILL", "TOP", "EXT-100", job, t0.AddMinutes(2), TimeSpan.FromSeconds(7))
@@ -60,7 +62,14 @@ Public Class ExportTests
             ' The totals are added to the same workbook by a background thread.
             Dim t As Threading.Thread = GetType(ctlReportsNew).GetField("tExportReport", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scr)
             Assert.NotNull(t)
-            Assert.True(t.Join(60000), "the totals export did not finish")
+            ' The form keeps processing messages meanwhile, as the program does, for what the thread
+            ' hands to it.
+            Dim until As Date = Now.AddSeconds(60)
+            While t.IsAlive AndAlso Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            Assert.False(t.IsAlive, "the totals export did not finish")
 
             Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
             Assert.Single(files)

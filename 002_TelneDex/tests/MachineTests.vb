@@ -349,7 +349,8 @@ Public Class MachineTests
             Dim cal As ctlCalibrateMiterSaw = Shown(Of ctlCalibrateMiterSaw)()
             Dim before As Double = Saw_Kerf
             cal.cb1.SelectedIndex = 0
-            ' The values are entered once the test cut is made.
+            ' START's test cut needs stock at the eyes; the entry it unlocks when the cut is done is
+            ' unlocked here instead.
             cal.tlpEnterValues.Enabled = True
             cal.txtCutLength.Text = "5"
             cal.txtMeasuredValue.Text = "4.98"

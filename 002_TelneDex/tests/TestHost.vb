@@ -19,7 +19,12 @@ Friend Module TestHost
     Private WithEvents Dismisser As New Timer With {.Interval = 100}
 
     Public Sub Start()
-        If bStarted Then Return
+        If bStarted Then
+            ' Each test begins on the main menu, whatever the test before it left shown.
+            Global.TelneDex.modScreens.ShowScreen(Global.TelneDex.modScreens.ShowScreenTypes.MainMenu, True, True)
+            Application.DoEvents()
+            Return
+        End If
         bStarted = True
         Dim cs As String = Environment.GetEnvironmentVariable("TELNEDEX_TEST_CONNECTION")
         If Not String.IsNullOrEmpty(cs) Then Global.TelneDex.My.MySettings.Default.Item("DataDBConnection") = cs
