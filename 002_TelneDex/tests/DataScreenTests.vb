@@ -8,55 +8,15 @@ Imports TelneDex.modFenveTra
 ''' </summary>
 Public Class DataScreenTests
     Implements IDisposable
-    ''' <summary>
-    ''' Answers the program's own dialogs (keypad, settings dialogs) while they are shown modally:
-    ''' each entry gets every open form and returns True once it has answered one.
-    ''' </summary>
-    Private Shared Answers As New List(Of Func(Of Form, Boolean))
-    Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
-
     Public Sub New()
         TestHost.Start()
-        Answerer.Start()
     End Sub
 
     ''' <summary>Each test ends back on the main menu, where the operator starts.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Answers.Clear()
+        TestHost.Answers.Clear()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible Then Continue For
-            For Each a In Answers.ToList()
-                If a(f) Then Answers.Remove(a) : Exit For
-            Next
-        Next
-    End Sub
-
-    ''' <summary>Types Value on the next keypad shown and presses its Enter.</summary>
-    Private Shared Sub AnswerKeypad(Value As String)
-        Answers.Add(Function(f)
-                        If TypeOf f IsNot frmKeypad Then Return False
-                        Dim k As frmKeypad = f
-                        k.ctlKeypad21.sKeypadValue = Value
-                        k.ctlKeypad21.bEnter = True
-                        k.Close()
-                        Return True
-                    End Function)
-    End Sub
-
-    ''' <summary>Runs Act on the next dialog of type T shown, then closes it.</summary>
-    Private Shared Sub AnswerDialog(Of T As Form)(Act As Action(Of T))
-        Answers.Add(Function(f)
-                        If TypeOf f IsNot T Then Return False
-                        Act(DirectCast(f, T))
-                        Application.DoEvents()
-                        If f.Visible Then f.Close()
-                        Return True
-                    End Function)
     End Sub
 
     ''' <summary>
@@ -64,9 +24,9 @@ Public Class DataScreenTests
     ''' the button named Button ("Save" or "Open").
     ''' </summary>
     Private Shared Sub AnswerFileDialog(FileName As String, Button As String)
-        Answers.Add(Function(f)
+        TestHost.Answers.Add(Function(f)
                         If f.GetType().Assembly Is GetType(frmMain).Assembly Then Return False
-                        Dim all As List(Of Control) = AllControls(f)
+                        Dim all As List(Of Control) = TestHost.Find(Of Control)(f)
                         Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "").Trim = Button)
                         Dim box = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                         If ok Is Nothing OrElse box Is Nothing Then Return False
@@ -74,26 +34,6 @@ Public Class DataScreenTests
                         ok.PerformClick()
                         Return True
                     End Function)
-    End Sub
-
-    Private Shared Function AllControls(c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each ch As Control In c.Controls
-            l.Add(ch)
-            l.AddRange(AllControls(ch))
-        Next
-        Return l
-    End Function
-
-    ''' <summary>Clicks a button that opens a modal dialog and waits until the answers are used.</summary>
-    Private Shared Sub ClickAndAnswer(b As Button)
-        TestHost.Click(b)
-        Dim t As Date = Now
-        While Answers.Count > 0 AndAlso (Now - t).TotalSeconds < 10
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.Empty(Answers)
     End Sub
 
     ''' <summary>Types Text into a grid cell as the operator does: the cell editor opens, takes the text, closes.</summary>
@@ -238,18 +178,18 @@ Public Class DataScreenTests
         Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         Dim opened As Boolean = False
 
-        AnswerKeypad((MainPasscode + 1).ToString)
-        ClickAndAnswer(scr.btnAdvancedSettings)
+        TestHost.AnswerKeypad((MainPasscode + 1).ToString)
+        TestHost.ClickAndAnswer(scr.btnAdvancedSettings)
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmAdvancedSettings)
 
         Dim wasOn As Boolean = (Rows("SELECT * FROM Options WHERE AddPartsOnMerge = 1") = 1)
-        AnswerKeypad(MainPasscode.ToString)
-        AnswerDialog(Of frmAdvancedSettings)(Sub(f)
+        TestHost.AnswerKeypad(MainPasscode.ToString)
+        TestHost.AnswerDialog(Of frmAdvancedSettings)(Sub(f)
                                                  opened = True
                                                  f.tsAddPartsOnMerge.Checked = Not wasOn
                                                  f.btnUpdate.PerformClick()
                                              End Sub)
-        ClickAndAnswer(scr.btnAdvancedSettings)
+        TestHost.ClickAndAnswer(scr.btnAdvancedSettings)
         Assert.True(opened)
         Assert.Equal(1, Rows("SELECT * FROM Options WHERE AddPartsOnMerge = " & If(wasOn, 0, 1)))
         modDbsUtils.ExecuteSQL("UPDATE Options SET AddPartsOnMerge = " & If(wasOn, 1, 0), modDbsUtils.DataDB)
@@ -259,21 +199,21 @@ Public Class DataScreenTests
     Public Sub QcAndExternalDatabaseSettingsAreSaved()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
         Dim scr As ctlSystemSettings = ScreenList(CurScreen)
-        AnswerDialog(Of frmQCSettings)(Sub(f)
+        TestHost.AnswerDialog(Of frmQCSettings)(Sub(f)
                                            f.tsQCEnabled.Checked = True
                                            f.cboQCType.Text = "TIME"
                                            f.txtQCAmount.Text = "15"
                                            f.btnUpdate.PerformClick()
                                        End Sub)
-        ClickAndAnswer(scr.btnQCSettings)
-        AnswerDialog(Of frmExternalDBSettings)(Sub(f)
+        TestHost.ClickAndAnswer(scr.btnQCSettings)
+        TestHost.AnswerDialog(Of frmExternalDBSettings)(Sub(f)
                                                    f.txtExtServerName.Text = "EXTSERVER"
                                                    f.txtExtDatabaseName.Text = "EXTDB"
                                                    f.txtExtUserID.Text = "user"
                                                    f.txtExtPassword.Text = "pass"
                                                    f.btnUpdate.PerformClick()
                                                End Sub)
-        ClickAndAnswer(scr.btnExtDBSettings)
+        TestHost.ClickAndAnswer(scr.btnExtDBSettings)
 
         bQCEnabled = False : QCType = "" : QCAmount = 0 : sExtServerName = "" : sExtDatabaseName = ""
         PID_TPS.Load_Defaults()
@@ -295,14 +235,14 @@ Public Class DataScreenTests
             ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
             Dim scr As ctlSystemSettings = ScreenList(CurScreen)
             Assert.True(scr.btnUserList.Visible)
-            AnswerDialog(Of frmUsers)(Sub(f)
+            TestHost.AnswerDialog(Of frmUsers)(Sub(f)
                                           f.txtUserID.Text = "3030"
                                           f.txtPassword.Text = "4040"
                                           f.txtConfirmPassword.Text = "4040"
                                           f.cboLevel.Text = "1"
                                           f.btnNewUser.PerformClick()
                                       End Sub)
-            ClickAndAnswer(scr.btnUserList)
+            TestHost.ClickAndAnswer(scr.btnUserList)
             Assert.Equal(1, Rows("SELECT * FROM Users WHERE UserID = '3030' AND ClearanceLevel = '1'"))
 
             Dim login As New frmLogin
@@ -398,13 +338,13 @@ Public Class DataScreenTests
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexStock.csv")
         IO.File.Delete(file)
         AnswerFileDialog(file, "Save")
-        ClickAndAnswer(stock.btnExport)
+        TestHost.ClickAndAnswer(stock.btnExport)
         Assert.Contains(IO.File.ReadAllLines(file), Function(l) l.Contains("CSV PART"))
 
         ' The import reads rack, bin, part, length, finish and quantity by position, after a header line.
         IO.File.WriteAllLines(file, {"RACK,BIN,PART,LENGTH,FINISH,QTY", "R1,2,CSV IMPORTED,144,ANOD,5"})
         AnswerFileDialog(file, "Open")
-        ClickAndAnswer(stock.btnImport)
+        TestHost.ClickAndAnswer(stock.btnImport)
         TestHost.Click(stock.btnUpdate)
         Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = 'CSV IMPORTED' AND LENGTH = 144 AND QTY = 5"))
     End Sub

@@ -19,7 +19,7 @@ Public Class FabTests
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                    If f.GetType().Assembly Is GetType(frmMain).Assembly OrElse Not f.Visible Then Continue For
-                                   Dim all = AllControls(f)
+                                   Dim all = TestHost.Find(Of Control)(f)
                                    Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "").Trim = sButton)
                                    If ok Is Nothing Then Continue For
                                    If sText IsNot Nothing Then
@@ -34,15 +34,6 @@ Public Class FabTests
                            End Sub
         t.Start()
     End Sub
-
-    Private Shared Function AllControls(c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each ch As Control In c.Controls
-            l.Add(ch)
-            l.AddRange(AllControls(ch))
-        Next
-        Return l
-    End Function
 
     Private Shared Function Grid(screen As Control, sName As String) As C1.Win.C1FlexGrid.C1FlexGrid
         Return screen.Controls.Find(sName, True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid).First()

@@ -10,66 +10,15 @@ Imports TelneDex.modFenveTra
 ''' </summary>
 Public Class MachineTests
     Implements IDisposable
-    ''' <summary>
-    ''' Answers the program's own dialogs (keypad, calibration dialogs) while they are shown modally:
-    ''' each entry gets every open form and returns True once it has answered one.
-    ''' </summary>
-    Private Shared Answers As New List(Of Func(Of Form, Boolean))
-    Private Shared WithEvents Answerer As New Timer With {.Interval = 100}
-
     Public Sub New()
         TestHost.Start()
-        Answerer.Start()
     End Sub
 
     ''' <summary>Each test ends on the main menu, where the program returns after a job.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Answers.Clear()
+        TestHost.Answers.Clear()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible Then Continue For
-            For Each a In Answers.ToList()
-                If a(f) Then Answers.Remove(a) : Exit For
-            Next
-        Next
-    End Sub
-
-    ''' <summary>Types Value on the next keypad shown and presses its Enter.</summary>
-    Private Shared Sub AnswerKeypad(Value As String)
-        Answers.Add(Function(f)
-                        If TypeOf f IsNot frmKeypad Then Return False
-                        Dim k As frmKeypad = f
-                        k.ctlKeypad21.sKeypadValue = Value
-                        k.ctlKeypad21.bEnter = True
-                        k.Close()
-                        Return True
-                    End Function)
-    End Sub
-
-    ''' <summary>Runs Act on the next dialog of type T shown, then closes it if still open.</summary>
-    Private Shared Sub AnswerDialog(Of T As Form)(Act As Action(Of T))
-        Answers.Add(Function(f)
-                        If TypeOf f IsNot T Then Return False
-                        Act(DirectCast(f, T))
-                        Application.DoEvents()
-                        If f.Visible Then f.Close()
-                        Return True
-                    End Function)
-    End Sub
-
-    ''' <summary>Clicks a button that opens modal dialogs and waits until the answers are used.</summary>
-    Private Shared Sub ClickAndAnswer(b As Button)
-        TestHost.Click(b)
-        Dim t As Date = Now
-        While Answers.Count > 0 AndAlso (Now - t).TotalSeconds < 10
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.Empty(Answers)
     End Sub
 
     Private Shared Function MotorValue(Motor As Integer, Column As String) As Double
@@ -136,8 +85,8 @@ Public Class MachineTests
     Public Sub JogMovesThePusherToTheKeyedPositionAndHomesIt()
         ShowScreen(ShowScreenTypes.JogAxis, True, False, True)
         Dim jog As ctlJogAxis = Shown(Of ctlJogAxis)()
-        AnswerKeypad("50")
-        ClickAndAnswer(jog.btnPusherMove)
+        TestHost.AnswerKeypad("50")
+        TestHost.ClickAndAnswer(jog.btnPusherMove)
         Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
         TestHost.Click(jog.btnHomePusher)
         Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
@@ -165,8 +114,8 @@ Public Class MachineTests
             ShowScreen(ShowScreenTypes.AxisParameters, True, False, True)
             Dim ap As ctlAxisParameter1 = Shown(Of ctlAxisParameter1)()
             TestHost.Click(ap.btnPusher)
-            AnswerKeypad("111.5")
-            ClickAndAnswer(ap.btnMaximum)
+            TestHost.AnswerKeypad("111.5")
+            TestHost.ClickAndAnswer(ap.btnMaximum)
             TestHost.Click(ap.btnUpdate)
             Assert.Equal(111.5, MaxDim(mPusher), 3)
             Assert.Equal(111.5, MotorValue(mPusher, "max_dim"), 3)
@@ -183,8 +132,8 @@ Public Class MachineTests
         TestHost.Click(ap.btnMiter)
         TestHost.Click(ap.btnR)
         Dim stored As Double = MotorValue(mMiter, "min_dim")
-        AnswerKeypad("39.9")
-        ClickAndAnswer(ap.btnMinimum)
+        TestHost.AnswerKeypad("39.9")
+        TestHost.ClickAndAnswer(ap.btnMinimum)
         TestHost.Click(ap.btnUpdate)
         Assert.Contains("Minimum cannot be less than 40", TestHost.Messages)
         Assert.Equal("40", ap.txtMinimum.Text)
@@ -198,14 +147,14 @@ Public Class MachineTests
             modDbsUtils.ExecuteSQL("UPDATE MotorSettings SET CalibrationTorque = 0 WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB)
             ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
             Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
-            AnswerDialog(Of frmCalibrationTorque)(Sub(f)
+            TestHost.AnswerDialog(Of frmCalibrationTorque)(Sub(f)
                                                       f.txtTopTorque.Text = "12"
                                                       f.txtFrontTorque.Text = "14"
                                                       f.txtBottomTorque.Text = "16"
                                                       f.txtBackTorque.Text = "18"
                                                       f.btnUpdateTorques.PerformClick()
                                                   End Sub)
-            ClickAndAnswer(menu.btnCalibrateDrills)
+            TestHost.ClickAndAnswer(menu.btnCalibrateDrills)
             Assert.Equal(ShowScreenTypes.CalibrateDrills, CurScreen)
             Assert.Equal(12.0, MotorValue(mTZ, "CalibrationTorque"), 3)
             Assert.Equal(14.0, MotorValue(mFX, "CalibrationTorque"), 3)
@@ -221,8 +170,8 @@ Public Class MachineTests
     Public Sub CalibrationMenuKeepsTheMiterSawCalibrationBehindThePasscode()
         ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
         Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
-        AnswerKeypad(CStr(MainPasscode + 1))
-        ClickAndAnswer(menu.btnCalibrateMiterSaw)
+        TestHost.AnswerKeypad(CStr(MainPasscode + 1))
+        TestHost.ClickAndAnswer(menu.btnCalibrateMiterSaw)
         Assert.Equal(ShowScreenTypes.CalibrationMenu, CurScreen)
         Assert.Same(menu, TestHost.Current())
     End Sub
@@ -259,11 +208,11 @@ Public Class MachineTests
         Try
             ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
             Dim btn As Button = Shown(Of ctlSystemSettings)().btnClampPositions
-            AnswerDialog(Of frmClampPositions)(Sub(f)
+            TestHost.AnswerDialog(Of frmClampPositions)(Sub(f)
                                                    f.txtHFabIn.Text = "7.25"
                                                    f.btnUpdate.PerformClick()
                                                End Sub)
-            ClickAndAnswer(btn)
+            TestHost.ClickAndAnswer(btn)
             Assert.Equal(7.25, CDbl(SawToHFabIn), 3)
             Dim dv As DataView = modDbsUtils.GetDataView("SELECT SawToHFabIn FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", False)
             Assert.Equal(7.25, CDbl(dv(0)(0)), 3)
@@ -302,11 +251,11 @@ Public Class MachineTests
     Public Sub CutTestMovesTheMiterToTheKeyedAngle()
         ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
         Dim menu As ctlMachineSetupMenu = Shown(Of ctlMachineSetupMenu)()
-        AnswerDialog(Of frmCutTest)(Sub(f)
+        TestHost.AnswerDialog(Of frmCutTest)(Sub(f)
                                         f.txtAngle.Text = "60"
                                         f.btnMoveToAngle.PerformClick()
                                     End Sub)
-        ClickAndAnswer(menu.btnCutTest)
+        TestHost.ClickAndAnswer(menu.btnCutTest)
         Assert.Equal(60.0, Yas1.YasReadPosition(mMiter), 2)
     End Sub
     <Fact>
@@ -370,13 +319,13 @@ Public Class MachineTests
         ShowScreen(ShowScreenTypes.FabTestNew, True, False, True)
         Dim ft As ctlFabTestNew = Shown(Of ctlFabTestNew)()
         ft.chkPosFromDrills.Checked = False
-        AnswerKeypad("40")
-        ClickAndAnswer(ft.btnPusherPos)
+        TestHost.AnswerKeypad("40")
+        TestHost.ClickAndAnswer(ft.btnPusherPos)
         Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
 
         ' Beyond the pusher's maximum the position falls back to 50.
-        AnswerKeypad(CStr(MaxDim(mPusher) + 10))
-        ClickAndAnswer(ft.btnPusherPos)
+        TestHost.AnswerKeypad(CStr(MaxDim(mPusher) + 10))
+        TestHost.ClickAndAnswer(ft.btnPusherPos)
         Assert.Contains("POSITION TOO LARGE!", TestHost.Messages)
         Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
     End Sub
@@ -403,8 +352,8 @@ Public Class MachineTests
         Try
             diag.cbMotors.SelectedItem = "pusher"
             Assert.Equal("Motor #" & mPusher, diag.lblMotor.Text)
-            AnswerKeypad("30")
-            ClickAndAnswer(diag.btnMoveTo)
+            TestHost.AnswerKeypad("30")
+            TestHost.ClickAndAnswer(diag.btnMoveTo)
             Assert.Equal(30.0, Yas1.YasReadPosition(mPusher), 2)
             ' The timer shows where the chosen motor is.
             Dim t As Date = Now

@@ -29,6 +29,7 @@ Friend Module TestHost
         Dim cs As String = Environment.GetEnvironmentVariable("TELNEDEX_TEST_CONNECTION")
         If Not String.IsNullOrEmpty(cs) Then Global.TelneDex.My.MySettings.Default.Item("DataDBConnection") = cs
         Dismisser.Start()
+        Answerer.Start()
         Dim app As Object = Global.TelneDex.My.MyProject.Application
         Dim args As New StartupEventArgs(New ReadOnlyCollection(Of String)(New List(Of String)))
         app.GetType().GetMethod("MyApplication_Startup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, New Object() {app, args})
@@ -84,4 +85,54 @@ Friend Module TestHost
         Next
         Return found
     End Function
+
+    ''' <summary>
+    ''' Answers the program's own dialogs (keypad, settings and calibration dialogs) while they are
+    ''' shown modally: each entry gets every open form and returns True once it has answered one.
+    ''' </summary>
+    Public Answers As New List(Of Func(Of Form, Boolean))
+    Private WithEvents Answerer As New Timer With {.Interval = 100}
+
+    Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible Then Continue For
+            For Each a In Answers.ToList()
+                If a(f) Then Answers.Remove(a) : Exit For
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Types Value on the next keypad shown and presses its Enter.</summary>
+    Public Sub AnswerKeypad(Value As String)
+        Answers.Add(Function(f)
+                        If TypeOf f IsNot Global.TelneDex.frmKeypad Then Return False
+                        Dim k As Global.TelneDex.frmKeypad = f
+                        k.ctlKeypad21.sKeypadValue = Value
+                        k.ctlKeypad21.bEnter = True
+                        k.Close()
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Runs Act on the next dialog of type T shown, then closes it if still open.</summary>
+    Public Sub AnswerDialog(Of T As Form)(Act As Action(Of T))
+        Answers.Add(Function(f)
+                        If TypeOf f IsNot T Then Return False
+                        Act(DirectCast(f, T))
+                        Application.DoEvents()
+                        If f.Visible Then f.Close()
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Clicks a button that opens modal dialogs and waits until the answers are used.</summary>
+    Public Sub ClickAndAnswer(b As Button)
+        Click(b)
+        Dim t As Date = Now
+        While Answers.Count > 0 AndAlso (Now - t).TotalSeconds < 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.Empty(Answers)
+    End Sub
 End Module
