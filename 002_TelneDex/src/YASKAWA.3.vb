@@ -485,7 +485,7 @@ vbErrorHandler:
                         If bUseCoils Then
                             Yas_WriteOutput = YasControlSigma7.xWriteIO(0, OutputNumber, State)   'write output bit
                         Else
-                            Yas_WriteOutput = YasControlSigma7.xWriteIOBlock(0, DigitalOutputBCD) 'write output register
+                            Yas_WriteOutput = YasControlSigma7.xWriteIOBlock(0, BitConverter.ToInt32(BitConverter.GetBytes(DigitalOutputBCD), 0)) 'write output register (its 32 bits: output 32 is the sign bit)
                         End If
                     End If
                 Else
@@ -495,7 +495,7 @@ vbErrorHandler:
                     If bUseCoils Then
                         Yas_WriteOutput = YasControl1.xWriteIO(0, OutputNumber, State)   'write output bit
                     Else
-                        Yas_WriteOutput = YasControl1.xWriteIOBlock(0, DigitalOutputBCD) 'write output register
+                        Yas_WriteOutput = YasControl1.xWriteIOBlock(0, BitConverter.ToInt32(BitConverter.GetBytes(DigitalOutputBCD), 0)) 'write output register (its 32 bits: output 32 is the sign bit)
                     End If
                 End If
             End SyncLock

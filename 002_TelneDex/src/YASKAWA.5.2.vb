@@ -192,8 +192,8 @@ Partial Public Class YASKAWA
                 Read_Inputs()
                 Return Input_Array(MOTOR_ON)
             Case RV.v145
-                ' These versions always report the motor as off and read no input.
-                Return False
+                ' These versions read no saw feedback: the operator turns the saw on, so it counts as on.
+                Return True
             Case Else
                 ' The saw counts as running when its velocity is at least Saw_Hertz - 1, so with
                 ' Saw_Hertz 60 a reading of 59 passes. A low reading is taken again after 0.1 s,

@@ -14,7 +14,11 @@ Partial Public Class ctlAxisParameter1400
 
         CurctlAxisParameters1400 = Me
         BottomMenu = tlpBottomMenu
+        ' The edit history StoreEdits adds to, new and empty on each load as ctlAxisParameter1's.
+        dvEdits = CreateDataView("MotorName, FieldName, OldValue, NewValue, DateModified", "S,S,D,D,S")
 
+        ' The designer's texts raised TextChanged while the controls were made: they are no edits.
+        WhitenTextboxes()
         btnPusher_Click(btnPusher, EventArgs.Empty)
         Exit Sub
 

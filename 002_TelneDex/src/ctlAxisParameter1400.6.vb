@@ -171,10 +171,6 @@ errHandler:
         End If
     End Sub
 
-    ''' <summary>
-    ''' txtYOffset is not in this list, so changes to it are never highlighted or counted as
-    ''' unsaved.
-    ''' </summary>
     Private Sub txtHomeVelocity_TextChanged(sender As Object, e As EventArgs) Handles txtHomeVelocity.TextChanged,
             txtMoveVelocity.TextChanged,
             txtAcceleration.TextChanged,
@@ -185,7 +181,8 @@ errHandler:
             txtCalibration.TextChanged,
             txtToolIndex.TextChanged,
             txtConveyorStep.TextChanged,
-            txtTolerance.TextChanged
+            txtTolerance.TextChanged,
+            txtYOffset.TextChanged
 
         On Error GoTo errhandler
         ' Programmatic loads are not operator edits and must not be highlighted or counted.

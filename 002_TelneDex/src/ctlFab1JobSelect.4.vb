@@ -495,7 +495,7 @@ ErrHand:
     ''' unless they are shown.
     ''' </summary>
     Private Sub FilterOrders()
-        If dvOrders Is Nothing Then Exit Sub
+        If fg1.DataSource Is Nothing Then Exit Sub
         Dim sFilter As String = If(bShowCompletedOrders, "", "IsComplete = 0")
         Dim FS As String = txtFilter.Text.Trim.Replace("'", "''")
         If FS <> "" Then
@@ -503,7 +503,8 @@ ErrHand:
             sFilter &= "NAME LIKE '%" & FS & "%'"
         End If
         fg1.BeginUpdate()
-        dvOrders.RowFilter = sFilter
+        ' The grid's own view: LoadOrders leaves dvOrders a fresh, unbound copy.
+        CType(fg1.DataSource, DataView).RowFilter = sFilter
         fg1.EndUpdate()
     End Sub
 

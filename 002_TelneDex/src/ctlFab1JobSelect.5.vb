@@ -733,6 +733,9 @@ ErrorHandler:
             RowData("OrderName") = sOrderName
             RowData("QTY_CUT") = 0
             RowData("QtyUsed") = 0
+            ' Square ends unless the file gives the angles, as the default merge does.
+            RowData("LeadAngle") = 90
+            RowData("TrailAngle") = 90
             For j = 0 To dvDetails.Count - 1
                 sColumn = NullCheckStr(dvDetails(j)("ColumnName"))
                 iField = CInt(Val(NullCheckStr(dvDetails(j)("ColumnNumber")))) - 1

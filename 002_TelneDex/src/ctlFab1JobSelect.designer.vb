@@ -323,6 +323,7 @@ Partial Class ctlFab1JobSelect
         Me.btnCancelOrder.TabStop = False
         Me.btnCancelOrder.Text = "CANCEL ORDER"
         Me.btnCancelOrder.UseVisualStyleBackColor = False
+        Me.btnCancelOrder.Visible = False
         '
         'btnRecut
         '

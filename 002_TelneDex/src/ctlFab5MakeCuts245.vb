@@ -481,6 +481,7 @@ Public Class ctlFab5MakeCuts245
                 ' Name, Finish, Pattern_Length, pusher.
                 Dim aPledgeList As New List(Of String) : Dim t As Double
                 If bMultiThreading = True Then
+                    InitializeFabThreads()
                     If Not dvTrack1 Is Nothing AndAlso dvTrack1.Count > 0 Then
                         CurctlFab3SelectPart245.dvTrack1Patterns.RowFilter = "PatternNumber = " & Val(txtCurrentPattern.Text)
                         ' This needs a Patterns row for the current pattern; its Drop value feeds
@@ -502,11 +503,13 @@ Public Class ctlFab5MakeCuts245
                     If Not dvTrack2 Is Nothing AndAlso dvTrack2.Count > 0 Then
                         CurctlFab3SelectPart245.dvTrack2Patterns.RowFilter = "PatternNumber = " & Val(txtCurrentPattern.Text)
                         t = CurctlFab3SelectPart245.dvTrack2Patterns(0)("Drop")
+                        ' Track 2's thread gets a list of its own, with its own pusher.
+                        aPledgeList = New List(Of String)
                         aPledgeList.Add(t)
                         aPledgeList.Add(dvTrack2(0)("Name"))
                         aPledgeList.Add(dvTrack2(0)("Finish"))
                         aPledgeList.Add(dvTrack2(0)("Pattern_Length"))
-                        aPledgeList.Add(mPusher)
+                        aPledgeList.Add(mPusher2)
                         t2.Start(aPledgeList)
                     End If
 
@@ -534,12 +537,13 @@ Public Class ctlFab5MakeCuts245
 
                 Else
                     ' Without multithreading, drops are handled in turn: track 1 on mPusher, then
-                    ' track 2 on mPusher2, each after its stock is logged.
+                    ' track 2 on mPusher2, each after its stock is logged, with the same drop
+                    ' routine and values the drop threads get.
                     If Not dvTrack1 Is Nothing AndAlso dvTrack1.Count > 0 Then
                         CurctlFab3SelectPart245.dvTrack1Patterns.RowFilter = "PatternNumber = " & Val(txtCurrentPattern.Text)
                         t = CurctlFab3SelectPart245.dvTrack1Patterns(0)("Drop")
                         LogStockToExtServer(1)
-                        ManageDrop(t, dvTrack1(0)("Name"), dvTrack1(0)("Finish"), dvTrack1(0)("Pattern_Length"), mPusher)
+                        Yas1.ManageDropMultiThread(New List(Of String) From {t, dvTrack1(0)("Name"), dvTrack1(0)("Finish"), dvTrack1(0)("Pattern_Length"), mPusher})
                     End If
                     If Stop_Button(0) Then EStop() : Return False
                     If SystemHalt Then
@@ -551,7 +555,7 @@ Public Class ctlFab5MakeCuts245
                         CurctlFab3SelectPart245.dvTrack2Patterns.RowFilter = "PatternNumber = " & Val(txtCurrentPattern.Text)
                         t = CurctlFab3SelectPart245.dvTrack2Patterns(0)("Drop")
                         LogStockToExtServer(2)
-                        ManageDrop(t, dvTrack2(0)("Name"), dvTrack2(0)("Finish"), dvTrack2(0)("Pattern_Length"), mPusher2)
+                        Yas1.ManageDropMultiThread(New List(Of String) From {t, dvTrack2(0)("Name"), dvTrack2(0)("Finish"), dvTrack2(0)("Pattern_Length"), mPusher2})
                     End If
                     If Stop_Button(0) Then EStop() : Return False
                     If SystemHalt Then
@@ -676,6 +680,13 @@ EZError:
                 oPanel.Dock = DockStyle.Fill
                 oPanel.BorderStyle = BorderStyle.FixedSingle
                 oPanel.Margin = New Padding(1, 0, 1, 0)
+                ' The piece's name and length; a section too narrow for it shows it on hover.
+                Dim oLabel As New Label
+                oLabel.Dock = DockStyle.Fill
+                oLabel.TextAlign = ContentAlignment.MiddleCenter
+                oLabel.Text = NullCheckStr(dvTrack(i)("Name")) & " " & dLength
+                AddHandler oLabel.MouseHover, AddressOf Label_MouseHover
+                oPanel.Controls.Add(oLabel)
                 tlpTrack.Controls.Add(oPanel, i, 0)
             Next
         End If

@@ -123,7 +123,7 @@ RunEngines:
         ' The carousel has to be loaded first, because the tool counts are matched to carousel
         ' positions.
         LOAD_CAROUSEL() 'LOAD THE CAROUSEL DATA FOR MATCHING UP TOOL CHANGES
-        QRYtools = GetToolCounts() 'GET TOOL COUNTS THAT ALSO MATCH TO THE CAROUSEL POSITION.
+        If FabRun.UseRobot Then QRYtools = GetToolCounts() 'GET TOOL COUNTS THAT ALSO MATCH TO THE CAROUSEL POSITION.
 
         ' With an iTestRunQty of 0 or less, no pattern runs but the cleanup moves below still
         ' do.

@@ -364,7 +364,8 @@ errHandler:
         ' including the error handler, turns it back on.
         tmrJog.Enabled = False
 
-        pos(mGripper) = Yas1.SMPosition(mGripper, False)
+        ' The gripper is read only where there is one (the unloader), as on the 9700's jog screen.
+        If OffloaderSystem And bUseUnloader Then pos(mGripper) = Yas1.SMPosition(mGripper, False)
         pos(mPusher) = Yas1.SMPosition(mPusher, False)
 
         If bHasMiter = True Then
@@ -413,7 +414,7 @@ errHandler:
         End If
 
         'update pos display
-        lblGripperPos.Text = Format(pos(mGripper), UoMformat)
+        If OffloaderSystem And bUseUnloader Then lblGripperPos.Text = Format(pos(mGripper), UoMformat)
         lblPusherPos.Text = Format(pos(mPusher), UoMformat)
         ' The stroke and angle labels show the miter pair or the bevel pair to match the selected
         ' view.

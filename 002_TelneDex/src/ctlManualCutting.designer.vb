@@ -963,6 +963,7 @@ Partial Class ctlManualCutting
         'picDie1
         '
         Me.picDie1.BackColor = System.Drawing.Color.White
+        Me.picDie1.Image = Global.TelneDex.My.Resources.Resources._162001
         Me.picDie1.Location = New System.Drawing.Point(0, 0)
         Me.picDie1.Name = "picDie1"
         Me.picDie1.Size = New System.Drawing.Size(126, 200)
@@ -1026,6 +1027,7 @@ E"
         'picDie2
         '
         Me.picDie2.BackColor = System.Drawing.Color.White
+        Me.picDie2.Image = Global.TelneDex.My.Resources.Resources._162001
         Me.picDie2.Location = New System.Drawing.Point(0, 0)
         Me.picDie2.Name = "picDie2"
         Me.picDie2.Size = New System.Drawing.Size(130, 200)

@@ -42,6 +42,7 @@ Public Class frmPullListDisplay
             iPLDButtonsHit = 0
             Exit Sub
         End If
+        If YasPLD Is Nothing Then YasPLD = New YASKAWA
         YasPLD.InitializeYaskawa()
         Timer1.Enabled = True
         Timer1.Start()
@@ -832,7 +833,7 @@ Handler:
     ''' <summary>
     ''' The ConnectionString argument is always overwritten by the machine-name selection. Listed
     ''' machines attach the local .mdf through a user instance; any other machine uses the
-    ''' SQLEXPRESS instance on itself.
+    ''' TelneDex database the DataDBConnection setting names.
     ''' </summary>
     Function OpenDatabaseLocal(ByRef DataBaseObject As SqlClient.SqlConnection, ConnectionString As String) As Boolean
         On Error GoTo Handler
@@ -862,7 +863,9 @@ Handler:
                 ConnectionString = "Data Source=.\SQLEXPRESS;" & "AttachDbFilename=" & GetAppPath(True) & "\TelneDex.mdf;" & "Integrated Security=True;Connect Timeout=30;User Instance=True"
 
             Case Else
-                ConnectionString = "Data Source=SQLOLEDB.1;" & "Password=YOUR_PASSWORD" & ";Persist Security Info=True;" & "User ID=Rhino;Initial Catalog=TelneDex;Data Source=" & My.Computer.Name & "\SQLEXPRESS"
+                ' The program's own TelneDex database on this machine, as the DataDBConnection
+                ' setting names it for the main connection.
+                ConnectionString = My.Settings.DataDBConnection
         End Select
 
         If Not DataBaseObject Is Nothing Then

@@ -3,8 +3,9 @@ Imports TelneDex.modScreens
 Imports TelneDex.modFenveTra
 
 ''' <summary>
-''' The database menu's libraries, the system settings and their dialogs, security and users: each
-''' opened the way the program opens it, its buttons clicked, the database read back.
+''' The database menu's libraries, racks and backup, the system settings and their dialogs, security,
+''' users, the fab change log (F4) and the update check: each opened the way the program opens it, its
+''' buttons clicked, the database read back.
 ''' </summary>
 Public Class DataScreenTests
     Implements IDisposable
@@ -15,6 +16,7 @@ Public Class DataScreenTests
     ''' <summary>Each test ends back on the main menu, where the operator starts.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         TestHost.Answers.Clear()
+        If Restore IsNot Nothing Then Restore()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Application.DoEvents()
     End Sub
@@ -49,6 +51,13 @@ Public Class DataScreenTests
     Private Shared Function Grid(scr As Control) As C1.Win.C1FlexGrid.C1FlexGrid
         Return DirectCast(scr.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
     End Function
+
+    ''' <summary>What a test changed in the machine's settings, put back when it ends.</summary>
+    Private Restore As Action
+
+    Private Shared Sub Sql(text As String)
+        modDbsUtils.ExecuteSQL(text, modDbsUtils.DataDB)
+    End Sub
 
     Private Shared Function Rows(sql As String) As Integer
         Return modDbsUtils.GetDataView(sql, modDbsUtils.DataDB, "", False).Count
@@ -107,8 +116,13 @@ Public Class DataScreenTests
             scr.txtSawRPM.Text = "2800"
             scr.txtMachineID.Text = "M-42"
             scr.tsMotionLog.Checked = True
+            scr.tsCheckForUpdate.Checked = True
+            TestHost.Messages.Clear()
             TestHost.Click(scr.btnUpdate)
             Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+            ' With the update check on, the save reads this customer's data (GetCustomerData) and keeps the check on.
+            Assert.True(bCheckForUpdate)
+            Assert.DoesNotContain(TestHost.Messages, Function(m) m.StartsWith("ERROR WHEN CHECKING FOR UPDATE"))
 
             MachineIdentifier = "" : SawRPM = 0 : bMotionLog = False
             PID_TPS.Load_Defaults()
@@ -196,7 +210,16 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
-    Public Sub QcAndExternalDatabaseSettingsAreSaved()
+    Public Sub SettingsDialogsSaveTheirFields()
+        ' The PrideLix button shows when PrideLix is used, the custom settings for these customers (saved settings).
+        Dim machine As String = CInt(RhinoVersion).ToString
+        Dim oldMfg As String = Mfg
+        Restore = Sub()
+                      Sql("UPDATE SystemSettings SET UsePrideLix = 0, Mfg_name = '" & oldMfg.Replace("'", "''") & "' WHERE MachineNumber = " & machine)
+                      PID_TPS.Load_Defaults()
+                  End Sub
+        Sql("UPDATE SystemSettings SET UsePrideLix = 1, Mfg_name = 'TORROLIO' WHERE MachineNumber = " & machine)
+        PID_TPS.Load_Defaults()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
         Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         TestHost.AnswerDialog(Of frmQCSettings)(Sub(f)
@@ -214,14 +237,50 @@ Public Class DataScreenTests
                                                    f.btnUpdate.PerformClick()
                                                End Sub)
         TestHost.ClickAndAnswer(scr.btnExtDBSettings)
+        TestHost.AnswerDialog(Of frmPPDBSettings)(Sub(f)
+                                             f.txtExtServerName.Text = "PPSERVER"
+                                             f.tsDepleteInventory.Checked = True
+                                             f.btnUpdate.PerformClick()
+                                         End Sub)
+        TestHost.ClickAndAnswer(scr.btnPPDBSettings)
+        TestHost.AnswerDialog(Of frmRSLogin)(Sub(f)
+                                        f.tsNetworkRS.Checked = True
+                                        f.txtRSServerName.Text = "RSSERVER"
+                                        f.btnUpdate.PerformClick()
+                                    End Sub)
+        TestHost.ClickAndAnswer(scr.btnRSDBSettings)
+        Assert.Equal("CUSTOM SETTINGS", scr.btnMergeFormat.Text)
+        TestHost.AnswerDialog(Of frmTorroLioSettings)(Sub(f)
+                                                 f.tsHead.Checked = True
+                                                 f.txtAutoloadCleats.Text = "3"
+                                                 f.btnUpdate.PerformClick()
+                                             End Sub)
+        TestHost.ClickAndAnswer(scr.btnMergeFormat)
 
         bQCEnabled = False : QCType = "" : QCAmount = 0 : sExtServerName = "" : sExtDatabaseName = ""
+        sPPServerName = "" : bDepletePPInventory = False : sPrideLixServer = "" : bRSNetwork = False
         PID_TPS.Load_Defaults()
         Assert.True(bQCEnabled)
         Assert.Equal("TIME", QCType)
         Assert.Equal(15.0!, QCAmount)
         Assert.Equal("EXTSERVER", sExtServerName)
         Assert.Equal("EXTDB", sExtDatabaseName)
+        Assert.Equal("PPSERVER", sPPServerName)
+        Assert.True(bDepletePPInventory)
+        Assert.Equal("RSSERVER", sPrideLixServer)
+        Assert.True(bRSNetwork)
+        Assert.Equal(1, Rows("SELECT * FROM Options WHERE MergeHead = 1 AND MergeLJamb = 0 AND AutoloadCleats = 3"))
+    End Sub
+
+    <Fact>
+    Public Sub TotalsShowTheLoggedTotals()
+        Sql("INSERT INTO TotalsLog (PatternsCompleted, TotalYield, CutsCompleted, PartsCreated, ManualCuts) VALUES (7, 91.5, 40, 35, 2)")
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
+        Dim shown() As String = Nothing
+        TestHost.AnswerDialog(Of frmTotals)(Sub(f) shown = {f.txtSticksProcessed.Text, f.txtYield.Text, f.txtCutsCompleted.Text, f.txtPartsCreated.Text})
+        TestHost.ClickAndAnswer(scr.btnViewTotals)
+        Assert.Equal({"7", "91.5", "40", "35"}, shown)
     End Sub
 
     <Fact>
@@ -267,12 +326,15 @@ Public Class DataScreenTests
     End Sub
     <Fact>
     Public Sub PartsLibraryAddsAPartToTheLibrary()
+        Sql("INSERT INTO EXTRUSION (PART_NAME) VALUES ('LIB PART 0')")
         ShowScreen(ShowScreenTypes.Databases, True, False, True)
         Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
         TestHost.Click(menu.btnPartsLibrary)
         Assert.Equal(ShowScreenTypes.PartsLibrary, CurScreen)
         Dim scr As ctlPartsLibrary = ScreenList(CurScreen)
+        ' Its Load sets it up: the library's parts are listed.
         Assert.Same(CurctlPartsLibrary, scr)
+        Assert.True(Grid(scr).FindRow("LIB PART 0", 1, Grid(scr).Cols.IndexOf("PART_NAME"), False) > 0)
 
         TestHost.Click(scr.btnAdd)
         TypeIn(Grid(scr), Grid(scr).Row, "PART_NAME", "LIB PART 1")
@@ -347,5 +409,219 @@ Public Class DataScreenTests
         TestHost.ClickAndAnswer(stock.btnImport)
         TestHost.Click(stock.btnUpdate)
         Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = 'CSV IMPORTED' AND LENGTH = 144 AND QTY = 5"))
+    End Sub
+
+    <Fact>
+    Public Sub CarouselLibraryOfARobotMachineKeepsItsPlacesAndLoadsATool()
+        ' A robot machine: a carousel motor among its motors and the robot in use, read as at the start.
+        Dim machine As String = CInt(RhinoVersion).ToString
+        Sql("INSERT INTO MotorSettings (motor_name, motor_number, min_dim, max_dim, MachineNumber) VALUES ('carousel', 20, 0, 360, " & machine & ")")
+        Sql("UPDATE SystemSettings SET UseRobot = 1 WHERE MachineNumber = " & machine)
+        Sql("INSERT INTO DrillLib (DRILLNAME, DRILLTYPE) VALUES ('D CAROUSEL', 'Drill')")
+        Restore = Sub()
+                      Sql("DELETE FROM MotorSettings WHERE motor_name = 'carousel'")
+                      Sql("UPDATE SystemSettings SET UseRobot = 0 WHERE MachineNumber = " & machine)
+                      mCarousel = -1
+                      PID_TPS.Load_Defaults()
+                  End Sub
+        PID_TPS.Load_Defaults()
+
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        Assert.True(menu.btnCarouselLibrary.Visible)
+        TestHost.Click(menu.btnCarouselLibrary)
+        Assert.Equal(ShowScreenTypes.CarouselLibrary, CurScreen)
+        Dim scr As ctlCarouselLibrary = ScreenList(CurScreen)
+        Dim t As Date = Now
+        While Not scr.cboTool3.Items.Contains("D CAROUSEL") AndAlso (Now - t).TotalSeconds < 10
+            Application.DoEvents()
+        End While
+        scr.cboTool3.SelectedItem = "D CAROUSEL"
+        scr.cboTopSpindle.SelectedItem = "D CAROUSEL"
+        TestHost.Click(scr.btnSave)
+        Dim id As String = modDbsUtils.GetDataView("SELECT PKey FROM DrillLib WHERE DRILLNAME = 'D CAROUSEL'", modDbsUtils.DataDB, "", False)(0)(0).ToString
+        Assert.Equal(1, Rows("SELECT * FROM CarouselLibrary WHERE LocationNumber = 3 AND ToolName = 'D CAROUSEL' AND ToolID = " & id))
+        Assert.Equal(1, Rows("SELECT * FROM DrillAssignments WHERE Drill = 'TOP' AND ToolName = 'D CAROUSEL' AND ToolID = " & id))
+
+        ' LOAD TOOLS offers the tools in the carousel and brings the chosen spindle to its load position.
+        Dim offered As New List(Of String)
+        TestHost.AnswerDialog(Of frmLoadCarouselTools)(Sub(f)
+                                                  offered.AddRange(f.cboTool.Items.Cast(Of String))
+                                                  f.cboLocation.Text = "TOP"
+                                                  f.cboTool.Text = "D CAROUSEL"
+                                                  f.btnLoad.PerformClick()
+                                              End Sub)
+        TestHost.ClickAndAnswer(scr.btnLoadTools)
+        Assert.Equal({"D CAROUSEL"}, offered)
+        Assert.True(Yas1.IsInLoadPosition("TOP"))
+
+        ' 1-10 parks the top drill's X out of the carousel's way before the carousel turns.
+        TestHost.Click(scr.btnMoveTo1_10)
+        Assert.Equal(MinDim(mTX) + 0.125!, Yas1.SMPosition(mTX, False), 3)
+    End Sub
+
+    <Fact>
+    Public Sub BackupWritesTheUpdateInfoForTheUpdater()
+        ' The backup writes UpdateInfo.txt, starts AutoUpdate.exe beside the program and ends the program
+        ' (End). Here there is no AutoUpdate.exe, so its start fails before End and the test process lives on.
+        Dim dir As String = GetAppPath(True)
+        Assert.False(IO.File.Exists(IO.Path.Combine(dir, "AutoUpdate.exe")))
+        Dim oldUMID As String = UMID
+        Restore = Sub() UMID = oldUMID
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        UMID = ""
+        Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() menu.btnBackupDatabases.PerformClick())
+        ' The database folder, then this machine's id (made now, as it had none).
+        Assert.NotEqual("", UMID)
+        Assert.Equal({"C:\RhinoDB", UMID}, IO.File.ReadAllLines(IO.Path.Combine(dir, "UpdateInfo.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub RacksAddEditAndDeleteARackWithAMinimumOfAtLeast24()
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        TestHost.Click(menu.btnRacks)
+        Assert.Equal(ShowScreenTypes.Racks, CurScreen)
+        Dim scr As ctlRacks = ScreenList(CurScreen)
+
+        TestHost.Click(scr.btnAdd)
+        scr.txtRackName.Text = "STOCK RACK T"
+        scr.txtMinLength.Text = "30" : scr.txtMaxLength.Text = "240" : scr.txtNoBins.Text = "4" : scr.txtPerBin.Text = "10"
+        TestHost.Click(scr.btnUpdate)
+        ' A name with STOCK in it is a stock rack; a new rack accepts every finish and part.
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T' AND RACKTYPE = 'STOCK' AND MinSize = 30 AND MaxSize = 240 AND NoBins = 4 AND PartsPerBin = 10"))
+        Assert.Equal(2, Rows("SELECT * FROM AcceptRackItems WHERE AcceptItem = 'ALL' AND RACKID IN (SELECT RACKID FROM RackNames WHERE RackName = 'STOCK RACK T')"))
+
+        Dim r As Integer = Grid(scr).FindRow("STOCK RACK T", 1, Grid(scr).Cols.IndexOf("RACKNAME"), False)
+        Grid(scr).Select(r, 1)
+        scr.txtMinLength.Text = "12"
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnUpdate)
+        Assert.Contains("MINIMUM SIZE MUST BE LARGER THAN 24", TestHost.Messages)
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T' AND MinSize = 30"))
+        scr.txtMinLength.Text = "36"
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T' AND MinSize = 36"))
+
+        Grid(scr).Select(Grid(scr).FindRow("STOCK RACK T", 1, Grid(scr).Cols.IndexOf("RACKNAME"), False), 1)
+        TestHost.Click(scr.btnDelete)
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(0, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T'"))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
+        ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
+        ' version it reads the customer data and stores the running version, then reads the version notes.
+        Sql("UPDATE SystemSettings SET LastVersion = NULL")
+        VersionAvailable = "" : UpdateUrgency = "OLD"
+        TestHost.Messages.Clear()
+        InitializeGoogleThread()
+        tGoogle.Start()
+        While tGoogle.IsAlive
+            Application.DoEvents()
+        End While
+        Dim running As String = Global.TelneDex.My.MyProject.Application.Info.Version.ToString
+        Assert.Empty(TestHost.Messages)
+        Assert.True(bCheckForUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM SystemSettings WHERE LastVersion = '" & running & "'"))
+        Assert.Equal(running, VersionAvailable)
+        Assert.Equal("", UpdateUrgency)
+    End Sub
+
+    <Fact>
+    Public Sub F4ListsTheChangesMadeToFabsAndFiltersThem()
+        Sql("INSERT INTO Orders (NAME) VALUES ('LOG ORDER')")
+        Dim order As String = modDbsUtils.GetDataView("SELECT PKey FROM Orders WHERE NAME = 'LOG ORDER'", modDbsUtils.DataDB, "", False)(0)(0).ToString
+        Sql("INSERT INTO Cutlist (OrderID, OrderName, NAME, FINISH) VALUES (" & order & ", 'LOG ORDER', 'LOG PART', 'MILL')")
+        Dim part As String = modDbsUtils.GetDataView("SELECT PKey FROM Cutlist WHERE NAME = 'LOG PART'", modDbsUtils.DataDB, "", False)(0)(0).ToString
+        Dim fab As String = Guid.NewGuid.ToString
+        Sql("INSERT INTO FabData (OrderID, CutListID, FabLocation, ActionDescriptor, UniqueFabID) VALUES (" & order & ", " & part & ", 'TOP', 'HOLE', '" & fab & "')")
+        Sql("INSERT INTO UniqueFabsChangeLog (OrderID, UniqueFabID, ColumnName, OldValue, NewValue, DateModified) VALUES (" & order & ", '" & fab & "', 'XLocation', '1', '2', '2026-12-15 10:00:00'), (" & order & ", '" & fab & "', 'Tool', 'D1', 'D2', '2026-12-15 10:05:00')")
+
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(TestHost.MainForm(), New Object() {New KeyEventArgs(Keys.F4)})
+        Application.DoEvents()
+        Dim f As frmUniqueFabsChangeLog = Application.OpenForms.OfType(Of frmUniqueFabsChangeLog).Single()
+        Try
+            Assert.Equal(2, f.fg1.Rows.Count - f.fg1.Rows.Fixed)
+            Assert.Contains("LOG ORDER", f.cboOrderName.Items.Cast(Of Object).Select(Function(o) o.ToString))
+            f.cboColumnName.Text = "Tool"
+            TestHost.Click(f.btnApply)
+            Assert.Equal(1, f.fg1.Rows.Count - f.fg1.Rows.Fixed)
+            Assert.Equal("D2", f.fg1(f.fg1.Rows.Fixed, "NewValue").ToString)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MatchPartsOfALibraryPartAreSavedWithIt()
+        ' The match part column has its button for these customers (a saved setting).
+        Dim machine As String = CInt(RhinoVersion).ToString
+        Dim oldMfg As String = Mfg
+        Restore = Sub()
+                      Sql("UPDATE SystemSettings SET Mfg_name = '" & oldMfg.Replace("'", "''") & "' WHERE MachineNumber = " & machine)
+                      PID_TPS.Load_Defaults()
+                  End Sub
+        Sql("UPDATE SystemSettings SET Mfg_name = 'EVLETIA' WHERE MachineNumber = " & machine)
+        PID_TPS.Load_Defaults()
+        Sql("INSERT INTO EXTRUSION (PART_NAME) VALUES ('MATCH A')")
+
+        ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
+        Dim g As C1.Win.C1FlexGrid.C1FlexGrid = Grid(ScreenList(CurScreen))
+        TestHost.AnswerDialog(Of frmMatchParts)(Sub(f)
+                                           f.fg1(f.fg1.Rows.Fixed, "Part Name") = "MATCH B"
+                                           f.fg1(f.fg1.Rows.Fixed, "Finish") = "MILL"
+                                           f.btnUpdate.PerformClick()
+                                       End Sub)
+        g.Select(g.FindRow("MATCH A", 1, g.Cols.IndexOf("PART_NAME"), False), g.Cols.IndexOf("MatchPart"))
+        g.StartEditing()
+        Assert.Empty(TestHost.Answers)
+        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = 'MATCH A' AND MatchPart = 'MATCH B' AND MatchFinish = 'MILL'"))
+    End Sub
+
+    <Fact>
+    Public Sub DoorMachineLabelSetupSavesANewLabelAndTheFieldsItPrints()
+        ' The door machine's settings screen offers the label setup (the model is the saved settings row's).
+        Dim machine As String = CInt(RhinoVersion).ToString
+        Restore = Sub()
+                      Sql("UPDATE SystemSettings SET MachineNumber = " & machine)
+                      PID_TPS.Load_Defaults()
+                  End Sub
+        Sql("UPDATE SystemSettings SET MachineNumber = " & CInt(RV.vDoorMachine))
+        PID_TPS.Load_Defaults()
+        Assert.Equal(RV.vDoorMachine, RhinoVersion)
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettingsDoor = ScreenList(CurScreen)
+
+        ' NEW LABEL asks the name in an input box and adds the label's first field row; UPDATE saves the fields.
+        TestHost.Answers.Add(Function(f)
+                                 If TypeOf f IsNot frmLabelSetup Then Return False
+                                 Dim ls As frmLabelSetup = f
+                                 ls.BeginInvoke(Sub()
+                                                    TestHost.Answers.Add(Function(ib)
+                                                                             If ib.GetType() IsNot GetType(Form) OrElse TestHost.Find(Of TextBox)(ib).Count = 0 Then Return False
+                                                                             TestHost.Find(Of TextBox)(ib).First().Text = "DOOR LABEL"
+                                                                             TestHost.Find(Of Button)(ib).First(Function(b) b.Text = "OK").PerformClick()
+                                                                             Return True
+                                                                         End Function)
+                                                    ls.btnNewLabel.PerformClick()
+                                                    ' The field name's button opens the field list of that field.
+                                                    TestHost.AnswerDialog(Of frmLabelFields)(Sub(lf)
+                                                                                                lf.fg1(1, "Field Name") = "NAME"
+                                                                                                lf.btnUpdate.PerformClick()
+                                                                                            End Sub)
+                                                    Dim g As C1.Win.C1FlexGrid.C1FlexGrid = ls.Controls.Find("fgFields", True)(0)
+                                                    g.Select(1, g.Cols.IndexOf("FieldName"))
+                                                    g.StartEditing()
+                                                    ls.btnUpdate.PerformClick()
+                                                    ls.Close()
+                                                End Sub)
+                                 Return True
+                             End Function)
+        TestHost.ClickAndAnswer(scr.btnLabelSetup)
+        Dim id As String = modDbsUtils.GetDataView("SELECT ID FROM Labels WHERE LabelName = 'DOOR LABEL'", modDbsUtils.DataDB, "", False)(0)(0).ToString
+        Assert.Equal(1, Rows("SELECT * FROM LabelFields WHERE FieldName = 'NAME' AND FracDec = 'N/A' AND LabelID = " & id))
     End Sub
 End Class

@@ -12,13 +12,17 @@ Public Class FabTests
     ''' <summary>
     ''' Answers the next dialog the program opens that is not its own (file dialog, message box, input
     ''' box), as an operator would: fills its first text field with sText (when given) and presses the
-    ''' button named sButton. It ticks faster than TestHost's dismisser, which would only close it.
+    ''' button named sButton. TestHost's dismisser, which would only close it, waits meanwhile.
     ''' </summary>
     Private Shared Sub AnswerDialog(sButton As String, Optional sText As String = Nothing)
+        Dim dismisser As Timer = GetType(TestHost).GetField("_Dismisser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        dismisser.Stop()
         Dim t As New Timer With {.Interval = 10}
+        Dim sw = Stopwatch.StartNew()
         AddHandler t.Tick, Sub()
+                               If sw.ElapsedMilliseconds > 10000 Then t.Stop() : dismisser.Start() : Return
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.GetType().Assembly Is GetType(frmMain).Assembly OrElse Not f.Visible Then Continue For
+                                   If f.GetType().Assembly Is GetType(frmMain).Assembly Then Continue For
                                    Dim all = TestHost.Find(Of Control)(f)
                                    Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "").Trim = sButton)
                                    If ok Is Nothing Then Continue For
@@ -29,6 +33,7 @@ Public Class FabTests
                                    End If
                                    t.Stop()
                                    ok.PerformClick()
+                                   dismisser.Start()
                                    Exit For
                                Next
                            End Sub
@@ -61,8 +66,8 @@ Public Class FabTests
             modDbsUtils.ExecuteSQL("INSERT INTO MergeProfileDetails (MergeProfileID, ColumnName, ColumnNumber) VALUES (" & id & ", '" & cols(i) & "', '" & (i + 1) & "')", modDbsUtils.DataDB)
         Next
         modDbsUtils.ExecuteSQL("UPDATE Options SET MergeProfile = 'TEST'", modDbsUtils.DataDB)
-        ' Stock of the part to cut from: three 100" lengths (the pusher reaches 120").
-        modDbsUtils.ExecuteSQL("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY) VALUES ('PARTA', 'WHITE', 100, 3)", modDbsUtils.DataDB)
+        ' Stock of the part to cut from: three 72" lengths (the pusher backs up to stock + 47" and reaches 120").
+        modDbsUtils.ExecuteSQL("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY) VALUES ('PARTA', 'WHITE', 72, 3)", modDbsUtils.DataDB)
         ' The part in the parts library.
         modDbsUtils.ExecuteSQL("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH) VALUES ('PARTA', 'WHITE', 2, 2)", modDbsUtils.DataDB)
         ' The job file is dropped in the merge folder.
@@ -125,6 +130,9 @@ Public Class FabTests
         TestHost.Click(pl.btnNext)
         Assert.True(TypeOf Shown() Is ctlFab6FabJob, Said())
         Dim fj As ctlFab6FabJob = Shown()
+        ' The operator switches the saw readings on: the miter angle shows with the pusher position.
+        fj.tsSawInfo.Checked = True
+        Assert.True(fj.txtAngle.Visible)
         TestHost.Click(fj.btnStart)
         Dim sw = Stopwatch.StartNew()
         Do While sw.ElapsedMilliseconds < 20000
@@ -136,6 +144,38 @@ Public Class FabTests
         Dim dvDone As DataView = modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True)
         For Each row As DataRowView In dvDone
             Assert.True(CInt(row("QTY")) = CInt(row("QTY_CUT")), Said())
+        Next
+        Assert.DoesNotContain(TestHost.Messages, Function(m) m.Contains("Error") OrElse m.Contains("SAW MOTOR"))
+        Threading.Thread.Sleep(300)
+        Application.DoEvents()
+        Assert.Equal(Format(Yas1.SMPosition(mPusher, True), "0.000"), fj.txtPusherPosition.Text)
+        Assert.Equal(Format(Yas1.SMPosition(mMiter), "0.00"), fj.txtAngle.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAllRemovesEveryOpenJobWithItsCutList()
+        Dim lOrders As New List(Of Long)
+        For Each sName As String In {"JOBD1", "JOBD2"}
+            Dim cmd As New SqlClient.SqlCommand("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@n, @d, 0, 0)", modDbsUtils.DataDB)
+            cmd.Parameters.AddWithValue("@n", sName)
+            cmd.Parameters.AddWithValue("@d", Now.ToString)
+            cmd.ExecuteNonQuery()
+            lOrders.Add(modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = '" & sName & "'", modDbsUtils.DataDB, "", True)(0)("PKey"))
+            modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (" & lOrders.Last & ", '" & sName & "', 'PARTD', 'WHITE', 1, 0, 20, 'A')", modDbsUtils.DataDB)
+        Next
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        ' CANCEL ORDER is offered only to some makers (see LoadOrders); this one has DELETE ALL.
+        Assert.False(js.btnCancelOrder.Visible)
+        Assert.True(jobs.Rows.Count > 2)
+        jobs.Row = 1
+        AnswerDialog("Yes")
+        TestHost.Click(js.btnDeleteAll)
+        Assert.Equal(1, jobs.Rows.Count)
+        For Each lOrder As Long In lOrders
+            Assert.Equal(0, modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE PKey = " & lOrder, modDbsUtils.DataDB, "", True).Count)
+            Assert.Equal(0, modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True).Count)
         Next
     End Sub
     <Fact>
@@ -149,6 +189,14 @@ Public Class FabTests
         Dim js As ctlFab1JobSelect = Shown()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
         Dim FindJob = Function(sName As String) jobs.FindRow(sName, 1, jobs.Cols.IndexOf("NAME"), False)
+
+        ' The operator types part of the name in the filter; Enter selects the first job left.
+        js.txtFilter.Focus()
+        js.txtFilter.Text = "JOBR"
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(js.txtFilter, New Object() {New KeyEventArgs(Keys.Enter)})
+        Assert.Equal(2, jobs.Rows.Count)
+        Assert.Equal(FindJob("JOBR"), jobs.Row)
+        js.txtFilter.Text = ""
 
         ' RENAME: the order and its cut lines take the name typed.
         jobs.Row = FindJob("JOBR")
@@ -238,6 +286,43 @@ Public Class FabTests
         mc.txtSquareFeed.Text = "1"
     End Sub
 
+    ''' <summary>Types sText in box as an operator does and moves on to the next field.</summary>
+    Private Shared Sub Type(box As TextBox, sText As String)
+        box.Text = sText
+        ' Leaving the field (Tab, or a touch on the next one) raises its Leave.
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, New Object() {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub ManualCuttingCutsATypedLengthFromTheStock()
+        Dim mc As ctlManualCutting = OpenManualCutting()
+        Type(mc.txtStkLen, "100")
+        Type(mc.txtCutLength, "20")
+        Type(mc.txtRepeat, "1")
+        Type(mc.txtHeight, "2")
+        Type(mc.txtDepth, "2")
+        Type(mc.txtSquareFeed, "1")
+        ' The stroke's deepest point while the saw runs.
+        Dim dDeepest As Single = 0
+        Dim t As New Timer With {.Interval = 20}
+        AddHandler t.Tick, Sub() dDeepest = Math.Max(dDeepest, Yas1.SMPosition(mStroke))
+        t.Start()
+        TestHost.Click(mc.btnStart)
+        t.Stop()
+        Assert.Equal("CUT COMPLETED", mc.lblStatusBar.Text)
+        Assert.True(mc.btnStart.Enabled)
+        ' Lead trim 0.5 (the screen's), then the piece and the saw kerf: the pusher ends 20.5 + kerf in.
+        Assert.Equal(100 - 0.5 - 20 - Saw_Kerf, Yas1.SMPosition(mPusher), 2)
+        Assert.True(dDeepest > 1, "the saw did not stroke: " & dDeepest & " " & Said())
+        Assert.Equal(20, Val(mc.txtMeasuredLength.Text), 3)
+        ' The screen's timer shows where the pusher is.
+        Threading.Thread.Sleep(300)
+        Application.DoEvents()
+        Assert.Equal(Format(Yas1.SMPosition(mPusher, True), "0.000"), mc.txtPosition.Text)
+        Assert.Empty(TestHost.Messages)
+    End Sub
+
     <Fact>
     Public Sub ManualCuttingRefusesACutLongerThanTheStockOrWithoutTrims()
         Dim mc As ctlManualCutting = OpenManualCutting()
@@ -257,6 +342,12 @@ Public Class FabTests
             Assert.True(TestHost.Messages.Any(Function(m) m.StartsWith(kv.Key)), kv.Key & " not said: " & Said())
             Assert.Equal("", mc.lblStatusBar.Text)
         Next
+        ' A stock length of 0 typed and left is refused there, and the last one comes back.
+        Type(mc.txtStkLen, "120")
+        TestHost.Messages.Clear()
+        Type(mc.txtStkLen, "0")
+        Assert.Contains(TestHost.Messages, Function(m) m.StartsWith("STOCK LENGTH IS TOO SMALL!"))
+        Assert.Equal(120, Val(mc.txtStkLen.Text))
     End Sub
 
     <Fact>

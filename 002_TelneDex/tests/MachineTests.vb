@@ -10,15 +10,90 @@ Imports TelneDex.modFenveTra
 ''' </summary>
 Public Class MachineTests
     Implements IDisposable
+    ''' <summary>The seed machine's model, which every test starts and ends on.</summary>
+    Private ReadOnly Seed As Integer
+    ''' <summary>The model a test made this machine's (UseModel), -1 while it is the seed's.</summary>
+    Private Model As Integer = -1
+
     Public Sub New()
         TestHost.Start()
+        Seed = CInt(RhinoVersion)
     End Sub
 
-    ''' <summary>Each test ends on the main menu, where the program returns after a job.</summary>
+    ''' <summary>Each test ends on the main menu of the seed machine, where the program returns after a job.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         TestHost.Answers.Clear()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Application.DoEvents()
+        ' The jog screens set these when they open and nothing clears them; YASKAWA.SMStop pauses
+        ' the timer of whichever is set, and under Mono every such toggle from a screen no longer
+        ' shown (or from a homing thread) piles up wake-ups that can stall the UI thread later.
+        CurctlJogAxis = Nothing : CurctlJogAxis1400 = Nothing : CurctlJogAxis9700 = Nothing : CurctlJogAxisDoor = Nothing : CurctlJogAxis214 = Nothing
+        UseSeedModel()
+    End Sub
+
+    ''' <summary>
+    ''' Makes NewModel this machine's model the way the program learns it at its start: the settings
+    ''' row names the model (SystemSettings.MachineNumber) and Load_Defaults reads that model's
+    ''' motors, inputs and outputs. The model's rows are the seed machine's, plus inputs and
+    ''' outputs up to Inputs and Outputs, plus the motors Motors names ("name number, ...").
+    ''' </summary>
+    Private Sub UseModel(NewModel As RV, Optional Inputs As Integer = 0, Optional Outputs As Integer = 0, Optional Motors As String = "")
+        UseSeedModel()
+        Dim m As Integer = CInt(NewModel)
+        Model = m
+        Const MotorCols As String = "motor_name, home_velocity, move_velocity, acceleration, torque_limit, home_torque, min_dim, max_dim, calibration, tool_index, motor_direction, motor_number, Tolerance"
+        modDbsUtils.ExecuteSQL("INSERT INTO MotorSettings (" & MotorCols & ", MachineNumber) SELECT " & MotorCols & ", " & m & " FROM MotorSettings WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
+        modDbsUtils.ExecuteSQL("INSERT INTO Inputs (InputName, InputNumber, State, MachineNumber) SELECT InputName, InputNumber, State, " & m & " FROM Inputs WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
+        modDbsUtils.ExecuteSQL("INSERT INTO Outputs (OutputName, OutputNumber, State, MachineNumber) SELECT OutputName, OutputNumber, State, " & m & " FROM Outputs WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
+        For n As Integer = dvGlobalInputs.Count + 1 To Inputs
+            modDbsUtils.ExecuteSQL("INSERT INTO Inputs (InputName, InputNumber, State, MachineNumber) VALUES ('INPUT " & n & "', " & n & ", 0, " & m & ")", modDbsUtils.DataDB)
+        Next
+        For n As Integer = dvGlobalOutputs.Count + 1 To Outputs
+            modDbsUtils.ExecuteSQL("INSERT INTO Outputs (OutputName, OutputNumber, State, MachineNumber) VALUES ('OUTPUT " & n & "', " & n & ", 0, " & m & ")", modDbsUtils.DataDB)
+        Next
+        For Each motor As String In Motors.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim nameAndNumber() As String = motor.Trim.Split(" "c)
+            modDbsUtils.ExecuteSQL("INSERT INTO MotorSettings (" & MotorCols & ", MachineNumber) VALUES ('" & nameAndNumber(0) & "', 10, 20, 20, 200, 40, 0, 100, 1, 0, 1, " & nameAndNumber(1) & ", 0.005, " & m & ")", modDbsUtils.DataDB)
+        Next
+        modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET MachineNumber = " & m & " WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
+        PID_TPS.Load_Defaults()
+        Assert.Equal(NewModel, RhinoVersion)
+    End Sub
+
+    ''' <summary>
+    ''' Makes the seed machine's model this machine's again: its settings row back, the other
+    ''' model's rows gone, and the globals as the start leaves them for the seed machine.
+    ''' </summary>
+    Private Sub UseSeedModel()
+        If Model = -1 Then Return
+        modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET MachineNumber = " & Seed & " WHERE MachineNumber = " & Model, modDbsUtils.DataDB)
+        For Each table As String In {"MotorSettings", "Inputs", "Outputs"}
+            modDbsUtils.ExecuteSQL("DELETE FROM " & table & " WHERE MachineNumber = " & Model, modDbsUtils.DataDB)
+        Next
+        Model = -1
+        ' Load_Defaults sets the motors and points this machine has; the others go back to "none".
+        mPusher2 = -1 : mStroke2 = -1 : SAW_MOTOR2 = -1 : mBackX = -1 : mBackY = -1 : mBackZ = -1 : DRILL_BACK = -1
+        mRoller1 = -1 : mRoller2 = -1 : mRoller3 = -1 : mRoller4 = -1
+        Array.Clear(INPUT_NAME, 0, INPUT_NAME.Length)
+        Array.Clear(OUTPUT_NAME, 0, OUTPUT_NAME.Length)
+        PID_TPS.Load_Defaults()
+    End Sub
+
+    ''' <summary>Opens the screen of the machine setup menu's button Name, as the operator does.</summary>
+    Private Shared Function FromSetupMenu(Of T As Control)(Name As String) As T
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+        TestHost.ClickAndAnswer(Shown(Of ctlMachineSetupMenu)().Controls.Find(Name, True).OfType(Of Button).First())
+        Return Shown(Of T)()
+    End Function
+
+    ''' <summary>Waits until Done is true (or Seconds pass), letting the forms work meanwhile.</summary>
+    Private Shared Sub WaitFor(Done As Func(Of Boolean), Optional Seconds As Double = 30)
+        Dim t As Date = Now
+        While Not Done() AndAlso (Now - t).TotalSeconds < Seconds
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
     End Sub
 
     Private Shared Function MotorValue(Motor As Integer, Column As String) As Double
@@ -82,14 +157,24 @@ Public Class MachineTests
     End Sub
 
     <Fact>
-    Public Sub JogMovesThePusherToTheKeyedPositionAndHomesIt()
+    Public Sub JogMovesThePusherMiterAndDrillsToTheKeyedPositionsAndHomesThem()
         ShowScreen(ShowScreenTypes.JogAxis, True, False, True)
         Dim jog As ctlJogAxis = Shown(Of ctlJogAxis)()
         TestHost.AnswerKeypad("50")
         TestHost.ClickAndAnswer(jog.btnPusherMove)
         Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
+        TestHost.AnswerKeypad("60")
+        TestHost.ClickAndAnswer(jog.btnAngleMove)
+        Assert.Equal(60.0, Yas1.YasReadPosition(mMiter), 2)
+        For Each m In {Tuple.Create(jog.btnTopXmove, mTX), Tuple.Create(jog.btnFntZmove, mFZ), Tuple.Create(jog.btnBtmYmove, mBY)}
+            TestHost.AnswerKeypad("2.25")
+            TestHost.ClickAndAnswer(m.Item1)
+            Assert.Equal(2.25, Yas1.YasReadPosition(m.Item2), 2)
+        Next
         TestHost.Click(jog.btnHomePusher)
         Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
+        ' This plate saw (v145) offers no HOME DRILLS (drilling models do).
+        Assert.False(jog.btnHomeDrills.Visible)
     End Sub
 
     <Fact>
@@ -247,16 +332,35 @@ Public Class MachineTests
         Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
     End Sub
 
+    ''' <summary>
+    ''' CUT TEST (machine setup): MOVE TO ANGLE NOW turns the miter to the keyed angle, and START
+    ''' cuts at the angle the miter stands at: the saw strokes through the part and back to its
+    ''' pre-miter position above the part.
+    ''' </summary>
     <Fact>
-    Public Sub CutTestMovesTheMiterToTheKeyedAngle()
+    Public Sub CutTestMovesTheMiterToTheKeyedAngleAndCutsThere()
         ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
         Dim menu As ctlMachineSetupMenu = Shown(Of ctlMachineSetupMenu)()
+        ' The stroke is watched while the cut runs (the program lets timers run while it waits on moves).
+        Dim deepest As Single = 0
+        Dim watch As New Timer With {.Interval = 10}
+        AddHandler watch.Tick, Sub() deepest = Math.Max(deepest, Yas1.YasReadPosition(mStroke))
         TestHost.AnswerDialog(Of frmCutTest)(Sub(f)
-                                        f.txtAngle.Text = "60"
-                                        f.btnMoveToAngle.PerformClick()
-                                    End Sub)
+                                                 f.txtAngle.Text = "60"
+                                                 f.btnMoveToAngle.PerformClick()
+                                                 f.txtHeight.Text = "2"
+                                                 f.txtDepth.Text = "3"
+                                                 f.txtFeed.Text = "5"
+                                                 watch.Start()
+                                                 f.btnStart.PerformClick()
+                                                 watch.Stop()
+                                             End Sub)
         TestHost.ClickAndAnswer(menu.btnCutTest)
         Assert.Equal(60.0, Yas1.YasReadPosition(mMiter), 2)
+        ' The saw went through the 2" part and waits clear of it, at the pre-miter position.
+        Assert.True(deepest > PreMiterPosition + 2, "deepest stroke " & deepest & ", pre-miter position " & PreMiterPosition)
+        Assert.Equal(CDbl(PreMiterPosition), Yas1.YasReadPosition(mStroke), 2)
+        Assert.Equal(CSng(ToolIndex(mStroke) - SawDia / 2 - Math.Max(2, PusherArmHt) - PreSawOffset), PreMiterPosition)
     End Sub
     <Fact>
     Public Sub DrillCalibrationMovesTheToolIndexByTheMeasuredErrorAndRefusesATooLargeOne()
@@ -314,20 +418,41 @@ Public Class MachineTests
             PID_TPS.Update_defaults()
         End Try
     End Sub
+    ''' <summary>
+    ''' The fab test screen: a tool chosen fills its data from the drill library, PUSHER POSITION
+    ''' moves the pusher to the keyed position, a position keyed beyond the pusher's range is
+    ''' replaced by 50 when the field is left, and FAB PART with no fabs parks the drills.
+    ''' </summary>
     <Fact>
-    Public Sub FabTestMovesThePusherToTheKeyedPositionAndReplacesAnOutOfRangeOne()
-        ShowScreen(ShowScreenTypes.FabTestNew, True, False, True)
-        Dim ft As ctlFabTestNew = Shown(Of ctlFabTestNew)()
-        ft.chkPosFromDrills.Checked = False
-        TestHost.AnswerKeypad("40")
-        TestHost.ClickAndAnswer(ft.btnPusherPos)
-        Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
+    Public Sub FabTestChoosesToolsMovesThePusherAndParksTheDrills()
+        modDbsUtils.ExecuteSQL("INSERT INTO DrillLib (DRILLNAME, DRILLTYPE, DRILLDIA, DRILLLEN, DRILLFEED, DRILLRPM, STEPFEED, STEPRPM, COLLET) VALUES ('TEST DRILL', 'DRILL', 0.25, 3, 10, 8000, 0, 0, 'ER16')", modDbsUtils.DataDB)
+        PID_TPS.OpenGlobalDrillLibrary()
+        Try
+            ShowScreen(ShowScreenTypes.FabTestNew, True, False, True)
+            Dim ft As ctlFabTestNew = Shown(Of ctlFabTestNew)()
+            ft.cboToolTop.SelectedItem = "TEST DRILL"
+            Assert.Equal("0.25", ft.txtDIATOP.Text)
+            Assert.Equal("8000", ft.txtRPMTop.Text)
 
-        ' Beyond the pusher's maximum the position falls back to 50.
-        TestHost.AnswerKeypad(CStr(MaxDim(mPusher) + 10))
-        TestHost.ClickAndAnswer(ft.btnPusherPos)
-        Assert.Contains("POSITION TOO LARGE!", TestHost.Messages)
-        Assert.Equal(50.0, Yas1.YasReadPosition(mPusher), 2)
+            ft.chkPosFromDrills.Checked = False
+            TestHost.AnswerKeypad("40")
+            TestHost.ClickAndAnswer(ft.btnPusherPos)
+            Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
+
+            ft.txtPusherPos.Text = CStr(MaxDim(mPusher) + 10)
+            GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ft.txtPusherPos, New Object() {EventArgs.Empty})
+            Application.DoEvents()
+            Assert.Contains("POSITION TOO LARGE!", TestHost.Messages)
+            Assert.Equal("50", ft.txtPusherPos.Text)
+
+            Yas1.SMMove(3, mTZ)
+            TestHost.Click(ft.btnFunctionsFabPart)
+            WaitFor(Function() ft.Enabled, 20)
+            Assert.Equal(MinDim(mTZ) + 0.125, Yas1.YasReadPosition(mTZ), 2)
+        Finally
+            modDbsUtils.ExecuteSQL("DELETE FROM DrillLib WHERE DRILLNAME = 'TEST DRILL'", modDbsUtils.DataDB)
+            PID_TPS.OpenGlobalDrillLibrary()
+        End Try
     End Sub
 
     <Fact>
@@ -366,5 +491,242 @@ Public Class MachineTests
             diag.Close()
             Application.DoEvents()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' JOG AXIS opens each model's own jog screen, and its pusher MOVE takes the pusher to the
+    ''' keyed position: the 1400's, the 9600/9700's, the 214's and the two-track 245's (track 1).
+    ''' </summary>
+    <Fact>
+    Public Sub JogScreenOfEachModelMovesThePusherToTheKeyedPosition()
+        Dim screens As New List(Of Tuple(Of RV, String, Func(Of Control, Button)))() From {
+            Tuple.Create(Of RV, String, Func(Of Control, Button))(RV.v1400, "", Function(c) DirectCast(c, ctlJogAxis1400).btnPusherMove),
+            Tuple.Create(Of RV, String, Func(Of Control, Button))(RV.v9700, "", Function(c) DirectCast(c, ctlJogAxis9700).btnPusherMove),
+            Tuple.Create(Of RV, String, Func(Of Control, Button))(RV.v214, "stroke2 20, saw_motor2 35", Function(c) DirectCast(c, ctlJogAxis214).btnPusherMove),
+            Tuple.Create(Of RV, String, Func(Of Control, Button))(RV.v245, "pusher2 19", Function(c) DirectCast(c, ctlJogDual).btnTrack1Move)}
+        Dim types() As Type = {GetType(ctlJogAxis1400), GetType(ctlJogAxis9700), GetType(ctlJogAxis214), GetType(ctlJogDual)}
+        Dim before As Integer = TestHost.Messages.Count
+        For i As Integer = 0 To screens.Count - 1
+            UseModel(screens(i).Item1, Motors:=screens(i).Item2)
+            ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+            TestHost.Click(Shown(Of ctlMachineSetupMenu)().btnJogAxis)
+            Dim jog As Control = TestHost.Current()
+            Assert.IsType(types(i), jog)
+            If TypeOf jog Is ctlJogDual Then
+                ' The two-track jog opens locked the first time after the start; opened again, it is free.
+                Assert.False(DirectCast(jog, ctlJogDual).tlpTrack1.Enabled)
+                jog = FromSetupMenu(Of ctlJogDual)("btnJogAxis")
+                Assert.True(DirectCast(jog, ctlJogDual).tlpTrack1.Enabled)
+            End If
+            Dim target As Integer = 30 + i
+            TestHost.AnswerKeypad(CStr(target))
+            TestHost.ClickAndAnswer(screens(i).Item3(jog))
+            Assert.True(Math.Abs(target - Yas1.YasReadPosition(mPusher)) < 0.01, RhinoVersion.ToString & ": pusher at " & Yas1.YasReadPosition(mPusher) & ", messages: " & String.Join(" | ", TestHost.Messages))
+            ' The screen's position timer has run meanwhile, with no fault.
+            Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The door machine's jog screen: the pusher and top X MOVE buttons move their axes to the keyed
+    ''' positions, the velocity buttons keep the keyed speeds, HOME DRILLS homes the drills.
+    ''' </summary>
+    <Fact>
+    Public Sub DoorJogScreenMovesSetsVelocitiesAndHomesTheDrills()
+        UseModel(RV.vDoorMachine, Motors:="roller1 21, roller2 22, roller3 23, roller4 24")
+        Dim jog As ctlJogAxisDoor = FromSetupMenu(Of ctlJogAxisDoor)("btnJogAxis")
+        TestHost.AnswerKeypad("44")
+        TestHost.ClickAndAnswer(jog.btnPusherMove)
+        Assert.Equal(44.0, Yas1.YasReadPosition(mPusher), 2)
+        TestHost.AnswerKeypad("2.5")
+        TestHost.ClickAndAnswer(jog.btnTopXmove)
+        Assert.Equal(2.5, Yas1.YasReadPosition(mTX), 2)
+        ' As on the 9700's screen, the drill jog velocity is not offered (its button is hidden).
+        Assert.False(jog.btnDrillVelocity.Visible)
+        For Each v In {Tuple.Create(jog.btnPusherVelocity, jog.txtPusherVelocity, "12"),
+                       Tuple.Create(jog.btnRollerVelocity, jog.txtRollerVelocity, "7")}
+            TestHost.AnswerKeypad(v.Item3)
+            TestHost.ClickAndAnswer(v.Item1)
+            Assert.Equal(v.Item3, v.Item2.Text)
+        Next
+        TestHost.Click(jog.btnHomeDrills)
+        Assert.Equal(MinDim(mTX) + 0.125, Yas1.YasReadPosition(mTX), 2)
+    End Sub
+
+    ''' <summary>
+    ''' HOME AXIS opens each model's homing screen: the 1400's HOME homes the chosen pusher (one axis
+    ''' after another); the 9700's HOME starts its homing thread and returns to the main menu.
+    ''' </summary>
+    <Fact>
+    Public Sub HomeScreenOfEachModelHomesTheChosenAxes()
+        Dim before As Integer = TestHost.Messages.Count
+        UseModel(RV.v1400)
+        Yas1.SMMove(50, mPusher)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
+        Dim h1400 As ctlHomeAxis1400 = Shown(Of ctlHomeAxis1400)()
+        For Each ts In {h1400.tsTopOnOff, h1400.tsFrontOnOff, h1400.tsBottomOnOff, h1400.tsBackOnOFf, h1400.tsSawOnOff}
+            ts.Checked = False
+        Next
+        TestHost.Click(h1400.btnHome)
+        Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "1400: pusher at " & Yas1.YasReadPosition(mPusher))
+
+        UseModel(RV.v9700)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
+        Dim h9700 As ctlHomeMultiThreading9700 = Shown(Of ctlHomeMultiThreading9700)()
+        ' No axis group chosen: HOME clears the statuses, runs the homing thread, which has
+        ' nothing to home, and returns to the main menu. (The axis threads themselves can hang
+        ' after other tests in this class; see the report.)
+        For Each ts In {h9700.tsTopOn, h9700.tsPusherOn, h9700.tsBottomOn, h9700.tsBackOn, h9700.tsSawOn, h9700.tsBevelOn, h9700.tsRollerOn}
+            ts.Checked = False
+        Next
+        aHomeStatus(mPusher) = "Complete"
+        TestHost.Click(h9700.btnHome)
+        WaitFor(Function() CurScreen = ShowScreenTypes.MainMenu, 10)
+        Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+        Assert.Equal("", aHomeStatus(mPusher))
+
+        Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+    End Sub
+
+    ''' <summary>
+    ''' IO TESTING opens the screen that has a button for each of this machine's points (24 inputs;
+    ''' 32 inputs; 32 inputs and 32 outputs), each output button named after its output and
+    ''' switching it on the controller; the highest output is switched on and off.
+    ''' </summary>
+    <Fact>
+    Public Sub IOTestingScreenForEachNumberOfPointsSwitchesItsHighestOutput()
+        Dim before As Integer = TestHost.Messages.Count
+        For Each c In {Tuple.Create(24, 24, GetType(ctlIOTesting1400)), Tuple.Create(32, 24, GetType(ctlIOTesting32)), Tuple.Create(32, 32, GetType(ctlIOTesting32_32))}
+            UseModel(RV.v1400, c.Item1, c.Item2)
+            Dim io As Control = FromSetupMenu(Of Control)("btnIOTesting")
+            Assert.IsType(c.Item3, io)
+            Dim btn As Button = io.Controls.Find("btnOUTPUT" & c.Item2, True).OfType(Of Button).First()
+            Assert.Equal("OUTPUT " & c.Item2, btn.Text)
+            Dim bit As Long = CLng(2 ^ (c.Item2 - 1))
+            TestHost.Click(btn)
+            Assert.True(Output_Array(c.Item2 - 1), c.Item3.Name)
+            Assert.NotEqual(0L, CLng(Yas1.DigitalOutputBCD) And bit)
+            TestHost.Click(btn)
+            Assert.False(Output_Array(c.Item2 - 1))
+            Assert.Equal(0L, CLng(Yas1.DigitalOutputBCD) And bit)
+        Next
+        Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+    End Sub
+
+    ''' <summary>
+    ''' AXIS PARAMETERS of a 1400 opens on the pusher, and of a two-pusher machine (245) on
+    ''' pusher 1 with PUSHER 2 beside it: a maximum keyed in and UPDATE go into that pusher's
+    ''' setting and its MotorSettings row.
+    ''' </summary>
+    <Fact>
+    Public Sub AxisParametersOf1400AndTwoPusherMachinesStoreThePushersMaximum()
+        Dim before As Integer = TestHost.Messages.Count
+        UseModel(RV.v1400)
+        Dim ap As ctlAxisParameter1400 = FromSetupMenu(Of ctlAxisParameter1400)("btnAxisParameter")
+        Assert.False(ap.btnPusher.Enabled)
+        Assert.Equal(CStr(MaxDim(mPusher)), ap.txtMaximum.Text)
+        TestHost.AnswerKeypad("99.5")
+        TestHost.ClickAndAnswer(ap.btnMaximum)
+        TestHost.Click(ap.btnUpdate)
+        Assert.Equal(99.5, MaxDim(mPusher), 3)
+        Assert.Equal(99.5, MotorValue(mPusher, "max_dim"), 3)
+
+        UseModel(RV.v245, Motors:="pusher2 19")
+        Dim dual As ctlAxisParametersDual = FromSetupMenu(Of ctlAxisParametersDual)("btnAxisParameter")
+        TestHost.Click(dual.btnPusher2)
+        TestHost.AnswerKeypad("88.5")
+        TestHost.ClickAndAnswer(dual.btnMaximum)
+        TestHost.Click(dual.btnUpdate)
+        Assert.Equal(88.5, MaxDim(mPusher2), 3)
+        Assert.Equal(88.5, MotorValue(mPusher2, "max_dim"), 3)
+        Assert.Equal(MotorValue(mPusher, "max_dim"), MaxDim(mPusher), 3)
+        Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+    End Sub
+
+    ''' <summary>
+    ''' The test panel (F3): the velocity and acceleration buttons take the keyed values, HOME
+    ''' PUSHER homes it, TEST PUSHER runs the keyed number of strokes at those settings and parks
+    ''' the pusher at the backup position; TEST RUN on shows the test options and sets them when
+    ''' the panel closes.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelSetsSpeedsHomesAndStrokesThePusherAndKeepsTestRun()
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        Assert.NotNull(tp)
+        Try
+            For Each v In {Tuple.Create(tp.btnPusherVel, tp.txtPusherVel, "21"), Tuple.Create(tp.btnPusherAcc, tp.txtPusherAcc, "31"),
+                           Tuple.Create(tp.btnXYVel, tp.txtXYVel, "4"), Tuple.Create(tp.btnXYAcc, tp.txtXYAcc, "41"),
+                           Tuple.Create(tp.btnZVel, tp.txtZVel, "5"), Tuple.Create(tp.btnZAcc, tp.txtZAcc, "51"),
+                           Tuple.Create(tp.btnStrokeVel, tp.txtStrokeVel, "6"), Tuple.Create(tp.btnStrokeAcc, tp.txtStrokeAcc, "61"),
+                           Tuple.Create(tp.btnAngleVel, tp.txtAngleVel, "7"), Tuple.Create(tp.btnAngleAcc, tp.txtAngleAcc, "71")}
+                TestHost.AnswerKeypad(v.Item3)
+                TestHost.ClickAndAnswer(v.Item1)
+                Assert.Equal(v.Item3, v.Item2.Text)
+            Next
+            Yas1.SMMove(50, mPusher)
+            TestHost.Click(tp.btnHomePusher)
+            Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
+            tp.txtPusherQty.Text = "1"
+            TestHost.Click(tp.btnTestPusher)
+            Assert.Equal("1", tp.lblPusherCount.Text)
+            Assert.Equal(21.0, Vel(mPusher), 3)
+            Assert.Equal(31.0, accel(mPusher), 3)
+            Assert.Equal(4.0, Vel(mTX), 3)
+            Assert.Equal(CDbl(Backup), Yas1.YasReadPosition(mPusher), 2)
+
+            tp.tsTestRun.Checked = True
+            Assert.True(tp.gbTestSettings.Visible)
+            tp.tsSkipSawStroke.Checked = True
+        Finally
+            tp.Close()
+            Application.DoEvents()
+        End Try
+        Try
+            Assert.True(TestSettings.bTestRun)
+            Assert.True(TestSettings.bSkipSawStroke)
+            ' Closing reloads the settings: the speeds keyed for the test are the stored ones again.
+            Assert.Equal(MotorValue(mPusher, "move_velocity"), Vel(mPusher), 3)
+        Finally
+            PressKey(Keys.F3)
+            tp = OpenForm(Of frmTesting)()
+            Assert.True(tp.tsTestRun.Checked)
+            tp.tsTestRun.Checked = False
+            tp.Close()
+            Application.DoEvents()
+        End Try
+        Assert.False(TestSettings.bTestRun)
+        Assert.False(TestSettings.bSkipSawStroke)
+    End Sub
+
+    ''' <summary>
+    ''' On a two-saw machine (214) CUT TEST opens the dual cut test, and START with SAW 1 chosen
+    ''' strokes saw 1 through to its maximum and back to the retract height.
+    ''' </summary>
+    <Fact>
+    Public Sub DualCutTestOnATwoSawMachineCutsWithTheChosenSaw()
+        UseModel(RV.v214, Motors:="stroke2 20, saw_motor2 35")
+        Dim deepest As Single = 0
+        Dim watch As New Timer With {.Interval = 10}
+        AddHandler watch.Tick, Sub() deepest = Math.Max(deepest, Yas1.YasReadPosition(mStroke))
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+        Dim menu As ctlMachineSetupMenu = Shown(Of ctlMachineSetupMenu)()
+        TestHost.AnswerDialog(Of frmDualCutTest)(Sub(f)
+                                                     f.txtHeight.Text = "2"
+                                                     f.txtDepth.Text = "3"
+                                                     f.txtFeed.Text = "5"
+                                                     f.cboCutType.Text = "SAW 1"
+                                                     ' Opening the clamps afterwards moves both saws up, and saw 2's stroke is no
+                                                     ' axis the Sigma 5 controllers drive: the clamps stay on.
+                                                     f.chkKeepClampsOn.Checked = True
+                                                     watch.Start()
+                                                     f.btnStart.PerformClick()
+                                                     watch.Stop()
+                                                 End Sub)
+        TestHost.ClickAndAnswer(menu.btnCutTest)
+        Assert.Equal(MaxDim(mStroke) - 0.06, deepest, 2)
+        Assert.Equal(0.65, Yas1.YasReadPosition(mStroke), 2)
     End Sub
 End Class

@@ -18,8 +18,12 @@ Friend Module TestHost
     Public Messages As New List(Of String)
     Private WithEvents Dismisser As New Timer With {.Interval = 100}
 
+    ''' <summary>How many of the next frmOPTMSG questions are answered with their negative button (No).</summary>
+    Public AnswerNo As Integer
+
     Public Sub Start()
         If bStarted Then
+            AnswerNo = 0
             ' Each test begins on the main menu, whatever the test before it left shown.
             Global.TelneDex.modScreens.ShowScreen(Global.TelneDex.modScreens.ShowScreenTypes.MainMenu, True, True)
             Application.DoEvents()
@@ -44,14 +48,19 @@ Friend Module TestHost
 
     ''' <summary>
     ''' Answers each message window the program opens, as an operator would press OK: frmOPTMSG with
-    ''' its OK button, a MessageBox by closing it. Its text is kept in Messages.
+    ''' its OK button (its No button while AnswerNo > 0), a MessageBox by closing it. Its text is kept in Messages.
     ''' </summary>
     Private Sub Dismisser_Tick(sender As Object, e As EventArgs) Handles Dismisser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is Global.TelneDex.frmOPTMSG AndAlso f.Visible AndAlso f.Modal Then
                 Dim m As Global.TelneDex.frmOPTMSG = f
                 Messages.Add(m.lblMessageLabel.Text)
-                m.btnAffirmative.PerformClick()
+                If AnswerNo > 0 AndAlso m.btnNegative.Visible Then
+                    AnswerNo -= 1
+                    m.btnNegative.PerformClick()
+                Else
+                    m.btnAffirmative.PerformClick()
+                End If
             ElseIf f.GetType().Name = "MessageBoxForm" Then
                 Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Messages.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))

@@ -69,6 +69,14 @@ CREATE TABLE [dbo].[ChuckLibrary2] ([PKey] int primary key IDENTITY(1,1) NOT NUL
 CREATE TABLE [dbo].[RobotCalibration] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [Motor_Number] smallint NULL,
     [Position] real NULL, [Date] datetime NULL, [LoadType] nvarchar(20) NULL)
 
+-- the carousel's 20 places and the spindle/gripper assignments: the carousel library, LOAD_CAROUSEL and the
+-- tool counts read them row by row (places 1 to 20; TOP, BOTTOM, FRONT, BACK, GRIPPERC1, GRIPPERC2) and only update them
+CREATE TABLE [dbo].[CarouselLibrary] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [LocationNumber] int NULL, [ToolID] int NULL,
+    [ToolName] nvarchar(50) NULL)
+
+CREATE TABLE [dbo].[DrillAssignments] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [Drill] nvarchar(50) NULL,
+    [ToolName] nvarchar(50) NULL, [Crossed] bit NULL DEFAULT(0), [ToolID] int NULL DEFAULT(0))
+
 CREATE TABLE [dbo].[MotorSettings] ([PKey] int primary key IDENTITY(1,1) NOT NULL, [motor_name] nvarchar(50) NULL,
     [motor_number] int NULL, [home_velocity] real NULL, [move_velocity] real NULL, [acceleration] real NULL,
     [torque_limit] real NULL, [home_torque] real NULL, [min_dim] real NULL, [max_dim] real NULL, [calibration] real NULL,
@@ -141,3 +149,10 @@ INSERT INTO MotorSettings (motor_name,home_velocity,move_velocity,acceleration,t
     ('frontx',2,15,50,70,30,0,5.9,1,9.341216,-1,17,0.005),
     ('saw_motor',0,0,0,0,0,0,0,1,0,1,30,0.015),('drill_top',0,0,0,0,0,0,0,1,0,1,31,0.015),
     ('drill_bottom',0,0,0,0,0,0,0,1,0,1,32,0.015),('drill_front',0,0,0,0,0,0,0,1,0,1,33,0.015)
+
+INSERT INTO CarouselLibrary (LocationNumber, ToolID, ToolName) VALUES (1,0,'EMPTY'),(2,0,'EMPTY'),(3,0,'EMPTY'),(4,0,'EMPTY'),
+    (5,0,'EMPTY'),(6,0,'EMPTY'),(7,0,'EMPTY'),(8,0,'EMPTY'),(9,0,'EMPTY'),(10,0,'EMPTY'),(11,0,'EMPTY'),(12,0,'EMPTY'),(13,0,'EMPTY'),
+    (14,0,'EMPTY'),(15,0,'EMPTY'),(16,0,'EMPTY'),(17,0,'EMPTY'),(18,0,'EMPTY'),(19,0,'EMPTY'),(20,0,'EMPTY')
+
+INSERT INTO DrillAssignments (Drill, ToolName, Crossed, ToolID) VALUES ('TOP','EMPTY',0,0),('BOTTOM','EMPTY',0,0),('FRONT','EMPTY',0,0),
+    ('BACK','EMPTY',0,0),('GRIPPERC1','EMPTY',0,0),('GRIPPERC2','EMPTY',0,0)

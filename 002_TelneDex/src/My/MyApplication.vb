@@ -110,6 +110,8 @@ Partial Class MyApplication
         Load_Defaults(True)
         CALTENIX.UpdateDatabaseTables()
         Load_Defaults()
+        ' The update check runs beside the start when system settings turn it on.
+        If bCheckForUpdate Then InitializeGoogleThread() : tGoogle.Start()
     End Sub
 End Class
 End Namespace

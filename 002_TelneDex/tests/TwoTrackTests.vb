@@ -1,0 +1,224 @@
+Imports TelneDex
+Imports TelneDex.modScreens
+Imports TelneDex.modFenveTra
+
+''' <summary>
+''' The two-track (245) fab flow on the started program with the simulated controllers: the job's
+''' batch is chosen, each track optimised (6225 parts on track 1, 6223 parts on track 2), the two
+''' pull lists shown and the patterns cut. The machine is made a 245 the way the program reads its
+''' model: its settings row names the machine (SystemSettings.MachineNumber) and Load_Defaults
+''' reads that machine's settings, motors and IO; the second track's pusher is added to its motors.
+''' </summary>
+Public Class TwoTrackTests
+    Implements IDisposable
+
+    Private Const Pusher2 As Integer = 18
+
+    Public Sub New()
+        TestHost.Start()
+        TestHost.Messages.Clear()
+        Dim m As Integer = CInt(RV.v245)
+        For Each t As String In {"SystemSettings", "MotorSettings", "Inputs", "Outputs"}
+            Sql("UPDATE " & t & " SET MachineNumber = @p0 WHERE MachineNumber = 0", m)
+        Next
+        Sql("INSERT INTO MotorSettings (motor_name, home_velocity, move_velocity, acceleration, torque_limit, home_torque, min_dim, max_dim, calibration, tool_index, motor_direction, motor_number, Tolerance, MachineNumber) " &
+            "VALUES ('pusher2', 10, 20, 20, 200, 40, 1.104, 120, 1, 0, -1, @p0, 0.005, @p1)", Pusher2, m)
+        PID_TPS.Load_Defaults()
+        ' Only the Sigma 7 controller drives the second pusher (the Sigma 5 routing has no mPusher2);
+        ' nothing in the program or its tables sets bIsSigma7, so the test sets it.
+        bIsSigma7 = True
+        Assert.Equal(RV.v245, RhinoVersion)
+        Assert.Equal(Pusher2, mPusher2)
+    End Sub
+
+    ''' <summary>The machine is the seed's machine 0 again, and the test ends on the main menu.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestHost.Answers.Clear()
+        Dim m As Integer = CInt(RV.v245)
+        Sql("DELETE FROM MotorSettings WHERE MachineNumber = @p0 AND motor_number = @p1", m, Pusher2)
+        Sql("UPDATE SystemSettings SET MultiThreading = 1")
+        For Each t As String In {"SystemSettings", "MotorSettings", "Inputs", "Outputs"}
+            Sql("UPDATE " & t & " SET MachineNumber = 0 WHERE MachineNumber = @p0", m)
+        Next
+        mPusher2 = -1
+        bIsSigma7 = False
+        TestSettings = New TestMode
+        PID_TPS.Load_Defaults()
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Command(sql As String, values() As Object) As Data.SqlClient.SqlCommand
+        Dim cmd As New Data.SqlClient.SqlCommand(sql, modDbsUtils.DataDB)
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return cmd
+    End Function
+
+    Private Shared Sub Sql(sql As String, ParamArray values() As Object)
+        Using cmd = Command(sql, values)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Rows(sql As String, ParamArray values() As Object) As DataView
+        Dim dt As New DataTable
+        Using cmd = Command(sql, values), da As New Data.SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        Return dt.DefaultView
+    End Function
+
+    ''' <summary>The screen ShowScreen made current.</summary>
+    Private Shared Function Shown() As Control
+        If CurScreen = ShowScreenTypes.MainMenu Then Return TestHost.MainForm().ctlMainMenu1
+        Return If(ScreenList.ContainsKey(CurScreen), ScreenList(CurScreen), Nothing)
+    End Function
+
+    Private Shared Function Said() As String
+        Return CurScreen.ToString & ": " & String.Join(" | ", TestHost.Messages)
+    End Function
+
+    ''' <summary>
+    ''' A job of batch 1 with its cut lines (part, length, quantity), the parts in the library and
+    ''' 70" bars of each in stock (the pusher reaches 120", a load position is the bar plus the backup).
+    ''' </summary>
+    Private Shared Function NewJob(sName As String, ParamArray lines As Object()()) As Integer
+        Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", sName, Now.ToString)
+        Dim lOrder As Integer = Rows("SELECT MAX(PKey) AS M FROM ORDERS")(0)("M")
+        For Each l In lines
+            Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, LENGTH, OPTLength, CutLength, QTY, QTY_CUT, QtyUsed, BATCH, LeadAngle, TrailAngle) " &
+                "VALUES (@p0, @p1, @p2, 'WHITE', @p3, @p3, @p3, @p4, 0, 0, '1', 90, 90)", lOrder, sName, l(0), l(1), l(2))
+            If Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = @p0", l(0)).Count = 0 Then
+                Sql("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH, LeadTrim, TrailTrim) VALUES (@p0, 'WHITE', 2, 2, 0.5, 0.5)", l(0))
+                Sql("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY, RACKNAME, BINNO) VALUES (@p0, 'WHITE', 70, 10, 'R1', '1')", l(0))
+            End If
+        Next
+        Return lOrder
+    End Function
+
+    ''' <summary>
+    ''' The job as the operator reaches its batches: job select, SELECT LIST, the cut list's FAB LIST;
+    ''' on a 245 the select part screen is the batch select.
+    ''' </summary>
+    Private Shared Function OpenBatchSelect(sJob As String) As ctlFab3SelectBatch245
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow(sJob, 1, jobs.Cols.IndexOf("NAME"), False)
+        Assert.True(jobs.Row > 0, sJob & " is not in the job list")
+        TestHost.Click(js.btnSelectList)
+        Assert.True(TypeOf Shown() Is ctlFab2Cutlist, Said())
+        TestHost.Click(CType(Shown(), ctlFab2Cutlist).btnFabList)
+        Assert.True(TypeOf Shown() Is ctlFab3SelectBatch245, Said())
+        Return Shown()
+    End Function
+
+    Private Shared Function Grid(scr As Control, sName As String) As C1.Win.C1FlexGrid.C1FlexGrid
+        Return scr.Controls.Find(sName, True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid).First()
+    End Function
+
+    ''' <summary>The pieces a track's trial patterns place, by part name.</summary>
+    Private Shared Function Pieces(dvDetails As DataView) As List(Of String)
+        dvDetails.RowFilter = ""
+        Return dvDetails.Cast(Of DataRowView).Select(Function(d) d("Name").ToString).ToList()
+    End Function
+
+    <Fact>
+    Public Sub SelectingABatchOptimisesEachTrackAndShowsBothPullLists()
+        Dim lOrder As Integer = NewJob("TWO1", {"6225A", 40, 2}, {"6223B", 30, 3})
+        Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect("TWO1")
+        Dim batches As C1.Win.C1FlexGrid.C1FlexGrid = Grid(sb, "fg1")
+        Assert.Equal(2, batches.Rows.Count)
+        Assert.Equal("1", batches(1, "BATCH").ToString)
+        Assert.Equal(5, CInt(batches(1, "TotalQuantity")))
+
+        TestHost.Click(sb.btnSelect)
+        Assert.Equal("1", FabRun.Batch)
+        Assert.Equal("6225A", sb.sT1PartName)
+        Assert.Equal("6223B", sb.sT2PartName)
+        Assert.Equal({"6225A", "6225A"}, Pieces(sb.dvTrack1PatternDetails))
+        Assert.Equal({"6223B", "6223B", "6223B"}, Pieces(sb.dvTrack2PatternDetails))
+        ' A trial run: nothing of the job is stored as patterns.
+        Assert.Equal(0, Rows("SELECT * FROM Patterns WHERE OrderID = @p0", lOrder).Count)
+
+        Assert.True(TypeOf Shown() Is ctlFab4PullList245, Said())
+        Dim pl As ctlFab4PullList245 = Shown()
+        Assert.True(pl.fgTrack1.Rows.Count > 1, "track 1 pull list is empty")
+        Assert.True(pl.fgTrack2.Rows.Count > 1, "track 2 pull list is empty")
+    End Sub
+    <Fact>
+    Public Sub WithTwoPartsForATrackTheOperatorChoosesThePartEachTrackRuns()
+        NewJob("TWO2", {"6225A", 40, 1}, {"6225C", 50, 1}, {"6223B", 30, 1})
+        Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect("TWO2")
+        ' The parts dialog lists the batch's 6225 parts for track 1 (6225C first) and its 6223 part
+        ' for track 2; the operator takes the second 6225 part.
+        Dim listed As New List(Of String)
+        TestHost.AnswerDialog(Of frmSelectParts245)(Sub(f)
+                                                        Dim g1 As C1.Win.C1FlexGrid.C1FlexGrid = Grid(f, "fg1")
+                                                        For r As Integer = 1 To g1.Rows.Count - 1
+                                                            listed.Add(g1(r, "Name").ToString)
+                                                        Next
+                                                        g1.Row = 2
+                                                        Grid(f, "fg2").Row = 1
+                                                        f.btnSelectParts.PerformClick()
+                                                    End Sub)
+        TestHost.ClickAndAnswer(sb.btnSelect)
+        Assert.Equal({"6225C", "6225A"}, listed)
+        Assert.Equal("6225A", sb.sT1PartName)
+        Assert.Equal("6223B", sb.sT2PartName)
+        Assert.Equal({"6225A"}, Pieces(sb.dvTrack1PatternDetails))
+        Assert.Equal({"6223B"}, Pieces(sb.dvTrack2PatternDetails))
+        Assert.True(TypeOf Shown() Is ctlFab4PullList245, Said())
+    End Sub
+
+    ''' <summary>With the system setting MULTITHREADING on the two tracks' drops are handled in threads, off in turn.</summary>
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub MakeCutsCutsBothTracksPatternsCountsThePiecesAndCompletesTheJob(MultiThreading As Boolean)
+        Sql("UPDATE SystemSettings SET MultiThreading = @p0", MultiThreading)
+        PID_TPS.Load_Defaults()
+        Assert.Equal(MultiThreading, bMultiThreading)
+        Dim sJob As String = "TWO3" & MultiThreading.ToString
+        Dim lOrder As Integer = NewJob(sJob, {"6225A", 20, 2}, {"6223B", 15, 2})
+        Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect(sJob)
+        TestHost.Click(sb.btnSelect)
+        Dim pl As ctlFab4PullList245 = Shown()
+        TestHost.Click(pl.btnNext)
+        Assert.True(TypeOf Shown() Is ctlFab5MakeCuts245, Said())
+        Dim mc As ctlFab5MakeCuts245 = Shown()
+        Assert.Equal("1", mc.txtCurrentPattern.Text)
+        Assert.Equal("1", mc.txtTotalPatterns.Text)
+        Assert.Equal("6225A", mc.txtPartNumber1.Text)
+        Assert.Equal("6223B", mc.txtPartNumber2.Text)
+        Assert.Equal("2", mc.txtTotalCuts.Text)
+
+        ' The simulated machine has no saw sensors: the F3 test panel's TEST RUN makes the saw
+        ' cycle pass, as on a machine run without cutting.
+        Dim onKeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        onKeyDown.Invoke(TestHost.MainForm(), New Object() {New KeyEventArgs(Keys.F3)})
+        Application.DoEvents()
+        Global.TelneDex.My.MyProject.Forms.frmTesting.tsTestRun.Checked = True
+        Global.TelneDex.My.MyProject.Forms.frmTesting.Close()
+        Application.DoEvents()
+        Assert.True(TestSettings.bTestRun)
+
+        ' START: each pattern is loaded, cut piece by piece on both tracks and counted.
+        TestHost.Click(mc.btnStart)
+        Dim sw = Stopwatch.StartNew()
+        Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Dim dvCut As DataView = Rows("SELECT * FROM CUTLIST WHERE OrderID = @p0", lOrder)
+        For Each r As DataRowView In dvCut
+            Assert.True(CInt(r("QTY_CUT")) = CInt(r("QTY")), r("NAME").ToString & " " & r("QTY_CUT").ToString & "/" & r("QTY").ToString & " " & Said() & " status: " & mc.lblStatus.Text)
+        Next
+        ' The last batch done: the job is complete and job select opens.
+        Assert.Contains(sJob & " COMPLETED.", TestHost.Messages)
+        Assert.True(CBool(Rows("SELECT IsComplete FROM ORDERS WHERE PKey = @p0", lOrder)(0)(0)))
+        Assert.Equal(ShowScreenTypes.Fab1Job, CurScreen)
+    End Sub
+End Class
