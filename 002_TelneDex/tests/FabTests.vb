@@ -44,16 +44,6 @@ Public Class FabTests
         Return screen.Controls.Find(sName, True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid).First()
     End Function
 
-    ''' <summary>The screen ShowScreen made current (Shown() reads the tab page, which the tab stand-in does not move).</summary>
-    Private Shared Function Shown() As Control
-        If CurScreen = ShowScreenTypes.MainMenu Then Return TestHost.MainForm().ctlMainMenu1
-        Return If(ScreenList.ContainsKey(CurScreen), ScreenList(CurScreen), Nothing)
-    End Function
-
-    Private Shared Function Said() As String
-        Return CurScreen.ToString & ": " & String.Join(" | ", TestHost.Messages)
-    End Function
-
     <Fact>
     Public Sub AJobFileMergesAndRunsFromCutListToTheFabJob()
         ' A merge profile: comma separated, header row, five CUTLIST columns.

@@ -34,29 +34,6 @@ Public Class OptimiseTests
             ") VALUES (@p0, 'WHITE', @p1, @p2, @p3, '1'" & If(table = "Drops", ", 0, ''", "") & ")", part, length, qty, rack)
     End Sub
 
-    ''' <summary>A command on the program's database with the values as parameters @p0, @p1, ...</summary>
-    Private Function Command(sql As String, values() As Object) As Data.SqlClient.SqlCommand
-        Dim cmd As New Data.SqlClient.SqlCommand(sql, DataDB)
-        For i As Integer = 0 To values.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, values(i))
-        Next
-        Return cmd
-    End Function
-
-    Private Sub Sql(sql As String, ParamArray values() As Object)
-        Using cmd = Command(sql, values)
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Function Rows(sql As String, ParamArray values() As Object) As DataView
-        Dim dt As New DataTable
-        Using cmd = Command(sql, values), da As New Data.SqlClient.SqlDataAdapter(cmd)
-            da.Fill(dt)
-        End Using
-        Return dt.DefaultView
-    End Function
-
     <Fact>
     Public Sub OptimisingACutListStoresPatternsThatPlaceEveryPieceWithinItsStockAndAPullList()
         Dim OrderID As Integer = NewJob("OPT-A", {60.5, 4}, {48, 2}, {12.25, 6})

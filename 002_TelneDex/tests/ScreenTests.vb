@@ -23,37 +23,6 @@ Public Class ScreenTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Command(sql As String, values() As Object) As Data.SqlClient.SqlCommand
-        Dim cmd As New Data.SqlClient.SqlCommand(sql, modDbsUtils.DataDB)
-        For i As Integer = 0 To values.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, values(i))
-        Next
-        Return cmd
-    End Function
-
-    Private Shared Sub Sql(sql As String, ParamArray values() As Object)
-        Using cmd = Command(sql, values)
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Rows(sql As String, ParamArray values() As Object) As DataView
-        Dim dt As New DataTable
-        Using cmd = Command(sql, values), da As New Data.SqlClient.SqlDataAdapter(cmd)
-            da.Fill(dt)
-        End Using
-        Return dt.DefaultView
-    End Function
-
-    Private Shared Function Shown() As Control
-        If CurScreen = ShowScreenTypes.MainMenu Then Return TestHost.MainForm().ctlMainMenu1
-        Return If(ScreenList.ContainsKey(CurScreen), ScreenList(CurScreen), Nothing)
-    End Function
-
-    Private Shared Function Said() As String
-        Return CurScreen.ToString & ": " & String.Join(" | ", TestHost.Messages)
-    End Function
-
     ''' <summary>
     ''' A job of batch A with its cut lines (part, length, quantity, quantity cut), each part in the
     ''' library with 100" bars in stock, selected as job select leaves it (FabRun).

@@ -144,4 +144,39 @@ Friend Module TestHost
         End While
         Assert.Empty(Answers)
     End Sub
+
+    ''' <summary>A command on the program's database with the values as parameters @p0, @p1, ...</summary>
+    Private Function Command(sql As String, values() As Object) As Data.SqlClient.SqlCommand
+        Dim cmd As New Data.SqlClient.SqlCommand(sql, Global.TelneDex.modDbsUtils.DataDB)
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return cmd
+    End Function
+
+    Public Sub Sql(sql As String, ParamArray values() As Object)
+        Using cmd = Command(sql, values)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Function Rows(sql As String, ParamArray values() As Object) As DataView
+        Dim dt As New DataTable
+        Using cmd = Command(sql, values), da As New Data.SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        Return dt.DefaultView
+    End Function
+
+    ''' <summary>The screen ShowScreen made current.</summary>
+    Public Function Shown() As Control
+        If Global.TelneDex.modScreens.CurScreen = Global.TelneDex.modScreens.ShowScreenTypes.MainMenu Then Return MainForm().ctlMainMenu1
+        Dim list = Global.TelneDex.modScreens.ScreenList
+        Return If(list.ContainsKey(Global.TelneDex.modScreens.CurScreen), list(Global.TelneDex.modScreens.CurScreen), Nothing)
+    End Function
+
+    ''' <summary>The current screen and the messages shown so far, for assertion texts.</summary>
+    Public Function Said() As String
+        Return Global.TelneDex.modScreens.CurScreen.ToString & ": " & String.Join(" | ", Messages)
+    End Function
 End Module
