@@ -509,25 +509,4 @@ ErrorHandler:
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
     End Sub
 
-    ''' <summary>
-    ''' Runs a SELECT whose values are passed as parameters @p0, @p1, ... in order and returns its
-    ''' rows as a DataView (Nothing after an error, as GetDataView does).
-    ''' </summary>
-    Private Function ParamView(ByVal sSQL As String, ByVal DBase As SqlClient.SqlConnection, ByVal ParamArray Values() As Object) As DataView
-        On Error GoTo ErrHandler
-        Dim cmd As New SqlClient.SqlCommand(sSQL, DBase)
-        For i As Integer = 0 To Values.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, Values(i))
-        Next
-        Dim dt As New DataTable
-        Using da As New SqlClient.SqlDataAdapter(cmd)
-            da.Fill(dt)
-        End Using
-        cmd.Dispose()
-        Return dt.DefaultView
-ErrHandler:
-        SafelyDisplayError(Err.Description, "")
-        Return Nothing
-    End Function
-
 End Class

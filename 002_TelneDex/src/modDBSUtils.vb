@@ -930,6 +930,27 @@ ErrHandler:
         Resume ExitProcedure
     End Function
 
+    ''' <summary>
+    ''' Runs a SELECT whose values are passed as parameters @p0, @p1, ... in order and returns its
+    ''' rows as a DataView (Nothing after an error, as GetDataView does).
+    ''' </summary>
+    Public Function ParamView(ByVal sSQL As String, ByVal DBase As SqlClient.SqlConnection, ByVal ParamArray Values() As Object) As DataView
+        On Error GoTo ErrHandler
+        Dim cmd As New SqlClient.SqlCommand(sSQL, DBase)
+        For i As Integer = 0 To Values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, Values(i))
+        Next
+        Dim dt As New DataTable
+        Using da As New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(dt)
+        End Using
+        cmd.Dispose()
+        Return dt.DefaultView
+ErrHandler:
+        SafelyDisplayError(Err.Description, "")
+        Return Nothing
+    End Function
+
     Public Function GetDataView(ByVal sQuery As String,
                                 ByVal DBase As SqlConnection,
                                 Optional ByVal OrderBy As String = "",
