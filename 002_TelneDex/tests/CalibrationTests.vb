@@ -21,30 +21,16 @@ Public Class CalibrationTests
     End Sub
 
     Private Shared Function Setting(Column As String) As Double
-        Dim dv As DataView = modDbsUtils.GetDataView("SELECT " & Column & " FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", False)
-        Return CDbl(dv(0)(0))
-    End Function
-
-    Private Shared Function MotorValue(Motor As Integer, Column As String) As Double
-        Dim dv As DataView = modDbsUtils.GetDataView("SELECT " & Column & " FROM MotorSettings WHERE MachineNumber = " &
-                                                     CInt(RhinoVersion) & " AND motor_number = " & Motor, modDbsUtils.DataDB, "", False)
-        Return CDbl(dv(0)(0))
+        Return CDbl(TestHost.Rows("SELECT " & Column & " FROM SystemSettings WHERE MachineNumber = @p0", CInt(RhinoVersion))(0)(0))
     End Function
 
     Private Shared Function Count(Table As String) As Integer
-        Return modDbsUtils.GetDataView("SELECT * FROM " & Table, modDbsUtils.DataDB, "", False).Count
+        Return TestHost.Rows("SELECT * FROM " & Table).Count
     End Function
 
     ''' <summary>The messages shown since the test counted Before of them.</summary>
     Private Shared Function MessagesSince(Before As Integer) As List(Of String)
         Return TestHost.Messages.Skip(Before).ToList()
-    End Function
-
-    ''' <summary>The screen frmMain shows now, as the screen class the test expects.</summary>
-    Private Shared Function Shown(Of T As Control)() As T
-        Dim c As Control = TestHost.Current()
-        Assert.True(TypeOf c Is T, "shown: " & c.GetType().Name & ", CurScreen " & CurScreen.ToString() & ", messages: " & String.Join(" | ", TestHost.Messages))
-        Return DirectCast(c, T)
     End Function
 
     Private Shared Function OpenFromMenu(Of T As Control)(Button As Func(Of ctlCalibrationMenu, Button)) As T
@@ -189,20 +175,14 @@ Public Class CalibrationTests
 
     ''' <summary>
     ''' Roller calibration belongs to the 9600/9700 models: the test makes the machine a 9700 the
-    ''' way the start reads it (SystemSettings' MachineNumber, then Load_Defaults) with its four
-    ''' roller motors, and makes it the seed machine again afterwards.
+    ''' way the start reads it (SystemSettings' MachineNumber, then Load_Defaults: TestHost.UseModel)
+    ''' with its four roller motors, and makes it the seed machine again afterwards.
     ''' </summary>
     <Fact>
     Public Sub RollerCalibrationOnA9700ParksTheRollersAndSavesTheirSettings()
-        Dim m As Integer = CInt(RhinoVersion)
-        Dim r As Integer = CInt(RV.v9700)
         Try
-            modDbsUtils.ExecuteSQL("INSERT INTO MotorSettings (motor_name, motor_number, MachineNumber, min_dim, max_dim, calibration, tool_index, motor_direction, CalibrationTorque) VALUES " &
-                                   "('roller1', 21, " & r & ", 0, 6, 1, 1, 1, 3), ('roller2', 22, " & r & ", 0, 6, 1, 1, 1, 3), " &
-                                   "('roller3', 23, " & r & ", 0, 6, 1, 1, 1, 3), ('roller4', 24, " & r & ", 0, 6, 1, 1, 1, 3)", modDbsUtils.DataDB)
-            modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET MachineNumber = " & r & " WHERE MachineNumber = " & m, modDbsUtils.DataDB)
-            PID_TPS.Load_Defaults()
-            Assert.Equal(RV.v9700, RhinoVersion)
+            TestHost.UseModel(RV.v9700, Motors:="roller1 21, roller2 22, roller3 23, roller4 24")
+            TestHost.Sql("UPDATE MotorSettings SET CalibrationTorque = 3 WHERE MachineNumber = @p0 AND motor_number IN (21, 22, 23, 24)", CInt(RV.v9700))
 
             ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
             Dim menu As ctlCalibrationMenu = Shown(Of ctlCalibrationMenu)()
@@ -226,10 +206,7 @@ Public Class CalibrationTests
             Assert.Equal(1.25, MotorValue(21, "tool_index"), 3)
             Assert.Equal(7.0, CalibrationTorque(21), 3)
         Finally
-            modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET MachineNumber = " & m & " WHERE MachineNumber = " & r, modDbsUtils.DataDB)
-            modDbsUtils.ExecuteSQL("DELETE FROM MotorSettings WHERE MachineNumber = " & r, modDbsUtils.DataDB)
-            mRoller1 = -1 : mRoller2 = -1 : mRoller3 = -1 : mRoller4 = -1
-            PID_TPS.Load_Defaults()
+            TestHost.UseSeedModel()
         End Try
     End Sub
 
@@ -275,10 +252,8 @@ Public Class CalibrationTests
     Public Sub RobotCalibrationJogsTheTopSlideSavesItsLoadPositionAndReturnsToIt()
         Dim m As Integer = CInt(RhinoVersion)
         Try
-            modDbsUtils.ExecuteSQL("INSERT INTO MotorSettings (motor_name, motor_number, min_dim, max_dim, MachineNumber) VALUES ('carousel', 20, 0, 360, " & m & ")", modDbsUtils.DataDB)
-            modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET UseRobot = 1 WHERE MachineNumber = " & m, modDbsUtils.DataDB)
             modDbsUtils.ExecuteSQL("CREATE TABLE [dbo].[RobotSlidePositions]([Pkey] [int] primary Key IDENTITY(1,1) NOT NULL, [Motor_Number] [smallint] NOT NULL, [Motor_Name] [nvarchar](20) NULL, [Position] [real] NOT NULL, [LoadType] [nvarchar](20) NOT NULL, [MachineNumber] [int] NULL)", modDbsUtils.DataDB)
-            PID_TPS.Load_Defaults()
+            TestHost.UseRobot()
             Yas1.SMMove(1, mTX)
 
             ShowScreen(ShowScreenTypes.Databases, True, False, True)
@@ -302,10 +277,7 @@ Public Class CalibrationTests
             Assert.Equal(1.031, Yas1.YasReadPosition(mTX), 3)
         Finally
             modDbsUtils.ExecuteSQL("DROP TABLE RobotSlidePositions", modDbsUtils.DataDB)
-            modDbsUtils.ExecuteSQL("DELETE FROM MotorSettings WHERE motor_name = 'carousel'", modDbsUtils.DataDB)
-            modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET UseRobot = 0 WHERE MachineNumber = " & m, modDbsUtils.DataDB)
-            mCarousel = -1
-            PID_TPS.Load_Defaults()
+            TestHost.UseNoRobot()
         End Try
     End Sub
 End Class

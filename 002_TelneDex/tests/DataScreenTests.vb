@@ -55,21 +55,32 @@ Public Class DataScreenTests
     ''' <summary>What a test changed in the machine's settings, put back when it ends.</summary>
     Private Restore As Action
 
-    Private Shared Sub Sql(text As String)
-        modDbsUtils.ExecuteSQL(text, modDbsUtils.DataDB)
-    End Sub
-
-    Private Shared Function Rows(sql As String) As Integer
-        Return modDbsUtils.GetDataView(sql, modDbsUtils.DataDB, "", False).Count
+    ''' <summary>Opens the screen behind the database menu's button Button, as the operator does, and checks it is Screen.</summary>
+    Private Shared Function FromDatabaseMenu(Button As Func(Of ctlDatabaseMenu, Button), Screen As ShowScreenTypes) As Control
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        TestHost.Click(Button(ScreenList(CurScreen)))
+        Assert.Equal(Screen, CurScreen)
+        Return ScreenList(CurScreen)
     End Function
+
+    ''' <summary>
+    ''' Makes Customer this machine's customer (SystemSettings.Mfg_name), with PrideLix in use or not,
+    ''' read as at the start (Load_Defaults); the customer before and no PrideLix come back when the test ends.
+    ''' </summary>
+    Private Sub UseCustomer(Customer As String, Optional PrideLix As Boolean = False)
+        Dim machine As Integer = CInt(RhinoVersion)
+        Dim oldMfg As String = Mfg
+        Restore = Sub()
+                      Sql("UPDATE SystemSettings SET UsePrideLix = 0, Mfg_name = @p0 WHERE MachineNumber = @p1", oldMfg, machine)
+                      PID_TPS.Load_Defaults()
+                  End Sub
+        Sql("UPDATE SystemSettings SET UsePrideLix = @p0, Mfg_name = @p1 WHERE MachineNumber = @p2", If(PrideLix, 1, 0), Customer, machine)
+        PID_TPS.Load_Defaults()
+    End Sub
 
     <Fact>
     Public Sub DatabaseMenuOpensTheDropLibraryWhichAddsEditsAndDeletesDrops()
-        ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
-        TestHost.Click(menu.btnDropInventory)
-        Assert.Equal(ShowScreenTypes.DropInventory, CurScreen)
-        Dim drops As ctlDropInventory = ScreenList(CurScreen)
+        Dim drops As ctlDropInventory = FromDatabaseMenu(Function(menu) menu.btnDropInventory, ShowScreenTypes.DropInventory)
 
         ' The pull list hands its part on: ADD fills it in.
         drops.sJobPartName = "DROP TEST"
@@ -77,13 +88,13 @@ Public Class DataScreenTests
         TestHost.Click(drops.btnAdd)
         drops.fg1(drops.fg1.Row, "LENGTH") = 48
         TestHost.Click(drops.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM DROPS WHERE PARTNAME = 'DROP TEST' AND FINISH = 'MILL' AND LENGTH = 48"))
+        Assert.Equal(1, Rows("SELECT * FROM DROPS WHERE PARTNAME = @p0 AND FINISH = @p1 AND LENGTH = 48", "DROP TEST", "MILL").Count)
 
         Dim r As Integer = drops.fg1.FindRow("DROP TEST", 1, drops.fg1.Cols.IndexOf("PARTNAME"), False)
         drops.fg1.Select(r, 1)
         TestHost.Click(drops.btnDelete)
         TestHost.Click(drops.btnUpdate)
-        Assert.Equal(0, Rows("SELECT * FROM DROPS WHERE PARTNAME = 'DROP TEST'"))
+        Assert.Equal(0, Rows("SELECT * FROM DROPS WHERE PARTNAME = @p0", "DROP TEST").Count)
     End Sub
 
     <Fact>
@@ -100,7 +111,7 @@ Public Class DataScreenTests
         scr.fg1(r, "AcceptCategory") = "FINISH"
         scr.fg1(r, "AcceptItem") = "ANOD"
         TestHost.Click(scr.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM AcceptRackItems WHERE RACKID = 7 AND AcceptCategory = 'FINISH' AND AcceptItem = 'ANOD'"))
+        Assert.Equal(1, Rows("SELECT * FROM AcceptRackItems WHERE RACKID = 7 AND AcceptCategory = @p0 AND AcceptItem = @p1", "FINISH", "ANOD").Count)
     End Sub
 
     <Fact>
@@ -196,7 +207,7 @@ Public Class DataScreenTests
         TestHost.ClickAndAnswer(scr.btnAdvancedSettings)
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmAdvancedSettings)
 
-        Dim wasOn As Boolean = (Rows("SELECT * FROM Options WHERE AddPartsOnMerge = 1") = 1)
+        Dim wasOn As Boolean = (Rows("SELECT * FROM Options WHERE AddPartsOnMerge = 1").Count = 1)
         TestHost.AnswerKeypad(MainPasscode.ToString)
         TestHost.AnswerDialog(Of frmAdvancedSettings)(Sub(f)
                                                  opened = True
@@ -205,21 +216,14 @@ Public Class DataScreenTests
                                              End Sub)
         TestHost.ClickAndAnswer(scr.btnAdvancedSettings)
         Assert.True(opened)
-        Assert.Equal(1, Rows("SELECT * FROM Options WHERE AddPartsOnMerge = " & If(wasOn, 0, 1)))
-        modDbsUtils.ExecuteSQL("UPDATE Options SET AddPartsOnMerge = " & If(wasOn, 1, 0), modDbsUtils.DataDB)
+        Assert.Equal(1, Rows("SELECT * FROM Options WHERE AddPartsOnMerge = @p0", If(wasOn, 0, 1)).Count)
+        Sql("UPDATE Options SET AddPartsOnMerge = @p0", If(wasOn, 1, 0))
     End Sub
 
     <Fact>
     Public Sub SettingsDialogsSaveTheirFields()
         ' The PrideLix button shows when PrideLix is used, the custom settings for these customers (saved settings).
-        Dim machine As String = CInt(RhinoVersion).ToString
-        Dim oldMfg As String = Mfg
-        Restore = Sub()
-                      Sql("UPDATE SystemSettings SET UsePrideLix = 0, Mfg_name = '" & oldMfg.Replace("'", "''") & "' WHERE MachineNumber = " & machine)
-                      PID_TPS.Load_Defaults()
-                  End Sub
-        Sql("UPDATE SystemSettings SET UsePrideLix = 1, Mfg_name = 'TORROLIO' WHERE MachineNumber = " & machine)
-        PID_TPS.Load_Defaults()
+        UseCustomer("TORROLIO", PrideLix:=True)
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
         Dim scr As ctlSystemSettings = ScreenList(CurScreen)
         TestHost.AnswerDialog(Of frmQCSettings)(Sub(f)
@@ -269,7 +273,7 @@ Public Class DataScreenTests
         Assert.True(bDepletePPInventory)
         Assert.Equal("RSSERVER", sPrideLixServer)
         Assert.True(bRSNetwork)
-        Assert.Equal(1, Rows("SELECT * FROM Options WHERE MergeHead = 1 AND MergeLJamb = 0 AND AutoloadCleats = 3"))
+        Assert.Equal(1, Rows("SELECT * FROM Options WHERE MergeHead = 1 AND MergeLJamb = 0 AND AutoloadCleats = 3").Count)
     End Sub
 
     <Fact>
@@ -302,7 +306,7 @@ Public Class DataScreenTests
                                           f.btnNewUser.PerformClick()
                                       End Sub)
             TestHost.ClickAndAnswer(scr.btnUserList)
-            Assert.Equal(1, Rows("SELECT * FROM Users WHERE UserID = '3030' AND ClearanceLevel = '1'"))
+            Assert.Equal(1, Rows("SELECT * FROM Users WHERE UserID = @p0 AND ClearanceLevel = @p1", "3030", "1").Count)
 
             Dim login As New frmLogin
             login.Show()
@@ -327,11 +331,7 @@ Public Class DataScreenTests
     <Fact>
     Public Sub PartsLibraryAddsAPartToTheLibrary()
         Sql("INSERT INTO EXTRUSION (PART_NAME) VALUES ('LIB PART 0')")
-        ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
-        TestHost.Click(menu.btnPartsLibrary)
-        Assert.Equal(ShowScreenTypes.PartsLibrary, CurScreen)
-        Dim scr As ctlPartsLibrary = ScreenList(CurScreen)
+        Dim scr As ctlPartsLibrary = FromDatabaseMenu(Function(menu) menu.btnPartsLibrary, ShowScreenTypes.PartsLibrary)
         ' Its Load sets it up: the library's parts are listed.
         Assert.Same(CurctlPartsLibrary, scr)
         Assert.True(Grid(scr).FindRow("LIB PART 0", 1, Grid(scr).Cols.IndexOf("PART_NAME"), False) > 0)
@@ -339,43 +339,31 @@ Public Class DataScreenTests
         TestHost.Click(scr.btnAdd)
         TypeIn(Grid(scr), Grid(scr).Row, "PART_NAME", "LIB PART 1")
         TestHost.Click(scr.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = 'LIB PART 1'"))
+        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = @p0", "LIB PART 1").Count)
     End Sub
 
     <Fact>
     Public Sub StockInventoryAddsStockWithTheDefaultLengthAndQuantity()
-        ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
-        TestHost.Click(menu.btnStockInventory)
-        Assert.Equal(ShowScreenTypes.StockInventory, CurScreen)
-        Dim stock As ctlStockInventory = ScreenList(CurScreen)
+        Dim stock As ctlStockInventory = FromDatabaseMenu(Function(menu) menu.btnStockInventory, ShowScreenTypes.StockInventory)
 
         TestHost.Click(stock.btnAdd)
         TypeIn(Grid(stock), Grid(stock).Row, "PARTNAME", "STOCK PART 1")
         TestHost.Click(stock.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = 'STOCK PART 1' AND QTY = 999 AND LENGTH = " & dDefaultStockLength))
+        Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = @p0 AND QTY = 999 AND LENGTH = @p1", "STOCK PART 1", dDefaultStockLength).Count)
     End Sub
 
     <Fact>
     Public Sub ChuckLibraryTakesAChuckTypedIntoItsNewRow()
-        ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
-        TestHost.Click(menu.btnChuckLibrary)
-        Assert.Equal(ShowScreenTypes.ChuckLibrary, CurScreen)
-        Dim scr As ctlChuckLibrary = ScreenList(CurScreen)
+        Dim scr As ctlChuckLibrary = FromDatabaseMenu(Function(menu) menu.btnChuckLibrary, ShowScreenTypes.ChuckLibrary)
 
         ' Typing a name (not a Yes/No) into the new row must not stop the program.
         TypeIn(Grid(scr), Grid(scr).Rows.Count - 1, "ChuckName", "CHUCK A")
         TestHost.Click(scr.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM ChuckLibrary2 WHERE ChuckName = 'CHUCK A'"))
+        Assert.Equal(1, Rows("SELECT * FROM ChuckLibrary2 WHERE ChuckName = @p0", "CHUCK A").Count)
     End Sub
     <Fact>
     Public Sub ToolLibraryAddsAToolAndNamesItsTypeFromTheName()
-        ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
-        TestHost.Click(menu.btnToolLibrary)
-        Assert.Equal(ShowScreenTypes.ToolLibrary, CurScreen)
-        Dim scr As ctlToolLibrary = ScreenList(CurScreen)
+        Dim scr As ctlToolLibrary = FromDatabaseMenu(Function(menu) menu.btnToolLibrary, ShowScreenTypes.ToolLibrary)
 
         TestHost.Click(scr.btnAdd)
         For Each t As TextBox In {scr.txtDim1, scr.txtDim2, scr.txtDim3, scr.txtDim4, scr.txtFeed, scr.txtRPM, scr.txtStepFeed,
@@ -385,7 +373,7 @@ Public Class DataScreenTests
         scr.txtToolName.Text = "D TEST 1"
         TestHost.Click(scr.btnUpdate)
         ' A name starting with D is a drill.
-        Assert.Equal(1, Rows("SELECT * FROM DrillLib WHERE DrillName = 'D TEST 1' AND DrillType = 'Drill'"))
+        Assert.Equal(1, Rows("SELECT * FROM DrillLib WHERE DrillName = @p0 AND DrillType = @p1", "D TEST 1", "Drill").Count)
     End Sub
 
     <Fact>
@@ -408,23 +396,15 @@ Public Class DataScreenTests
         AnswerFileDialog(file, "Open")
         TestHost.ClickAndAnswer(stock.btnImport)
         TestHost.Click(stock.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = 'CSV IMPORTED' AND LENGTH = 144 AND QTY = 5"))
+        Assert.Equal(1, Rows("SELECT * FROM STOCK WHERE PARTNAME = @p0 AND LENGTH = 144 AND QTY = 5", "CSV IMPORTED").Count)
     End Sub
 
     <Fact>
     Public Sub CarouselLibraryOfARobotMachineKeepsItsPlacesAndLoadsATool()
         ' A robot machine: a carousel motor among its motors and the robot in use, read as at the start.
-        Dim machine As String = CInt(RhinoVersion).ToString
-        Sql("INSERT INTO MotorSettings (motor_name, motor_number, min_dim, max_dim, MachineNumber) VALUES ('carousel', 20, 0, 360, " & machine & ")")
-        Sql("UPDATE SystemSettings SET UseRobot = 1 WHERE MachineNumber = " & machine)
+        Restore = AddressOf TestHost.UseNoRobot
+        TestHost.UseRobot()
         Sql("INSERT INTO DrillLib (DRILLNAME, DRILLTYPE) VALUES ('D CAROUSEL', 'Drill')")
-        Restore = Sub()
-                      Sql("DELETE FROM MotorSettings WHERE motor_name = 'carousel'")
-                      Sql("UPDATE SystemSettings SET UseRobot = 0 WHERE MachineNumber = " & machine)
-                      mCarousel = -1
-                      PID_TPS.Load_Defaults()
-                  End Sub
-        PID_TPS.Load_Defaults()
 
         ShowScreen(ShowScreenTypes.Databases, True, False, True)
         Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
@@ -439,9 +419,9 @@ Public Class DataScreenTests
         scr.cboTool3.SelectedItem = "D CAROUSEL"
         scr.cboTopSpindle.SelectedItem = "D CAROUSEL"
         TestHost.Click(scr.btnSave)
-        Dim id As String = modDbsUtils.GetDataView("SELECT PKey FROM DrillLib WHERE DRILLNAME = 'D CAROUSEL'", modDbsUtils.DataDB, "", False)(0)(0).ToString
-        Assert.Equal(1, Rows("SELECT * FROM CarouselLibrary WHERE LocationNumber = 3 AND ToolName = 'D CAROUSEL' AND ToolID = " & id))
-        Assert.Equal(1, Rows("SELECT * FROM DrillAssignments WHERE Drill = 'TOP' AND ToolName = 'D CAROUSEL' AND ToolID = " & id))
+        Dim id As Integer = CInt(Rows("SELECT PKey FROM DrillLib WHERE DRILLNAME = @p0", "D CAROUSEL")(0)(0))
+        Assert.Equal(1, Rows("SELECT * FROM CarouselLibrary WHERE LocationNumber = 3 AND ToolName = @p0 AND ToolID = @p1", "D CAROUSEL", id).Count)
+        Assert.Equal(1, Rows("SELECT * FROM DrillAssignments WHERE Drill = @p0 AND ToolName = @p1 AND ToolID = @p2", "TOP", "D CAROUSEL", id).Count)
 
         ' LOAD TOOLS offers the tools in the carousel and brings the chosen spindle to its load position.
         Dim offered As New List(Of String)
@@ -479,19 +459,15 @@ Public Class DataScreenTests
 
     <Fact>
     Public Sub RacksAddEditAndDeleteARackWithAMinimumOfAtLeast24()
-        ShowScreen(ShowScreenTypes.Databases, True, False, True)
-        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
-        TestHost.Click(menu.btnRacks)
-        Assert.Equal(ShowScreenTypes.Racks, CurScreen)
-        Dim scr As ctlRacks = ScreenList(CurScreen)
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
 
         TestHost.Click(scr.btnAdd)
         scr.txtRackName.Text = "STOCK RACK T"
         scr.txtMinLength.Text = "30" : scr.txtMaxLength.Text = "240" : scr.txtNoBins.Text = "4" : scr.txtPerBin.Text = "10"
         TestHost.Click(scr.btnUpdate)
         ' A name with STOCK in it is a stock rack; a new rack accepts every finish and part.
-        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T' AND RACKTYPE = 'STOCK' AND MinSize = 30 AND MaxSize = 240 AND NoBins = 4 AND PartsPerBin = 10"))
-        Assert.Equal(2, Rows("SELECT * FROM AcceptRackItems WHERE AcceptItem = 'ALL' AND RACKID IN (SELECT RACKID FROM RackNames WHERE RackName = 'STOCK RACK T')"))
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = @p0 AND RACKTYPE = @p1 AND MinSize = 30 AND MaxSize = 240 AND NoBins = 4 AND PartsPerBin = 10", "STOCK RACK T", "STOCK").Count)
+        Assert.Equal(2, Rows("SELECT * FROM AcceptRackItems WHERE AcceptItem = @p0 AND RACKID IN (SELECT RACKID FROM RackNames WHERE RackName = @p1)", "ALL", "STOCK RACK T").Count)
 
         Dim r As Integer = Grid(scr).FindRow("STOCK RACK T", 1, Grid(scr).Cols.IndexOf("RACKNAME"), False)
         Grid(scr).Select(r, 1)
@@ -499,15 +475,15 @@ Public Class DataScreenTests
         TestHost.Messages.Clear()
         TestHost.Click(scr.btnUpdate)
         Assert.Contains("MINIMUM SIZE MUST BE LARGER THAN 24", TestHost.Messages)
-        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T' AND MinSize = 30"))
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = @p0 AND MinSize = 30", "STOCK RACK T").Count)
         scr.txtMinLength.Text = "36"
         TestHost.Click(scr.btnUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T' AND MinSize = 36"))
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = @p0 AND MinSize = 36", "STOCK RACK T").Count)
 
         Grid(scr).Select(Grid(scr).FindRow("STOCK RACK T", 1, Grid(scr).Cols.IndexOf("RACKNAME"), False), 1)
         TestHost.Click(scr.btnDelete)
         TestHost.Click(scr.btnUpdate)
-        Assert.Equal(0, Rows("SELECT * FROM RackNames WHERE RackName = 'STOCK RACK T'"))
+        Assert.Equal(0, Rows("SELECT * FROM RackNames WHERE RackName = @p0", "STOCK RACK T").Count)
     End Sub
 
     <Fact>
@@ -525,7 +501,7 @@ Public Class DataScreenTests
         Dim running As String = Global.TelneDex.My.MyProject.Application.Info.Version.ToString
         Assert.Empty(TestHost.Messages)
         Assert.True(bCheckForUpdate)
-        Assert.Equal(1, Rows("SELECT * FROM SystemSettings WHERE LastVersion = '" & running & "'"))
+        Assert.Equal(1, Rows("SELECT * FROM SystemSettings WHERE LastVersion = @p0", running).Count)
         Assert.Equal(running, VersionAvailable)
         Assert.Equal("", UpdateUrgency)
     End Sub
@@ -533,9 +509,9 @@ Public Class DataScreenTests
     <Fact>
     Public Sub F4ListsTheChangesMadeToFabsAndFiltersThem()
         Sql("INSERT INTO Orders (NAME) VALUES ('LOG ORDER')")
-        Dim order As String = modDbsUtils.GetDataView("SELECT PKey FROM Orders WHERE NAME = 'LOG ORDER'", modDbsUtils.DataDB, "", False)(0)(0).ToString
+        Dim order As String = Rows("SELECT PKey FROM Orders WHERE NAME = @p0", "LOG ORDER")(0)(0).ToString
         Sql("INSERT INTO Cutlist (OrderID, OrderName, NAME, FINISH) VALUES (" & order & ", 'LOG ORDER', 'LOG PART', 'MILL')")
-        Dim part As String = modDbsUtils.GetDataView("SELECT PKey FROM Cutlist WHERE NAME = 'LOG PART'", modDbsUtils.DataDB, "", False)(0)(0).ToString
+        Dim part As String = Rows("SELECT PKey FROM Cutlist WHERE NAME = @p0", "LOG PART")(0)(0).ToString
         Dim fab As String = Guid.NewGuid.ToString
         Sql("INSERT INTO FabData (OrderID, CutListID, FabLocation, ActionDescriptor, UniqueFabID) VALUES (" & order & ", " & part & ", 'TOP', 'HOLE', '" & fab & "')")
         Sql("INSERT INTO UniqueFabsChangeLog (OrderID, UniqueFabID, ColumnName, OldValue, NewValue, DateModified) VALUES (" & order & ", '" & fab & "', 'XLocation', '1', '2', '2026-12-15 10:00:00'), (" & order & ", '" & fab & "', 'Tool', 'D1', 'D2', '2026-12-15 10:05:00')")
@@ -558,14 +534,7 @@ Public Class DataScreenTests
     <Fact>
     Public Sub MatchPartsOfALibraryPartAreSavedWithIt()
         ' The match part column has its button for these customers (a saved setting).
-        Dim machine As String = CInt(RhinoVersion).ToString
-        Dim oldMfg As String = Mfg
-        Restore = Sub()
-                      Sql("UPDATE SystemSettings SET Mfg_name = '" & oldMfg.Replace("'", "''") & "' WHERE MachineNumber = " & machine)
-                      PID_TPS.Load_Defaults()
-                  End Sub
-        Sql("UPDATE SystemSettings SET Mfg_name = 'EVLETIA' WHERE MachineNumber = " & machine)
-        PID_TPS.Load_Defaults()
+        UseCustomer("EVLETIA")
         Sql("INSERT INTO EXTRUSION (PART_NAME) VALUES ('MATCH A')")
 
         ShowScreen(ShowScreenTypes.PartsLibrary, True, False, True)
@@ -578,20 +547,14 @@ Public Class DataScreenTests
         g.Select(g.FindRow("MATCH A", 1, g.Cols.IndexOf("PART_NAME"), False), g.Cols.IndexOf("MatchPart"))
         g.StartEditing()
         Assert.Empty(TestHost.Answers)
-        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = 'MATCH A' AND MatchPart = 'MATCH B' AND MatchFinish = 'MILL'"))
+        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = @p0 AND MatchPart = @p1 AND MatchFinish = @p2", "MATCH A", "MATCH B", "MILL").Count)
     End Sub
 
     <Fact>
     Public Sub DoorMachineLabelSetupSavesANewLabelAndTheFieldsItPrints()
         ' The door machine's settings screen offers the label setup (the model is the saved settings row's).
-        Dim machine As String = CInt(RhinoVersion).ToString
-        Restore = Sub()
-                      Sql("UPDATE SystemSettings SET MachineNumber = " & machine)
-                      PID_TPS.Load_Defaults()
-                  End Sub
-        Sql("UPDATE SystemSettings SET MachineNumber = " & CInt(RV.vDoorMachine))
-        PID_TPS.Load_Defaults()
-        Assert.Equal(RV.vDoorMachine, RhinoVersion)
+        Restore = AddressOf TestHost.UseSeedModel
+        TestHost.UseModel(RV.vDoorMachine)
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
         Dim scr As ctlSystemSettingsDoor = ScreenList(CurScreen)
 
@@ -621,7 +584,7 @@ Public Class DataScreenTests
                                  Return True
                              End Function)
         TestHost.ClickAndAnswer(scr.btnLabelSetup)
-        Dim id As String = modDbsUtils.GetDataView("SELECT ID FROM Labels WHERE LabelName = 'DOOR LABEL'", modDbsUtils.DataDB, "", False)(0)(0).ToString
-        Assert.Equal(1, Rows("SELECT * FROM LabelFields WHERE FieldName = 'NAME' AND FracDec = 'N/A' AND LabelID = " & id))
+        Dim id As Integer = CInt(Rows("SELECT ID FROM Labels WHERE LabelName = @p0", "DOOR LABEL")(0)(0))
+        Assert.Equal(1, Rows("SELECT * FROM LabelFields WHERE FieldName = @p0 AND FracDec = @p1 AND LabelID = @p2", "NAME", "N/A", id).Count)
     End Sub
 End Class

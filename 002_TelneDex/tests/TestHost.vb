@@ -1,6 +1,7 @@
 Imports System.Reflection
 Imports System.Collections.ObjectModel
 Imports Microsoft.VisualBasic.ApplicationServices
+Imports TelneDex.modFenveTra
 
 ' The tests share one started program: the WinForms default instances and the module globals are
 ' process-wide, as they are in the program. Nothing here runs in parallel.
@@ -41,6 +42,7 @@ Friend Module TestHost
         MainForm.Show()
         Application.DoEvents()
         StartScreen = Global.TelneDex.modScreens.CurScreen
+        Seed = CInt(RhinoVersion)
     End Sub
 
     ''' <summary>The screen shown when the start had ended.</summary>
@@ -175,8 +177,91 @@ Friend Module TestHost
         Return If(list.ContainsKey(Global.TelneDex.modScreens.CurScreen), list(Global.TelneDex.modScreens.CurScreen), Nothing)
     End Function
 
+    ''' <summary>The screen frmMain shows now, as the screen class the test expects.</summary>
+    Public Function Shown(Of T As Control)() As T
+        Dim c As Control = Current()
+        Assert.True(TypeOf c Is T, "shown: " & c.GetType().Name & ", CurScreen " & Global.TelneDex.modScreens.CurScreen.ToString() & ", messages: " & String.Join(" | ", Messages))
+        Return DirectCast(c, T)
+    End Function
+
     ''' <summary>The current screen and the messages shown so far, for assertion texts.</summary>
     Public Function Said() As String
         Return Global.TelneDex.modScreens.CurScreen.ToString & ": " & String.Join(" | ", Messages)
     End Function
+
+    ''' <summary>A setting of the machine's motor Motor (its MotorSettings row).</summary>
+    Public Function MotorValue(Motor As Integer, Column As String) As Double
+        Return CDbl(Rows("SELECT " & Column & " FROM MotorSettings WHERE MachineNumber = @p0 AND motor_number = @p1", CInt(RhinoVersion), Motor)(0)(0))
+    End Function
+
+    ''' <summary>The seed machine's model, which every test starts and ends on.</summary>
+    Private Seed As Integer
+    ''' <summary>The model a test made this machine's (UseModel), -1 while it is the seed's.</summary>
+    Private Model As Integer = -1
+
+    ''' <summary>
+    ''' Makes NewModel this machine's model the way the program learns it at its start: the settings
+    ''' row names the model (SystemSettings.MachineNumber) and Load_Defaults reads that model's
+    ''' motors, inputs and outputs. The model's rows are the seed machine's, plus inputs and
+    ''' outputs up to Inputs and Outputs, plus the motors Motors names ("name number, ...").
+    ''' </summary>
+    Public Sub UseModel(NewModel As RV, Optional Inputs As Integer = 0, Optional Outputs As Integer = 0, Optional Motors As String = "")
+        UseSeedModel()
+        Dim m As Integer = CInt(NewModel)
+        Model = m
+        Const MotorCols As String = "motor_name, home_velocity, move_velocity, acceleration, torque_limit, home_torque, min_dim, max_dim, calibration, tool_index, motor_direction, motor_number, Tolerance"
+        Sql("INSERT INTO MotorSettings (" & MotorCols & ", MachineNumber) SELECT " & MotorCols & ", @p0 FROM MotorSettings WHERE MachineNumber = @p1", m, Seed)
+        Sql("INSERT INTO Inputs (InputName, InputNumber, State, MachineNumber) SELECT InputName, InputNumber, State, @p0 FROM Inputs WHERE MachineNumber = @p1", m, Seed)
+        Sql("INSERT INTO Outputs (OutputName, OutputNumber, State, MachineNumber) SELECT OutputName, OutputNumber, State, @p0 FROM Outputs WHERE MachineNumber = @p1", m, Seed)
+        For n As Integer = dvGlobalInputs.Count + 1 To Inputs
+            Sql("INSERT INTO Inputs (InputName, InputNumber, State, MachineNumber) VALUES (@p0, @p1, 0, @p2)", "INPUT " & n, n, m)
+        Next
+        For n As Integer = dvGlobalOutputs.Count + 1 To Outputs
+            Sql("INSERT INTO Outputs (OutputName, OutputNumber, State, MachineNumber) VALUES (@p0, @p1, 0, @p2)", "OUTPUT " & n, n, m)
+        Next
+        For Each motor As String In Motors.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim nameAndNumber() As String = motor.Trim.Split(" "c)
+            Sql("INSERT INTO MotorSettings (" & MotorCols & ", MachineNumber) VALUES (@p0, 10, 20, 20, 200, 40, 0, 100, 1, 0, 1, @p1, 0.005, @p2)", nameAndNumber(0), CInt(nameAndNumber(1)), m)
+        Next
+        Sql("UPDATE SystemSettings SET MachineNumber = @p0 WHERE MachineNumber = @p1", m, Seed)
+        PID_TPS.Load_Defaults()
+        Assert.Equal(NewModel, RhinoVersion)
+    End Sub
+
+    ''' <summary>
+    ''' Makes the seed machine's model this machine's again: its settings row back, the other
+    ''' model's rows gone, and the globals as the start leaves them for the seed machine.
+    ''' </summary>
+    Public Sub UseSeedModel()
+        If Model = -1 Then Return
+        Sql("UPDATE SystemSettings SET MachineNumber = @p0 WHERE MachineNumber = @p1", Seed, Model)
+        For Each table As String In {"MotorSettings", "Inputs", "Outputs"}
+            Sql("DELETE FROM " & table & " WHERE MachineNumber = @p0", Model)
+        Next
+        Model = -1
+        ' Load_Defaults sets the motors and points this machine has; the others go back to "none".
+        mPusher2 = -1 : mStroke2 = -1 : SAW_MOTOR2 = -1 : mBackX = -1 : mBackY = -1 : mBackZ = -1 : DRILL_BACK = -1
+        mRoller1 = -1 : mRoller2 = -1 : mRoller3 = -1 : mRoller4 = -1
+        Array.Clear(INPUT_NAME, 0, INPUT_NAME.Length)
+        Array.Clear(OUTPUT_NAME, 0, OUTPUT_NAME.Length)
+        PID_TPS.Load_Defaults()
+    End Sub
+
+    ''' <summary>
+    ''' Makes this machine one that uses its robot, read as at the start: a carousel motor among its
+    ''' motors and UseRobot in its settings row, then Load_Defaults. UseNoRobot takes them away again.
+    ''' </summary>
+    Public Sub UseRobot()
+        Sql("INSERT INTO MotorSettings (motor_name, motor_number, min_dim, max_dim, MachineNumber) VALUES ('carousel', 20, 0, 360, @p0)", CInt(RhinoVersion))
+        Sql("UPDATE SystemSettings SET UseRobot = 1 WHERE MachineNumber = @p0", CInt(RhinoVersion))
+        PID_TPS.Load_Defaults()
+    End Sub
+
+    ''' <summary>Makes this machine one without its robot again: UseRobot's carousel motor and setting gone, read as at the start.</summary>
+    Public Sub UseNoRobot()
+        Sql("DELETE FROM MotorSettings WHERE motor_name = 'carousel'")
+        Sql("UPDATE SystemSettings SET UseRobot = 0 WHERE MachineNumber = @p0", CInt(RhinoVersion))
+        mCarousel = -1
+        PID_TPS.Load_Defaults()
+    End Sub
 End Module
