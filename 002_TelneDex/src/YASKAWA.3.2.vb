@@ -176,14 +176,14 @@ Partial Public Class YASKAWA
                 'needs to wait for motor A to complete move before triggering Axis B
                 If RhinoVersion = RV.v214 Or RhinoVersion = RV.v645 Then
                     ' A is triggered before B. For the stroke pair on these versions B waits
-                    ' MiterFeed / MiterOffsetDelay + 0.001. For example, MiterFeed 2 and delay 4
-                    ' gives Wait(0.501).
+                    ' MiterOffsetDelay / MiterFeed + 0.001. For example, delay 4 and MiterFeed 2
+                    ' gives Wait(2.001).
                     If skip_miter_offset_wait = False Then
                         If motorA = mStroke And motorB = mStroke2 Then
                             ' A MiterFeed below 1 is overwritten with 2 in the shared value, so
                             ' later moves also see 2.
                             If MiterFeed < 1 Then MiterFeed = 2
-                            Wait(MiterFeed / MiterOffsetDelay + 0.001)
+                            Wait(MiterOffsetDelay / MiterFeed + 0.001)
                         End If
                     End If
                 End If

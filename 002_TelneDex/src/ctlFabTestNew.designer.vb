@@ -248,7 +248,7 @@ Partial Class ctlFabTestNew
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(1029, 33)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Load Tools"
+        Me.Label1.Text = "FAB TEST"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Panel1.BackColor = System.Drawing.Color.Gray
         Me.Panel1.Controls.Add(Me.Label1)
@@ -1010,8 +1010,7 @@ Partial Class ctlFabTestNew
         pnlControls.Controls.Add(Me.btnCutTest)
         pnlControls.Controls.Add(Me.chkOil)
         pnlControls.Controls.Add(Me.Label2)
-        Me.Controls.Add(pnlControls)
-        pnlControls.SendToBack()
+        Me.TableLayoutPanel4.Controls.Add(pnlControls, 0, 1)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -939,8 +939,8 @@ Partial Class ctlHomeMultiThreading9700
         pnlControls.Controls.Add(Me.lblGripperStatus)
         pnlControls.Controls.Add(Me.PicGripper)
         pnlControls.Controls.Add(Me.Label10)
-        Me.Controls.Add(pnlControls)
-        pnlControls.SendToBack()
+        Me.TableLayoutPanel3.Controls.Add(pnlControls, 0, 1)
+        Me.TableLayoutPanel3.SetColumnSpan(pnlControls, 2)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -322,7 +322,7 @@ Partial Class ctlIOTesting
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
-        Me.TableLayoutPanel3.Controls.Add(Me.btnINPUT16, 0, 7)
+        Me.TableLayoutPanel3.Controls.Add(Me.btnINPUT16, 1, 7)
         Me.TableLayoutPanel3.Controls.Add(Me.btnINPUT15, 1, 6)
         Me.TableLayoutPanel3.Controls.Add(Me.btnINPUT7, 0, 6)
         Me.TableLayoutPanel3.Controls.Add(Me.btnINPUT14, 1, 5)
@@ -919,7 +919,10 @@ Partial Class ctlIOTesting
         Me.TableLayoutPanel5.Controls.Add(Me.txtBottomDrill, 5, 0)
         Me.TableLayoutPanel5.Controls.Add(Me.btnBottomDrill, 4, 0)
         Me.TableLayoutPanel5.Controls.Add(Me.txtTopDrill, 1, 0)
-        Me.TableLayoutPanel5.Controls.Add(Me.txtMiterRPM, 9, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.tlpMiter, 8, 0)
+        Me.TableLayoutPanel5.SetColumnSpan(Me.tlpMiter, 2)
+        Me.TableLayoutPanel5.Controls.Add(Me.tlpBevel, 10, 0)
+        Me.TableLayoutPanel5.SetColumnSpan(Me.tlpBevel, 2)
         Me.TableLayoutPanel5.Controls.Add(Me.lblTopRPM, 1, 1)
         Me.TableLayoutPanel5.Controls.Add(Me.lblFrontRPM, 3, 1)
         Me.TableLayoutPanel5.Controls.Add(Me.lblBottomRPM, 5, 1)
@@ -1009,7 +1012,6 @@ Partial Class ctlIOTesting
         Me.txtMiterRPM.TabIndex = 56
         Me.txtMiterRPM.Text = "0"
         Me.txtMiterRPM.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.txtMiterRPM.Visible = False
         Me.lblTopRPM.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.lblTopRPM.AutoSize = True
         Me.lblTopRPM.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1156,23 +1158,24 @@ Partial Class ctlIOTesting
         Me.Panel10.ResumeLayout(False)
         Me.Panel10.PerformLayout()
         Me.tlpBevel.Name = "tlpBevel"
+        Me.tlpBevel.ColumnCount = 2
+        Me.tlpBevel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tlpBevel.Visible = False
+        Me.tlpBevel.Controls.Add(Me.btnBevelRPM, 0, 0)
+        Me.tlpBevel.Controls.Add(Me.txtBevelRPM, 1, 0)
         Me.txtBevelRPM.Name = "txtBevelRPM"
         Me.btnBevelRPM.Name = "btnBevelRPM"
         Me.btnBevelRPM.Text = "BEVEL RPM"
-        Me.btnBevelRPM.Size = New System.Drawing.Size(120, 40)
+        Me.btnBevelRPM.Size = New System.Drawing.Size(93, 39)
         Me.tlpMiter.Name = "tlpMiter"
+        Me.tlpMiter.ColumnCount = 2
+        Me.tlpMiter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tlpMiter.Visible = False
+        Me.tlpMiter.Controls.Add(Me.btnMiterRPM, 0, 0)
+        Me.tlpMiter.Controls.Add(Me.txtMiterRPM, 1, 0)
         Me.btnMiterRPM.Name = "btnMiterRPM"
         Me.btnMiterRPM.Text = "MITER RPM"
-        Me.btnMiterRPM.Size = New System.Drawing.Size(120, 40)
-        'Controls without a place in the layout above are listed in this panel.
-        Dim pnlControls As New System.Windows.Forms.FlowLayoutPanel()
-        pnlControls.Dock = System.Windows.Forms.DockStyle.Fill
-        pnlControls.AutoScroll = True
-        pnlControls.Controls.Add(Me.txtBevelRPM)
-        pnlControls.Controls.Add(Me.btnBevelRPM)
-        pnlControls.Controls.Add(Me.btnMiterRPM)
-        Me.Controls.Add(pnlControls)
-        pnlControls.SendToBack()
+        Me.btnMiterRPM.Size = New System.Drawing.Size(93, 39)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -241,6 +241,7 @@ Partial Class ctlJogAxis
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 53.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 47.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel3, 1, 0)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(4, 193)
         Me.TableLayoutPanel1.Margin = New System.Windows.Forms.Padding(4)
@@ -313,6 +314,7 @@ Partial Class ctlJogAxis
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 75.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 25.0!))
         Me.TableLayoutPanel3.Controls.Add(Me.TableLayoutPanel5, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.TableLayoutPanel12, 1, 0)
         Me.TableLayoutPanel3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel3.Location = New System.Drawing.Point(4, 4)
         Me.TableLayoutPanel3.Margin = New System.Windows.Forms.Padding(13, 12, 13, 12)
@@ -1006,14 +1008,11 @@ Partial Class ctlJogAxis
         pnlControls.Controls.Add(Me.PictureBox2)
         pnlControls.Controls.Add(Me.Label5)
         pnlControls.Controls.Add(Me.Label13)
-        pnlControls.Controls.Add(Me.TableLayoutPanel3)
         pnlControls.Controls.Add(Me.PictureBox1)
         pnlControls.Controls.Add(Me.Label6)
         pnlControls.Controls.Add(Me.Label8)
-        pnlControls.Controls.Add(Me.TableLayoutPanel12)
         pnlControls.Controls.Add(Me.Label2)
-        Me.Controls.Add(pnlControls)
-        pnlControls.SendToBack()
+        Me.TableLayoutPanel7.Controls.Add(pnlControls, 0, 0)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

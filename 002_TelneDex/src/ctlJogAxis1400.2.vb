@@ -25,4 +25,13 @@ L0:
         Resume
     End Sub
 
+    ''' <summary>
+    ''' HOME DRILLS and HOME SAW disable the screen while their axes home: the position timer
+    ''' rests meanwhile, as during its own tick, so that each stop check of the homing (SMStop)
+    ''' finds it off and does not restart it.
+    ''' </summary>
+    Private Sub ctlJogAxis1400_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        tmrJog.Enabled = Enabled
+    End Sub
+
 End Class

@@ -368,7 +368,10 @@ Err_Handler:
         Wait(EXTRA)
         ' The pusher is homed without the origin-reset flag, so chkReSetOrigins has no effect on
         ' it.
+        ' The position timer rests while the pusher homes, as during its own tick.
+        tmrJog.Enabled = False
         Yas1.SMHome(mPusher)
+        tmrJog.Enabled = True
         If Stop_Button(0) Then
             btnHomePusher.Enabled = True
             My.Forms.frmMain.Cursor = Cursors.Default

@@ -463,7 +463,10 @@ modErr:
         ' Every exit after this point except Halt_ALL_Runs resets the cursor to Default.
         frmMain.Cursor = Cursors.WaitCursor
 
+        ' The position timer rests while the gripper homes, as during its own tick.
+        tmrJog.Enabled = False
         Yas1.SMHome(mGripper, False)
+        tmrJog.Enabled = True
 
         'If Stop Button hit then exit
         If Stop_Button(0) Then

@@ -407,21 +407,30 @@ IgnoreAll:
     ''' swap.
     ''' </summary>
     Private Sub btnHomeSaw1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomeSaw1.Click
+        ' The position timer rests while the axis homes, as during its own tick.
+        tmrJog.Enabled = False
         Yas1.SMHome(mStroke, False)
+        tmrJog.Enabled = True
         If Stop_Button(0) Then
             Me.Enabled = True
         End If
     End Sub
 
     Private Sub btnHomeSaw2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomeSaw2.Click
+        ' The position timer rests while the axis homes, as during its own tick.
+        tmrJog.Enabled = False
         Yas1.SMHome(mStroke2, False)
+        tmrJog.Enabled = True
         If Stop_Button(0) Then
             Me.Enabled = True
         End If
     End Sub
 
     Private Sub btnHomePusher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomePusher.Click
+        ' The position timer rests while the axis homes, as during its own tick.
+        tmrJog.Enabled = False
         Yas1.SMHome(mPusher, False)
+        tmrJog.Enabled = True
         If Stop_Button(0) Then
             Me.Enabled = True
         End If

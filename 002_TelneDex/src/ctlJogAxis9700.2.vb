@@ -22,4 +22,13 @@ ErrHandler:
         Resume
     End Sub
 
+    ''' <summary>
+    ''' The HOME and MOVE buttons disable the screen while their axes run: the position timer
+    ''' rests meanwhile, as during its own tick, so that each stop check of the motion (SMStop)
+    ''' finds it off and does not restart it.
+    ''' </summary>
+    Private Sub ctlJogAxis9700_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        tmrJog.Enabled = Enabled
+    End Sub
+
 End Class

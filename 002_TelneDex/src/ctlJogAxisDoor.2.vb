@@ -334,6 +334,8 @@ errHandler:
         btn.Enabled = False
         Me.Enabled = False
         frmMain.Cursor = Cursors.WaitCursor
+        ' The position timer rests while the axes home, as during its own tick.
+        tmrJog.Enabled = False
         For Each Motor As Integer In Motors
             If Motor <> -1 Then
                 If SystemHalt Then SystemHalt = False
@@ -341,12 +343,14 @@ errHandler:
                 If Stop_Button(0) Then Exit For
             End If
         Next
+        tmrJog.Enabled = True
         Me.Enabled = True
         btn.Enabled = True
         frmMain.Cursor = Cursors.Default
         Exit Sub
 errHandler:
         SafelyDisplayError(Err.Description)
+        tmrJog.Enabled = True
         Me.Enabled = True
         btn.Enabled = True
         frmMain.Cursor = Cursors.Default

@@ -1517,8 +1517,8 @@ Partial Class ctlJogAxisDoor
         pnlControls.Controls.Add(Me.numCarousel)
         pnlControls.Controls.Add(Me.btnHomeCarousel)
         pnlControls.Controls.Add(Me.TableLayoutPanel3)
-        Me.Controls.Add(pnlControls)
-        pnlControls.SendToBack()
+        Me.TabControl1.Controls.Add(Me.TabPage3)
+        Me.TabPage3.Controls.Add(pnlControls)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

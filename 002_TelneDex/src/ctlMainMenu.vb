@@ -25,7 +25,7 @@ Public Class ctlMainMenu
     End Sub
 
     Private Sub btnHomeAxis_Click(sender As System.Object, e As System.EventArgs) Handles btnHomeAxis.Click
-        ShowScreen(ShowScreenTypes.HomeMultithreading, True, False, True)
+        ShowScreen(ShowScreenTypes.HomeAxis, True, False, True)
     End Sub
 
     Private Sub btnSystemSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnSystemSettings.Click

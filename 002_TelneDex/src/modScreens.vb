@@ -459,6 +459,10 @@ Module modScreens
                 ScreenStack.Push(ScreenType)
             End If
             CurScreen = ScreenType
+            ' The Curctl jog globals name the jog screen shown now (YASKAWA.SMStop pauses its timer).
+            CurctlJogAxis = TryCast(ctl, ctlJogAxis) : CurctlJogAxis1400 = TryCast(ctl, ctlJogAxis1400)
+            CurctlJogAxis9700 = TryCast(ctl, ctlJogAxis9700) : CurctlJogAxisDoor = TryCast(ctl, ctlJogAxisDoor)
+            CurctlJogAxis214 = TryCast(ctl, ctlJogAxis214)
             ActiveScreen = ctl.CurScreenProp
 
             If ScreenType = ShowScreenTypes.MainMenu Then

@@ -97,6 +97,22 @@ Public Class CalibrationTests
         Assert.Equal("6.5", cal.txtCutLength.Text)
     End Sub
 
+    ''' <summary>
+    ''' The first press of the top head's LOAD sends the top drill to its tool-loading position and
+    ''' offers PARK; the second parks it and offers LOAD again.
+    ''' </summary>
+    <Fact>
+    Public Sub DrillCalibrationLoadTopMovesTheTopDrillToLoadingAndParkBringsItBack()
+        ShowScreen(ShowScreenTypes.CalibrateDrills, True, False, True)
+        Dim cal As ctlCalibrateDrills = Shown(Of ctlCalibrateDrills)()
+        TestHost.Click(cal.btnLoadTop)
+        Assert.Equal("PARK", cal.btnLoadTop.Text)
+        Assert.Equal(MaxDim(mTX) - 0.125, Yas1.SMPosition(mTX, False), 3)
+        TestHost.Click(cal.btnLoadTop)
+        Assert.Equal("LOAD", cal.btnLoadTop.Text)
+        Assert.Equal(0.125, Yas1.SMPosition(mTX, False), 3)
+    End Sub
+
     <Fact>
     Public Sub ManualDrillCalibrationAddsTheMeasuredErrorToTheToolIndex()
         Dim was As Single = ToolIndex(mFZ)

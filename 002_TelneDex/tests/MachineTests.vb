@@ -10,14 +10,8 @@ Imports TelneDex.modFenveTra
 ''' </summary>
 Public Class MachineTests
     Implements IDisposable
-    ''' <summary>The seed machine's model, which every test starts and ends on.</summary>
-    Private ReadOnly Seed As Integer
-    ''' <summary>The model a test made this machine's (UseModel), -1 while it is the seed's.</summary>
-    Private Model As Integer = -1
-
     Public Sub New()
         TestHost.Start()
-        Seed = CInt(RhinoVersion)
     End Sub
 
     ''' <summary>Each test ends on the main menu of the seed machine, where the program returns after a job.</summary>
@@ -25,59 +19,7 @@ Public Class MachineTests
         TestHost.Answers.Clear()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Application.DoEvents()
-        ' The jog screens set these when they open and nothing clears them; YASKAWA.SMStop pauses
-        ' the timer of whichever is set, and under Mono every such toggle from a screen no longer
-        ' shown (or from a homing thread) piles up wake-ups that can stall the UI thread later.
-        CurctlJogAxis = Nothing : CurctlJogAxis1400 = Nothing : CurctlJogAxis9700 = Nothing : CurctlJogAxisDoor = Nothing : CurctlJogAxis214 = Nothing
         UseSeedModel()
-    End Sub
-
-    ''' <summary>
-    ''' Makes NewModel this machine's model the way the program learns it at its start: the settings
-    ''' row names the model (SystemSettings.MachineNumber) and Load_Defaults reads that model's
-    ''' motors, inputs and outputs. The model's rows are the seed machine's, plus inputs and
-    ''' outputs up to Inputs and Outputs, plus the motors Motors names ("name number, ...").
-    ''' </summary>
-    Private Sub UseModel(NewModel As RV, Optional Inputs As Integer = 0, Optional Outputs As Integer = 0, Optional Motors As String = "")
-        UseSeedModel()
-        Dim m As Integer = CInt(NewModel)
-        Model = m
-        Const MotorCols As String = "motor_name, home_velocity, move_velocity, acceleration, torque_limit, home_torque, min_dim, max_dim, calibration, tool_index, motor_direction, motor_number, Tolerance"
-        modDbsUtils.ExecuteSQL("INSERT INTO MotorSettings (" & MotorCols & ", MachineNumber) SELECT " & MotorCols & ", " & m & " FROM MotorSettings WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
-        modDbsUtils.ExecuteSQL("INSERT INTO Inputs (InputName, InputNumber, State, MachineNumber) SELECT InputName, InputNumber, State, " & m & " FROM Inputs WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
-        modDbsUtils.ExecuteSQL("INSERT INTO Outputs (OutputName, OutputNumber, State, MachineNumber) SELECT OutputName, OutputNumber, State, " & m & " FROM Outputs WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
-        For n As Integer = dvGlobalInputs.Count + 1 To Inputs
-            modDbsUtils.ExecuteSQL("INSERT INTO Inputs (InputName, InputNumber, State, MachineNumber) VALUES ('INPUT " & n & "', " & n & ", 0, " & m & ")", modDbsUtils.DataDB)
-        Next
-        For n As Integer = dvGlobalOutputs.Count + 1 To Outputs
-            modDbsUtils.ExecuteSQL("INSERT INTO Outputs (OutputName, OutputNumber, State, MachineNumber) VALUES ('OUTPUT " & n & "', " & n & ", 0, " & m & ")", modDbsUtils.DataDB)
-        Next
-        For Each motor As String In Motors.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
-            Dim nameAndNumber() As String = motor.Trim.Split(" "c)
-            modDbsUtils.ExecuteSQL("INSERT INTO MotorSettings (" & MotorCols & ", MachineNumber) VALUES ('" & nameAndNumber(0) & "', 10, 20, 20, 200, 40, 0, 100, 1, 0, 1, " & nameAndNumber(1) & ", 0.005, " & m & ")", modDbsUtils.DataDB)
-        Next
-        modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET MachineNumber = " & m & " WHERE MachineNumber = " & Seed, modDbsUtils.DataDB)
-        PID_TPS.Load_Defaults()
-        Assert.Equal(NewModel, RhinoVersion)
-    End Sub
-
-    ''' <summary>
-    ''' Makes the seed machine's model this machine's again: its settings row back, the other
-    ''' model's rows gone, and the globals as the start leaves them for the seed machine.
-    ''' </summary>
-    Private Sub UseSeedModel()
-        If Model = -1 Then Return
-        modDbsUtils.ExecuteSQL("UPDATE SystemSettings SET MachineNumber = " & Seed & " WHERE MachineNumber = " & Model, modDbsUtils.DataDB)
-        For Each table As String In {"MotorSettings", "Inputs", "Outputs"}
-            modDbsUtils.ExecuteSQL("DELETE FROM " & table & " WHERE MachineNumber = " & Model, modDbsUtils.DataDB)
-        Next
-        Model = -1
-        ' Load_Defaults sets the motors and points this machine has; the others go back to "none".
-        mPusher2 = -1 : mStroke2 = -1 : SAW_MOTOR2 = -1 : mBackX = -1 : mBackY = -1 : mBackZ = -1 : DRILL_BACK = -1
-        mRoller1 = -1 : mRoller2 = -1 : mRoller3 = -1 : mRoller4 = -1
-        Array.Clear(INPUT_NAME, 0, INPUT_NAME.Length)
-        Array.Clear(OUTPUT_NAME, 0, OUTPUT_NAME.Length)
-        PID_TPS.Load_Defaults()
     End Sub
 
     ''' <summary>Opens the screen of the machine setup menu's button Name, as the operator does.</summary>
@@ -96,12 +38,6 @@ Public Class MachineTests
         End While
     End Sub
 
-    Private Shared Function MotorValue(Motor As Integer, Column As String) As Double
-        Dim dv As DataView = modDbsUtils.GetDataView("SELECT " & Column & " FROM MotorSettings WHERE MachineNumber = " &
-                                                     CInt(RhinoVersion) & " AND motor_number = " & Motor, modDbsUtils.DataDB, "", False)
-        Return CDbl(dv(0)(0))
-    End Function
-
     Private Shared Sub PressKey(k As Keys)
         Dim onKeyDown As MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
         onKeyDown.Invoke(TestHost.MainForm(), New Object() {New KeyEventArgs(k)})
@@ -112,11 +48,15 @@ Public Class MachineTests
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
     End Function
 
-    ''' <summary>The screen frmMain shows now, as the screen class the test expects.</summary>
-    Private Shared Function Shown(Of T As Control)() As T
-        Dim c As Control = TestHost.Current()
-        Assert.True(TypeOf c Is T, "shown: " & c.GetType().Name & ", CurScreen " & CurScreen.ToString() & ", messages: " & String.Join(" | ", TestHost.Messages))
-        Return DirectCast(c, T)
+    ''' <summary>The control an operator's press at the middle of c reaches on the screen shown.</summary>
+    Private Shared Function Pressed(c As Control) As Control
+        Dim p As Drawing.Point = c.PointToScreen(New Drawing.Point(c.Width \ 2, c.Height \ 2))
+        Dim at As Control = TestHost.MainForm()
+        Do
+            Dim inner As Control = at.GetChildAtPoint(at.PointToClient(p), GetChildAtPointSkip.Invisible)
+            If inner Is Nothing Then Return at
+            at = inner
+        Loop
     End Function
 
     <Fact>
@@ -156,6 +96,12 @@ Public Class MachineTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' JOG AXIS: on the seed plate saw (v145) the pusher and miter MOVE buttons take their axes to
+    ''' the keyed positions and HOME PUSHER homes the pusher, while the drill heads are locked and
+    ''' HOME DRILLS is not offered; on a drilling model (v1100) the drill MOVE buttons move the
+    ''' drills and HOME DRILLS homes them, each left just off its home.
+    ''' </summary>
     <Fact>
     Public Sub JogMovesThePusherMiterAndDrillsToTheKeyedPositionsAndHomesThem()
         ShowScreen(ShowScreenTypes.JogAxis, True, False, True)
@@ -166,15 +112,22 @@ Public Class MachineTests
         TestHost.AnswerKeypad("60")
         TestHost.ClickAndAnswer(jog.btnAngleMove)
         Assert.Equal(60.0, Yas1.YasReadPosition(mMiter), 2)
+        TestHost.Click(jog.btnHomePusher)
+        Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
+        Assert.False(jog.TableLayoutPanel2.Enabled)
+        Assert.False(jog.btnHomeDrills.Visible)
+
+        UseModel(RV.v1100)
+        jog = FromSetupMenu(Of ctlJogAxis)("btnJogAxis")
         For Each m In {Tuple.Create(jog.btnTopXmove, mTX), Tuple.Create(jog.btnFntZmove, mFZ), Tuple.Create(jog.btnBtmYmove, mBY)}
             TestHost.AnswerKeypad("2.25")
             TestHost.ClickAndAnswer(m.Item1)
             Assert.Equal(2.25, Yas1.YasReadPosition(m.Item2), 2)
         Next
-        TestHost.Click(jog.btnHomePusher)
-        Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "pusher at " & Yas1.YasReadPosition(mPusher))
-        ' This plate saw (v145) offers no HOME DRILLS (drilling models do).
-        Assert.False(jog.btnHomeDrills.Visible)
+        TestHost.Click(jog.btnHomeDrills)
+        For Each m In {mTX, mFZ, mBY}
+            Assert.Equal(MinDim(m) + 0.125, Yas1.YasReadPosition(m), 2)
+        Next
     End Sub
 
     <Fact>
@@ -313,8 +266,8 @@ Public Class MachineTests
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
         Dim home As ctlHomeMultiThreading = Shown(Of ctlHomeMultiThreading)()
-        ' One axis after another on the program's controller (the threaded homing needs the
-        ' per-axis controllers, which the start does not make).
+        ' One axis after another on the program's controller (the threaded homing is the 9700's
+        ' in HomeScreenOfEachModelHomesTheChosenAxes).
         home.tsMultithreading.Checked = False
         ' Only the pusher is homed (the toggles of the other groups off), to keep the test short.
         For Each ts In {home.tsTopOn, home.tsFrontOn, home.tsBottomOn, home.tsBackOn, home.tsSawOn, home.tsBevelOn}
@@ -428,8 +381,9 @@ Public Class MachineTests
         modDbsUtils.ExecuteSQL("INSERT INTO DrillLib (DRILLNAME, DRILLTYPE, DRILLDIA, DRILLLEN, DRILLFEED, DRILLRPM, STEPFEED, STEPRPM, COLLET) VALUES ('TEST DRILL', 'DRILL', 0.25, 3, 10, 8000, 0, 0, 'ER16')", modDbsUtils.DataDB)
         PID_TPS.OpenGlobalDrillLibrary()
         Try
-            ShowScreen(ShowScreenTypes.FabTestNew, True, False, True)
-            Dim ft As ctlFabTestNew = Shown(Of ctlFabTestNew)()
+            Dim ft As ctlFabTestNew = FromSetupMenu(Of ctlFabTestNew)("btnFABTest")
+            Application.DoEvents()
+            Assert.Same(ft.btnSelectPart, Pressed(ft.btnSelectPart))
             ft.cboToolTop.SelectedItem = "TEST DRILL"
             Assert.Equal("0.25", ft.txtDIATOP.Text)
             Assert.Equal("8000", ft.txtRPMTop.Text)
@@ -554,8 +508,46 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' HOME DRILLS on the 9700's jog screen homes every drill axis of the machine, Z before X and
+    ''' Y, each left just off its home; the screen's position timer rests while they home (each
+    ''' stop check would otherwise restart it, and under Mono each restart wakes the message loop
+    ''' through a socket that fills until the screen hangs) and runs again afterwards.
+    ''' </summary>
+    <Fact>
+    Public Sub JogScreenOf9700HomesTheDrillsWithItsPositionTimerAtRest()
+        UseModel(RV.v9700)
+        Dim jog As ctlJogAxis9700 = FromSetupMenu(Of ctlJogAxis9700)("btnJogAxis")
+        For Each m In {mTX, mTZ, mBX, mBZ}
+            Yas1.SMMove(0.5, m)
+        Next
+        HomedMotors.bHomedTopX = False : HomedMotors.bHomedTopY = False : HomedMotors.bHomedTopZ = False
+        HomedMotors.bHomedBottomX = False : HomedMotors.bHomedBottomY = False : HomedMotors.bHomedBottomZ = False
+        HomedMotors.bHomedFrontX = False : HomedMotors.bHomedFrontY = False
+        Dim timerRan As String = ""
+        Dim watch As New Timer With {.Interval = 20}
+        AddHandler watch.Tick, Sub()
+                                   If timerRan = "" AndAlso jog.tmrJog.Enabled Then timerRan = "screen enabled " & jog.Enabled
+                               End Sub
+        Assert.True(jog.tmrJog.Enabled)
+        watch.Start()
+        ' The watch stops as the homing ends (no events run between), before the timer runs again.
+        jog.btnHomeDrills.PerformClick()
+        watch.Stop()
+        Assert.True(timerRan = "", "the position timer ran while the drills homed: " & timerRan)
+        Assert.True(jog.tmrJog.Enabled)
+        Assert.True(jog.Enabled)
+        Assert.True(HomedMotors.bHomedTopZ AndAlso HomedMotors.bHomedTopX AndAlso HomedMotors.bHomedTopY, "top")
+        Assert.True(HomedMotors.bHomedBottomZ AndAlso HomedMotors.bHomedBottomX AndAlso HomedMotors.bHomedBottomY, "bottom")
+        Assert.True(HomedMotors.bHomedFrontX AndAlso HomedMotors.bHomedFrontY, "front")
+        Assert.Equal(MinDim(mTX) + 0.125, Yas1.YasReadPosition(mTX), 2)
+        Assert.Equal(MinDim(mTZ) + 0.125, Yas1.YasReadPosition(mTZ), 2)
+        Assert.Equal(MinDim(mBZ) + 0.525, Yas1.YasReadPosition(mBZ), 2)
+    End Sub
+
+    ''' <summary>
     ''' HOME AXIS opens each model's homing screen: the 1400's HOME homes the chosen pusher (one axis
-    ''' after another); the 9700's HOME starts its homing thread and returns to the main menu.
+    ''' after another); the 9700's HOME homes the chosen pusher group on its own thread (with the
+    ''' pusher's own controller object), marks it complete and returns to the main menu.
     ''' </summary>
     <Fact>
     Public Sub HomeScreenOfEachModelHomesTheChosenAxes()
@@ -572,20 +564,23 @@ Public Class MachineTests
         Assert.True(Yas1.YasReadPosition(mPusher) < MinDim(mPusher) + 1 + Backup, "1400: pusher at " & Yas1.YasReadPosition(mPusher))
 
         UseModel(RV.v9700)
+        Yas1.SMMove(50, mPusher)
+        HomedMotors.bHomedPusher = False
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
         Dim h9700 As ctlHomeMultiThreading9700 = Shown(Of ctlHomeMultiThreading9700)()
-        ' No axis group chosen: HOME clears the statuses, runs the homing thread, which has
-        ' nothing to home, and returns to the main menu. (The axis threads themselves can hang
-        ' after other tests in this class; see the report.)
-        For Each ts In {h9700.tsTopOn, h9700.tsPusherOn, h9700.tsBottomOn, h9700.tsBackOn, h9700.tsSawOn, h9700.tsBevelOn, h9700.tsRollerOn}
+        ' Only the pusher group is chosen, to keep the test short.
+        For Each ts In {h9700.tsTopOn, h9700.tsBottomOn, h9700.tsBackOn, h9700.tsSawOn, h9700.tsBevelOn, h9700.tsRollerOn}
             ts.Checked = False
         Next
-        aHomeStatus(mPusher) = "Complete"
+        h9700.tsPusherOn.Checked = True
         TestHost.Click(h9700.btnHome)
-        WaitFor(Function() CurScreen = ShowScreenTypes.MainMenu, 10)
+        WaitFor(Function() CurScreen = ShowScreenTypes.MainMenu, 20)
         Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
-        Assert.Equal("", aHomeStatus(mPusher))
+        Assert.Equal("Complete", aHomeStatus(mPusher))
+        Assert.True(HomedMotors.bHomedPusher, "the pusher thread did not home the pusher")
+        ' Homing ends with the pusher moved off its home to the backup position.
+        Assert.Equal(CDbl(Backup), Yas1.YasReadPosition(mPusher), 2)
 
         Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
     End Sub
@@ -703,7 +698,9 @@ Public Class MachineTests
 
     ''' <summary>
     ''' On a two-saw machine (214) CUT TEST opens the dual cut test, and START with SAW 1 chosen
-    ''' strokes saw 1 through to its maximum and back to the retract height.
+    ''' strokes saw 1 through to its maximum and back; releasing the clamps then moves the saw
+    ''' strokes up to 0.125. Saw 2's stroke is driven by no Sigma 5 controller, so that move ends
+    ''' with the retry question, which the operator declines.
     ''' </summary>
     <Fact>
     Public Sub DualCutTestOnATwoSawMachineCutsWithTheChosenSaw()
@@ -718,15 +715,86 @@ Public Class MachineTests
                                                      f.txtDepth.Text = "3"
                                                      f.txtFeed.Text = "5"
                                                      f.cboCutType.Text = "SAW 1"
-                                                     ' Opening the clamps afterwards moves both saws up, and saw 2's stroke is no
-                                                     ' axis the Sigma 5 controllers drive: the clamps stay on.
-                                                     f.chkKeepClampsOn.Checked = True
+                                                     f.chkKeepClampsOn.Checked = False
+                                                     TestHost.AnswerNo = 1
                                                      watch.Start()
                                                      f.btnStart.PerformClick()
                                                      watch.Stop()
                                                  End Sub)
-        TestHost.ClickAndAnswer(menu.btnCutTest)
+        Try
+            TestHost.ClickAndAnswer(menu.btnCutTest)
+        Finally
+            ' Declining the retry leaves the stop raised, as it does for the operator.
+            Stop_Button(0) = False
+        End Try
         Assert.Equal(MaxDim(mStroke) - 0.06, deepest, 2)
-        Assert.Equal(0.65, Yas1.YasReadPosition(mStroke), 2)
+        Assert.Equal(0.125, Yas1.YasReadPosition(mStroke), 2)
+    End Sub
+
+    ''' <summary>
+    ''' The seed plate saw's (v145) jog screen shows what its model case turns on: the saw picture,
+    ''' the angle jog, its velocity, the stroke jog and HOME MITER are each on screen, with no other
+    ''' control over them, as an operator sees them; HOME MITER, answered NO (stroke and angle),
+    ''' homes the stroke and the miter.
+    ''' </summary>
+    <Fact>
+    Public Sub JogScreenOf145ShowsTheSawAndStrokeJogsAndHomesTheSaw()
+        Dim jog As ctlJogAxis = FromSetupMenu(Of ctlJogAxis)("btnJogAxis")
+        For Each c As Control In New Control() {jog.picSaw, jog.btnAngleNeg, jog.btnAnglePos, jog.btnAngleMove, jog.btnVelocity,
+                                                jog.btnStrokeNeg, jog.btnStrokePos, jog.btnStrokeMove, jog.btnHomeSaw}
+            Assert.Same(c, Pressed(c))
+        Next
+        Yas1.SMMove(5, mStroke)
+        Yas1.SMMove(30, mMiter)
+        TestHost.AnswerNo = 1
+        TestHost.Click(jog.btnHomeSaw)
+        Assert.True(jog.btnHomeSaw.Enabled)
+        ' Both homed and parked: the stroke at its park position, the miter square (90).
+        Assert.Equal(0.125, Yas1.YasReadPosition(mStroke), 2)
+        Assert.Equal(90.0, Yas1.YasReadPosition(mMiter), 2)
+    End Sub
+
+    ''' <summary>
+    ''' On a Sigma 7 the I-O testing screen offers the miter saw's RPM test (not the bevel saw's) where
+    ''' the operator can press it; pressing it starts the saw's jog at the keyed RPM (the button turns green).
+    ''' </summary>
+    <Fact>
+    Public Sub IOTestingOfASigma7OffersTheMiterSawRpmTestWhereTheOperatorCanPressIt()
+        UseModel(RV.v145_Sigma7)
+        Dim io As ctlIOTesting = FromSetupMenu(Of ctlIOTesting)("btnIOTesting")
+        Application.DoEvents()
+        Assert.Same(io.btnMiterRPM, Pressed(io.btnMiterRPM))
+        Assert.False(io.btnBevelRPM.Visible)
+        io.txtMiterRPM.Text = "3000"
+        TestHost.Click(io.btnMiterRPM)
+        Assert.Equal(Drawing.Color.Green, io.btnMiterRPM.BackColor)
+    End Sub
+
+    ''' <summary>
+    ''' HOME AXIS on the door machine opens its own homing screen, and HOME homes on threads the
+    ''' drill heads (plunge axes, then X with the pusher, then Y), backs the pusher off to the
+    ''' backup position and returns to the main menu. The rollers are switched off, as on this
+    ''' Sigma 5 machine no controller drives them (each would only report "MOTOR NOT ACTIVE").
+    ''' </summary>
+    <Fact>
+    Public Sub DoorHomeScreenHomesTheDrillsAndThePusherAndReturnsToTheMainMenu()
+        Dim before As Integer = TestHost.Messages.Count
+        UseModel(RV.vDoorMachine, Motors:="roller1 21, roller2 22, roller3 23, roller4 24")
+        Yas1.SMMove(50, mPusher)
+        Yas1.SMMove(2.5, mTX)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
+        Dim home As ctlHomeMultithreadingDoor = Shown(Of ctlHomeMultithreadingDoor)()
+        Assert.True(home.tsMultithreading.Checked)
+        home.tsRollerOn.Checked = False
+        TestHost.Click(home.btnHome)
+        WaitFor(Function() CurScreen = ShowScreenTypes.MainMenu, 20)
+        Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+        For Each m In {mTZ, mBZ, mTX, mBX, mTY, mBY, mPusher}
+            Assert.Equal("Complete", aHomeStatus(m))
+        Next
+        Assert.Equal(MinDim(mTX) + 0.125, Yas1.YasReadPosition(mTX), 2)
+        Assert.Equal(CDbl(Backup), Yas1.YasReadPosition(mPusher), 2)
+        Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
     End Sub
 End Class

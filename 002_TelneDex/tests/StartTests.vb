@@ -47,7 +47,7 @@ Public Class StartTests
         Dim expected As New Dictionary(Of Button, ShowScreenTypes) From {
             {menu.btnFabJob, ShowScreenTypes.Fab1Job}, {menu.btnManual, ShowScreenTypes.Manual},
             {menu.btnDatabases, ShowScreenTypes.Databases}, {menu.btnMachineSetup, ShowScreenTypes.MachineSetupMenu},
-            {menu.btnCalibration, ShowScreenTypes.CalibrationMenu}, {menu.btnHomeAxis, ShowScreenTypes.HomeMultithreading},
+            {menu.btnCalibration, ShowScreenTypes.CalibrationMenu}, {menu.btnHomeAxis, ShowScreenTypes.HomeAxis},
             {menu.btnSystemSettings, ShowScreenTypes.SystemSettings}, {menu.btnSecurity, ShowScreenTypes.Security},
             {menu.btnReports, ShowScreenTypes.Reports}}
         For Each kv In expected
