@@ -1407,7 +1407,7 @@ Partial Class ctlJogAxis1400
         Me.Button2.Text = "BUTTON2"
         Me.Button2.Size = New System.Drawing.Size(120, 40)
         Me.Label3.Name = "Label3"
-        Me.Label3.Text = "LABEL3"
+        Me.Label3.Text = "Y"
         Me.Label3.AutoSize = True
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "LABEL4"
