@@ -69,8 +69,7 @@ Public Class FabTests
 
         ' The main menu's FAB JOB button makes this call.
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Assert.True(TypeOf Shown() Is ctlFab1JobSelect, Said())
-        Dim js As ctlFab1JobSelect = Shown()
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Assert.Equal("TEST", js.cboMergeProfiles.Text)
         AnswerDialog("Open", sFile)
         TestHost.Click(js.btnMergeList)
@@ -92,13 +91,11 @@ Public Class FabTests
         jobs.Row = r
         TestHost.Click(js.btnSelectList)
         Assert.Equal(lOrder, FabRun.OrderID)
-        Assert.True(TypeOf Shown() Is ctlFab2Cutlist, Said())
-        Dim cl As ctlFab2Cutlist = Shown()
+        Dim cl As ctlFab2Cutlist = Shown(Of ctlFab2Cutlist)()
 
         ' FAB LIST -> select part lists PARTA/WHITE/A with its three pieces; SELECT opens load tools.
         TestHost.Click(cl.btnFabList)
-        Assert.True(TypeOf Shown() Is ctlFab3SelectPart, Said())
-        Dim sp As ctlFab3SelectPart = Shown()
+        Dim sp As ctlFab3SelectPart = Shown(Of ctlFab3SelectPart)()
         Assert.Equal(2, sp.fg1.Rows.Count)
         Assert.Equal("PARTA", sp.fg1(1, "NAME").ToString)
         Assert.Equal(3, CInt(sp.fg1(1, "TotalQuantity")))
@@ -106,20 +103,17 @@ Public Class FabTests
         Assert.Equal("PARTA", FabRun.PartName)
         Assert.Equal("WHITE", FabRun.Finish)
         Assert.Equal("A", FabRun.Batch)
-        Assert.True(TypeOf Shown() Is ctlFab4LoadToolsNew, Said())
-        Dim lt As ctlFab4LoadToolsNew = Shown()
+        Dim lt As ctlFab4LoadToolsNew = Shown(Of ctlFab4LoadToolsNew)()
 
         ' NEXT optimises the part into stock and shows the pull list.
         TestHost.Click(lt.btnNext)
-        Assert.True(TypeOf Shown() Is ctlFab5PullList, Said())
-        Dim pl As ctlFab5PullList = Shown()
+        Dim pl As ctlFab5PullList = Shown(Of ctlFab5PullList)()
         Dim dvPatterns As DataView = modDbsUtils.GetDataView("SELECT * FROM Patterns", modDbsUtils.DataDB, "", True)
         Assert.True(dvPatterns.Count > 0, "no patterns: " & Said())
 
         ' NEXT opens the fab job; START runs the patterns and marks the cuts done.
         TestHost.Click(pl.btnNext)
-        Assert.True(TypeOf Shown() Is ctlFab6FabJob, Said())
-        Dim fj As ctlFab6FabJob = Shown()
+        Dim fj As ctlFab6FabJob = Shown(Of ctlFab6FabJob)()
         ' The operator switches the saw readings on: the miter angle shows with the pusher position.
         fj.tsSawInfo.Checked = True
         Assert.True(fj.txtAngle.Visible)
@@ -154,7 +148,7 @@ Public Class FabTests
             modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (" & lOrders.Last & ", '" & sName & "', 'PARTD', 'WHITE', 1, 0, 20, 'A')", modDbsUtils.DataDB)
         Next
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown()
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
         ' CANCEL ORDER is offered only to some makers (see LoadOrders); this one has DELETE ALL.
         Assert.False(js.btnCancelOrder.Visible)
@@ -176,7 +170,7 @@ Public Class FabTests
         Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBR'", modDbsUtils.DataDB, "", True)(0)("PKey")
         modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (" & lOrder & ", 'JOBR', 'PARTR', 'WHITE', 1, 0, 20, 'A')", modDbsUtils.DataDB)
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown()
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
         Dim FindJob = Function(sName As String) jobs.FindRow(sName, 1, jobs.Cols.IndexOf("NAME"), False)
 
@@ -221,14 +215,13 @@ Public Class FabTests
         Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBC'", modDbsUtils.DataDB, "", True)(0)("PKey")
         modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH, OrderLineWindow, IsRecut) VALUES (" & lOrder & ", 'JOBC', 'PARTC', 'WHITE', 2, 2, 33.5, 'A', 'JOBC.1.1', 0)", modDbsUtils.DataDB)
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown()
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
         jobs.Row = jobs.FindRow("JOBC", 1, jobs.Cols.IndexOf("NAME"), False)
 
         ' RECUT lists the job's lines; REDO ALL and DONE make the recut order and open its cut list.
         TestHost.Click(js.btnRecut)
-        Assert.True(TypeOf Shown() Is ctlRecut, Said())
-        Dim rc As ctlRecut = Shown()
+        Dim rc As ctlRecut = Shown(Of ctlRecut)()
         Assert.Equal(2, Grid(rc, "fg1").Rows.Count)
         TestHost.Click(rc.btnRedoAll)
         TestHost.Click(rc.btnDone)
@@ -247,7 +240,7 @@ Public Class FabTests
     <Fact>
     Public Sub MergeWithAnUnknownProfileSaysSoAndMakesNoJob()
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown()
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim iOrders As Integer = modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True).Count
         js.cboMergeProfiles.Text = "NO SUCH PROFILE"
         TestHost.Click(js.btnMergeList)
@@ -259,8 +252,7 @@ Public Class FabTests
     Private Shared Function OpenManualCutting() As ctlManualCutting
         ' The main menu's MANUAL button makes this call.
         ShowScreen(ShowScreenTypes.Manual, True, True, True)
-        Assert.True(TypeOf Shown() Is ctlManualCutting, Said())
-        Return Shown()
+        Return Shown(Of ctlManualCutting)()
     End Function
 
     Private Shared Sub Fill(mc As ctlManualCutting, sStock As String, sCut As String, sRepeat As String, sTrim As String)

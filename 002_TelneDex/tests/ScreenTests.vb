@@ -44,13 +44,11 @@ Public Class ScreenTests
     ''' <summary>Select part's SELECT on the part, then load tools' NEXT (optimise) to the pull list.</summary>
     Private Shared Function OpenPullList(sPart As String) As ctlFab5PullList
         ShowScreen(ShowScreenTypes.Fab3SelectPart, True, False, True)
-        Dim sp As ctlFab3SelectPart = Shown()
+        Dim sp As ctlFab3SelectPart = Shown(Of ctlFab3SelectPart)()
         sp.fg1.Select(sp.fg1.FindRow(sPart, 1, sp.fg1.Cols.IndexOf("NAME"), False), 1)
         TestHost.Click(sp.btnSelect)
-        Assert.True(TypeOf Shown() Is ctlFab4LoadToolsNew, Said())
-        TestHost.Click(CType(Shown(), ctlFab4LoadToolsNew).btnNext)
-        Assert.True(TypeOf Shown() Is ctlFab5PullList, Said())
-        Return Shown()
+        TestHost.Click(Shown(Of ctlFab4LoadToolsNew)().btnNext)
+        Return Shown(Of ctlFab5PullList)()
     End Function
 
     <Fact>
@@ -59,7 +57,7 @@ Public Class ScreenTests
         ' The part run last stays selected.
         FabRun.PartName = "PARTY" : FabRun.Finish = "WHITE" : FabRun.Batch = "A"
         ShowScreen(ShowScreenTypes.Fab3SelectPart, True, False, True)
-        Dim sp As ctlFab3SelectPart = Shown()
+        Dim sp As ctlFab3SelectPart = Shown(Of ctlFab3SelectPart)()
         ' PARTZ is all cut; PARTX has 2 of its 3 left.
         Assert.Equal(3, sp.fg1.Rows.Count)
         Assert.Equal("PARTX", sp.fg1(1, "NAME").ToString)
@@ -71,7 +69,7 @@ Public Class ScreenTests
         TestHost.Click(sp.btnSelect)
         Assert.Equal("PARTX", FabRun.PartName)
         Assert.Equal("A", FabRun.Batch)
-        Assert.True(TypeOf Shown() Is ctlFab4LoadToolsNew, Said())
+        Shown(Of ctlFab4LoadToolsNew)()
     End Sub
 
     <Fact>
@@ -80,8 +78,7 @@ Public Class ScreenTests
         Dim pl As ctlFab5PullList = OpenPullList("PARTD")
 
         TestHost.Click(pl.btnDropLibrary)
-        Assert.True(TypeOf Shown() Is ctlDropInventory, Said())
-        Dim di As ctlDropInventory = Shown()
+        Dim di As ctlDropInventory = Shown(Of ctlDropInventory)()
         ' From the pull list only the back button leads away.
         Assert.False(di.ctlMainMenuButton1.Visible)
 
@@ -105,7 +102,7 @@ Public Class ScreenTests
         Assert.Contains("Do you wish to save your changes?", TestHost.Messages)
         Assert.Equal(1, Rows("SELECT * FROM DROPS WHERE PARTNAME = 'PARTD'").Count)
         ' The pull list as it was left.
-        Assert.Same(pl, Shown())
+        Assert.Same(pl, Shown(Of ctlFab5PullList)())
     End Sub
 
     <Fact>

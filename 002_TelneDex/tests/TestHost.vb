@@ -170,13 +170,6 @@ Friend Module TestHost
         Return dt.DefaultView
     End Function
 
-    ''' <summary>The screen ShowScreen made current.</summary>
-    Public Function Shown() As Control
-        If Global.TelneDex.modScreens.CurScreen = Global.TelneDex.modScreens.ShowScreenTypes.MainMenu Then Return MainForm().ctlMainMenu1
-        Dim list = Global.TelneDex.modScreens.ScreenList
-        Return If(list.ContainsKey(Global.TelneDex.modScreens.CurScreen), list(Global.TelneDex.modScreens.CurScreen), Nothing)
-    End Function
-
     ''' <summary>The screen frmMain shows now, as the screen class the test expects.</summary>
     Public Function Shown(Of T As Control)() As T
         Dim c As Control = Current()

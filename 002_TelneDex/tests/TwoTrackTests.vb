@@ -72,15 +72,13 @@ Public Class TwoTrackTests
     ''' </summary>
     Private Shared Function OpenBatchSelect(sJob As String) As ctlFab3SelectBatch245
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown()
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
         jobs.Row = jobs.FindRow(sJob, 1, jobs.Cols.IndexOf("NAME"), False)
         Assert.True(jobs.Row > 0, sJob & " is not in the job list")
         TestHost.Click(js.btnSelectList)
-        Assert.True(TypeOf Shown() Is ctlFab2Cutlist, Said())
-        TestHost.Click(CType(Shown(), ctlFab2Cutlist).btnFabList)
-        Assert.True(TypeOf Shown() Is ctlFab3SelectBatch245, Said())
-        Return Shown()
+        TestHost.Click(Shown(Of ctlFab2Cutlist)().btnFabList)
+        Return Shown(Of ctlFab3SelectBatch245)()
     End Function
 
     Private Shared Function Grid(scr As Control, sName As String) As C1.Win.C1FlexGrid.C1FlexGrid
@@ -111,8 +109,7 @@ Public Class TwoTrackTests
         ' A trial run: nothing of the job is stored as patterns.
         Assert.Equal(0, Rows("SELECT * FROM Patterns WHERE OrderID = @p0", lOrder).Count)
 
-        Assert.True(TypeOf Shown() Is ctlFab4PullList245, Said())
-        Dim pl As ctlFab4PullList245 = Shown()
+        Dim pl As ctlFab4PullList245 = Shown(Of ctlFab4PullList245)()
         Assert.True(pl.fgTrack1.Rows.Count > 1, "track 1 pull list is empty")
         Assert.True(pl.fgTrack2.Rows.Count > 1, "track 2 pull list is empty")
     End Sub
@@ -138,7 +135,7 @@ Public Class TwoTrackTests
         Assert.Equal("6223B", sb.sT2PartName)
         Assert.Equal({"6225A"}, Pieces(sb.dvTrack1PatternDetails))
         Assert.Equal({"6223B"}, Pieces(sb.dvTrack2PatternDetails))
-        Assert.True(TypeOf Shown() Is ctlFab4PullList245, Said())
+        Shown(Of ctlFab4PullList245)()
     End Sub
 
     ''' <summary>With the system setting MULTITHREADING on the two tracks' drops are handled in threads, off in turn.</summary>
@@ -153,10 +150,9 @@ Public Class TwoTrackTests
         Dim lOrder As Integer = NewJob(sJob, {"6225A", 20, 2}, {"6223B", 15, 2})
         Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect(sJob)
         TestHost.Click(sb.btnSelect)
-        Dim pl As ctlFab4PullList245 = Shown()
+        Dim pl As ctlFab4PullList245 = Shown(Of ctlFab4PullList245)()
         TestHost.Click(pl.btnNext)
-        Assert.True(TypeOf Shown() Is ctlFab5MakeCuts245, Said())
-        Dim mc As ctlFab5MakeCuts245 = Shown()
+        Dim mc As ctlFab5MakeCuts245 = Shown(Of ctlFab5MakeCuts245)()
         Assert.Equal("1", mc.txtCurrentPattern.Text)
         Assert.Equal("1", mc.txtTotalPatterns.Text)
         Assert.Equal("6225A", mc.txtPartNumber1.Text)
