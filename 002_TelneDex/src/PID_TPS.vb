@@ -42,6 +42,18 @@ Partial Module PID_TPS
             RhinoVersion = CInt(NullCheckNum(dvSettings(0)("MachineNumber")))
             dvSettings.RowFilter = "MachineNumber = " & CInt(RhinoVersion)
         End If
+        ' The model flags: Sigma 7 for the models FindYasMotors drives itself (it hands the others to
+        ' FindYasMotorsSigma5), the 600 machines, and the 1400 before 3.0.
+        Select Case RhinoVersion
+            Case RV.v214, RV.v245, RV.v1350, RV.v545_2, RV.v1650, RV.v9600, RV.v9600FS, RV.v9700, RV.v9700FS,
+                 RV.v900_Sigma7, RV.v1100_Sigma7, RV.v1400, RV.v1400_30, RV.v1150, RV.v950, RV.v1250, RV.v1450,
+                 RV.vDoorMachine, RV.vDoorMachineFS
+                bIsSigma7 = True
+            Case Else
+                bIsSigma7 = False
+        End Select
+        Is600 = (RhinoVersion = RV.v600_1 OrElse RhinoVersion = RV.v600_2 OrElse RhinoVersion = RV.v600_3)
+        bIsOld1400 = (RhinoVersion = RV.v1400 AndAlso Not bIs3_0)
         If dvSettings.Count > 0 Then
             Dim drSettings As DataRowView = dvSettings(0)
             bAskedEULA = NullCheckBool(drSettings("AskedEULA"))

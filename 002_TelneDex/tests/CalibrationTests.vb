@@ -226,6 +226,26 @@ Public Class CalibrationTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' On a Sigma 7 machine with a miter axis (the seed's "angle" motor), CALIBRATE SAW opens the
+    ''' saw calibration behind the passcode; its first step, SET ORIGIN, homes the miter.
+    ''' </summary>
+    <Fact>
+    Public Sub SawCalibrationOnASigma7OpensBehindThePasscodeAndSetsTheMiterOrigin()
+        Try
+            TestHost.UseModel(RV.v1350)
+            Assert.True(bIsSigma7)
+            TestHost.AnswerKeypad(CStr(MainPasscode))
+            Dim cal As ctlCalibrateSaw = OpenFromMenu(Of ctlCalibrateSaw)(Function(m) m.btnCalibrateSaw)
+            Dim shownBefore As Integer = TestHost.Messages.Count
+            TestHost.Click(cal.btnSetOrigin)
+            Assert.Contains("ORIGIN SET", MessagesSince(shownBefore))
+            Assert.True(Yas1.home_complete(mMiter))
+        Finally
+            TestHost.UseSeedModel()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TorqueAutoSetDrivesTheTopZToTheEndOfItsSlideAndSavesTheTorqueFound()
         Dim was As Double = CalibrationTorque(mTZ)

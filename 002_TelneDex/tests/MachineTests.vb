@@ -421,7 +421,7 @@ Public Class MachineTests
         Assert.Equal(bRobot, menu.btnCalibrateRobot.Visible)
         Assert.False(menu.btnCalibrateRollers.Visible)
         Assert.Equal(OffloaderSystem AndAlso bUseUnloader, menu.btnCalibrateUnloader.Visible)
-        Assert.Equal(bIsSigma7, menu.btnCalibrateSaw.Visible)
+        Assert.False(menu.btnCalibrateSaw.Visible)
     End Sub
     <Fact>
     Public Sub DiagnosticMovesTheChosenMotorAndShowsItsPosition()
@@ -542,6 +542,17 @@ Public Class MachineTests
         Assert.Equal(MinDim(mTX) + 0.125, Yas1.YasReadPosition(mTX), 2)
         Assert.Equal(MinDim(mTZ) + 0.125, Yas1.YasReadPosition(mTZ), 2)
         Assert.Equal(MinDim(mBZ) + 0.525, Yas1.YasReadPosition(mBZ), 2)
+    End Sub
+
+    ''' <summary>On the 9700 (Sigma 7) a roller's MOVE on the jog screen's Rollers tab takes the roller to the keyed position.</summary>
+    <Fact>
+    Public Sub JogScreenOf9700MovesARollerToTheKeyedPosition()
+        UseModel(RV.v9700, Motors:="roller1 21, roller2 22, roller3 23, roller4 24")
+        Dim jog As ctlJogAxis9700 = FromSetupMenu(Of ctlJogAxis9700)("btnJogAxis")
+        jog.TabControl1.SelectedTab = jog.tabRollers
+        TestHost.AnswerKeypad("25")
+        TestHost.ClickAndAnswer(jog.btnRoller2Move)
+        Assert.Equal(25.0, Yas1.YasReadPosition(mRoller2), 2)
     End Sub
 
     ''' <summary>
@@ -699,11 +710,11 @@ Public Class MachineTests
     ''' <summary>
     ''' On a two-saw machine (214) CUT TEST opens the dual cut test, and START with SAW 1 chosen
     ''' strokes saw 1 through to its maximum and back; releasing the clamps then moves the saw
-    ''' strokes up to 0.125. Saw 2's stroke is driven by no Sigma 5 controller, so that move ends
-    ''' with the retry question, which the operator declines.
+    ''' strokes up to 0.125.
     ''' </summary>
     <Fact>
     Public Sub DualCutTestOnATwoSawMachineCutsWithTheChosenSaw()
+        Dim before As Integer = TestHost.Messages.Count
         UseModel(RV.v214, Motors:="stroke2 20, saw_motor2 35")
         Dim deepest As Single = 0
         Dim watch As New Timer With {.Interval = 10}
@@ -716,19 +727,14 @@ Public Class MachineTests
                                                      f.txtFeed.Text = "5"
                                                      f.cboCutType.Text = "SAW 1"
                                                      f.chkKeepClampsOn.Checked = False
-                                                     TestHost.AnswerNo = 1
                                                      watch.Start()
                                                      f.btnStart.PerformClick()
                                                      watch.Stop()
                                                  End Sub)
-        Try
-            TestHost.ClickAndAnswer(menu.btnCutTest)
-        Finally
-            ' Declining the retry leaves the stop raised, as it does for the operator.
-            Stop_Button(0) = False
-        End Try
+        TestHost.ClickAndAnswer(menu.btnCutTest)
         Assert.Equal(MaxDim(mStroke) - 0.06, deepest, 2)
         Assert.Equal(0.125, Yas1.YasReadPosition(mStroke), 2)
+        Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
     End Sub
 
     ''' <summary>
@@ -755,7 +761,7 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
-    ''' On a Sigma 7 the I-O testing screen offers the miter saw's RPM test (not the bevel saw's) where
+    ''' On the 145 Sigma 7 model the I-O testing screen offers the miter saw's RPM test (not the bevel saw's) where
     ''' the operator can press it; pressing it starts the saw's jog at the keyed RPM (the button turns green).
     ''' </summary>
     <Fact>
@@ -773,8 +779,7 @@ Public Class MachineTests
     ''' <summary>
     ''' HOME AXIS on the door machine opens its own homing screen, and HOME homes on threads the
     ''' drill heads (plunge axes, then X with the pusher, then Y), backs the pusher off to the
-    ''' backup position and returns to the main menu. The rollers are switched off, as on this
-    ''' Sigma 5 machine no controller drives them (each would only report "MOTOR NOT ACTIVE").
+    ''' backup position and returns to the main menu; the rollers home on their own threads meanwhile.
     ''' </summary>
     <Fact>
     Public Sub DoorHomeScreenHomesTheDrillsAndThePusherAndReturnsToTheMainMenu()
@@ -786,11 +791,10 @@ Public Class MachineTests
         TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
         Dim home As ctlHomeMultithreadingDoor = Shown(Of ctlHomeMultithreadingDoor)()
         Assert.True(home.tsMultithreading.Checked)
-        home.tsRollerOn.Checked = False
         TestHost.Click(home.btnHome)
         WaitFor(Function() CurScreen = ShowScreenTypes.MainMenu, 20)
         Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
-        For Each m In {mTZ, mBZ, mTX, mBX, mTY, mBY, mPusher}
+        For Each m In {mTZ, mBZ, mTX, mBX, mTY, mBY, mPusher, mRoller1, mRoller4}
             Assert.Equal("Complete", aHomeStatus(m))
         Next
         Assert.Equal(MinDim(mTX) + 0.125, Yas1.YasReadPosition(mTX), 2)

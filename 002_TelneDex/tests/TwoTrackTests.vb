@@ -24,10 +24,9 @@ Public Class TwoTrackTests
         Sql("INSERT INTO MotorSettings (motor_name, home_velocity, move_velocity, acceleration, torque_limit, home_torque, min_dim, max_dim, calibration, tool_index, motor_direction, motor_number, Tolerance, MachineNumber) " &
             "VALUES ('pusher2', 10, 20, 20, 200, 40, 1.104, 120, 1, 0, -1, @p0, 0.005, @p1)", Pusher2, m)
         PID_TPS.Load_Defaults()
-        ' Only the Sigma 7 controller drives the second pusher (the Sigma 5 routing has no mPusher2);
-        ' nothing in the program or its tables sets bIsSigma7, so the test sets it.
-        bIsSigma7 = True
         Assert.Equal(RV.v245, RhinoVersion)
+        ' A 245 is a Sigma 7 machine: only that controller drives the second pusher.
+        Assert.True(bIsSigma7)
         Assert.Equal(Pusher2, mPusher2)
     End Sub
 
@@ -41,7 +40,6 @@ Public Class TwoTrackTests
             Sql("UPDATE " & t & " SET MachineNumber = 0 WHERE MachineNumber = @p0", m)
         Next
         mPusher2 = -1
-        bIsSigma7 = False
         TestSettings = New TestMode
         PID_TPS.Load_Defaults()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
@@ -170,6 +168,13 @@ Public Class TwoTrackTests
         Assert.True(TestSettings.bTestRun)
 
         ' START: each pattern is loaded, cut piece by piece on both tracks and counted.
+        ' Track 2 is loaded by the second pusher. The job runs within the click; the answerer's
+        ' timer ticks in the program's waits, so pusher 2 is read there as the job runs.
+        Dim p2Start As Double = Yas1.YasReadPosition(mPusher2), p2Moved As Boolean
+        TestHost.Answers.Add(Function(f)
+                                 p2Moved = p2Moved OrElse Yas1.YasReadPosition(mPusher2) <> p2Start
+                                 Return False
+                             End Function)
         TestHost.Click(mc.btnStart)
         Dim sw = Stopwatch.StartNew()
         Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
@@ -180,6 +185,7 @@ Public Class TwoTrackTests
         For Each r As DataRowView In dvCut
             Assert.True(CInt(r("QTY_CUT")) = CInt(r("QTY")), r("NAME").ToString & " " & r("QTY_CUT").ToString & "/" & r("QTY").ToString & " " & Said() & " status: " & mc.lblStatus.Text)
         Next
+        Assert.True(p2Moved, "pusher 2 stayed at " & p2Start)
         ' The last batch done: the job is complete and job select opens.
         Assert.Contains(sJob & " COMPLETED.", TestHost.Messages)
         Assert.True(CBool(Rows("SELECT IsComplete FROM ORDERS WHERE PKey = @p0", lOrder)(0)(0)))
