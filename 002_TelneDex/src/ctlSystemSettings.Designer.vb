@@ -1121,7 +1121,6 @@ Partial Class ctlSystemSettings
         Me.btnMergeFormat.Text = "MERGE FORMAT"
         Me.btnMergeFormat.UseVisualStyleBackColor = False
         Me.btnUserList.Visible = False
-        Me.btnMergeFormat.Visible = False
         Me.Panel9.BackColor = System.Drawing.Color.LightGray
         Me.Panel9.Controls.Add(Me.tlpBottomMenu)
         Me.Panel9.Dock = System.Windows.Forms.DockStyle.Fill

@@ -288,6 +288,27 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub MergeFormatFromSystemSettingsSetsTheColumnsMergeListReads()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
+        Assert.True(scr.btnMergeFormat.Visible)
+        TestHost.Click(scr.btnMergeFormat)
+        Dim mf As ctlMergeFormat = Shown(Of ctlMergeFormat)()
+        ' The .DAT files' columns: part, finish, quantity, length, order (not the comma layout used without a map).
+        mf.cboPart.Text = "1" : mf.cboFinish.Text = "2" : mf.cboQuantity.Text = "3" : mf.cboLength.Text = "4" : mf.cboOrder.Text = "5"
+        TestHost.Click(mf.btnUpdate)
+
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexMap.DAT")
+        IO.File.WriteAllText(file, "PARTM,WHITE,3,50,MAP ORDER" & vbCrLf)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        js.cboMergeProfiles.Text = "DEFAULT"
+        AnswerFileDialog(file, "Open")
+        TestHost.ClickAndAnswer(js.btnMergeList)
+        Assert.Equal(1, Rows("SELECT * FROM CUTLIST WHERE NAME = @p0 AND FINISH = @p1 AND QTY = 3 AND LENGTH = 50 AND OrderID IN (SELECT PKey FROM Orders WHERE NAME = @p2)", "PARTM", "WHITE", "MAP ORDER").Count)
+    End Sub
+
+    <Fact>
     Public Sub AUserAddedInTheUserListLogsInWithItsClearance()
         Dim oldForce As Boolean = bForceLogin
         Dim oldLevel As String = CurrentClearanceLevel
@@ -413,7 +434,8 @@ Public Class DataScreenTests
         Assert.Equal(ShowScreenTypes.CarouselLibrary, CurScreen)
         Dim scr As ctlCarouselLibrary = ScreenList(CurScreen)
         Dim t As Date = Now
-        While Not scr.cboTool3.Items.Contains("D CAROUSEL") AndAlso (Now - t).TotalSeconds < 10
+        ' The library fills the pickers one by one, the places' before the spindles'.
+        While Not scr.cboTopSpindle.Items.Contains("D CAROUSEL") AndAlso (Now - t).TotalSeconds < 10
             Application.DoEvents()
         End While
         scr.cboTool3.SelectedItem = "D CAROUSEL"
