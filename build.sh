@@ -6,6 +6,7 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build stubs/SqlServer/SqlServerStandIn.csproj -c Release -v:q -clp:NoSummary
 dotnet build 002_TelneDex/tests/TelneDex.Tests.vbproj -v:q -clp:NoSummary
+dotnet build stubs/AutoUpdate/AutoUpdate.csproj -v:q -clp:NoSummary -o 002_TelneDex/src/bin/Debug/net48
 out=002_TelneDex/tests/bin/Debug/net48
 bash stubs/pp_optimize/build.sh "$out"
 

@@ -119,6 +119,7 @@ Public Class ctlDatabaseMenu
           UMID = NewUUID.ToString
           ' A new id is created only when both the in-memory UMID and the stored value are empty.
           dc.DT.Rows(0).Item("UMID") = NewUUID
+          dc.UpdateTable()
         End If
         dc.Dispose()
         dc = Nothing
