@@ -17,14 +17,10 @@ Public Class TwoTrackTests
     Public Sub New()
         TestHost.Start()
         TestHost.Messages.Clear()
-        Dim m As Integer = CInt(RV.v245)
-        For Each t As String In {"SystemSettings", "MotorSettings", "Inputs", "Outputs"}
-            Sql("UPDATE " & t & " SET MachineNumber = @p0 WHERE MachineNumber = 0", m)
-        Next
-        Sql("INSERT INTO MotorSettings (motor_name, home_velocity, move_velocity, acceleration, torque_limit, home_torque, min_dim, max_dim, calibration, tool_index, motor_direction, motor_number, Tolerance, MachineNumber) " &
-            "VALUES ('pusher2', 10, 20, 20, 200, 40, 1.104, 120, 1, 0, -1, @p0, 0.005, @p1)", Pusher2, m)
+        TestHost.UseModel(RV.v245, Motors:="pusher2 " & Pusher2)
+        ' The second pusher reaches as far as the first.
+        Sql("UPDATE MotorSettings SET min_dim = 1.104, max_dim = 120, motor_direction = -1 WHERE MachineNumber = @p0 AND motor_number = @p1", CInt(RV.v245), Pusher2)
         PID_TPS.Load_Defaults()
-        Assert.Equal(RV.v245, RhinoVersion)
         ' A 245 is a Sigma 7 machine: only that controller drives the second pusher.
         Assert.True(bIsSigma7)
         Assert.Equal(Pusher2, mPusher2)
@@ -33,15 +29,9 @@ Public Class TwoTrackTests
     ''' <summary>The machine is the seed's machine 0 again, and the test ends on the main menu.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         TestHost.Answers.Clear()
-        Dim m As Integer = CInt(RV.v245)
-        Sql("DELETE FROM MotorSettings WHERE MachineNumber = @p0 AND motor_number = @p1", m, Pusher2)
         Sql("UPDATE SystemSettings SET MultiThreading = 1")
-        For Each t As String In {"SystemSettings", "MotorSettings", "Inputs", "Outputs"}
-            Sql("UPDATE " & t & " SET MachineNumber = 0 WHERE MachineNumber = @p0", m)
-        Next
-        mPusher2 = -1
+        TestHost.UseSeedModel()
         TestSettings = New TestMode
-        PID_TPS.Load_Defaults()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
         Application.DoEvents()
     End Sub
