@@ -12,13 +12,14 @@ bash stubs/pp_optimize/build.sh "$out"
 
 # Each test class runs in a program of its own (as a start of the program would), against a SQL Server
 # stand-in of its own with a new database, so no class sees what another left behind.
+# No app domain: unloading one at the end of a class once hung the run under Mono.
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 tmp=$(mktemp -d)
 passed=0; failed=0
 for cls in $(grep -ho '^Public Class \w*' 002_TelneDex/tests/*.vb | awk '{print $3}'); do
   pid=$(bash stubs/SqlServer/start.sh "$tmp/$cls.db" 14331)
   export TELNEDEX_TEST_CONNECTION="Data Source=127.0.0.1,14331;Initial Catalog=TelneDex;User ID=sa;Password=TelneDex;"
-  xvfb-run -a mono "$runner" "$out/TelneDex.Tests.dll" -parallel none -noshadow -class "TelneDex.Tests.$cls" -xml "$tmp/$cls.xml" || true
+  xvfb-run -a mono "$runner" "$out/TelneDex.Tests.dll" -parallel none -noshadow -appdomains denied -class "TelneDex.Tests.$cls" -xml "$tmp/$cls.xml" || true
   kill "$pid" 2>/dev/null || true; wait "$pid" 2>/dev/null || true
   if [ -f "$tmp/$cls.xml" ]; then
     p=$(grep -o 'passed="[0-9]*"' "$tmp/$cls.xml" | head -1 | tr -dc 0-9); f=$(grep -o 'failed="[0-9]*"' "$tmp/$cls.xml" | head -1 | tr -dc 0-9)
