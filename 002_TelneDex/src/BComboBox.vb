@@ -168,7 +168,7 @@ err_Renamed:
         ' handle.
         If m.Msg = WM_CTLCOLORLISTBOX Then
             Dim x As Integer = Me.PointToScreen(New Point(0, 0)).X
-            If Me.DropDownWidth > (System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - x) Then 'The drop-down list will not fit by default so shift left to fit onto the screen
+            If Me.DropDownWidth > (System.Windows.Forms.Screen.FromControl(Me).WorkingArea.Right - x) Then 'The drop-down list will not fit by default so shift left to fit onto the screen
                 Dim rc As System.Drawing.Rectangle = Me.RectangleToScreen(Me.ClientRectangle)
                 Dim suggestedHeight As Integer = 0
                 Dim y As Integer = 0
@@ -180,7 +180,7 @@ err_Renamed:
                     suggestedHeight = suggestedHeight + Me.ItemHeight
                     loopCount = loopCount + 1
                 End While
-                If suggestedHeight > (System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.PointToScreen(New Point(0, 0)).Y) Then 'Drop-down will run off bottom of screen, so display it up-side-down
+                If suggestedHeight > (System.Windows.Forms.Screen.FromControl(Me).WorkingArea.Bottom - rc.Bottom) Then 'Drop-down will run off bottom of screen, so display it up-side-down
                     ' Opens the list above the control, 2 pixels clear of it.
                     y = rc.Top - suggestedHeight - 2
                 Else 'Drop-down should be ok at default location
@@ -188,7 +188,7 @@ err_Renamed:
                 End If
                 ' Shifts left by the overshoot. With a working area 1920 wide, a control at x 1800
                 ' and a width of 300, the overshoot is 180, so the right edge lands at 1920.
-                newX = rc.Left - (Me.DropDownWidth - (System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - x))
+                newX = rc.Left - (Me.DropDownWidth - (System.Windows.Forms.Screen.FromControl(Me).WorkingArea.Right - x))
                 ' SWP_NOSIZE moves the list without changing the size set by DropDownWidth.
                 SetWindowPos(m.LParam, IntPtr.Zero, newX, y, 0, 0, SWP_NOSIZE)
 
