@@ -112,17 +112,17 @@ Retry1:
         ' Each six-character group is three whole-number digits followed by three fraction digits.
         ' The fraction from FRAC is appended only when it is not "0.0"; otherwise only the whole
         ' part prints.
-        If FRAC("." & NullCheckNum(dlen.Substring(3, 3), 0), False).ToString <> "0.0" Then
+        If FRAC("." & CInt(NullCheckNum(dlen.Substring(3, 3), 0)).ToString("000"), False).ToString <> "0.0" Then
             Dim wholeDlen As String = NullCheckNum(dlen.Substring(0, 3), 0)
-            Dim fracDlen As String = FRAC("." & NullCheckNum(dlen.Substring(3, 3), 0), False).ToString
+            Dim fracDlen As String = FRAC("." & CInt(NullCheckNum(dlen.Substring(3, 3), 0)).ToString("000"), False).ToString
             dlen = wholeDlen & fracDlen
         Else
             dlen = NullCheckNum(dlen.Substring(0, 3), 0)
         End If
 
-        If FRAC("." & NullCheckNum(wid.Substring(3, 3), 0), False).ToString <> "0.0" Then
+        If FRAC("." & CInt(NullCheckNum(wid.Substring(3, 3), 0)).ToString("000"), False).ToString <> "0.0" Then
             Dim wholeWid As String = NullCheckNum(wid.Substring(0, 3), 0)
-            Dim fracWid As String = FRAC("." & NullCheckNum(wid.Substring(3, 3), 0), False).ToString
+            Dim fracWid As String = FRAC("." & CInt(NullCheckNum(wid.Substring(3, 3), 0)).ToString("000"), False).ToString
             wid = wholeWid & fracWid
         Else
             wid = NullCheckNum(wid.Substring(0, 3), 0)
