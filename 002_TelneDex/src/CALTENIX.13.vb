@@ -55,8 +55,8 @@ L0:
         ' delimiter length.
         If NN < 2 Then LEN_CC = 1
         ' The length is the gap between the two delimiters. For "AB,CD,EF," and NN 2 this is
-        ' Mid(LST_, 4, 6 + 1 - 4 - 1), which is "CD".
-        EXTRACT_ = Mid(LST_, START_SCAN + LEN_CC, END_SCAN + Len(CC_) - (START_SCAN + LEN_CC) - 1)
+        ' Mid(LST_, 4, 6 - 4), which is "CD".
+        EXTRACT_ = Mid(LST_, START_SCAN + LEN_CC, END_SCAN - (START_SCAN + LEN_CC))
     End Function
 
     ''' <summary>
@@ -331,6 +331,7 @@ L0:
         MiterParams.Angle = Angle
 
         MiterParams.MiterAdd = 0
+        MiterParams.TipAdd = 0
         MiterParams.AngleKerf = 0
         MiterParams.NonFenceSideAdd = 0
         MiterParams.FenceSideAdd = 0
