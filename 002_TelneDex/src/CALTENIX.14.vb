@@ -16,7 +16,7 @@ Partial Module CALTENIX
         If seconds < 60 Then
             result = $"{seconds} seconds"
         ElseIf seconds < 3600 Then
-            minutes = CInt(seconds / 60)
+            minutes = seconds \ 60
             remainingSeconds = seconds Mod 60
             result = $"{minutes} minutes and {remainingSeconds} seconds"
         Else
@@ -124,7 +124,7 @@ ErrorHandler:
         End If
         ' The purge runs after the save and removes moves older than 14 days, whether or not
         ' anything was written.
-        ExecuteSQL("DELETE FROM MotionLog WHERE TimeOfMove < '" & Now.AddDays(-14) & "'", DataDB)
+        ExecuteSQL("DELETE FROM MotionLog WHERE TimeOfMove < '" & Now.AddDays(-14).ToString("yyyy-MM-dd'T'HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'", DataDB)
         Exit Sub
 
 ErrorHandler:
@@ -246,6 +246,7 @@ ExitHandler:
         Exit Sub
 ErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If bulkCreate IsNot Nothing Then bulkCreate.Close()
         Resume ExitHandler
         Resume
     End Sub
