@@ -296,6 +296,11 @@ Partial Module CALTENIX
                 PrintDataTable(FabDB.DT)
                 PrintDataRowView(dvRacks(prtIdx))
             Next
+            RemoveHandler FabDB2.DA.RowUpdated, AddressOf OnRowUpdated_ID
+            FabDB2.Dispose()
+            FabDB2 = Nothing
+            FabDB.Dispose()
+            FabDB = Nothing
         End If
 
         ' The table list is not used after this point; later steps test columns, not tables.
@@ -374,6 +379,8 @@ Partial Module CALTENIX
         dvMotorSettings = GetDataView("SELECT * FROM MotorSettings WHERE (PKey = -1)", DataDB, "", True)
         If Not dvMotorSettings.Table.Columns.Contains("MachineNumber") Then
             If bHasMiter = False Then
+                dvMotorSettings.Dispose()
+                dvMotorSettings = GetDataView("SELECT * FROM MotorSettings", DataDB, "", True)
                 dvMotorSettings.Sort = "motor_name"
                 nCutListRow = dvMotorSettings.Find("stroke")
                 If nCutListRow <> -1 Then nCutListRow = dvMotorSettings(nCutListRow)("PKey")
@@ -422,7 +429,7 @@ Partial Module CALTENIX
 
         If Not dvMotorSettings.Table.Columns.Contains("UnloaderOutsidePos") Then
             AlterDatabaseTable("ALTER TABLE [MotorSettings] ADD UnloaderOutsidePos real", DataDB)
-            ExecuteSQL("UPDATE MotorSettings SET AutoCalibrationPosition = 0", DataDB)
+            ExecuteSQL("UPDATE MotorSettings SET UnloaderOutsidePos = 0", DataDB)
         End If
         dvMotorSettings.Dispose
         dvMotorSettings = Nothing
@@ -887,9 +894,9 @@ Partial Module CALTENIX
             AlterDatabaseTable("ALTER TABLE [SystemSettings] ADD AutoExport nvarchar(50), AutoExportTime time(7), LastAutoExport datetime", DataDB)
             ExecuteSQL("UPDATE SystemSettings SET AutoExport = 'None'", DataDB)
             ExecuteSQL("UPDATE SystemSettings SET AutoExportTime = '12:00:00'", DataDB)
-            ' The time is written as MM/dd/yyyy HH:mm:ss text for SQL Server to convert. Existing
+            ' The time is written as yyyy-MM-ddTHH:mm:ss text for SQL Server to convert. Existing
             ' rows start with the time of the upgrade.
-            ExecuteSQL("UPDATE SystemSettings SET LastAutoExport = '" & Now.ToString("MM/dd/yyyy HH:mm:ss") & "'", DataDB)
+            ExecuteSQL("UPDATE SystemSettings SET LastAutoExport = '" & Now.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'", DataDB)
         End If
         If Not dvSysSettings.Table.Columns.Contains("FirstPassDeduction") Then
             AlterDatabaseTable("ALTER TABLE [SystemSettings] ADD FirstPassDeduction REAL", DataDB)
