@@ -179,6 +179,8 @@ Partial Module CALTENIX
 ' or details added before the error.
 ErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If dcProfile IsNot Nothing Then dcProfile.Dispose()
+        If dcPrlProfDetails IsNot Nothing Then dcPrlProfDetails.Dispose()
         Exit Sub
         Resume
     End Sub
