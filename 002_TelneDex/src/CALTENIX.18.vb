@@ -289,7 +289,7 @@ Module CALTENIX
                 BatchChar = 65
                 For Each rowzAlpha As DataRowView In dvSortFields
                     ' A combination with all four tools blank creates no batch of its own.
-                    If rowzAlpha.Item("TopTool") <> "" Or rowzAlpha.Item("FrontTool") <> "" Or rowzAlpha.Item("BottomTool") <> "" Or rowzAlpha.Item("BackTool") <> "" Then
+                    If NullCheckStr(rowzAlpha.Item("TopTool")) <> "" Or NullCheckStr(rowzAlpha.Item("FrontTool")) <> "" Or NullCheckStr(rowzAlpha.Item("BottomTool")) <> "" Or NullCheckStr(rowzAlpha.Item("BackTool")) <> "" Then
 
                         sFilter = ""
                         dvBatches.RowFilter = ""
@@ -410,6 +410,7 @@ Module CALTENIX
                 ' Assignments for the saw rows are written before dc is replaced by the Fab Only
                 ' query.
                 dc.UpdateTable()
+                dc.Dispose()
 
                 '=======================now do fabs only, add a batch designation to do this, but must be spart
                 dc = New DataCls("SELECT * FROM Cutlist WHERE Batch = 'Fab Only' AND OrderID = " & OrderID & " AND Name = '" & sNameSql & "' AND Finish = '" & sFinishSql & "' ORDER BY NAME, FINISH, Orientation, TopTool, FrontTool, BottomTool, BackTool", DataDB, True, True, True)
@@ -422,7 +423,7 @@ Module CALTENIX
 
                 BatchChar = 65
                 For Each rowzAlpha As DataRowView In dvSortFields
-                    If rowzAlpha.Item("TopTool") <> "" Or rowzAlpha.Item("FrontTool") <> "" Or rowzAlpha.Item("BottomTool") <> "" Or rowzAlpha.Item("BackTool") <> "" Then
+                    If NullCheckStr(rowzAlpha.Item("TopTool")) <> "" Or NullCheckStr(rowzAlpha.Item("FrontTool")) <> "" Or NullCheckStr(rowzAlpha.Item("BottomTool")) <> "" Or NullCheckStr(rowzAlpha.Item("BackTool")) <> "" Then
 
                         sFilter = ""
                         dvBatches.RowFilter = ""
@@ -869,19 +870,19 @@ Module CALTENIX
             ' The last three digits of a group are read as a decimal fraction, so "500" becomes
             ' .500. When FRAC reports "0.0", only the whole part from the first three digits is
             ' printed.
-            PartDimOrgFList = CSng("." & NullCheckNum(PartDimOrg.Substring(3, 3), 0))
+            PartDimOrgFList = CSng("." & CStr(NullCheckNum(PartDimOrg.Substring(3, 3), 0)).PadLeft(3, "0"c))
             b2 = False
             If FRAC(PartDimOrgFList, b2).ToString <> "0.0" Then
-                PartDimOrgX = NullCheckNum(PartDimOrg.Substring(0, 3), 0) & FRAC(CSng("." & NullCheckNum(PartDimOrg.Substring(3, 3), 0)), False).ToString
+                PartDimOrgX = NullCheckNum(PartDimOrg.Substring(0, 3), 0) & FRAC(CSng("." & CStr(NullCheckNum(PartDimOrg.Substring(3, 3), 0)).PadLeft(3, "0"c)), False).ToString
             Else
                 PartDimOrgX = NullCheckNum(PartDimOrg.Substring(0, 3), 0)
             End If
 
 
-            PartDimOrgFList = CSng("." & NullCheckNum(PartDimOrg2.Substring(3, 3), 0))
+            PartDimOrgFList = CSng("." & CStr(NullCheckNum(PartDimOrg2.Substring(3, 3), 0)).PadLeft(3, "0"c))
             b2 = False
             If FRAC(PartDimOrgFList, b2).ToString <> "0.0" Then
-                PartDimOrgZ = NullCheckNum(PartDimOrg2.Substring(0, 3), 0) & FRAC(CSng("." & NullCheckNum(PartDimOrg2.Substring(3, 3), 0)), False).ToString
+                PartDimOrgZ = NullCheckNum(PartDimOrg2.Substring(0, 3), 0) & FRAC(CSng("." & CStr(NullCheckNum(PartDimOrg2.Substring(3, 3), 0)).PadLeft(3, "0"c)), False).ToString
             Else
                 PartDimOrgZ = NullCheckNum(PartDimOrg2.Substring(0, 3), 0)
             End If
@@ -1208,7 +1209,7 @@ errlbl:
         Do
             s = ""
             For ctr As Integer = 1 To 3
-                i = Math.Ceiling(Rnd() * WordsList.Count - 1) + 1
+                i = Math.Floor(Rnd() * WordsList.Count)
                 s &= UppercaseFirstLetter(WordsList.Item(i))
             Next
             dv = GetDataView("SELECT * FROM FabData WHERE UniqueFabName = '" & Replace(s, "'", "''") & "'", DataDB, "", True)
