@@ -12,7 +12,6 @@ Partial Module CALTENIX
 	
 	Public Sub VERIFY_CUTLIST_DATA(ByVal iOrderID As Long)
 		On Error GoTo ErrHandler
-		On Error Resume Next
 		
 		' ****************************************************************************
 		' This procedure cleans up the Cutlist table data to fix problems caused by
@@ -148,19 +147,32 @@ Partial Module CALTENIX
 				GLetter = GLetter + 1
 			Loop While Change
 			
-			' Each UPDATE matches the exact old batch code, so it changes only that code's rows.
+			' Each old batch code's rows are first moved to a temporary value, so a later UPDATE
+			' cannot match rows already rewritten by an earlier one.
+			For m = 1 To LowerInx
+				SyncLock SyncObjectExecuteSQL
+					Dim cmdTemp As New SqlClient.SqlCommand("UPDATE CUTLIST SET Batch = @Temp WHERE (OrderID = @OrderID) AND (Name = @Name) AND (Finish = @Finish) AND (Batch = @Batch)", DataDB)
+					cmdTemp.Parameters.AddWithValue("@Temp", Chr(1) & CStr(m))
+					cmdTemp.Parameters.AddWithValue("@OrderID", iOrderID)
+					cmdTemp.Parameters.AddWithValue("@Name", UnitNameAr(Inx))
+					cmdTemp.Parameters.AddWithValue("@Finish", UnitFinishAr(Inx))
+					cmdTemp.Parameters.AddWithValue("@Batch", CorrectedBatch(m))
+					cmdTemp.ExecuteNonQuery()
+					cmdTemp.Dispose()
+				End SyncLock
+			Next
 			' Custom window orders get the code's position number instead of its group letter.
 			For m = 1 To LowerInx
 				If (Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("PELLA")) And FabRun.IsCustom = True Then
-					sSql = "UPDATE CUTLIST SET Batch = '" & CStr(m) & "' WHERE (OrderID = " & iOrderID.ToString & ") AND (Name = '" & Replace(UnitNameAr(Inx), "'", "''") & "') AND (Finish = '" & Replace(UnitFinishAr(Inx), "'", "''") & "') AND (Batch = '" & Replace(CorrectedBatch(m), "'", "''") & "')"
+					sSql = "UPDATE CUTLIST SET Batch = '" & CStr(m) & "' WHERE (OrderID = " & iOrderID.ToString & ") AND (Name = '" & Replace(UnitNameAr(Inx), "'", "''") & "') AND (Finish = '" & Replace(UnitFinishAr(Inx), "'", "''") & "') AND (Batch = '" & Chr(1) & CStr(m) & "')"
 				Else
-					sSql = "UPDATE CUTLIST SET Batch = '" & UnitBatchAr(m) & "' WHERE (OrderID = " & iOrderID.ToString & ") AND (Name = '" & Replace(UnitNameAr(Inx), "'", "''") & "') AND (Finish = '" & Replace(UnitFinishAr(Inx), "'", "''") & "') AND (Batch = '" & Replace(CorrectedBatch(m), "'", "''") & "')"
+					sSql = "UPDATE CUTLIST SET Batch = '" & UnitBatchAr(m) & "' WHERE (OrderID = " & iOrderID.ToString & ") AND (Name = '" & Replace(UnitNameAr(Inx), "'", "''") & "') AND (Finish = '" & Replace(UnitFinishAr(Inx), "'", "''") & "') AND (Batch = '" & Chr(1) & CStr(m) & "')"
 				End If
 				ExecuteSQL(sSql, DataDB)
 			Next 
 		Next 
 		
-		drs.Dispose()
+		If drs IsNot Nothing Then drs.Dispose()
 		drs = Nothing
 CleanUp: 
 		Exit Sub
