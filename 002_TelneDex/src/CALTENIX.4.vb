@@ -34,15 +34,15 @@ Partial Module CALTENIX
             For y = 0 To mdv.Count - 1
                 ' A combination with no tool at all makes no batch, so tool-less rows fall back to
                 ' the first batch later.
-                If mdv(y)("TopTool") <> "" Or mdv(y)("FrontTool") <> "" Or mdv(y)("BottomTool") <> "" Or mdv(y)("BackTool") <> "" Then
+                If NullCheckStr(mdv(y)("TopTool")) <> "" Or NullCheckStr(mdv(y)("FrontTool")) <> "" Or NullCheckStr(mdv(y)("BottomTool")) <> "" Or NullCheckStr(mdv(y)("BackTool")) <> "" Then
                     ' A stored batch matches when each of its tools is blank or equal to this
                     ' combination's. A batch with TopTool "T1" and the other tools blank takes in
                     ' a later "T1" plus FrontTool "F2", so both share a letter. In the reverse
                     ' order a new letter is made, and the DISTINCT query sets no order.
-                    tdv.RowFilter = "(TopTool = '' OR TopTool = '" & mdv(y)("TopTool") & "') AND " & _
-                                            " (FrontTool = '' OR FrontTool = '" & mdv(y)("FrontTool") & "') AND " & _
-                                            " (BottomTool = '' OR BottomTool = '" & mdv(y)("BottomTool") & "') AND " & _
-                                            " (BackTool = '' OR BackTool = '" & mdv(y)("BackTool") & "')"
+                    tdv.RowFilter = "(TopTool = '' OR TopTool = '" & NullCheckStr(mdv(y)("TopTool")).Replace("'", "''") & "') AND " & _
+                                            " (FrontTool = '' OR FrontTool = '" & NullCheckStr(mdv(y)("FrontTool")).Replace("'", "''") & "') AND " & _
+                                            " (BottomTool = '' OR BottomTool = '" & NullCheckStr(mdv(y)("BottomTool")).Replace("'", "''") & "') AND " & _
+                                            " (BackTool = '' OR BackTool = '" & NullCheckStr(mdv(y)("BackTool")).Replace("'", "''") & "')"
                     If tdv.Count = 0 Then
                         rw = tdv.AddNew()
                         ' 65 is "A"; each new combination takes the next letter.
@@ -66,10 +66,10 @@ Partial Module CALTENIX
 
                 ' Same test with the row's own tools. An all-blank row only matches a batch whose
                 ' tools are all blank, and none is ever created above.
-                tdv.RowFilter = "(TopTool = '' OR TopTool = '" & cutlist.DT.Rows(x)("TopTool") & "') AND " & _
-                                        " (FrontTool = '' OR FrontTool = '" & cutlist.DT.Rows(x)("FrontTool") & "') AND " & _
-                                        " (BottomTool = '' OR BottomTool = '" & cutlist.DT.Rows(x)("BottomTool") & "') AND " & _
-                                        " (BackTool = '' OR BackTool = '" & cutlist.DT.Rows(x)("BackTool") & "')"
+                tdv.RowFilter = "(TopTool = '' OR TopTool = '" & NullCheckStr(cutlist.DT.Rows(x)("TopTool")).Replace("'", "''") & "') AND " & _
+                                        " (FrontTool = '' OR FrontTool = '" & NullCheckStr(cutlist.DT.Rows(x)("FrontTool")).Replace("'", "''") & "') AND " & _
+                                        " (BottomTool = '' OR BottomTool = '" & NullCheckStr(cutlist.DT.Rows(x)("BottomTool")).Replace("'", "''") & "') AND " & _
+                                        " (BackTool = '' OR BackTool = '" & NullCheckStr(cutlist.DT.Rows(x)("BackTool")).Replace("'", "''") & "')"
                 ' No compatible batch: with the filter cleared, the row takes the first batch in
                 ' the view, or "A" when this part and finish has no tooled combinations.
                 If tdv.Count = 0 Then
@@ -85,6 +85,7 @@ Partial Module CALTENIX
             Next
             ' Writes this part and finish's letters back before its "Fab Only" rows are handled.
             cutlist.UpdateTable()
+            cutlist.Dispose()
 
             ' Second pass over the same part and finish for "Fab Only" rows, which get names like
             ' "Fab Only A". Once renamed, Batch no longer equals 'Fab Only', so this query does
@@ -95,11 +96,11 @@ Partial Module CALTENIX
             tdv = CreateDataView("Batch,TopTool,FrontTool,BottomTool,BackTool", "S,S,S,S,S")
             asciiCode = 65
             For y = 0 To mdv.Count - 1
-                If mdv(y)("TopTool") <> "" Or mdv(y)("FrontTool") <> "" Or mdv(y)("BottomTool") <> "" Or mdv(y)("BackTool") <> "" Then
-                    tdv.RowFilter = "(TopTool = '' OR TopTool = '" & mdv(y)("TopTool") & "') AND " & _
-                                            " (FrontTool = '' OR FrontTool = '" & mdv(y)("FrontTool") & "') AND " & _
-                                            " (BottomTool = '' OR BottomTool = '" & mdv(y)("BottomTool") & "') AND " & _
-                                            " (BackTool = '' OR BackTool = '" & mdv(y)("BackTool") & "')"
+                If NullCheckStr(mdv(y)("TopTool")) <> "" Or NullCheckStr(mdv(y)("FrontTool")) <> "" Or NullCheckStr(mdv(y)("BottomTool")) <> "" Or NullCheckStr(mdv(y)("BackTool")) <> "" Then
+                    tdv.RowFilter = "(TopTool = '' OR TopTool = '" & NullCheckStr(mdv(y)("TopTool")).Replace("'", "''") & "') AND " & _
+                                            " (FrontTool = '' OR FrontTool = '" & NullCheckStr(mdv(y)("FrontTool")).Replace("'", "''") & "') AND " & _
+                                            " (BottomTool = '' OR BottomTool = '" & NullCheckStr(mdv(y)("BottomTool")).Replace("'", "''") & "') AND " & _
+                                            " (BackTool = '' OR BackTool = '" & NullCheckStr(mdv(y)("BackTool")).Replace("'", "''") & "')"
                     If tdv.Count = 0 Then
                         rw = tdv.AddNew()
                         rw("Batch") = "Fab Only " & Chr(asciiCode)
@@ -119,10 +120,10 @@ Partial Module CALTENIX
                     Continue For 'skip rows that already have a batch
                 End If
 
-                tdv.RowFilter = "(TopTool = '' OR TopTool = '" & cutlist.DT.Rows(x)("TopTool") & "') AND " & _
-                                        " (FrontTool = '' OR FrontTool = '" & cutlist.DT.Rows(x)("FrontTool") & "') AND " & _
-                                        " (BottomTool = '' OR BottomTool = '" & cutlist.DT.Rows(x)("BottomTool") & "') AND " & _
-                                        " (BackTool = '' OR BackTool = '" & cutlist.DT.Rows(x)("BackTool") & "')"
+                tdv.RowFilter = "(TopTool = '' OR TopTool = '" & NullCheckStr(cutlist.DT.Rows(x)("TopTool")).Replace("'", "''") & "') AND " & _
+                                        " (FrontTool = '' OR FrontTool = '" & NullCheckStr(cutlist.DT.Rows(x)("FrontTool")).Replace("'", "''") & "') AND " & _
+                                        " (BottomTool = '' OR BottomTool = '" & NullCheckStr(cutlist.DT.Rows(x)("BottomTool")).Replace("'", "''") & "') AND " & _
+                                        " (BackTool = '' OR BackTool = '" & NullCheckStr(cutlist.DT.Rows(x)("BackTool")).Replace("'", "''") & "')"
                 If tdv.Count = 0 Then
                     tdv.RowFilter = ""
                     If tdv.Count = 0 Then
