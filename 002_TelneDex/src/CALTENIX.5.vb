@@ -21,7 +21,7 @@ Partial Module CALTENIX
 			' Add delimiters until the NNth exists, padding missing positions.
 			If K2 < 1 Then
 				K2 = InStrRev(LST_, C_)
-				LST_ = lef_(LST_, K2 + Len(C_) - 1) & C_ & rit_(LST_, Len(LST_) - (K2 + Len(C_) - 1))
+				LST_ = LST_ & C_
 			Else
 				Exit Do
 			End If
