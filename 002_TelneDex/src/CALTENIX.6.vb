@@ -273,15 +273,14 @@ Partial Module CALTENIX
                         If bPrintBarcode = True Then 'Do the big Bin number
                             If NullCheckStr(RectLength2) <> "" Then
                                 If Mfg.ToUpper.Contains("HERITAGE") Then
-                                    ' Substring(0, 9) needs a JobName of at least 9 characters. A
-                                    ' shorter name raises an error, which lands at the printer
-                                    ' warning.
-                                    If JobName.Substring(0, 9).Length < 6 Then
-                                        tmpStr = tmpStr & "B275,105,0,3,4,9,48,N,""" & JobName.Substring(0, 9) & """" & vbCrLf
-                                    ElseIf JobName.Substring(0, 9).Length > 5 And JobName.Substring(0, 9).Length < GREEN Then
-                                        tmpStr = tmpStr & "B275,105,0,3,3,7,48,N,""" & JobName.Substring(0, 9) & """" & vbCrLf
+                                    ' Left$(JobName, 9) takes at most the first 9 characters of
+                                    ' JobName, so a shorter name is used whole.
+                                    If Left$(JobName, 9).Length < 6 Then
+                                        tmpStr = tmpStr & "B275,105,0,3,4,9,48,N,""" & Left$(JobName, 9) & """" & vbCrLf
+                                    ElseIf Left$(JobName, 9).Length > 5 And Left$(JobName, 9).Length < GREEN Then
+                                        tmpStr = tmpStr & "B275,105,0,3,3,7,48,N,""" & Left$(JobName, 9) & """" & vbCrLf
                                     Else
-                                        tmpStr = tmpStr & "B275,105,0,3,2,5,48,N,""" & JobName.Substring(0, 9) & """" & vbCrLf
+                                        tmpStr = tmpStr & "B275,105,0,3,2,5,48,N,""" & Left$(JobName, 9) & """" & vbCrLf
                                     End If
                                 Else
                                     ' Narrower bars for longer text keep the barcode on the label.
