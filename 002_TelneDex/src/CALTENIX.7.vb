@@ -32,6 +32,13 @@ Partial Module CALTENIX
 
     End Function
     ''' <summary>
+    ''' Prepares text for a quoted printer field: backslashes and double quotes are prefixed
+    ''' with a backslash so the field is not ended early.
+    ''' </summary>
+    Private Function EplText(s As String) As String
+        Return s.Replace("\", "\\").Replace(Chr(34), "\" & Chr(34))
+    End Function
+    ''' <summary>
     ''' Prints the main label for one CutList row and sends it to PrinterName. For BRIVATIA it can
     ''' then send more single-line labels for reinforcement and flange removal. Each label goes out
     ''' as its own print job.
@@ -110,7 +117,7 @@ skipcustomlabel:
             HolePattern = modDbsUtils.NullCheckStr(rs(0)("BIN_INFO"))
             Remarks = modDbsUtils.NullCheckStr(rs(0)("Remarks"))
             thickness = modDbsUtils.NullCheckStr(rs(0)("FINISH"))
-            NumOfLabels = modDbsUtils.NullCheckStr(rs(0)("QTY"))
+            NumOfLabels = CInt(Val(modDbsUtils.NullCheckStr(rs(0)("QTY"))))
 
             Remarks = Remarks & "^^"
 
@@ -131,10 +138,10 @@ skipcustomlabel:
             BinInfo = modDbsUtils.NullCheckStr(rs(0)("ToolingCode"))
             Dim txtsize As Double = 3.75
             ' Enter all labels
-            ts = ts & "A20,55,0,4,1,1,N," & Chr(34) & PartNum & Chr(34) & vbCrLf
-            ts = ts & "A20,80,0,4,1,1,N," & Chr(34) & modDbsUtils.NullCheckStr(rs(0)("PartDescription")) & Chr(34) & vbCrLf
-            ts = ts & "A20,105,0,3,1,1,N," & Chr(34) & modDbsUtils.NullCheckStr(rs(0)("ProductLine")) & Chr(34) & vbCrLf
-            ts = ts & "A20,130,0,4,1,1,N," & Chr(34) & modDbsUtils.NullCheckStr(rs(0)("Finish")) & Chr(34) & vbCrLf
+            ts = ts & "A20,55,0,4,1,1,N," & Chr(34) & EplText(PartNum) & Chr(34) & vbCrLf
+            ts = ts & "A20,80,0,4,1,1,N," & Chr(34) & EplText(modDbsUtils.NullCheckStr(rs(0)("PartDescription"))) & Chr(34) & vbCrLf
+            ts = ts & "A20,105,0,3,1,1,N," & Chr(34) & EplText(modDbsUtils.NullCheckStr(rs(0)("ProductLine"))) & Chr(34) & vbCrLf
+            ts = ts & "A20,130,0,4,1,1,N," & Chr(34) & EplText(modDbsUtils.NullCheckStr(rs(0)("Finish"))) & Chr(34) & vbCrLf
             ts = ts & "A20,160,0,2,1,1,N," & Chr(34) & Now.ToString & Chr(34) & vbCrLf
             ' "#.###" drops trailing zeros and any zero integer part, so 36.50 prints "36.5" and
             ' 0.5 prints ".5". A width of 0 prints nothing before " x ".
