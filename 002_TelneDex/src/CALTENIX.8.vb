@@ -38,7 +38,7 @@ Partial Module CALTENIX
 
         sCustomLabel = ""
         ' Any failure jumps to proc_err, shows the message and sends nothing. That includes a
-        ' non-numeric QTY, a missing Labels or LabelBarcodes row, or a print error.
+        ' missing Labels or LabelBarcodes row, or a print error.
         On Error GoTo proc_err
 
         Dim fontSize As Double
@@ -50,14 +50,14 @@ Partial Module CALTENIX
             If dv.Count > 0 Then
                 ' sCustomLabel is non-empty only when an Extrusion row was found. So the custom
                 ' branch can rely on dv.Item(0) existing.
-                sCustomLabel = dv.Item(0).Item("CustomLabel")
+                sCustomLabel = NullCheckStr(dv.Item(0).Item("CustomLabel"))
             End If
             sProjectName = NullCheckStr(dvCutList.Item(0).Item("ProjectName"))
             sLength = NullCheckStr(dvCutList.Item(0).Item("LENGTH"))
             sBin = NullCheckStr(dvCutList.Item(0).Item("BIN_INFO"))
             sRemarks = NullCheckStr(dvCutList.Item(0).Item("Remarks"))
             sFinish = NullCheckStr(dvCutList.Item(0).Item("FINISH"))
-            Qty = CInt(NullCheckStr(dvCutList.Item(0).Item("QTY")))
+            Qty = CInt(Val(NullCheckStr(dvCutList.Item(0).Item("QTY"))))
             sRemarks = sRemarks & "^^"
             sLength = Trim(FRAC(CType(Val(sLength), Single), False))
             ' Header: N clears the image buffer. Q200,28 sets a 200-dot label with a 28-dot gap,
@@ -73,10 +73,10 @@ Partial Module CALTENIX
                 sMFG = sProjectName
                 sBalance = Mfg
                 fontSize = 3.75
-                sPrintOut = sPrintOut & "A25,55,0,4,1,1,N,""" & sDescription & """" & vbCrLf
-                sPrintOut = sPrintOut & "A25,80,0,4,1,1,N,""" & NullCheckStr(dvCutList.Item(0).Item("PartDescription")) & """" & vbCrLf
-                sPrintOut = sPrintOut & "A25,105,0,3,1,1,N,""" & NullCheckStr(dvCutList.Item(0).Item("ProductLine")) & """" & vbCrLf
-                sPrintOut = sPrintOut & "A25,130,0,4,1,1,N,""" & NullCheckStr(dvCutList.Item(0).Item("Finish")) & """" & vbCrLf
+                sPrintOut = sPrintOut & "A25,55,0,4,1,1,N,""" & EplText(sDescription) & """" & vbCrLf
+                sPrintOut = sPrintOut & "A25,80,0,4,1,1,N,""" & EplText(NullCheckStr(dvCutList.Item(0).Item("PartDescription"))) & """" & vbCrLf
+                sPrintOut = sPrintOut & "A25,105,0,3,1,1,N,""" & EplText(NullCheckStr(dvCutList.Item(0).Item("ProductLine"))) & """" & vbCrLf
+                sPrintOut = sPrintOut & "A25,130,0,4,1,1,N,""" & EplText(NullCheckStr(dvCutList.Item(0).Item("Finish"))) & """" & vbCrLf
                 sPrintOut = sPrintOut & "A25,160,0,2,1,1,N,""" & Now.ToString & """" & vbCrLf
                 ' Printed reversed (R), as fractions; a null width or height prints as 0.
                 sPrintOut = sPrintOut & "A125,130,0,2,1,1,R,""" & FRAC(CType(NullCheckNum(dvCutList.Item(0).Item("WindowWidth"), 0), Single), False) & " x " & FRAC(CType(NullCheckNum(dvCutList.Item(0).Item("WindowHeight"), 0), Single), False) & """" & vbCrLf
