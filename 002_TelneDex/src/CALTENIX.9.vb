@@ -23,7 +23,7 @@ Partial Module CALTENIX
             sBoardFeet = NullCheckStr(dv.Item(0).Item("BIN_INFO"))
             ItemDescrip = NullCheckStr(dv.Item(0).Item("Remarks"))
             Finish = NullCheckStr(dv.Item(0).Item("FINISH"))
-            iQty = CInt(NullCheckStr(dv.Item(0).Item("QTY")))
+            iQty = CInt(Val(NullCheckStr(dv.Item(0).Item("QTY"))))
             ItemDescrip += "^^"
 
             Dim LabelW As Double
@@ -44,10 +44,10 @@ Partial Module CALTENIX
             sMfg = Mfg
             LabelW = 3.75
 
-            LabelStr += "A25,55,0,4,1,1,N,""" & OrderName & """" & vbCrLf
-            LabelStr += "A25,80,0,4,1,1,N,""" & NullCheckStr(dv.Item(0).Item("PartDescription")) & """" & vbCrLf
-            LabelStr += "A25,105,0,3,1,1,N,""" & NullCheckStr(dv.Item(0).Item("ProductLine")) & """" & vbCrLf
-            LabelStr += "A25,130,0,4,1,1,N,""" & NullCheckStr(dv.Item(0).Item("Finish")) & """" & vbCrLf
+            LabelStr += "A25,55,0,4,1,1,N,""" & EplText(OrderName) & """" & vbCrLf
+            LabelStr += "A25,80,0,4,1,1,N,""" & EplText(NullCheckStr(dv.Item(0).Item("PartDescription"))) & """" & vbCrLf
+            LabelStr += "A25,105,0,3,1,1,N,""" & EplText(NullCheckStr(dv.Item(0).Item("ProductLine"))) & """" & vbCrLf
+            LabelStr += "A25,130,0,4,1,1,N,""" & EplText(NullCheckStr(dv.Item(0).Item("Finish"))) & """" & vbCrLf
             LabelStr += "A25,160,0,2,1,1,N,""" & Now.ToString & """" & vbCrLf
 
             ' The R fields print white text on a black background.
@@ -77,7 +77,7 @@ Partial Module CALTENIX
             LabelStr += "D9" & vbCrLf
             LabelStr += "ZB" & vbCrLf
 
-            LabelStr += "A25,0,0,3,2,2,N,""" & NullCheckStr(dv.Item(0).Item("PartDescription")) & ":" & NullCheckStr(dv.Item(0).Item("DrillLocation4A")) & """" & vbCrLf
+            LabelStr += "A25,0,0,3,2,2,N,""" & EplText(NullCheckStr(dv.Item(0).Item("PartDescription"))) & ":" & NullCheckStr(dv.Item(0).Item("DrillLocation4A")) & """" & vbCrLf
 
             LabelStr += "A25,60,0,3,2,2,N,""" & NullCheckStr(dv.Item(0).Item("DrillLocation1A")) & """" & vbCrLf
             LabelStr += "A25,120,0,3,2,2,N,""" & NullCheckStr(dv.Item(0).Item("DrillLocation2A")) & """" & vbCrLf
