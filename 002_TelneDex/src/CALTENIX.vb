@@ -81,7 +81,7 @@ Partial Module CALTENIX
     ''' <summary>
     ''' Shows inches as whole plus fraction in 32nds, or 16ths when Sixteenths is set. When Metric
     ''' is on it shows a decimal instead. rc9 is ByRef, so the caller's variable keeps the 0.0015
-    ''' added below.
+    ''' nudge away from zero made below.
     ''' </summary>
     Function FRAC(ByRef rc9 As Single, Optional ByRef Sixteenths As Boolean = False) As String
         Dim cc As String
@@ -109,14 +109,14 @@ Partial Module CALTENIX
         If rc9 < 0 Then NEG = -1
         ' Moves a value just under a tick onto it, e.g. 2.499 becomes 2.5005 and reads as 16/32
         ' rather than 15/32.
-        rc9 = rc9 + 0.0015
+        rc9 = rc9 + NEG * 0.0015
         ' The fraction is truncated to whole ticks, e.g. 3.40625 becomes 3.40775, and 0.40775 * 32
         ' = 13.05 gives 13, i.e. 13/32.
-        rce = Int((rc9 - Int(rc9)) * DefaultDivisor)
+        rce = Int((Math.Abs(rc9) - Int(Math.Abs(rc9))) * DefaultDivisor)
         rcd = 1
 
         ' This runs before the whole-number branch, so 0 returns "0.0" rather than " 0".
-        If rc9 < 0.03 Then
+        If Math.Abs(rc9) < 0.03 Then
             FRAC = "0.0"
             Exit Function
         End If
@@ -124,7 +124,7 @@ Partial Module CALTENIX
         ' With no ticks only the whole part is returned, and Str adds a leading space, e.g. 4.0
         ' gives " 4".
         If rce = 0 Then
-            cc = Str(Int(rc9))
+            cc = Str(Int(Math.Abs(rc9)))
             If NEG = -1 Then
                 cc = "-" & cc
             End If
@@ -144,8 +144,8 @@ NODUC:
 
         ' Under one inch cc stays Nothing, so the result is only the fraction, e.g. 0.25 gives "
         ' 1/4".
-        If Int(rc9) > 0 Then
-            cc = Str(Int(rc9))
+        If Int(Math.Abs(rc9)) > 0 Then
+            cc = Str(Int(Math.Abs(rc9)))
         End If
         If rce / rcd Mod (DefaultDivisor / rcd) = 0 Then
             cc = cc & " " & Str(rce / rcd) & "/" & Str(DefaultDivisor / rcd)
@@ -707,7 +707,7 @@ trap:
             .btnNegative.Visible = True
             .btnAffirmative.Visible = False
 
-            .btnNegative.Left = .Panel1.Width / 2 + .btnNegative.Width / 2
+            .btnNegative.Left = .Panel1.Width / 2 - .btnNegative.Width / 2
 
             ' Show returns at once, and only CANCEL can be pressed.
             .Show()
