@@ -62,6 +62,7 @@ Module modRhinoService
 
 
 		Dim postresponse As WebResponse = postReq.GetResponse()
+		postresponse.Close()
 	End Sub
 
 
@@ -73,6 +74,8 @@ Module modRhinoService
 		Dim getresponse As WebResponse = getReq.GetResponse()
 		Dim reader As StreamReader = New StreamReader(getresponse.GetResponseStream())
 		Dim result As String = reader.ReadToEnd()
+		reader.Close()
+		getresponse.Close()
 		' Drops the first and last character, so a response of "abc" in quotes becomes abc. A
 		' response shorter than two characters makes Substring throw ArgumentOutOfRangeException.
 		Return result.Substring(1, result.Count - 2)
@@ -147,8 +150,9 @@ Module modRhinoService
 			Console.WriteLine("Exception occurred: {0}", ex.ToString())
 			' An error status still carries a response, which is kept here so the Finally block
 			' closes it. With no response, for example when the connection fails, this is Nothing.
-			' Exceptions of other types pass through after Finally runs.
+			' The exception, like exceptions of other types, passes through after Finally runs.
 			resp = DirectCast(ex.Response, System.Net.HttpWebResponse)
+			Throw
 		Finally
 			Console.WriteLine("Closing any remaining resources...")
 			If Not IsNothing(resp) Then
