@@ -32,9 +32,17 @@ Partial Class MyApplication
 
             ' Block index is (range start - 1) / 32, e.g. (65 - 1) / 32 = 2. Block 7 covers only
             ' 225 to 240.
+            dvGlobalInputs.RowFilter = "Rev3Number >= 33 AND Rev3Number < 65"
+            If dvGlobalInputs.Count > 0 Then
+                InputBlocks.Add(1)
+            End If
             dvGlobalInputs.RowFilter = "Rev3Number >= 65 AND Rev3Number < 97"
             If dvGlobalInputs.Count > 0 Then
                 InputBlocks.Add(2)
+            End If
+            dvGlobalInputs.RowFilter = "Rev3Number >= 97 AND Rev3Number < 129"
+            If dvGlobalInputs.Count > 0 Then
+                InputBlocks.Add(3)
             End If
             dvGlobalInputs.RowFilter = "Rev3Number >= 129 AND Rev3Number < 161"
             If dvGlobalInputs.Count > 0 Then
