@@ -668,15 +668,18 @@ ErrHandler:
             ' MeasureVelocity holds.
             Yas1.SMJog(mPusher, -1 * Math.Abs(MeasureVelocity), 0)
             Dim timer As Double
+            Dim bStopped As Boolean = False
             ' Timeout in seconds is the travel from Backup to the eye plus a 5 second margin, e.g.
             ' |120 - 20| / 2 + 5 = 55 seconds.
             timer = (((Math.Abs(Backup - PhotoEYE_to_SAW)) / MeasureVelocity) + 5)
             Do Until Yas1.FabEyeIn 'Wait for the eye to see something
                 If Stop_Button(0) Or Yas1.SMStop(mPusher, False) Or SystemHalt Then
                     Yas1.SMHalt(mPusher, True)
+                    bStopped = True
                     Exit Do
                 End If
                 If sw.ElapsedMilliseconds > ((timer) * 1000) Then
+                    Yas1.SMHalt(mPusher, True)
                     OPTMSG("NO PART SEEN AT INFEED EYE, CHECK RAIL FOR OBSTRUCTIONS", True)
                     ' -1 means no part was seen. Demo mode returns 0.
                     MeasureStock = -1
@@ -686,7 +689,8 @@ ErrHandler:
             ' Stock length is the pusher position when the eye trips, minus the eye-to-saw offset.
             MeasureStock = Yas1.SMPosition(mPusher, False) - PhotoEYE_to_SAW
             Dim result As Boolean = Yas1.YasTriggerJog(mPusher, False)
-            If Stop_Button(0) Or SystemHalt Then
+            If bStopped Or Stop_Button(0) Or SystemHalt Then
+                MeasureStock = -1
             End If
         End If
     End Function
