@@ -25,15 +25,15 @@ Partial Public Class YASKAWA
             ' on machines that share a front drill.
             If bHasSharedFrontDrill AndAlso Motor = mFX Then Motor = mBX
             If bHasSharedFrontDrill AndAlso Motor = mFY Then Motor = mBY
-            ' Both lists go to the same Sigma7 call. An axis in neither list is not stopped and
-            ' returns False.
+            ' Both lists go to the same Sigma7 call. An axis in neither list is also sent to that
+            ' call.
             Select Case Motor
                 Case mPusher, mPusher2, mTZ, mFX, mBZ, mBackX, DRILL_TOP, DRILL_FNT, DRILL_BTM, DRILL_BACK, mConveyor, mStroke, mStroke2, mMiter, mGripper, mConveyorUL
                     Return YasControlSigma7.xWriteMotionStop(Motor)
                 Case mTX, mTY, mFZ, mFY, mBX, mBY, mBackZ, mBackY
                     Return YasControlSigma7.xWriteMotionStop(Motor)
             End Select
-            Return False
+            Return YasControlSigma7.xWriteMotionStop(Motor)
         Else
             Select Case Motor
                 Case mPusher, mTZ, mFX, mBZ, DRILL_TOP, DRILL_FNT, DRILL_BTM, mConveyor, mStroke, mMiter
