@@ -93,7 +93,7 @@ Partial Public Class YASKAWA
                         AndAlso SMPosition(mTY, False) = 3 / 4 _
                         AndAlso SMPosition(mTX, False) = MaxDim(mTX) - 1 / 8 _
                         AndAlso SMPosition(mFZ, False) = MinDim(mFZ) + 1 / 8 _
-                        AndAlso SMPosition(mFX, False) = MinDim(mFX) + 1 / 8 _
+                        AndAlso If(bHasSharedFrontDrill, Math.Abs(SMPosition(mFX, False) - 3) < 0.1, SMPosition(mFX, False) = MinDim(mFX) + 1 / 8) _
                         AndAlso SMPosition(mFY, False) = MinDim(mFY) + 1 / 8 _
                         AndAlso SMPosition(mBX, False) = MaxDim(mBX) - 1 / 8 _
                         AndAlso SMPosition(mBY, False) = MaxDim(mBY) - 1 / 8 _
@@ -106,7 +106,7 @@ Partial Public Class YASKAWA
                     If SMPosition(mTZ, False) = MinDim(mTZ) + 1 / 8 _
                         AndAlso SMPosition(mTX, False) = MaxDim(mTX) - 1 / 8 _
                         AndAlso SMPosition(mFZ, False) = MinDim(mFZ) + 1 / 8 _
-                        AndAlso SMPosition(mFX, False) = MinDim(mFX) + 1 / 8 _
+                        AndAlso If(bHasSharedFrontDrill, Math.Abs(SMPosition(mFX, False) - 3) < 0.1, SMPosition(mFX, False) = MinDim(mFX) + 1 / 8) _
                         AndAlso SMPosition(mBX, False) = MaxDim(mBX) - 1 / 8 _
                         AndAlso SMPosition(mBZ, False) = MaxDim(mBZ) - 1 / 8 Then
                         Return True
@@ -282,7 +282,9 @@ Start:
                     If SystemHalt Then GoTo Start
                     If Not mBX = -1 Then
                         If bHasSharedFrontDrill Then
-                            Y_UnattendedMove(mBZ, MinDim(mBZ) + 1 / 8)
+                            If Not mBZ = -1 Then
+                                Y_UnattendedMove(mBZ, MinDim(mBZ) + 1 / 8)
+                            End If
                             If Stop_Button(0) Then
                                 Exit Sub
                             End If
