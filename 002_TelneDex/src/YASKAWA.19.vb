@@ -252,6 +252,8 @@ findheight:
 							errmsg = "INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A TOP " & dvTopFabs.Item(j).Item("Type")
 							OPTMSG(errmsg)
 							Stop
+							f_flag(j) = True
+							GoTo part_skip
 
 					End Select
 
@@ -286,11 +288,12 @@ findheight:
 				End If
 
 				' If the plunger was not probed before positioning, it is probed here and dx
-				' shifts; X was already computed from the old dx.
+				' and X shift by the probed distance.
 				If Not bPlunged Then
 					PlungerAdjustment = GetProbDistance()
 					bPlunged = True
 					dx += PlungerAdjustment
+					X += PlungerAdjustment
 				End If
 				' StopZ is the Z that puts the tool tip PreDrillOffset above the part top, and Z
 				' values increase toward the part. For example, ToolIndex 20, DrillLen 3,
@@ -299,8 +302,8 @@ findheight:
 				StopZ = ToolIndex(mTZ) - tool(1).DrillLen - PreDrillOffset - dz - chuck(1).Dim2
 				' With tapping, the spindle is stopped and the part surface is probed. When
 				' bTapOncePerFaceHeight is set, the result is cached per StopZ, so each face
-				' height is probed only once. The first plunge then goes the full drill_depth
-				' below the probed surface, whatever Steps is.
+				' height is probed only once. The first plunge then goes one step below the
+				' probed surface, or the full drill_depth with a single step.
 				If Not SkipTopTap1 Then
 					If bTapOncePerFaceHeight AndAlso bounds.ContainsKey(StopZ) Then
 						dTapDepth = bounds(StopZ)
@@ -332,7 +335,7 @@ findheight:
 							GoTo part_skip
 						End If
 					End If
-					Depth = dTapDepth + drill_depth
+					Depth = dTapDepth + If(Steps > 1, dStep, drill_depth)
 				Else
 					StopZ = ToolIndex(mTZ) - tool(1).DrillLen - PreDrillOffset - dz - chuck(1).Dim2
 					' With several steps, the first plunge goes one step deep; each later pass
@@ -359,7 +362,13 @@ findheight:
 					' Repositions only if either axis has drifted more than 0.003 from the start
 					' point.
 					If Math.Abs(SMPosition(mTY) - Y) > 0.003 Or Math.Abs(SMPosition(mTX) - X) > 0.003 Then
-						SMDualMove(mTX, X, mTY, Y)
+						If Not SMDualMove(mTX, X, mTY, Y) Then
+							If Stop_Button(0) Then Exit Sub
+							If SystemHalt Then GoTo findheight
+							ParkDrills("TOP")
+							f_flag(j) = True
+							GoTo part_skip
+						End If
 						If Stop_Button(0) Then Exit Sub
 						If SystemHalt Then GoTo findheight
 					End If
@@ -388,10 +397,20 @@ findheight:
 					  tool(1).DrillFeed, _
 					  tool(1).DrillRPM, _
 					  DRILL_TOP) Then
+						If Stop_Button(0) Then Exit Sub
+						If SystemHalt Then GoTo findheight
+						ParkDrills("TOP")
+						f_flag(j) = True
+						GoTo part_skip
 					End If
 					If Stop_Button(0) Then Exit Sub
 					If SystemHalt Then GoTo findheight
 					If SMDrillMove(mTZ, Depth, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP) = False Then
+						If Stop_Button(0) Then Exit Sub
+						If SystemHalt Then GoTo findheight
+						ParkDrills("TOP")
+						f_flag(j) = True
+						GoTo part_skip
 					End If
 				ElseIf Not SMDrillMove(mTZ, Depth, tool(1).DrillFeed, tool(1).DrillRPM, DRILL_TOP) Then
 					If Stop_Button(0) Then Exit Sub
@@ -504,7 +523,7 @@ findheight:
 
 					' Only odd-numbered passes route toward the low X edge; every pass but the
 					' last then plunges dStep and drives to the high X edge.
-					Case ((dPartWidth - tool(1).DrillDia) > 0.001 And Math.Abs(PartLength - tool(1).DrillDia) < 0.001) ' Slot up
+					Case ((dPartWidth - tool(1).DrillDia) > 0.001 And Math.Abs(PartLength - tool(1).DrillDia) < 0.001 And Math.Abs(fabsize) - tool(1).DrillDia < 0.001) ' Slot up
 						If Not RoutSlot(mTX, dx - dPartWidth / 2 + tool(1).DrillDia / 2, _
 						  tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP) Then
 							If Stop_Button(0) Then Exit Sub
@@ -664,7 +683,7 @@ findheight:
 										bOneDepth = False
 										If (FEED_LEFT_TO_RIGHT And ClockwiseTop) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseTop) Then
 											If Not SMDualMove(mTX, dx + (dPartWidth / 2) - (tool(1).DrillDia / 2) - (FirstPassDeduction * 2), _
-												 mTY, PartLength - tool(1).DrillDia - (FirstPassDeduction * 2)) Then
+												 mTY, PartLength - tool(1).DrillDia - (FirstPassDeduction * 2) + dy) Then
 												If Stop_Button(0) Then Exit Sub
 												If SystemHalt Then GoTo findheight
 												ParkDrills("TOP")
@@ -675,8 +694,8 @@ findheight:
 												If SystemHalt Then GoTo findheight
 											End If
 										Else
-											If Not SMDualMove(mTX, dx + (dPartWidth / 2) - (tool(1).DrillDia / 2), _
-												 mTY, dy) Then
+											If Not SMDualMove(mTX, dx + (dPartWidth / 2) - (tool(1).DrillDia / 2) - (FirstPassDeduction * 2), _
+												 mTY, dy + (FirstPassDeduction * 2)) Then
 												If Stop_Button(0) Then Exit Sub
 												If SystemHalt Then GoTo findheight
 												ParkDrills("TOP")
@@ -690,7 +709,7 @@ findheight:
 									Else
 										If bIntEnabled Then
 											If Not SMDualMove(mTX, dx, _
-												 mTY, dy + PartLength / 2) Then
+												 mTY, dy + (PartLength - tool(1).DrillDia) / 2) Then
 												If Stop_Button(0) Then Exit Sub
 												If SystemHalt Then GoTo findheight
 												ParkDrills("TOP")
@@ -746,7 +765,7 @@ findheight:
 								bOneDepth = False
 								If (FEED_LEFT_TO_RIGHT And ClockwiseTop) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseTop) Then
 									If Not SMDualMove(mTX, dx + (dPartWidth / 2) - (tool(1).DrillDia / 2), _
-										 mTY, PartLength - tool(1).DrillDia) Then
+										 mTY, PartLength - tool(1).DrillDia + dy) Then
 										If Stop_Button(0) Then Exit Sub
 										If SystemHalt Then GoTo findheight
 										ParkDrills("TOP")
@@ -771,7 +790,7 @@ findheight:
 								End If
 							Else
 								If bIntEnabled Then
-									If Not SMDualMove(mTX, dx, mTY, dy + (PartLength / 2)) Then
+									If Not SMDualMove(mTX, dx, mTY, dy + ((PartLength - tool(1).DrillDia) / 2)) Then
 										If Stop_Button(0) Then Exit Sub
 										If SystemHalt Then GoTo findheight
 										ParkDrills("TOP")
