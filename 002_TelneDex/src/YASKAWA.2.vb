@@ -41,10 +41,10 @@ Partial Public Class YASKAWA
 
             For row = 0 To dvTmp.Count - 1
 
+                MyMotor = dvTmp(row).Item("Motor_Number")
+
                 frmOPTMSG.lblMessageLabel.Text = "WRITING PARAMETERS - " & modScreens.GetMotorNameFromIndex(MyMotor)
                 My.Application.DoEvents()
-
-                MyMotor = dvTmp(row).Item("Motor_Number")
 
                 'put code here for reseting the absolute motors if they need it.
                 If MyMotor < 30 AndAlso modFenveTra.HasAbsoluteEncoder(MyMotor) AndAlso YasAbsEncoderResetRequired(MyMotor) Then
