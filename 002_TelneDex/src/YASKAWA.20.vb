@@ -246,6 +246,8 @@ RunBottomFabs2:
                         Dim StrErrMsg As String = "INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A BOTTOM " & NCStr(dvBottomFabs(l1).Item("Type"))
                         Call OPTMSG(StrErrMsg, False)
                         Stop
+                        dt(l1) = True
+                        Continue For
 
                 End Select
             End If
@@ -282,6 +284,7 @@ RunBottomFabs2:
                 PlungerAdjustment = GetProbDistance()
                 bPlunged = True
                 X_Position = X_Position + PlungerAdjustment
+                EndY = EndY + PlungerAdjustment
             End If
             ' Approach height: the tool's clearance height plus this fab's Z position.
             zpostap = (ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2 + ZPosition)
@@ -333,7 +336,7 @@ RunBottomFabs2:
                 End If
                 ' With touch-off, depth is measured from the found surface rather than from the
                 ' nominal Z position.
-                TapDepth = CLockCheck + Depth
+                TapDepth = CLockCheck + NextStrokeY
             Else '1.4.7
                 zpostap = (ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2 + ZPosition)
                 If SteperStrokes > 1 Then
@@ -360,7 +363,13 @@ RunBottomFabs2:
                 ' Repositions only when either axis has drifted more than 0.003 from the start
                 ' point.
                 If Math.Abs(SMPosition(mBY) - GotoheightY) > 0.003 Or Math.Abs(SMPosition(mBX) - EndY) > 0.003 Then
-                    SMDualMove(mBX, EndY, mBY, GotoheightY)
+                    If Not SMDualMove(mBX, EndY, mBY, GotoheightY) Then
+                        If Stop_Button(0) Then Exit Sub
+                        If SystemHalt Then GoTo RunBottomFabs2
+                        Call ParkDrills("BOTTOM")
+                        dt(l1) = True
+                        Continue For
+                    End If
                     If Stop_Button(0) Then Exit Sub
                     If SystemHalt Then GoTo RunBottomFabs2
                 End If
@@ -392,7 +401,13 @@ RunBottomFabs2:
                 ' step feed and RPM. This applies only when the depth reaches past the step.
                 If NCStr(dvBottomFabs(l1).Item("Type")).ToUpper.Trim = "STEP" And Depth > tool(2).StepLen Then
                     'input step at rpm
-                    SMDrillMove(mBZ, zpostap + PreDrillOffset + tool(2).StepLen, tool(2).DrillFeed, tool(2).DrillRPM, DRILL_BTM)
+                    If Not SMDrillMove(mBZ, zpostap + PreDrillOffset + tool(2).StepLen, tool(2).DrillFeed, tool(2).DrillRPM, DRILL_BTM) Then
+                        If Stop_Button(0) Then Exit Sub
+                        If SystemHalt Then GoTo RunBottomFabs2
+                        Call ParkDrills("BOTTOM")
+                        dt(l1) = True
+                        Continue For
+                    End If
                     If Stop_Button(0) Then Exit Sub
                     If SystemHalt Then GoTo RunBottomFabs2
                     If Not SMDrillMove(mBZ, TapDepth, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM) Then
@@ -514,7 +529,7 @@ RunBottomFabs2:
                                 If SystemHalt Then GoTo RunBottomFabs2
                             End If
                         Next
-                    Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001
+                    Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
                         ' The first X slot pass runs from the start end to the opposite end,
                         ' X_Position minus half the length plus the tool radius.
                         If Not RoutSlot(mBX, X_Position - (Overheight / 2) + (tool(2).DrillDia / 2), tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM) Then '1.9.6 a
@@ -670,7 +685,7 @@ RunBottomFabs2:
                                     If SteperStrokes > 1 And j < SteperStrokes Then
                                         If f = True Then
                                             If FEED_LEFT_TO_RIGHT And ClockwiseBottom Or Not FEED_LEFT_TO_RIGHT And Not ClockwiseBottom Then
-                                                If Not SMDualMove(mBX, X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2), mBY, Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2)) Then  '3.0.2
+                                                If Not SMDualMove(mBX, X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2), mBY, Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2) + Y_Move1) Then  '3.0.2
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
@@ -692,7 +707,7 @@ RunBottomFabs2:
                                             End If
                                         Else
                                             If e Then
-                                                If Not SMDualMove(mBX, X_Position, mBY, Y_Move1 + (Overwidth / 2)) Then  '3.0.2
+                                                If Not SMDualMove(mBX, X_Position, mBY, Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)) Then  '3.0.2
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
@@ -743,7 +758,7 @@ RunBottomFabs2:
                                 ' the same corner and direction rules as the first start point.
                                 If f = True Then
                                     If FEED_LEFT_TO_RIGHT And ClockwiseBottom Or Not FEED_LEFT_TO_RIGHT And Not ClockwiseBottom Then
-                                        If Not SMDualMove(mBX, X_Position + (Overheight / 2) - (tool(2).DrillDia / 2), mBY, Overwidth - tool(2).DrillDia) Then  '3.0.2
+                                        If Not SMDualMove(mBX, X_Position + (Overheight / 2) - (tool(2).DrillDia / 2), mBY, Overwidth - tool(2).DrillDia + Y_Move1) Then  '3.0.2
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
@@ -765,7 +780,7 @@ RunBottomFabs2:
                                     End If
                                 Else
                                     If e Then
-                                        If Not SMDualMove(mBX, X_Position, mBY, Y_Move1 + (Overwidth / 2)) Then    '3.0.2
+                                        If Not SMDualMove(mBX, X_Position, mBY, Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)) Then    '3.0.2
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
