@@ -408,7 +408,7 @@ LocalError:
         Call TurnOffOutput(HEAT_PUMP)
 
 
-        TURN_HEAT_EXCHANGER_OFF = False
+        TURN_HEAT_EXCHANGER_OFF = True
 
         Exit Function
 
