@@ -33,7 +33,7 @@ Partial Public Class YASKAWA
         Dim CBK As Single
         Dim CF As Single
 
-        Dim StartTime As Double
+        Dim StartTime As Date
         Dim dtWait As Date
         Dim tsWait As TimeSpan
 
@@ -98,15 +98,15 @@ StartOver:
         Next i
         ' The 300-second window starts after all drills are switched on, so spin-up time is not
         ' counted.
-        StartTime = DateAndTime.Timer
+        StartTime = DateTime.UtcNow
         tsWait = New TimeSpan
-        tsWait = TimeSpan.FromSeconds(300 - (DateAndTime.Timer - StartTime))
+        tsWait = TimeSpan.FromSeconds(300) - (DateTime.UtcNow - StartTime)
 
         Do Until tsWait.TotalSeconds <= 1
             ' Each pass can switch off one drill that is outside the limits. The exchanger is kept
             ' on during the countdown.
             CHECK_DRILL_TEMPS(CT, CB, CF, CBK, True, False)
-            tsWait = TimeSpan.FromSeconds(300 - (DateAndTime.Timer - StartTime))
+            tsWait = TimeSpan.FromSeconds(300) - (DateTime.UtcNow - StartTime)
             ' The remaining time is turned into a Date only so it can be shown as m:ss. For
             ' example, 125.4 seconds shows as 2:05.
             dtWait = New Date(tsWait.Ticks)
@@ -116,7 +116,10 @@ StartOver:
             ' begins a new full 300 seconds.
             If Stop_Button(0) = True Then Exit Do
             If SMStop(0, False) = True Then Exit Do
-            If SystemHalt = True Then GoTo StartOver
+            If SystemHalt = True Then
+                SystemHalt = False
+                GoTo StartOver
+            End If
         Loop
         frmOPTMSG.lblMessageLabel.Text = "RUNNING MAINTENANCE ON SPINDLES" & vbNewLine & "CURRENT DRILL TEMPS ARE " & vbNewLine & "T=" & CT & " B=" & CB & " BK=" & CBK & " F=" & CF & vbNewLine & "TIME REMAINING = 0:00"
         ' Only the heat exchanger is switched off here.
@@ -188,7 +191,7 @@ ErrHandler:
         If StartX < 16 Then StartX = 16
 StartHide:
         ' Z axes go to 1/8 before any X axis moves.
-        SMMove(1 / 8, mBackX, False, False, 0, False, False, 0)
+        SMMove(1 / 8, mBackZ, False, False, 0, False, False, 0)
         If Stop_Button(0) = True Then Exit Sub
         If SystemHalt = True Then
             SystemHalt = False
