@@ -16,7 +16,7 @@ Partial Public Class YASKAWA
     Public Sub ParkSlidesForRobot(DrillLocation As String)
         On Error GoTo ErrHandler
 
-        ' This is cleared on a normal finish and in ErrHandler.
+        ' This is cleared on a normal finish, on a stop and in ErrHandler.
         bParkingSlidesForRobot = True
 
         Dim i As Integer
@@ -45,28 +45,28 @@ Partial Public Class YASKAWA
         Do
             '1. Turn around the drill, table to Z1/2"
             SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo StopPark
             If SystemHalt Then
                 SystemHalt = False
                 Continue Do
             End If
             '2. Move to park drill Y
             SMMove(ii_RobotPosition(mTZ), mTZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo StopPark
             If SystemHalt Then
                 SystemHalt = False
                 Continue Do
             End If
             '3. Move to park drill X
             SMMove(ii_RobotPosition(mTX), mTX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo StopPark
             If SystemHalt Then
                 SystemHalt = False
                 Continue Do
             End If
             '4. Move to park drill Z
             SMMove(ii_RobotPosition(mTY), mTY, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo StopPark
             If SystemHalt Then
                 SystemHalt = False
                 Continue Do
@@ -78,19 +78,19 @@ Partial Public Class YASKAWA
                 If bHasSharedFrontDrill Then
                     If DrillLocation = "FRONT" Then
                         SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mTY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -98,25 +98,25 @@ Partial Public Class YASKAWA
                         ' Bottom X is first sent 6 past the front X park position, and it returns
                         ' to that position only after front Z has parked.
                         SMMove(ii_RobotPosition(mFX) + 6, mBX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(ii_RobotPosition(mFY), mBY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(ii_RobotPosition(mFZ), mFZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(ii_RobotPosition(mFX), mBX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -135,19 +135,19 @@ Partial Public Class YASKAWA
                         ' the check after the mFZ move covers both.
                         SMDualMove(mFX, 0.015, mTZ, 0.125, False, 0, 0, False, False)
                         SMMove(0.015, mFZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.25, mTY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.015, mFY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -156,31 +156,31 @@ Partial Public Class YASKAWA
                     End If
                     If DrillLocation = "BACK" Then
                         SMMove(0.125, mFX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mFY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.25, mTY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -189,7 +189,7 @@ Partial Public Class YASKAWA
                     If DrillLocation = "FRONT" Then
                         SMDualMove(mTZ, 0.125, mBZ, 0.125, False, 0, 0, False, False)
                         SMMove(0.125, mTY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -197,43 +197,43 @@ Partial Public Class YASKAWA
                         If mBackX > -1 Then
                             SMMove(ii_RobotPosition(mBackX), mBackX, False, False, 0, False, False, 0)
                         End If
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(ii_RobotPosition(mFX), mFX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(ii_RobotPosition(mFY), mFY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(ii_RobotPosition(mFZ), mFZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.125, mBX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
                         SMMove(0.126, mBY, False, False, 0, False, False, 0)
-                        If Stop_Button(0) Then Exit Sub
+                        If Stop_Button(0) Then GoTo StopPark
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -243,7 +243,7 @@ Partial Public Class YASKAWA
                 Else
                     '4. Move to park drill Z
                     SMMove(ii_RobotPosition(mFZ), mFZ, False, False, 0, False, False, 0)
-                    If Stop_Button(0) Then Exit Sub
+                    If Stop_Button(0) Then GoTo StopPark
                     If SystemHalt Then
                         SystemHalt = False
                         Continue Do
@@ -251,7 +251,7 @@ Partial Public Class YASKAWA
 
                     '2. Move to park drill Y
                     SMMove(ii_RobotPosition(mTZ), mTZ, False, False, 0, False, False, 0)
-                    If Stop_Button(0) Then Exit Sub
+                    If Stop_Button(0) Then GoTo StopPark
                     If SystemHalt Then
                         SystemHalt = False
                         Continue Do
@@ -259,7 +259,7 @@ Partial Public Class YASKAWA
 
                     '3. Move to park drill X
                     SMMove(ii_RobotPosition(mTY), mTY, False, False, 0, False, False, 0)
-                    If Stop_Button(0) Then Exit Sub
+                    If Stop_Button(0) Then GoTo StopPark
                     If SystemHalt Then
                         SystemHalt = False
                         Continue Do
@@ -276,19 +276,19 @@ Partial Public Class YASKAWA
             ' to 0 if they have no row.
             If mBackX <> -1 Then
                 SMMove(ii_RobotPosition(mBackX), mBackX, False, False, 0, False, False, 0)
-                If Stop_Button(0) Then Exit Sub
+                If Stop_Button(0) Then GoTo StopPark
                 If SystemHalt Then
                     SystemHalt = False
                     Continue Do
                 End If
                 SMMove(ii_RobotPosition(mBackY), mBackY, False, False, 0, False, False, 0)
-                If Stop_Button(0) Then Exit Sub
+                If Stop_Button(0) Then GoTo StopPark
                 If SystemHalt Then
                     SystemHalt = False
                     Continue Do
                 End If
                 SMMove(ii_RobotPosition(mBackZ), mBackZ, False, False, 0, False, False, 0)
-                If Stop_Button(0) Then Exit Sub
+                If Stop_Button(0) Then GoTo StopPark
                 If SystemHalt Then
                     SystemHalt = False
                     Continue Do
@@ -299,7 +299,7 @@ Partial Public Class YASKAWA
                 If DrillLocation <> "FRONT" Then
                     SMMove(ii_RobotPosition(mBZ), mBZ, False, False, 0, False, False, 0)
                 End If
-                If Stop_Button(0) Then Exit Sub
+                If Stop_Button(0) Then GoTo StopPark
                 If SystemHalt Then
                     SystemHalt = False
                     Continue Do
@@ -307,7 +307,7 @@ Partial Public Class YASKAWA
                 If DrillLocation <> "FRONT" Then
                     SMMove(ii_RobotPosition(mBX), mBX, False, False, 0, False, False, 0)
                 End If
-                If Stop_Button(0) Then Exit Sub
+                If Stop_Button(0) Then GoTo StopPark
                 If SystemHalt Then
                     SystemHalt = False
                     Continue Do
@@ -346,13 +346,14 @@ Partial Public Class YASKAWA
             End If
             ' A SystemHalt here repeats only this second loop; the first loop's moves are not
             ' redone.
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo StopPark
             If SystemHalt Then
                 SystemHalt = False
             Else
                 Exit Do
             End If
         Loop
+StopPark:
         dv.Dispose()
         dv = Nothing
         bParkingSlidesForRobot = False
