@@ -87,7 +87,8 @@ Start:
             End If
 
             If Stop_Button(0) Then
-
+                InTorqueMove(Motor) = False
+                If bHasSharedFrontDrill AndAlso Motor = mFX Then InTorqueMove(mBX) = False
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
@@ -201,6 +202,8 @@ Start:
                         completed = YasTriggerFindPart(Motor, False)
                         OPTMSG("FIND PART FAILED, TORQUE AT FINAL ATTEMPT: " & home_torque, False)
                         Current_pos = 0
+                        InTorqueMove(Motor) = False
+                        If bHasSharedFrontDrill AndAlso Motor = mFX Then InTorqueMove(mBX) = False
                         Exit Sub
                     Else
 
@@ -209,6 +212,7 @@ Start:
                         ' For example, -10 becomes -12.
                         Dim ValueDirection As Single = home_torque / (Math.Abs(home_torque))
                         home_torque = home_torque + ValueDirection * 2
+                        If torque_value < 0 Then torque_value -= 2 Else torque_value += 2
 
                         completed = YasTriggerTorque(Motor, False)
                         completed = YasTriggerFindPart(Motor, False)
@@ -232,6 +236,8 @@ Start:
                         completed = YasTriggerTorque(Motor, False)
                         completed = YasTriggerFindPart(Motor, False)
                         Current_pos = 0
+                        InTorqueMove(Motor) = False
+                        If bHasSharedFrontDrill AndAlso Motor = mFX Then InTorqueMove(mBX) = False
                         Exit Sub
                     End If
 
@@ -283,6 +289,8 @@ Start:
         ' bOverMoved is already set, so the sub exits.
         If bOverMoved = True Then
 
+            InTorqueMove(Motor) = False
+            If bHasSharedFrontDrill AndAlso Motor = mFX Then InTorqueMove(mBX) = False
             Exit Sub
         ElseIf Math.Abs(Current_pos - Old_Position) < 0.1 Then
 
@@ -323,10 +331,12 @@ EndTrue:
         End If
 
         InTorqueMove(Motor) = False
+        If bHasSharedFrontDrill AndAlso Motor = mFX Then InTorqueMove(mBX) = False
         SystemHalt = False
         Exit Sub
 cancelpart:
         InTorqueMove(Motor) = False
+        If bHasSharedFrontDrill AndAlso Motor = mFX Then InTorqueMove(mBX) = False
         completed = YasTriggerTorque(Motor, False)
         completed = YasTriggerFindPart(Motor, False)
 
