@@ -124,7 +124,7 @@ Find_motors:
             MotorCount = motorcnt 'remember how many motors IN FABRUN PROCEDURE
             'NOW SET ALL MOTOR CONFIGURATION
             For i = 0 To rs.Count - 1
-                frmOPTMSG.lblMessageLabel.Text = "INITIALIZING MOTORS " & Motor
+                frmOPTMSG.lblMessageLabel.Text = "INITIALIZING MOTORS " & rs(i)("Motor_Number")
                 Application.DoEvents()
 
                 Motor = rs(i)("Motor_Number") ' Value
@@ -388,12 +388,12 @@ vbErrorHandler:
             IntIndex = dvGlobalOutputs.Find(OutputNumber + 1)
             If IntIndex <> -1 Then OutputTemp = NCLong(dvGlobalOutputs.Item(IntIndex)("Rev3Number"))
 
-            ' With no matching row, OutputTemp stays 0. Below 1000 the status read uses the raw
-            ' OutputNumber, not the mapped number.
+            ' With no matching row, OutputTemp stays 0. Below 1000 the status read uses the mapped
+            ' number on rev3 and the raw OutputNumber otherwise.
             If OutputTemp > 999 Then
                 Yas_ReadOutput = YasControlSigma7.xWriteModbusIO_DO_StatusRead(OutputTemp - 65)
             Else
-                Yas_ReadOutput = YasControlSigma7.xWriteIOStatusRead(0, OutputNumber)
+                Yas_ReadOutput = YasControlSigma7.xWriteIOStatusRead(0, If(bIs3_0 AndAlso IntIndex <> -1, OutputTemp, OutputNumber))
             End If
         End If  'add sigma7 1400Rhino 2/15/18
 
@@ -447,6 +447,7 @@ vbErrorHandler:
             ' at once. A bit is subtracted only if it is set, so clearing an output that is
             ' already off changes nothing. Example: 1010 binary, clear bit 1 gives 1000; clear bit
             ' 0 leaves 1010.
+            SyncLock SyncObjectWriteOutput
             If State = True Then
                 DigitalOutputBCD = DigitalOutputBCD Or 2 ^ (OutputNumber)
             Else
@@ -454,7 +455,6 @@ vbErrorHandler:
                     DigitalOutputBCD = DigitalOutputBCD - (2 ^ (OutputNumber))
                 End If
             End If
-            SyncLock SyncObjectWriteOutput
                 If bIsSigma7 Then
                     If YasControlSigma7 Is Nothing Then
                         Call InitializeYaskawa()
