@@ -298,16 +298,17 @@ SMStopIgnore:
 
 
 SMStopErr:
+        SMStop = True
         If IOTesting = False Then
             If frmOPTMSG IsNot Nothing Then
                 frmOPTMSG.Dispose()
                 frmOPTMSG = Nothing
             End If
             MsgBox(Err.Description, vbExclamation + vbOKOnly, "Yaskawa Motor Error!")
-            Exit Function
+            Resume SMStopIgnore
             Resume
         Else
-            Exit Function
+            Resume SMStopIgnore
         End If
 
     End Function
@@ -683,7 +684,7 @@ RetryHome:
             ' outside position.
             If Motor = mGripper And SMPosition(mGripper, False) >= GripperOutsidePos Then
                 Turn_Off_AllGripperClamps()
-                If bHasDoorMachineCabinet Then Yas1.TurnOffOutput(OUTFEED_LIFT) Else Yas1.TurnOffOutput(CONVEYOR_LIFT_UL)
+                If bHasMiter Then Yas1.TurnOffOutput(OUTFEED_LIFT) Else Yas1.TurnOffOutput(CONVEYOR_LIFT_UL)
                 If bHasMiter Then
                     Yas1.TurnOffOutput(BACKFENCE_STOPPER)
                     Turn_Off_GripperHClamp()
