@@ -225,8 +225,8 @@ Partial Public Class YASKAWA
             Select Case motor
                 Case mTZ
                     SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-                    If Stop_Button(0) = True Then Continue While
-                    If SystemHalt = True Then Continue While
+                    If Stop_Button(0) = True Then Exit While
+                    If SystemHalt = True Then Exit While
                 Case mFX
                     SMMove(0.125, mBackX, False, False, 0, False, False, 0)
                     If Stop_Button(0) = True Then Exit While
