@@ -131,6 +131,7 @@ Whoa:
 		Dim kount As Integer
 		Dim stroke_pos As Single
 		Dim bevel_ang As Single
+		Dim target_pos As Single
 		
 		SMMove = False
 		
@@ -270,12 +271,14 @@ Whoa:
 		
 		' Targets outside MinDim/MaxDim are refused before any motion, and the unloading conveyor
 		' is exempt. Outside demo, Stop_Button(0) is set so callers abort too.
-		If Motor <> mConveyorUL AndAlso Position < MinDim(Motor) Then
+		target_pos = Position
+		If Relative Then target_pos = SMPosition(Motor) + Position
+		If Motor <> mConveyorUL AndAlso target_pos < MinDim(Motor) Then
 			OPTMSG("TARGET POSITION: " & Format(Position, UoMformat) & " IS BELOW THE MINIMUM DIMENSION FOR THE " & GetMotorNameFromIndex(Motor) & " MOTOR: " & Format(MinDim(Motor), UoMformat), True)
 			If Demo = False Then Stop_Button(0) = True
 			StopAllOilers()
 			Exit Function
-		ElseIf Motor <> mConveyorUL AndAlso Position > MaxDim(Motor) Then 
+		ElseIf Motor <> mConveyorUL AndAlso target_pos > MaxDim(Motor) Then 
 			OPTMSG("TARGET POSITION: " & Format(Position, UoMformat) & " IS GREATER THAN THE MAXIMUM DIMENSION FOR THE " & GetMotorNameFromIndex(Motor) & " MOTOR: " & Format(MaxDim(Motor), UoMformat), True)
 			If Demo = False Then Stop_Button(0) = True
 			StopAllOilers()
@@ -310,7 +313,7 @@ Whoa:
 			
 			If Demo Then
 				If Motor > 0 AndAlso Motor < DEMO_POSITIONS.Count Then
-					DEMO_POSITIONS(Motor) = Position
+					DEMO_POSITIONS(Motor) = DEMO_POSITIONS(Motor) + Position
 				End If
 				SMMove = True
 				Exit Function
@@ -348,16 +351,16 @@ Whoa:
                 End If
             End If
 			
-            If Motor = mPusher And Position < SMPosition(mPusher) Then
+            If Motor = mPusher And Position < 0 Then
                 VerticalClampsOff()
                 CALTENIX.Wait(0.2)
             End If
 			
-			If Motor <> mConveyorUL AndAlso Position < MinDim(Motor) Then
+			If Motor <> mConveyorUL AndAlso target_pos < MinDim(Motor) Then
 				OPTMSG("TARGET POSITION: " & Format(Position, UoMformat) & " IS BELOW THE MINIMUM DIMENSION FOR THE " & GetMotorNameFromIndex(Motor) & " MOTOR: " & Format(MinDim(Motor), UoMformat), True)
 				Stop_Button(0) = True
 				Exit Function
-			ElseIf Motor <> mConveyorUL AndAlso Position > MaxDim(Motor) Then 
+			ElseIf Motor <> mConveyorUL AndAlso target_pos > MaxDim(Motor) Then 
 				OPTMSG("TARGET POSITION: " & Format(Position, UoMformat) & " IS GREATER THAN THE MAXIMUM DIMENSION FOR THE " & GetMotorNameFromIndex(Motor) & " MOTOR: " & Format(MaxDim(Motor), UoMformat), True)
 				Stop_Button(0) = True
 				StopAllOilers()
@@ -418,7 +421,7 @@ loop1:
 				' power-cycled and the command is resent from loop1.
 				Do While Math.Abs(YasReadVelocity(Motor)) < 0.005
 					
-					If Math.Abs(Position - SMPosition(Motor)) < Tol(Motor) Then
+					If Math.Abs(target_pos - SMPosition(Motor)) < Tol(Motor) Then
 						Exit Function
 					End If
 					If Stop_Button(0) OrElse SMStop(0, False) Then Exit Function
@@ -431,7 +434,7 @@ loop1:
 					CALTENIX.Wait(0.125)
 					
 					If kount > 100 Then
-						If Math.Abs(Position - SMPosition(Motor)) < Tol(Motor) Then
+						If Math.Abs(target_pos - SMPosition(Motor)) < Tol(Motor) Then
 							Exit Function
 						End If
                         completed = YasServoON(Motor, False)
@@ -440,8 +443,8 @@ loop1:
                         completed = YasServoON(Motor, True)
                         CALTENIX.Wait(0.125)
 
-                        GoTo loop1
                         kount = 0
+                        GoTo loop1
                     End If
                 Loop 
 				
