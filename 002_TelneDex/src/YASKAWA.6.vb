@@ -473,7 +473,7 @@ Smmove_3:
                 completed = YasSetAccelerationStop(Motor, 200)
                 completed = YasMotorStop(Motor)
 
-            Loop Until Math.Abs(YasReadVelocity(Motor)) > 0
+            Loop Until Math.Abs(YasReadVelocity(Motor)) < 0.003
 
             completed = YasSetAccelerationTorque(Motor, accel(Motor))
             completed = YasSetVelocityTorque(Motor, FeedRate)
