@@ -337,7 +337,7 @@ Partial Public Class YASKAWA
 
     Public Sub YasSetUpcutSaw(state As Boolean)
         Try
-            YasControlSigma7.xWriteIOeIP(0, 68, False)
+            YasControlSigma7.xWriteIOeIP(0, 68, state)
         Catch ex As Exception
             Dim st As New StackTrace(ex, True)
             Dim sf As StackFrame = st.GetFrame(0)
@@ -523,7 +523,7 @@ Drop:
             ' When bAskToEjectDrop is False, the drop is always ejected.
             If bAskToEjectDrop = False Then
                 bEjectDrop = True
-            ElseIf bEjectDrop Then
+            Else
                 bEjectDrop = False
                 If dLength > Backup Or bAskToEjectDrop Then
                     If Not TestSettings.bTestRun Then
