@@ -21,6 +21,8 @@ Partial Public Class YASKAWA
 
         On Error GoTo ErrHandler
 
+        Dim bRetried As Boolean = False
+
         ' Stays 0 in demo mode, for Motor -1, for an axis in neither list, or after a reported
         ' error.
         YasReadStatus = 0
@@ -78,10 +80,11 @@ EnterFunction:
 
 ErrHandler:
 
-        ' An error whose text contains "null" jumps back to EnterFunction and is not shown to the
+        ' The first error whose text contains "null" resumes at EnterFunction and is not shown to the
         ' operator; any other error is reported and the function returns 0.
-        If Err.Description.Contains("null") Then
-            GoTo EnterFunction
+        If Err.Description.Contains("null") AndAlso Not bRetried Then
+            bRetried = True
+            Resume EnterFunction
         Else
             SafelyDisplayYasError(Err.Description, Motor)
             Exit Function
@@ -93,6 +96,8 @@ ErrHandler:
     Function YasReadTorque(ByVal Motor As Long) As Single
 
         On Error GoTo ErrHandler
+
+        Dim bRetried As Boolean = False
 
         'ONLY USED FOR ADVANCED FUNCTIONALITY ON TPS5 RHINO
 
@@ -135,8 +140,9 @@ EnterFunction:
 
 ErrHandler:
 
-        If Err.Description.Contains("null") Then
-            GoTo EnterFunction
+        If Err.Description.Contains("null") AndAlso Not bRetried Then
+            bRetried = True
+            Resume EnterFunction
         Else
             SafelyDisplayYasError(Err.Description, Motor)
             Exit Function
@@ -152,6 +158,7 @@ ErrHandler:
         ' Allows exactly one re-read when the interpolated controller returns -1; a second -1 is
         ' shown to the operator and replaced by 0.
         Dim DesperateFix As Boolean = True
+        Dim bRetried As Boolean = False
 
         'USES ADVANCED CONTROL CAPABILITIES OF TPS_5 FOR SMOOTH TRANSITIONS BETWEEN CHUCK GRIPPING AND STOP.
         YasReadVelocity = 0
@@ -206,8 +213,9 @@ EnterFunction:
 
 ErrHandler:
 
-        If Err.Description.Contains("null") Then
-            GoTo EnterFunction
+        If Err.Description.Contains("null") AndAlso Not bRetried Then
+            bRetried = True
+            Resume EnterFunction
         Else
             SafelyDisplayYasError(Err.Description, Motor)
             Exit Function
