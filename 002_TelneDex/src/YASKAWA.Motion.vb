@@ -439,11 +439,13 @@ L0:
                 If Not Y_DualMove(motorA, PositionA, motorB, PositionB, velocityA, velocityB, skip_miter_offset_wait) Then Return False
 
             Else
+                Dim StartA = SMPosition(motorA, False)
+                Dim StartB = SMPosition(motorB, False)
                 Y_DualUnattendedMove(motorA, PositionA, motorB, PositionB, velocityA, 1)
-                ' The wait is estimated from the target coordinates, with both axes run at
-                ' velocityA. For example, targets 3 and 4 give 5, and at velocityA 10 the wait is
+                ' The wait is estimated from the travel distance of each axis, with both axes run at
+                ' velocityA. For example, travels of 3 and 4 give 5, and at velocityA 10 the wait is
                 ' 0.5.
-                Dist = Math.Sqrt(Math.Pow(Math.Abs(PositionA), 2) + Math.Pow(Math.Abs(PositionB), 2))
+                Dist = Math.Sqrt(Math.Pow(Math.Abs(PositionA - StartA), 2) + Math.Pow(Math.Abs(PositionB - StartB), 2))
                 If velocityA = 0 Then
                     slope = Dist / Vel(motorA) 'this variable now hold time (distance / velocity = time)
                     CALTENIX.Wait(slope)
