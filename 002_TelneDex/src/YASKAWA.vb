@@ -144,9 +144,9 @@ Partial Public Class YASKAWA
                 End If
                 If (MotorNumber = mConveyor OrElse MotorNumber = mConveyorUL) AndAlso Not InStartup Then
 
-                    ' The conveyor move is disabled on mConveyor even while mConveyorUL is being
-                    ' cycled, and re-enabled afterwards on the motor being found.
-                    completed = YasEnableConveyorMove(mConveyor, False)
+                    ' The conveyor move is disabled on the motor being found while it is
+                    ' cycled, and re-enabled afterwards on the same motor.
+                    completed = YasEnableConveyorMove(MotorNumber, False)
                     Wait(0.25)
                     completed = YasServoON(MotorNumber, False)
                     Wait(0.25)
@@ -285,18 +285,18 @@ Partial Public Class YASKAWA
                                 completed = YasTriggerRelativeState(MotorNumber, False)
                                 completed = YasTriggerTorque(MotorNumber, False)
                                 completed = YasTriggerFindPart(MotorNumber, False)
-                                ' FindOtherEnd, open loop and the torque limit always use
-                                ' mPusher's settings, even when mPusher2 is being set up.
-                                completed = YasControlSigma7.xWriteMotionTriggerFindOtherEnd(mPusher, False)
+                                ' FindOtherEnd and open loop are written to the pusher being set up;
+                                ' the torque limit always uses mPusher's strength.
+                                completed = YasControlSigma7.xWriteMotionTriggerFindOtherEnd(MotorNumber, False)
                                 ' With EncoderNumerator 2 the pusher runs open loop, scaled by its
                                 ' calibration value. Otherwise the ratio is fixed: 1000000/748302
                                 ' is about 1.336, and 100000/82736 is about 1.209.
                                 If EncoderNumerator = 2 Then
-                                    completed = YasControlSigma7.xWriteMotionSetPusherOpenLoop(mPusher, True)
+                                    completed = YasControlSigma7.xWriteMotionSetPusherOpenLoop(MotorNumber, True)
                                     completed = YasWriteScaleNumerator(MotorNumber, 100000)
                                     completed = YasWriteScaleDenominator(MotorNumber, YasCalibration(mPusher))
                                 Else
-                                    completed = YasControlSigma7.xWriteMotionSetPusherOpenLoop(mPusher, False)
+                                    completed = YasControlSigma7.xWriteMotionSetPusherOpenLoop(MotorNumber, False)
                                     If PusherType = 2 OrElse RhinoVersion = RV.v9600 OrElse RhinoVersion = RV.v9600FS OrElse RhinoVersion = RV.v9700 OrElse RhinoVersion = RV.v9700FS Then
                                         'diffrent ratio i 960
                                         completed = YasWriteScaleNumerator(MotorNumber, 1000000)
@@ -339,10 +339,9 @@ Partial Public Class YASKAWA
                                 completed = YasTriggerRelativeState(MotorNumber, False)
                                 completed = YasTriggerTorque(MotorNumber, False)
                                 completed = YasTriggerFindPart(MotorNumber, False)
-                                ' The conveyor move stays disabled until servo and torque are set.
-                                ' mConveyorUL then starts its outfeed program, while the main
-                                ' conveyor's move is re-enabled.
-                                completed = YasEnableConveyorMove(mConveyor, False)
+                                ' The main conveyor's move stays disabled until servo and torque are
+                                ' set, then is re-enabled; mConveyorUL starts its outfeed program.
+                                If MotorNumber = mConveyor Then completed = YasEnableConveyorMove(mConveyor, False)
                                 Wait(0.25)
                                 completed = YasControlSigma7.xWriteMotionSetTorqueLimit(MotorNumber, Move_Strength(mConveyor))
                                 completed = YasServoON(MotorNumber, True)
