@@ -48,13 +48,13 @@ ERROR_HANDLER:
 			SyncLock SyncObjectTurnOffRollerDoor
 				If MotorNumber = - 1 Then Exit Sub
 				
-				CurPos = SMPosition(MotorNumber)
 				If MotorNumber > 100 Then
 					OpenCloseIndex = MotorNumber
 					MotorNumber = MotorNumber - 100
 				Else
 					OpenCloseIndex = MotorNumber + 100
 				End If
+				CurPos = SMPosition(MotorNumber)
 				
 				If Demo Then
 					Output_Array(OpenCloseIndex) = False
@@ -409,9 +409,9 @@ ERROR_HANDLER:
             ' Writes on the job screen from a named thread are serialised on the job list lock.
             If CurScreen = ShowScreenTypes.Fab6FabJob AndAlso CurctlFab6FabJob IsNot Nothing AndAlso Not Thread.CurrentThread.Name Is Nothing Then
                 SyncLock CurctlFab6FabJob.dvFabList
-                    ' On this model, any saw clamp output drives both the in and out clamps
-                    ' together.
-                    If RhinoVersion = RV.v545 And (Output = CLAMP_SAW_IN Or Output = CLAMP_SAW_OUT Or Output = CLAMP_SAW) Then
+                    ' On this model and manufacturer, any saw clamp output drives both the in and
+                    ' out clamps together.
+                    If RhinoVersion = RV.v545 And Mfg.ToUpper.Contains("KT") And (Output = CLAMP_SAW_IN Or Output = CLAMP_SAW_OUT Or Output = CLAMP_SAW) Then
                         Yas_WriteOutput(CLAMP_SAW_OUT, True)
                         Yas_WriteOutput(CLAMP_SAW_IN, True)
                         Exit Sub
