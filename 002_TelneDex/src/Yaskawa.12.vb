@@ -114,7 +114,7 @@ Partial Public Class YASKAWA
                     If State Then completed = YasControl1.xWriteMotionSetOrigin(Motor, MinDim(mPusher))
                     YasTriggerSetHome = YasControl1.xWriteMotionTriggerSetHome(CInt(Motor), State)
 
-                Case mTZ, mFX, mBZ, DRILL_TOP, DRILL_FNT, DRILL_BTM, mConveyor, mStroke, mStroke
+                Case mTZ, mFX, mBZ, DRILL_TOP, DRILL_FNT, DRILL_BTM, mConveyor, mStroke, mStroke2
                     If State Then completed = YasControl1.xWriteMotionSetOrigin(Motor, 0)
                     YasTriggerSetHome = YasControl1.xWriteMotionTriggerSetHome(CInt(Motor), State)
 
