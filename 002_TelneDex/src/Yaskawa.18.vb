@@ -253,7 +253,7 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        completed = YasControl1.xWriteSetMachineVersion2p5(True)
+        completed = YasControl1.xWriteSetMachineVersion2p5(Is2_5)
         YasSetMachineVersion = completed
 
         Exit Function
