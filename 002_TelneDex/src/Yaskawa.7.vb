@@ -351,7 +351,7 @@ restart:
             Case 3
                 If mFZ = -1 Then Exit Function
             Case 4
-                If mBackX = -1 Then Exit Function
+                If mBackZ = -1 Then Exit Function
 
 
         End Select
@@ -391,9 +391,11 @@ DrillStart:
                         If i > 30 Then
                             errorcount = errorcount + 1
                             If errorcount > 5 Then
-                                ' i and errorcount are not reset on GoTo DrillStart. After a
-                                ' retry, the next 3.1 s timeout goes straight back to this prompt.
+                                ' i and errorcount are reset before GoTo DrillStart, so a retry
+                                ' gets the full set of timeouts again.
                                 If OptRetry("TOP SPINDLE TIME OUT, WOULD YOU LIKE TO TRY AGAIN? TARGET RPM: " & RPM & " CURRENT RPM: " & Math.Abs(YasReadVelocity(DRILL_TOP)), True, False, 0) Then
+                                    i = 0
+                                    errorcount = 0
                                     GoTo DrillStart
                                 Else
                                     Return False
@@ -416,9 +418,19 @@ DrillStart:
                     velocity = Math.Abs(YasReadVelocity(DRILL_TOP))
 
                     ' This check and the settle loop below run for the top spindle only. A speed
-                    ' under 30 power-cycles the drive and starts the spin-up again, with no retry
-                    ' count.
+                    ' under 30 power-cycles the drive and starts the spin-up again. These restarts
+                    ' are counted with the timeouts above, and past five the operator is asked.
                     If Math.Abs(velocity) < 30 Then
+                        If SMStop(0, False) Then Exit Function
+                        If Stop_Button(0) Or SystemHalt Then Exit Function
+                        errorcount = errorcount + 1
+                        If errorcount > 5 Then
+                            If Not OptRetry("TOP SPINDLE TIME OUT, WOULD YOU LIKE TO TRY AGAIN? TARGET RPM: " & RPM & " CURRENT RPM: " & Math.Abs(YasReadVelocity(DRILL_TOP)), True, False, 0) Then
+                                Return False
+                            End If
+                            i = 0
+                            errorcount = 0
+                        End If
                         Application.DoEvents()
                         Call Wait(0.5)
                         completed = YasServoON(DRILL_TOP, 0)
@@ -432,8 +444,10 @@ DrillStart:
                     If velocity > 0 Then
                         ' This waits until the speed is within 0.3% below target. For RPM 18000 it
                         ' needs at least 18000 / 1.003 = about 17946. It only leaves early if the
-                        ' read velocity is exactly 0, and it checks no stop or halt.
+                        ' read velocity is exactly 0, or on a stop or halt.
                         Do While (Math.Abs(RPM / velocity) > 1.003)
+                            If SMStop(0, False) Then Exit Function
+                            If Stop_Button(0) Or SystemHalt Then Exit Function
                             Call Wait(0.05)
                             velocity = Math.Abs(YasReadVelocity(DRILL_TOP))
                             If velocity = 0 Then Exit Do
@@ -470,6 +484,8 @@ DrillStart:
                             errorcount = errorcount + 1
                             If errorcount > 5 Then
                                 If OptRetry("BOTTOM SPINDLE TIME OUT, WOULD YOU LIKE TO TRY AGAIN? TARGET RPM: " & RPM & " CURRENT RPM: " & Math.Abs(YasReadVelocity(DRILL_BTM)), True, False, 0) Then
+                                    i = 0
+                                    errorcount = 0
                                     GoTo DrillStart
                                 Else
                                     Return False
@@ -518,6 +534,8 @@ DrillStart:
                             errorcount = errorcount + 1
                             If errorcount > 5 Then
                                 If OptRetry("FRONT SPINDLE TIME OUT, WOULD YOU LIKE TO TRY AGAIN? TARGET RPM: " & RPM & " CURRENT RPM: " & Math.Abs(YasReadVelocity(DRILL_FNT)), True, False, 0) Then
+                                    i = 0
+                                    errorcount = 0
                                     GoTo DrillStart
                                 Else
                                     Return False
@@ -564,6 +582,8 @@ DrillStart:
                             errorcount = errorcount + 1
                             If errorcount > 5 Then
                                 If OptRetry("BACK SPINDLE TIME OUT, WOULD YOU LIKE TO TRY AGAIN? TARGET RPM: " & RPM & " CURRENT RPM: " & Math.Abs(YasReadVelocity(DRILL_BACK)), True, False, 0) Then
+                                    i = 0
+                                    errorcount = 0
                                     GoTo DrillStart
                                 Else
                                     Return False
