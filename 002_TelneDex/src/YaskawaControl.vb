@@ -286,6 +286,8 @@ Tooooop:
                     Case Else
                         CALTENIX.OPTMSG("INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A FRONT " + NCStr(dvFrontFabs(x)("Type")).Trim())
                         Stop
+                        bStoppedDrills(x) = True
+                        Continue For
                 End Select
             End If
 
@@ -427,9 +429,9 @@ Tooooop:
                 ' toward larger ones. Every depth, clearance and retract in this method flips on
                 ' bHasSharedFrontDrill the same way.
                 If bHasSharedFrontDrill Then
-                    dDepth = dCalcHite - drDepth
+                    dDepth = dCalcHite - dStepMove
                 Else
-                    dDepth = dCalcHite + drDepth
+                    dDepth = dCalcHite + dStepMove
                 End If
             Else
                 ' Without probing, the face is the calculated one. The first feed goes one
@@ -466,7 +468,14 @@ Tooooop:
             ' The pierce move is issued again if either axis is more than 0.003 from its target
             ' after probing.
             If Math.Abs(SMPosition(mFY) - PierceWid) > 0.003 Or Math.Abs(SMPosition(mFZ) - dDrillPos) > 0.003 Then
-                SMDualMove(mFY, PierceWid, mFZ, dDrillPos, False)
+                If Not SMDualMove(mFY, PierceWid, mFZ, dDrillPos, False) Then
+                    If Stop_Button(0) = True Then Exit Sub
+                    If SystemHalt = True Then GoTo Tooooop
+
+                    ParkDrills("FRONT")
+                    bStoppedDrills(x) = True
+                    Continue For
+                End If
 
                 If Stop_Button(0) = True Then Exit Sub
                 If SystemHalt = True Then GoTo Tooooop
@@ -771,6 +780,7 @@ GoToDrilling:
                                     If Stop_Button(0) = True Then Exit Sub
                                     If SystemHalt = True Then GoTo Tooooop
 
+                                    ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
                                     Exit For
                                 End If
@@ -929,7 +939,7 @@ CutNotch:
                                         If bSRC Then
                                             'go back cut of pierce hole
                                             If (FEED_LEFT_TO_RIGHT And ClockwiseFront) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseFront) Then
-                                                If Not SMDualMove(mFZ, dZ + dHite / 2 - tool(3).DrillDia / 2, mFY, dWid - tool(3).DrillDia) Then
+                                                If Not SMDualMove(mFZ, dDrillPos, mFY, PierceWid) Then
                                                     If Stop_Button(0) = True Then Exit Sub
                                                     If SystemHalt = True Then GoTo Tooooop
 
@@ -941,7 +951,7 @@ CutNotch:
                                                 If Stop_Button(0) = True Then Exit Sub
                                                 If SystemHalt = True Then GoTo Tooooop
                                             Else
-                                                If Not SMDualMove(mFZ, dZ + dHite / 2 - tool(3).DrillDia / 2, mFY, dYAbs) Then
+                                                If Not SMDualMove(mFZ, dDrillPos, mFY, PierceWid) Then
                                                     If Stop_Button(0) = True Then Exit Sub
                                                     If SystemHalt = True Then GoTo Tooooop
 
@@ -955,7 +965,7 @@ CutNotch:
                                             End If
                                         Else
                                             If bPiercePoint Then
-                                                If Not SMDualMove(mFY, dYAbs + (dWid / 2), mFZ, dZ) Then
+                                                If Not SMDualMove(mFY, dYAbs + ((dWid - tool(3).DrillDia) / 2), mFZ, dZ) Then
                                                     If Stop_Button(0) = True Then Exit Sub
                                                     If SystemHalt = True Then GoTo Tooooop
 
@@ -1005,6 +1015,7 @@ CutNotch:
                                             If Stop_Button(0) = True Then Exit Sub
                                             If SystemHalt = True Then GoTo Tooooop
 
+                                            ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
                                             Exit For
                                         End If
@@ -1023,7 +1034,7 @@ CutNotch:
                                     'go back cut of pierce hole
                                     If (FEED_LEFT_TO_RIGHT And ClockwiseFront) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseFront) Then
                                         If Not SMDualMove(mFZ, dZ + dHite / 2 - tool(3).DrillDia / 2, _
-                                                          mFY, dWid - tool(3).DrillDia) Then
+                                                          mFY, dWid - tool(3).DrillDia + dYAbs) Then
                                             If Stop_Button(0) = True Then Exit Sub
                                             If SystemHalt = True Then GoTo Tooooop
 
@@ -1050,7 +1061,7 @@ CutNotch:
                                     End If
                                 Else
                                     If bPiercePoint Then
-                                        If Not SMDualMove(mFZ, dZ, mFY, dYAbs + dWid / 2) Then
+                                        If Not SMDualMove(mFZ, dZ, mFY, dYAbs + (dWid - tool(3).DrillDia) / 2) Then
                                             If Stop_Button(0) = True Then Exit Sub
                                             If SystemHalt = True Then GoTo Tooooop
 
@@ -1328,10 +1339,8 @@ CutNotch:
 
                                 ParkDrills("FRONT")
                                 bStoppedDrills(x) = True
-                                ' This Exit For is outside the step loop, so it leaves the For x
-                                ' row loop itself. The remaining rows are skipped and execution
-                                ' goes on with the end-of-pass code after the loop.
-                                Exit For
+                                ' This row is abandoned and the loop goes on with the next row.
+                                Continue For
                             End If
 
                             If Stop_Button(0) = True Then Exit Sub
