@@ -53,6 +53,7 @@ NoFlu:
 
         ' This polls every 0.3 s for up to 21 reads, about 6.3 s, before the sensor is checked
         ' once more.
+        k = 0
         While LOW_FLUID_SENSOR()
             Wait(0.3)
             k = k + 1
@@ -198,7 +199,7 @@ Skip_M167:
 
 Skip_M18y:
                 If i = 4 Then 'BACK DRILL Z
-                    If mBackX = -1 Then GoTo NextI
+                    If mBackZ = -1 Then GoTo NextI
                     If BACK_DRILL Then Drill_ON(i, Zspeed, True, False)
                 End If
 NextI:
@@ -206,9 +207,9 @@ NextI:
             If k < 2 Then TURN_HEAT_EXCHANGER_OFF()
 
 StartWarmUpLoop:
-            lngMinutes = System.TimeSpan.FromSeconds(WarmUpTime - (Microsoft.VisualBasic.DateAndTime.Timer - Time_Start))
+            lngMinutes = System.TimeSpan.FromSeconds(WarmUpTime - WarmUpElapsedSeconds(Time_Start))
             While lngMinutes.TotalSeconds > 1
-                lngMinutes = System.TimeSpan.FromSeconds(WarmUpTime - (Microsoft.VisualBasic.DateAndTime.Timer - Time_Start))
+                lngMinutes = System.TimeSpan.FromSeconds(WarmUpTime - WarmUpElapsedSeconds(Time_Start))
                 Dim dtNew = New DateTime(lngMinutes.Ticks)
                 ' Temperatures are read only while the HEAT_PUMP output is on. Otherwise the label
                 ' keeps showing the last readings.
@@ -249,10 +250,10 @@ Next_i_SRB:
         ' spindles still flagged are read.
         k_result = TURN_HEAT_EXCHANGER_ON()
         Time_Start = Microsoft.VisualBasic.DateAndTime.Timer
-        lngMinutes = System.TimeSpan.FromSeconds(10 - (Microsoft.VisualBasic.DateAndTime.Timer - Time_Start))
+        lngMinutes = System.TimeSpan.FromSeconds(10 - WarmUpElapsedSeconds(Time_Start))
 
         While lngMinutes.TotalSeconds > 1
-            lngMinutes = System.TimeSpan.FromSeconds(10 - (Microsoft.VisualBasic.DateAndTime.Timer - Time_Start))
+            lngMinutes = System.TimeSpan.FromSeconds(10 - WarmUpElapsedSeconds(Time_Start))
             Dim dtNew = New DateTime(lngMinutes.Ticks)
             My.Forms.frmOPTMSG.lblMessageLabel.Text = "READING SPINDLE TEMPS WAIT 10 SECONDS " & dtNew.ToString("m:ss")
             Application.DoEvents()
@@ -328,7 +329,7 @@ NextI2:
                 Case 2
                     If mBZ = -1 Then GoTo TempSkip_M161
                     If BOTTOM_DRILL Then
-                        If (BottomDrillTemp < 80 And BottomDrillTemp > 119) Then
+                        If (BottomDrillTemp < 80 Or BottomDrillTemp > 119) Then
                             Drill_OFF(i)
                         End If
                     End If
@@ -348,7 +349,7 @@ NextI2:
                 Case 3 'FRONT DRILL Z
                     If mFZ = -1 Then GoTo TempSkip_M184
                     If FRONT_DRILL = True Then
-                        If (FrontDrillTemp < LOWER_DRILL_TEMP And FrontDrillTemp > 119) Then
+                        If (FrontDrillTemp < LOWER_DRILL_TEMP Or FrontDrillTemp > 119) Then
                             Drill_OFF(i)
                         End If
                     End If
@@ -367,7 +368,7 @@ NextI2:
                 Case 4
                     If mBackZ = -1 Then GoTo TempSkip_M168
                     If BACK_DRILL = True Then
-                        If (BackDrillTemp < LOWER_DRILL_TEMP And BackDrillTemp > 119) Then Drill_OFF(i)
+                        If (BackDrillTemp < LOWER_DRILL_TEMP Or BackDrillTemp > 119) Then Drill_OFF(i)
                     End If
 
                     If BackDrillTemp > 119 Then
@@ -409,6 +410,12 @@ Proc_Error:
         SafelyDisplayYasError(Err.Description, -1)
         If Not My.Forms.frmOPTMSG Is Nothing Then My.Forms.frmOPTMSG.Dispose() : My.Forms.frmOPTMSG = Nothing
         WARM_UP_DRILLS = False
+    End Function
+
+    Private Function WarmUpElapsedSeconds(ByVal startTime As Double) As Double
+        Dim dElapsed As Double = Microsoft.VisualBasic.DateAndTime.Timer - startTime
+        If dElapsed < 0 Then dElapsed = dElapsed + 86400
+        Return dElapsed
     End Function
 
     ''' <summary>
@@ -480,10 +487,10 @@ reinit:
 
         ' The 300 s run is polled every 0.05 s. The temperatures shown come from
         ' CHECK_DRILL_TEMPS.
-        lngMinutes = System.TimeSpan.FromSeconds(300 - (Microsoft.VisualBasic.DateAndTime.Timer - Time_Start))
+        lngMinutes = System.TimeSpan.FromSeconds(300 - WarmUpElapsedSeconds(Time_Start))
         While lngMinutes.TotalSeconds > 1
             CHECK_DRILL_TEMPS(TopDrillTemp, BottomDrillTemp, FrontDrillTemp, BackDrillTemp, True, True)
-            lngMinutes = System.TimeSpan.FromSeconds(300 - (Microsoft.VisualBasic.DateAndTime.Timer - Time_Start))
+            lngMinutes = System.TimeSpan.FromSeconds(300 - WarmUpElapsedSeconds(Time_Start))
             Dim dtNew = New DateTime(lngMinutes.Ticks)
             My.Forms.frmOPTMSG.lblMessageLabel.Text = "RUNNING STARTUP ON SPINDLES" & vbCrLf & "CURRENT DRILL TEMPS ARE " & vbCrLf & "T=" & TopDrillTemp & " B=" & BottomDrillTemp & " BK=" & BackDrillTemp & " F=" & FrontDrillTemp & vbCrLf & "TIME REMAINING = " & dtNew.ToString("m:ss")
             Wait(0.05)
@@ -531,7 +538,10 @@ ExitSW:
         '******  Log Yaskawa Controller Errors to the database and display message to user
 
 Proc_Error:
+        AllDrillsOff(False)
+        TURN_HEAT_EXCHANGER_OFF()
         SafelyDisplayYasError(Err.Description, -1)
+        If Not My.Forms.frmOPTMSG Is Nothing Then My.Forms.frmOPTMSG.Dispose() : My.Forms.frmOPTMSG = Nothing
     End Sub
 
 End Class
