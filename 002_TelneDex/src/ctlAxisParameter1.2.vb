@@ -93,6 +93,17 @@ PROC_ERR:
         dvEdits = CreateDataView("MotorName, FieldName, OldValue, NewValue, DateModified", "S,S,D,D,S")
         btnPusher.BackColor = Color.Green
         btnPusher.ForeColor = Color.Black
+        btnTop.BackColor = Color.DimGray
+        btnFront.BackColor = Color.DimGray
+        btnBottom.BackColor = Color.DimGray
+        btnTop.ForeColor = Color.White
+        btnFront.ForeColor = Color.White
+        btnBottom.ForeColor = Color.White
+        btnTop.Enabled = True
+        btnFront.Enabled = True
+        btnBottom.Enabled = True
+        btnYOffset.Visible = False
+        txtYOffset.Visible = False
 
         btnX.Enabled = False
         btnY.Enabled = False
@@ -214,13 +225,17 @@ PROC_ERR:
         Else
             btnMiter.Enabled = False
         End If
-        If Is600 = True Then btnY.Enabled = False Else btnY.Enabled = True
+        If Is600 = True Then btnY.Enabled = False
         btnZ.Enabled = True
         btnR.Enabled = False
         btnConveyorStep.Enabled = False
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
+        btnToolIndex.Visible = True
+        txtToolIndex.Visible = True
+        btnMaximum.Enabled = True
+        txtMaximum.Enabled = True
 
         ' The selected axis and head are green with black text. Every other selector is dim gray
         ' with white text.
@@ -365,13 +380,17 @@ PROC_ERR:
         End If
 
         btnX.Enabled = True
-        btnY.Enabled = True
+        If Is600 = True Then btnY.Enabled = False
         btnZ.Enabled = True
         btnR.Enabled = False
         btnConveyorStep.Enabled = False
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
+        btnToolIndex.Visible = True
+        txtToolIndex.Visible = True
+        btnMaximum.Enabled = True
+        txtMaximum.Enabled = True
 
         btnX.BackColor = Color.Green
         btnY.BackColor = Color.DimGray
@@ -486,7 +505,7 @@ PROC_ERR:
         End If
 
         btnX.Enabled = True
-        btnY.Enabled = True
+        If Is600 = True Then btnY.Enabled = False
         btnZ.Enabled = True
         ' Heads never use the R axis or the conveyor step. Only the tool index stays editable
         ' besides the motor fields.
@@ -495,6 +514,10 @@ PROC_ERR:
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
+        btnToolIndex.Visible = True
+        txtToolIndex.Visible = True
+        btnMaximum.Enabled = True
+        txtMaximum.Enabled = True
 
         btnX.BackColor = Color.Green
         btnY.BackColor = Color.DimGray
