@@ -81,6 +81,10 @@ Partial Public Class ctlAxisParameter1
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
+        btnToolIndex.Visible = True
+        txtToolIndex.Visible = True
+        btnMaximum.Enabled = True
+        txtMaximum.Enabled = True
 
         ' The selected station is green with black text; the other buttons are DimGray with white
         ' text.
@@ -110,9 +114,9 @@ Partial Public Class ctlAxisParameter1
         WhitenTextboxes()
 
         Exit Sub
-' Resume re-runs the statement that raised the error once the message has been shown.
+' Resume Next continues after the statement that raised the error once the message has been shown.
 L0:     SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
     Private Sub btnConveyor_Click(sender As System.Object, e As System.EventArgs) Handles btnConveyor.Click
@@ -172,6 +176,7 @@ L0:     SafelyDisplayError(Err.Description, "")
         ' The conveyor's ToolIndex value is shown as its step in txtConveyorStep. txtToolIndex is
         ' disabled for this station and is not refilled.
         txtConveyorStep.Text = ToolIndex(mConveyor)
+        txtTolerance.Text = Tol(mConveyor)
 
         btnX.Enabled = False
         btnY.Enabled = False
@@ -181,6 +186,10 @@ L0:     SafelyDisplayError(Err.Description, "")
         btnToolIndex.Enabled = False
         txtConveyorStep.Enabled = True
         txtToolIndex.Enabled = False
+        btnToolIndex.Visible = True
+        txtToolIndex.Visible = True
+        btnMaximum.Enabled = True
+        txtMaximum.Enabled = True
 
         btnX.BackColor = Color.DimGray
         btnY.BackColor = Color.DimGray
@@ -209,7 +218,7 @@ L0:     SafelyDisplayError(Err.Description, "")
 
         Exit Sub
 L0:     SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
     Private Sub btnMiter_Click_1(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
@@ -336,7 +345,7 @@ L0:     SafelyDisplayError(Err.Description, "")
 
         Exit Sub
 L0:     SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
     Private Sub btnY_Click(sender As System.Object, e As System.EventArgs) Handles btnY.Click
@@ -443,7 +452,7 @@ L0:     SafelyDisplayError(Err.Description, "")
 
         Exit Sub
 L0:     SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
 End Class
