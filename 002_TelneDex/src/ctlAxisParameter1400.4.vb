@@ -237,9 +237,6 @@ errHandler:
 
     Private Sub btnUnloader_Click(sender As Object, e As EventArgs) Handles btnUnloader.Click
         On Error GoTo err
-        ' The drive selector is hidden for the unloader and gripper, and nothing here shows it
-        ' again.
-        btnDrive.Visible = False
         If TxtEdited.Count > 0 Then
             Dim sMsg As String = "WOULD YOU LIKE TO SAVE CHANGES?"
             Select Case MsgBox(sMsg, vbYesNoCancel)
@@ -253,6 +250,9 @@ errHandler:
                     Exit Sub
             End Select
         End If
+        ' The drive selector is hidden for the unloader and gripper, and nothing here shows it
+        ' again.
+        btnDrive.Visible = False
         bLoading = True
 
         ' The chosen unit's own button is disabled while it is selected. Every other selector is
@@ -366,7 +366,6 @@ err:
 
     Private Sub btnGripper_Click(sender As Object, e As EventArgs) Handles btnGripper.Click
         On Error GoTo err
-        btnDrive.Visible = False
         If TxtEdited.Count > 0 Then
             Dim sMsg As String = "WOULD YOU LIKE TO SAVE CHANGES?"
             Select Case MsgBox(sMsg, vbYesNoCancel)
@@ -381,6 +380,7 @@ err:
                     Exit Sub
             End Select
         End If
+        btnDrive.Visible = False
         bLoading = True
         btnConveyor.Enabled = True
         btnGripper.Enabled = False
@@ -490,7 +490,6 @@ err:
     ''' </summary>
     Private Sub btnTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop.Click
         On Error GoTo ErrLine
-        btnDrive.Visible = False
         ' Pending edits must be resolved before the fields are overwritten with another axis's
         ' values. Yes saves them through btnUpdate_Click and No discards them. Cancel exits before
         ' any of the selection, picture or fields change.
@@ -505,6 +504,7 @@ err:
                 Exit Sub
             End If
         End If
+        btnDrive.Visible = False
         ' bLoading stays True while buttons and fields are rewritten. It is cleared before
         ' WhitenTextboxes runs on the freshly loaded values.
         bLoading = True
@@ -619,9 +619,8 @@ err:
         Exit Sub
 ErrLine:
         SafelyDisplayError(Err.Description, "")
-        ' Resume without Next runs the statement that raised the error again after the message is
-        ' shown.
-        Resume
+        ' Resume Next goes on after the statement that raised the error once the message is shown.
+        Resume Next
     End Sub
 
     Private Sub btnZ_Click(sender As Object, e As EventArgs) Handles btnZ.Click
