@@ -231,6 +231,7 @@ LocalError:
                 drEdit("FieldName") = "Acceleration"
                 drEdit("OldValue") = accel(Motor)
                 drEdit("NewValue") = Val(txtAcceleration.Text)
+                drEdit("DateModified") = Now.ToString("MM/dd/yyyy HH:mm:ss")
                 drEdit.EndEdit()
             End If
 
