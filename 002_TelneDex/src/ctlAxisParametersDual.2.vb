@@ -54,7 +54,9 @@ Public Class ctlAxisParametersDual
             btnPusher2.Enabled = True
 
             btnPusher1.BackColor = Color.Green
+            btnPusher2.BackColor = Color.DimGray
             btnPusher1.ForeColor = Color.Black
+            btnPusher2.ForeColor = Color.White
 
             txtHomeVelocity.Text = Home_Velocity(mPusher)
             txtMoveVelocity.Text = Vel(mPusher)
@@ -271,11 +273,11 @@ Public Class ctlAxisParametersDual
             End If
 
             If MinDim(Motor) <> CSng(txtMinimum.Text) Then
-                ' For the pusher, this prompt appears only when no homing prompt came earlier in
+                ' For either pusher, this prompt appears only when no homing prompt came earlier in
                 ' this call. For the miter, it appears only when the Sigma7 flag is off and a
                 ' miter is fitted.
                 If (Not bCanHome AndAlso _
-                    Motor = mPusher) Or _
+                    (Motor = mPusher OrElse Motor = mPusher2)) Or _
                    (Not bIsSigma7 And bHasMiter And _
                     Motor = mMiter) Then
                     If OptYesNo("THE MOTOR MUST BE HOMED IN ORDER FOR THE NEW MINDIM TO TAKE EFFECT. DO YOU WANT TO HOME?", False) Then
