@@ -37,7 +37,9 @@ Public Class ctlAxisParametersDual
             btnPusher1.Enabled = False
             btnPusher2.Enabled = True
             btnPusher1.BackColor = Color.Green
+            btnPusher2.BackColor = Color.DimGray
             btnPusher1.ForeColor = Color.Black
+            btnPusher2.ForeColor = Color.White
             txtHomeVelocity.Text = Home_Velocity(mPusher)
             txtMoveVelocity.Text = Vel(mPusher)
             txtAcceleration.Text = accel(mPusher)
@@ -288,6 +290,8 @@ err:    SafelyDisplayError(Err.Description)
             Me.Enabled = True
             TxtEdited.Clear()
         Catch ex As Exception
+            frmMain.Cursor = Cursors.Default
+            Me.Enabled = True
             SafelyDisplayError("Line: " & (New StackTrace(ex, True)).GetFrame(0).GetFileLineNumber & " - " & ex.Message, "")
         End Try
     End Sub
@@ -363,10 +367,10 @@ err:    SafelyDisplayError(Err.Description)
                 dr.EndEdit()
             End If
             If MinDim(Motor) <> CSng(txtMinimum.Text) Then
-                ' For mPusher, asks only if no homing question was asked earlier in this save.
+                ' For either pusher, asks only if no homing question was asked earlier in this save.
                 ' When mMiter applies (a miter is fitted and the drive is not bIsSigma7), it asks
-                ' regardless of bHome. For mPusher2 this prompt never appears.
-                If (Not bHome AndAlso Motor = mPusher) Or (Not bIsSigma7 And bHasMiter And Motor = mMiter) Then
+                ' regardless of bHome.
+                If (Not bHome AndAlso (Motor = mPusher OrElse Motor = mPusher2)) Or (Not bIsSigma7 And bHasMiter And Motor = mMiter) Then
                     If OptYesNo("THE MOTOR MUST BE HOMED IN ORDER FOR THE NEW MINDIM TO TAKE EFFECT. DO YOU WANT TO HOME?", False, 0) Then
                         Yas1.TurnOffAllOutput(False)
                         Yas1.SMHome(Motor, False)
