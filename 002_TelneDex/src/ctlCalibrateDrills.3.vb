@@ -74,9 +74,9 @@ Partial Public Class ctlCalibrateDrills
                         Else
                             'too far forward, ADJUST SAW_TO_DRILL_OFFSET AND ALL OTHER DRILL INDEXES
                             SAW_TO_DRILL_OFFSET = SAW_TO_DRILL_OFFSET - delta
-                            ' This shifts FY even when mFY is -1, unlike the guarded BY and BackY
+                            ' FY is shifted only when assigned, like the guarded BY and BackY
                             ' below.
-                            ToolIndex(mFY) = ToolIndex(mFY) + delta
+                            If mFY <> -1 Then ToolIndex(mFY) = ToolIndex(mFY) + delta
                             If mBY <> -1 Then ToolIndex(mBY) = ToolIndex(mBY) + delta
                             If mBackY <> -1 Then ToolIndex(mBackY) = ToolIndex(mBackY) + delta
                             ' The exit skips Update_defaults and LogToolIndices, even though
@@ -172,11 +172,11 @@ Partial Public Class ctlCalibrateDrills
                         Else
                             'too far forward, ADJUST SAW_TO_DRILL_OFFSET AND ALL OTHER DRILL INDEXES
                             SAW_TO_DRILL_OFFSET = SAW_TO_DRILL_OFFSET - delta
-                            ' Here TY is shifted unconditionally as well, even if the Top side
+                            ' Here TY is shifted as well when assigned, even if the Top side
                             ' already corrected it earlier in this click.
-                            ToolIndex(mFY) = ToolIndex(mFY) + delta
+                            If mFY <> -1 Then ToolIndex(mFY) = ToolIndex(mFY) + delta
                             'for a false Y like that you need to move TY as well
-                            ToolIndex(mTY) = ToolIndex(mTY) + delta
+                            If mTY <> -1 Then ToolIndex(mTY) = ToolIndex(mTY) + delta
                             If mBackY <> -1 Then ToolIndex(mBackY) = ToolIndex(mBackY) + delta
                             msg = "SAW TO DRILL OFFSET WAS INCORRECT, YOU MUST RECALIBRATE"
                             OPTMSG(msg, False)
@@ -361,6 +361,8 @@ eh:
 
         Exit Sub
 eh:
+        If dc IsNot Nothing Then dc.Dispose()
+        dc = Nothing
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Exit Sub
