@@ -212,10 +212,10 @@ ErrHandler:
             Else
                 Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
             End If
-            If Stop_Button(0) = True Then Exit Sub
+            If Stop_Button(0) = True Then GoTo ResetTop
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo ResetTop
             End If
 
             Me.btnLoadTop.BackColor = System.Drawing.Color.DimGray
@@ -224,12 +224,13 @@ ErrHandler:
         End If
 
 
-        If Stop_Button(0) = True Then Exit Sub
+        If Stop_Button(0) = True Then GoTo ResetTop
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo ResetTop
         End If
 
+ResetTop:
         Me.btnLoadTop.Enabled = True
         frmMain.Cursor = Cursors.Default
 
@@ -265,10 +266,10 @@ ErrHandler:
                 Yas1.SMMove(0.125, mFX, False, False, 0, False, False, 0)
             End If
         End If
-        If Stop_Button(0) = True Then Exit Sub
+        If Stop_Button(0) = True Then GoTo ResetFront
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo ResetFront
         End If
 
 
@@ -284,6 +285,7 @@ ErrHandler:
             Me.btnLoadFront.Text = "LOAD"
         End If
 
+ResetFront:
         Me.btnLoadFront.Enabled = True
         frmMain.Cursor = Cursors.Default
 
@@ -315,10 +317,10 @@ ErrHandler:
                 Yas1.SMMove(0.125, mFX, False, False, 0, False, False, 0)
             End If
         End If
-        If Stop_Button(0) = True Then Exit Sub
+        If Stop_Button(0) = True Then GoTo ResetBottom
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo ResetBottom
         End If
 
         If btnLoadBottom.Text = "LOAD" Then
@@ -329,25 +331,25 @@ ErrHandler:
                 Yas1.SMMove(Backup, mPusher, False, False, 0, False, False, 0)
                 If Stop_Button(0) = True Or SystemHalt Then
                     SystemHalt = False
-                    Exit Sub
+                    GoTo ResetBottom
                 End If
             End If
             If Is600 Then
                 ' On Is600 the bottom head is placed by two direct moves, X to 3.55 below its
                 ' maximum and then Z to 0.25 below its maximum, instead of LoadTools.
                 Yas1.SMMove(MaxDim(mBX) - 3.55, mBX, False, False, 0, False, False, 0)
-                If Stop_Button(0) = True Then Exit Sub
+                If Stop_Button(0) = True Then GoTo ResetBottom
                 If SystemHalt Then
                     SystemHalt = False
-                    Exit Sub
+                    GoTo ResetBottom
                 End If
 
 
                 Yas1.SMMove(MaxDim(mBZ) - 0.25, mBZ, False, False, 0, False, False, 0)
-                If Stop_Button(0) = True Then Exit Sub
+                If Stop_Button(0) = True Then GoTo ResetBottom
                 If SystemHalt Then
                     SystemHalt = False
-                    Exit Sub
+                    GoTo ResetBottom
                 End If
 
 
@@ -366,24 +368,24 @@ ErrHandler:
             ' Parking lowers mBZ to 0.125 before mBX is homed and mFY is moved, the reverse of the
             ' load order.
             Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) = True Then Exit Sub
+            If Stop_Button(0) = True Then GoTo ResetBottom
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo ResetBottom
             End If
 
             Yas1.SMMoveAxisToHomePosition(mBX, 0.125)
-            If Stop_Button(0) = True Then Exit Sub
+            If Stop_Button(0) = True Then GoTo ResetBottom
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo ResetBottom
             End If
 
             Yas1.SMMove(0.125, mFY, False, False, 0, False, False, 0)
-            If Stop_Button(0) = True Then Exit Sub
+            If Stop_Button(0) = True Then GoTo ResetBottom
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo ResetBottom
             End If
 
             Me.btnLoadBottom.BackColor = System.Drawing.Color.DimGray
@@ -391,6 +393,7 @@ ErrHandler:
 
         End If
 
+ResetBottom:
         Me.btnLoadBottom.Enabled = True
         frmMain.Cursor = Cursors.Default
 
@@ -433,21 +436,21 @@ ErrHandler:
                         ' The top drill's mTX goes near its maximum before the back head moves in
                         ' X and then in Z.
                         Yas1.SMMove(MaxDim(mTX) - 0.125, mTX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) = True Then Exit Sub
+                        If Stop_Button(0) = True Then Exit Do
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
 
                         Yas1.SMMove(MaxDim(mBackX) - 0.125, mBackX, False, False, 0, False, False, 0)
-                        If Stop_Button(0) = True Then Exit Sub
+                        If Stop_Button(0) = True Then Exit Do
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
                         End If
 
                         Yas1.SMMove(MaxDim(mBackZ) - 2.5, mBackZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) = True Then Exit Sub
+                        If Stop_Button(0) = True Then Exit Do
                         If SystemHalt Then
                             SystemHalt = False
                             Continue Do
@@ -467,17 +470,17 @@ ErrHandler:
                     ' Parking runs mBackX, then mBackZ, then mTX to 0.125, each only if the
                     ' previous move was not halted.
                     Yas1.SMMove(0.125, mBackX, False, False, 0, False, False, 0)
-                    If Stop_Button(0) = True Then Exit Sub
+                    If Stop_Button(0) = True Then Exit Do
                     If SystemHalt Then
                         SystemHalt = False
                     Else
                         Yas1.SMMove(0.125, mBackZ, False, False, 0, False, False, 0)
-                        If Stop_Button(0) = True Then Exit Sub
+                        If Stop_Button(0) = True Then Exit Do
                         If SystemHalt Then
                             SystemHalt = False
                         Else
                             Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
-                            If Stop_Button(0) = True Then Exit Sub
+                            If Stop_Button(0) = True Then Exit Do
                             If SystemHalt Then
                                 SystemHalt = False
                             Else
