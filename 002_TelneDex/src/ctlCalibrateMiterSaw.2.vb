@@ -63,7 +63,7 @@ Public Class ctlCalibrateMiterSaw
                 OptOK(simpleMessage, False)
                 Saw_Kerf = dStockLength
                 ' A difference under 0.01 moves the screen to the X-offset step.
-                If dMeasuredLength < 0.01 Then cb1.SelectedIndex = 1
+                If Math.Abs(dMeasuredLength) < 0.01 Then cb1.SelectedIndex = 1
             Case "2. Set X-Offset"
                 dMeasuredLength = Val(txtCutLength.Text) - Val(txtMeasuredValue.Text)
                 dStockLength = Math.Round(FenceOffset + dMeasuredLength, 4)
