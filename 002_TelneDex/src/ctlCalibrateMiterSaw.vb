@@ -208,9 +208,9 @@ Err_Renamed:
                 Dim msg As String = "KERF WILL BE CHANGED FROM " & Math.Round(Saw_Kerf, 4) & " TO " & newkerf
                 OptOK(msg, False, 0)
                 Saw_Kerf = newkerf
-                ' Any difference below 0.01, negative ones included, moves the combo to the
+                ' A difference within 0.01 either way moves the combo to the
                 ' X-Offset step. That fires cb1_SelectedIndexChanged and relabels the page.
-                If diffVal < 0.01 Then cb1.SelectedIndex = 1
+                If Math.Abs(diffVal) < 0.01 Then cb1.SelectedIndex = 1
             Case "2. Set X-Offset"
                 diffVal = Val(txtCutLength.Text) - Val(txtMeasuredValue.Text)
                 newkerf = Math.Round((FenceOffset + diffVal), 4)
@@ -595,13 +595,13 @@ Chop_Part:
             FabRun.CurrentPartLength = Yas1.SMPosition(mPusher, False)
 
             ' LEAD rows raise the removal prompt only with a miter and a previous row.
-            ' Left-to-right, that is when the angle did not drop from the previous row;
+            ' Left-to-right, that is when the angle rose by more than 0.001 from the previous row;
             ' right-to-left, when it dropped by more than 0.001.
             If dvFabRun(iIndex).Item("StickEnd") = "LEAD" Then
                 If bHasMiter Then
                     If iIndex > 0 Then
                         If FEED_LEFT_TO_RIGHT Then
-                            If ((Val(dvFabRun(iIndex - 1).Item("Angle")) - Val(dvFabRun(iIndex).Item("Angle"))) < 0.001) Then
+                            If ((Val(dvFabRun(iIndex - 1).Item("Angle")) - Val(dvFabRun(iIndex).Item("Angle"))) < -0.001) Then
                                 Yas1.SMMove(MinDim(mStroke) + 0.125, mStroke, False, False, 0, False, False, 0)
 
                                 If Stop_Button(0) And Not Demo Then
