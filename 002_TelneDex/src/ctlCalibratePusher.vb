@@ -1,6 +1,6 @@
 Public Class ctlCalibratePusher
 
-    Private iPusherMotor As Integer = iPusherMotor
+    Private iPusherMotor As Integer = mPusher
 
     Public Sub New()
 
