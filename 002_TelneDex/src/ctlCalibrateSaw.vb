@@ -90,6 +90,7 @@ ErrHandler:
 
                 Halt_ALL_Runs()
                 Me.Enabled = True
+                frmMain.Cursor = Cursors.Default
 
                 Exit Sub
 
@@ -145,6 +146,7 @@ ErrHandler:
 
                 Halt_ALL_Runs()
                 Me.Enabled = True
+                frmMain.Cursor = Cursors.Default
 
                 Exit Sub
 
@@ -318,6 +320,12 @@ ErrHandler:
 
     Dim mError As Double
     Dim mBevError As Double
+
+    If Not IsNumeric(txtMeasuredCutAngle.Text) Then
+        OPTMSG("PLEASE ENTER A VALID MEASURED ANGLE.", False)
+        txtMeasuredCutAngle.Focus()
+        Exit Sub
+    End If
 
     If rbMiter.Checked Then
 
