@@ -10,6 +10,7 @@ Partial Public Class ctlCalibrateUnloader
     ''' CSng raises on empty or non-numeric text, and that happens before any motion.
     ''' </summary>
     Private Sub btnConveyor9StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor9StartingPos.Click
+        On Error GoTo Error_Handler
 
         'Verify Gripper is at Starting Position
         Yas1.SMMove(CSng(txtConveyor9.Text) + SawtoConveyorULOffset + GripperCenterOffset, mGripper, False, False, 0.0F, False, False, 0.0)
@@ -25,12 +26,18 @@ Partial Public Class ctlCalibrateUnloader
             ' starts on this click.
             SystemHalt = False
         End If
+
+        Exit Sub
+Error_Handler:
+        'Exception returned by the function so stop the operation
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
     ''' <summary>
     ''' Same sequence as conveyor 9, using the conveyor 10 position.
     ''' </summary>
     Private Sub btnConveyor10StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor10StartingPos.Click
+        On Error GoTo Error_Handler
 
         'Verify Gripper is at Starting Position
         Yas1.SMMove(CSng(txtConveyor10.Text) + SawtoConveyorULOffset + GripperCenterOffset, mGripper, False, False, 0.0F, False, False, 0.0)
@@ -42,12 +49,18 @@ Partial Public Class ctlCalibrateUnloader
         ElseIf SystemHalt = True Then
             SystemHalt = False
         End If
+
+        Exit Sub
+Error_Handler:
+        'Exception returned by the function so stop the operation
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
     ''' <summary>
     ''' Same sequence as conveyor 9, using the conveyor 11 position.
     ''' </summary>
     Private Sub btnConveyor11StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor11StartingPos.Click
+        On Error GoTo Error_Handler
 
         'Verify Gripper is at Starting Position
         Yas1.SMMove(CSng(txtConveyor11.Text) + SawtoConveyorULOffset + GripperCenterOffset, mGripper, False, False, 0.0F, False, False, 0.0)
@@ -59,12 +72,18 @@ Partial Public Class ctlCalibrateUnloader
         ElseIf SystemHalt = True Then
             SystemHalt = False
         End If
+
+        Exit Sub
+Error_Handler:
+        'Exception returned by the function so stop the operation
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
     ''' <summary>
     ''' Same sequence as conveyor 9, using the conveyor 12 position.
     ''' </summary>
     Private Sub btnConveyor12StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor12StartingPos.Click
+        On Error GoTo Error_Handler
 
         'Verify Gripper is at Starting Position
         Yas1.SMMove(CSng(txtConveyor12.Text) + SawtoConveyorULOffset + GripperCenterOffset, mGripper, False, False, 0.0F, False, False, 0.0)
@@ -76,12 +95,18 @@ Partial Public Class ctlCalibrateUnloader
         ElseIf SystemHalt = True Then
             SystemHalt = False
         End If
+
+        Exit Sub
+Error_Handler:
+        'Exception returned by the function so stop the operation
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
     ''' <summary>
     ''' Same sequence as conveyor 9, using the conveyor 13 position.
     ''' </summary>
     Private Sub btnConveyor13StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor13StartingPos.Click
+        On Error GoTo Error_Handler
 
         'Verify Gripper is at Starting Position
         Yas1.SMMove(CSng(txtConveyor13.Text) + SawtoConveyorULOffset + GripperCenterOffset, mGripper, False, False, 0.0F, False, False, 0.0)
@@ -93,12 +118,18 @@ Partial Public Class ctlCalibrateUnloader
         ElseIf SystemHalt = True Then
             SystemHalt = False
         End If
+
+        Exit Sub
+Error_Handler:
+        'Exception returned by the function so stop the operation
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
     ''' <summary>
     ''' Same sequence as conveyor 9, using the conveyor 14 position.
     ''' </summary>
     Private Sub btnConveyor14StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor14StartingPos.Click
+        On Error GoTo Error_Handler
 
         'Verify Gripper is at Starting Position
         Yas1.SMMove(CSng(txtConveyor14.Text) + SawtoConveyorULOffset + GripperCenterOffset, mGripper, False, False, 0.0F, False, False, 0.0)
@@ -110,6 +141,11 @@ Partial Public Class ctlCalibrateUnloader
         ElseIf SystemHalt = True Then
             SystemHalt = False
         End If
+
+        Exit Sub
+Error_Handler:
+        'Exception returned by the function so stop the operation
+        SafelyDisplayError(Err.Description, "")
     End Sub
 
 #Region "Positioning"
@@ -141,6 +177,8 @@ Partial Public Class ctlCalibrateUnloader
 Error_Handler:
         'Exception returned by the function so stop the operation
         SafelyDisplayError(Err.Description, "")
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
     End Sub
 
     ''' <summary>
@@ -276,7 +314,7 @@ Error_Handler:
                 End If
             Case "CONVEYOR3"
                 If txtConveyor3.Text = "" Then Exit Sub
-                If Yas1.SMPosition(mGripper, False) - (CSng(txtConveyor3.Text) + SawtoConveyorULOffset + GripperOutsidePos) > GripperTolerance Then
+                If Yas1.SMPosition(mGripper, False) - (CSng(txtConveyor3.Text) + SawtoConveyorULOffset + GripperCenterOffset) > GripperTolerance Then
                     Yas1.SMMove(CSng(txtConveyor3.Text) + SawtoConveyorULOffset + GripperOutsidePos, mGripper, False, False, 0.0F, False, False, 0.0)
                 End If
 
@@ -355,7 +393,7 @@ Error_Handler:
         Me.Enabled = False
 
         Adjust_Gripper_Position("CONVEYOR2", "+")
-        txtConveyor2.Text = Format(Yas1.SMPosition(mGripper, False) - GripperCenterOffset, "0.###")
+        txtConveyor2.Text = Format(Yas1.SMPosition(mGripper, False) - SawtoConveyorULOffset - GripperCenterOffset, "0.###")
 
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -365,6 +403,8 @@ Error_Handler:
 Error_Handler:
         'Exception returned by the function so stop the operation
         SafelyDisplayError(Err.Description, "")
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
     End Sub
 
     ''' <summary>
@@ -388,6 +428,8 @@ Error_Handler:
 Error_Handler:
         'Exception returned by the function so stop the operation
         SafelyDisplayError(Err.Description, "")
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
     End Sub
 
 
