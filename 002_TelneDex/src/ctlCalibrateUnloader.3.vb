@@ -37,6 +37,8 @@ Partial Public Class ctlCalibrateUnloader
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
 
     End Sub
@@ -54,6 +56,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -70,6 +74,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -86,6 +92,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -102,6 +110,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -118,6 +128,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -134,6 +146,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -150,6 +164,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -166,6 +182,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -182,6 +200,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -200,6 +220,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -216,6 +238,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -232,6 +256,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -250,6 +276,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -266,6 +294,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -282,6 +312,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -298,6 +330,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -314,6 +348,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -330,6 +366,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -346,6 +384,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -362,6 +402,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -378,6 +420,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -394,6 +438,8 @@ Trap:
         Cursor = Cursors.Default
         Exit Sub
 Trap:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -408,6 +454,7 @@ Trap:
         ' the start button is enabled.
         If bRunningCalibration = False Then
             btnStartCalibration.Enabled = True
+            btnStartCalibration.ForeColor = Color.White
             btnEndCalibration.Enabled = False
             btnEndCalibration.BackColor = Color.DarkGray
             btnEndCalibration.ForeColor = Color.White
@@ -548,17 +595,16 @@ Trap:
             ' width 6 gives 30.5, and conveyor 1 ends at the width itself.
             dr("SawToConveyorEnd") = CSng(Math.Round(NullCheckSingle(dr("SawToConveyorStart"), 0) + ConveyorWidth, 3))
         Next
-        ' Conveyor rows are committed here, before the system settings. If a text below fails
-        ' CSng, Trap is reached with these rows saved, the settings row unsaved and bChanged still
-        ' True.
-        DS.UpdateTable()
-        DS.Dispose()
-        DS = Nothing
         drSys("UnloaderScrapLocation") = NullCheckSingle(txtScrapLocation.Text, 3)
         ' This is the final value. Because it uses CSng directly, a blank or non-numeric entry
         ' raises an error.
         drSys("SawToConveyorUL") = CSng(txtSawToConveyor.Text) + CSng(txtConveyor1.Text)
         drSys("MinimumUnloaderPart") = CSng(txtMinUnloaderPart.Text)
+        ' Conveyor rows are committed here, before the system settings. If a text above fails
+        ' CSng, Trap is reached with nothing saved and bChanged still True.
+        DS.UpdateTable()
+        DS.Dispose()
+        DS = Nothing
         ' Read back from the row so the running value matches what is stored.
         MinUnloaderPart = CSng(drSys("MinimumUnloaderPart"))
         DSSystem.UpdateTable()
