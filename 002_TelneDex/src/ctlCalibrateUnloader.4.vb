@@ -56,6 +56,8 @@ ErrHandler:
 
 ErrHandler:
         SafelyDisplayError(Err.Description, "")
+        Enabled = True
+        Cursor = Cursors.Default
         Exit Sub
         Resume
     End Sub
@@ -170,6 +172,8 @@ ErrHandler:
 
 ErrHandler:
         SafelyDisplayError(Err.Description, "")
+        Enabled = True
+        cursor = Cursors.Default
         Exit Sub
         Resume
     End Sub
