@@ -133,9 +133,14 @@ Err_Handler:
     Private Sub btnConveyor1StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor1StartingPos.Click
 
         ' The gripper target is the saved conveyor start plus SawtoConveyorULOffset plus a fixed
-        ' 0.125, e.g. 10 + 2 + 0.125 = 12.125. The text box must hold a number, because CSng
-        ' raises an error on other text and this handler has no error trap.
-        Yas1.SMMove(CSng(txtConveyor1.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
+        ' 0.125, e.g. 10 + 2 + 0.125 = 12.125. Text in the box that is not a number is
+        ' reported and no move is made.
+        Dim sConveyor1Pos As Single
+        If Not Single.TryParse(txtConveyor1.Text, sConveyor1Pos) Then
+            SafelyDisplayError("Conveyor position must be a number.")
+            Exit Sub
+        End If
+        Yas1.SMMove(sConveyor1Pos + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
 
         ' The outfeed runs only when Stop_Button(0) returns True. Every conveyor button drives the
@@ -157,6 +162,7 @@ Err_Handler:
     ''' conveyors 3 to 8, so a change to one must be made to all.
     ''' </summary>
     Private Sub btnConveyor2StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor2StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor2.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -170,9 +176,13 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnConveyor3StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor3StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor3.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -186,9 +196,13 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnConveyor4StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor4StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor4.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -202,9 +216,13 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnConveyor5StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor5StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor5.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -218,9 +236,13 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnConveyor6StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor6StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor6.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -234,9 +256,13 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnConveyor7StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor7StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor7.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -250,9 +276,13 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
     Private Sub btnConveyor8StartingPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConveyor8StartingPos.Click
+        On Error GoTo Err_Handler
 
         Yas1.SMMove(CSng(txtConveyor8.Text) + SawtoConveyorULOffset + 0.125, mGripper, False, False, 0, False, False, 0)
 
@@ -266,6 +296,9 @@ Err_Handler:
             Exit Sub
         End If
 
+        Exit Sub
+Err_Handler:
+        SafelyDisplayError(Err.Description)
     End Sub
 
 End Class
