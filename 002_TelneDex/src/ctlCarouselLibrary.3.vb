@@ -301,6 +301,7 @@ CleanUp:
             Dim ans As String = "DO YOU WANT TO SAVE YOUR CHANGES?"
             If (CALTENIX.OptYesNo(ans, False, 0.0F)) Then
                 SaveChanges()
+                Exit Sub
             Else
                 ' Answering No leaves DataChanged True.
                 Exit Sub
