@@ -124,16 +124,22 @@ Partial Public Class ctlCarouselLibrary
                         ' The text left after the prefix is converted to an Integer, e.g.
                         ' "cboTool12" gives slot 12. A non-numeric suffix raises an error.
                         Dim t As Integer = .Name.ToUpper().Replace("CBOTOOL", "")
-                        ' An empty slot shows red without checking the saved row at all.
+                        ' An empty slot shows red unless its saved row holds a different name.
                         If .Text.ToUpper() = "EMPTY" Or .Text.Trim() = "" Then
-                            ChangeLabelColorRed(t)
+                            x = rsLib.Find(t)
+                            If x > -1 AndAlso .Text.ToUpper() <> NullCheckStr(rsLib.Item(x).Item("ToolName")).ToUpper() Then
+                                ChangeLabelColorYellow(t)
+                                DataChanged = True
+                            Else
+                                ChangeLabelColorRed(t)
+                            End If
                         Else
                             ' Find returns -1 when slot t has no CarouselLibrary row, and reading
                             ' Item(-1) then raises an error. So every slot 1 to 20 needs a row.
                             x = rsLib.Find(t)
-                            ' This slot comparison is case-sensitive, unlike the spindle and
+                            ' This slot comparison is case-insensitive, like the spindle and
                             ' gripper checks below.
-                            If .Text = NullCheckStr(rsLib.Item(x).Item("ToolName")) Then
+                            If .Text.ToUpper() = NullCheckStr(rsLib.Item(x).Item("ToolName")).ToUpper() Then
                                 ChangeLabelColorGreen(t)
                             Else
                                 ChangeLabelColorYellow(t)
