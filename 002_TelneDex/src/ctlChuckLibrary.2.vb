@@ -41,7 +41,7 @@ Public Class ctlChuckLibrary
 
         ' Only one chuck may be the default. When a row's IsDefault box is checked, every other
         ' row is cleared; the loop starts at 1 to skip the header row.
-        If e.Col = fg1.Cols.IndexOf("IsDefault") And CBool(fg1(e.Row, e.Col)) Then
+        If e.Col = fg1.Cols.IndexOf("IsDefault") AndAlso CBool(fg1(e.Row, e.Col)) Then
             For r As Integer = 1 To fg1.Rows.Count - 1
                 If r <> e.Row Then fg1(r, e.Col) = False
             Next
