@@ -248,9 +248,10 @@ Err_:
         If cboStartingBatch.SelectedIndex > 0 Then
             Dim RowIdx As Integer
             For i As Integer = 0 To cboStartingBatch.SelectedIndex - 1
-                ' Find returns the index of one row whose BATCH matches the item.
-                RowIdx = dcCutlist.DT.DefaultView.Find(cboStartingBatch.Items(i))
-                dcCutlist.DT.DefaultView(RowIdx).Item("Skipped") = True
+                ' FindRows returns every row whose BATCH matches the item.
+                For Each drv As DataRowView In dcCutlist.DT.DefaultView.FindRows(cboStartingBatch.Items(i))
+                    drv.Item("Skipped") = True
+                Next
             Next
 
         End If
