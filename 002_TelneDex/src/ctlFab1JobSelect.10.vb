@@ -250,12 +250,15 @@ Partial Public Class ctlFab1JobSelect
         dvNewToolFoundOnOtherSide.RowFilter = ""
         dvTempFabData.RowFilter = ""
         dvTempFabData.Sort = "TempCutlistID"
+        ' An unsorted view over the same rows keeps each row at its index while its
+        ' TempCutlistID is reassigned below.
+        Dim dvFabRows As New DataView(dvTempFabData.Table, "", "", dvTempFabData.RowStateFilter)
         ' Only a value reading "False" applies the moves. A null value gives "" here and also
         ' skips them.
         If tmpDv(0)("SkipDoorMoveFabs").ToString.ToUpper = "FALSE" Then
-            For i = 0 To dvTempFabData.Count - 1
-                dvNewToolFoundOnOtherSide.RowFilter = "TempCutlistID = '" & dvTempFabData(i)("TempCutlistID").ToString & "' AND " & _
-                                                "Tool = '" & dvTempFabData(i)("Tool") & "' AND FabLocation = '" & dvTempFabData(i)("FabLocation").ToString.Trim & "'"
+            For i = 0 To dvFabRows.Count - 1
+                dvNewToolFoundOnOtherSide.RowFilter = "TempCutlistID = '" & dvFabRows(i)("TempCutlistID").ToString & "' AND " & _
+                                                "Tool = '" & dvFabRows(i)("Tool") & "' AND FabLocation = '" & dvFabRows(i)("FabLocation").ToString.Trim & "'"
 
                 If dvNewToolFoundOnOtherSide.Count > 0 Then
                     'if the row is not found then it would have been another tool 
@@ -263,20 +266,20 @@ Partial Public Class ctlFab1JobSelect
                     'tempcutlist IDs
                     intRowFound = dvTempFabData.Find(dvNewToolFoundOnOtherSide(0)("NewTempCutlistID"))
 
-                    If dvTempFabData(intRowFound)("DoorSide") <> dvTempFabData(i)("DoorSide") Then
-                        dvTempFabData(i)("FlippedY") = True
+                    If dvTempFabData(intRowFound)("DoorSide") <> dvFabRows(i)("DoorSide") Then
+                        dvFabRows(i)("FlippedY") = True
                         ' Mirror across the width: with MaterialWidth 36 and YLocation 10 the new
                         ' YLocation is 26.
-                        dvTempFabData(i)("YLocation") = dvTempFabData(i)("MaterialWidth") - dvTempFabData(i)("YLocation")
+                        dvFabRows(i)("YLocation") = dvFabRows(i)("MaterialWidth") - dvFabRows(i)("YLocation")
                         ' BACK operations keep their X. TOP and BOTTOM also mirror X across the
                         ' height, e.g. MaterialHeight 84 and XLocation 20 give 64.
-                        If dvTempFabData(i)("FabLocation") <> "BACK" Then
-                            dvTempFabData(i)("XLocation") = dvTempFabData(i)("MaterialHeight") - dvTempFabData(i)("XLocation")
+                        If dvFabRows(i)("FabLocation") <> "BACK" Then
+                            dvFabRows(i)("XLocation") = dvFabRows(i)("MaterialHeight") - dvFabRows(i)("XLocation")
                         End If
                     End If
-                    dvTempFabData(i)("DoorSide") = dvTempFabData(intRowFound)("DoorSide")
-                    dvTempFabData(i)("TempCutlistID") = dvNewToolFoundOnOtherSide(0)("NewTempCutlistID")
-                    dvTempFabData(i).EndEdit()
+                    dvFabRows(i)("DoorSide") = dvTempFabData(intRowFound)("DoorSide")
+                    dvFabRows(i)("TempCutlistID") = dvNewToolFoundOnOtherSide(0)("NewTempCutlistID")
+                    dvFabRows(i).EndEdit()
                 End If
             Next
         End If
@@ -328,6 +331,7 @@ Partial Public Class ctlFab1JobSelect
                     guidTempCutlistID = Guid.NewGuid
                     drvNewCutlist("TempID") = guidTempCutlistID
                     drvTempCutlist("TempCutlistID") = guidTempCutlistID
+                    drvTempCutlist.EndEdit()
 
                     '' need to generate a record here for the new tempcutlist id
                     '   the fabtyle , toolname, x, y, flipped stuff for the current bad record needs to be copied over to the new rocord
@@ -377,6 +381,7 @@ Partial Public Class ctlFab1JobSelect
                         guidTempCutlistID = Guid.NewGuid
                         drvNewCutlist("TempID") = guidTempCutlistID
                         drvTempCutlist("TempCutlistID") = guidTempCutlistID
+                        drvTempCutlist.EndEdit()
 
                         '' need to generate a record here for the new tempcutlist id
                         '   the fabtyle , toolname, x, y, flipped stuff for the current bad record needs to be copied over to the new rocord
@@ -447,11 +452,13 @@ Partial Public Class ctlFab1JobSelect
                         drvNewCutlist("Batch") = "Fab Only"
                         drvNewCutlist("FabOnly") = True
                         drvNewCutlist("PKey") = -1
-                        drvNewCutlist("Pattern") = tmpCutlistIDs.Count + 1
+                        tmpDv.RowFilter = ""
+                        drvNewCutlist("Pattern") = tmpCutlistIDs.Count + tmpDv.Count + 1
 
                         guidTempCutlistID = Guid.NewGuid
                         drvNewCutlist("TempID") = guidTempCutlistID
                         drvTempCutlist("TempCutlistID") = guidTempCutlistID
+                        drvTempCutlist.EndEdit()
 
                         '' need to generate a record here for the new tempcutlist id
                         '   the fabtyle , toolname, x, y, flipped stuff for the current bad record needs to be copied over to the new rocord
@@ -529,6 +536,7 @@ Partial Public Class ctlFab1JobSelect
                         guidTempCutlistID = Guid.NewGuid
                         drvNewCutlist("TempID") = guidTempCutlistID
                         drvTempCutlist("TempCutlistID") = guidTempCutlistID
+                        drvTempCutlist.EndEdit()
 
                         '' need to generate a record here for the new tempcutlist id
                         '   the fabtyle , toolname, x, y, flipped stuff for the current bad record needs to be copied over to the new rocord
@@ -596,11 +604,13 @@ Partial Public Class ctlFab1JobSelect
                         drvNewCutlist("Batch") = "Fab Only"
                         drvNewCutlist("FabOnly") = True
                         drvNewCutlist("PKey") = -1
-                        drvNewCutlist("Pattern") = tmpCutlistIDs.Count + 1
+                        tmpDv.RowFilter = ""
+                        drvNewCutlist("Pattern") = tmpCutlistIDs.Count + tmpDv.Count + 1
 
                         guidTempCutlistID = Guid.NewGuid
                         drvNewCutlist("TempID") = guidTempCutlistID
                         drvTempCutlist("TempCutlistID") = guidTempCutlistID
+                        drvTempCutlist.EndEdit()
 
                         '' need to generate a record here for the new tempcutlist id
                         '   the fabtyle , toolname, x, y, flipped stuff for the current bad record needs to be copied over to the new rocord
@@ -675,6 +685,7 @@ Partial Public Class ctlFab1JobSelect
                         guidTempCutlistID = Guid.NewGuid
                         drvNewCutlist("TempID") = guidTempCutlistID
                         drvTempCutlist("TempCutlistID") = guidTempCutlistID
+                        drvTempCutlist.EndEdit()
 
                         '' need to generate a record here for the new tempcutlist id
                         '   the fabtyle , toolname, x, y, flipped stuff for the current bad record needs to be copied over to the new rocord
@@ -703,6 +714,7 @@ Partial Public Class ctlFab1JobSelect
                         drvNewCutlist.EndEdit()
                     End If
                 End If
+                tmpDv.RowFilter = ""
             End With
         Next
 
@@ -714,8 +726,8 @@ Partial Public Class ctlFab1JobSelect
         Exit Sub
 err_handler:
         modDbsUtils.SafelyDisplayError(Err.Description, "")
-        ' Resume runs the failing statement again after the message is shown.
-        Resume
+        ' The method stops after the message is shown.
+        Exit Sub
 
     End Sub
 
