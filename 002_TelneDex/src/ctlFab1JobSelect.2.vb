@@ -49,9 +49,9 @@ Partial Public Class ctlFab1JobSelect
 
             If RhinoVersion = RV.v9600 OrElse RhinoVersion = RV.v9600FS OrElse RhinoVersion = RV.v9700 OrElse RhinoVersion = RV.v9700FS Then
                 If NullCheckBool(fg1.Item(fg1.Row, "IsDoor")) Then
-                    If Not SetMachineMode(DoorMode.Door, False) Then Exit Sub
+                    If Not SetMachineMode(DoorMode.Door, False) Then btnSelectList.Enabled = True : Exit Sub
                 Else
-                    If Not SetMachineMode(DoorMode.Stick, False) Then Exit Sub
+                    If Not SetMachineMode(DoorMode.Stick, False) Then btnSelectList.Enabled = True : Exit Sub
                 End If
             Else
                 FabRun.DoorMachineMode = DoorMode.None
@@ -195,10 +195,10 @@ ErrHandler:
             Exit Sub
         End If
 
-        If RhinoVersion = RV.vRhinoPusher_1 Or
+        If (RhinoVersion = RV.vRhinoPusher_1 Or
             RhinoVersion = RV.vRhinoStop_1 Or
             RhinoVersion = RV.vRhinoPusher_2 Or
-            RhinoVersion = RV.vRhinoStop_2 And
+            RhinoVersion = RV.vRhinoStop_2) And
             Not Mfg.ToUpper.Contains("TORROLIO") Then
 
             ' "DEFAULT" selects the maker-specific merge. Any other entry is merged through the
