@@ -16,6 +16,7 @@ Partial Public Class ctlFab1JobSelect
         Dim iIndex As Integer
         Dim iOrderIndex As Integer
         Dim sOrderID As Integer
+        Dim bGridUpdating As Boolean = False
 
         ' Door and stick modes exist only on the 9600 and 9700 versions. Elsewhere the mode is
         ' forced to None so no door mode carries over.
@@ -237,6 +238,7 @@ Partial Public Class ctlFab1JobSelect
 
         ' This is paired with EndUpdate at PROC_EXIT, so the grid redraws once after rebinding.
         fg1.BeginUpdate()
+        bGridUpdating = True
 
         ' Dispose the previous view before the grid is bound to the new one.
         If dvOrders IsNot Nothing Then
@@ -328,7 +330,7 @@ Partial Public Class ctlFab1JobSelect
             If bHasDoorMachineCabinet Then .Cols("EstimatedRunTime").Visible = False
 
             'Fix Column Widths
-            If .Cols("IsDoor").Visible = True Then
+            If .Cols.Contains("IsDoor") AndAlso .Cols("IsDoor").Visible = True Then
                 .Cols("NAME").Width = .Cols("NAME").Width - CInt(.Width * 0.02)
                 .Cols("IsDoor").Width = .Width * 0.02
             End If
@@ -337,7 +339,7 @@ Partial Public Class ctlFab1JobSelect
             ' column and to 600 here. IsDoor is widened from 20 to 90 when UseRobot is shown.
             If .Cols("UseRobot").Visible = True Then
                 .Cols("NAME").Width = .Cols("NAME").Width - CInt(.Width * 0.03)
-                .Cols("IsDoor").Width = .Width * 0.09
+                If .Cols.Contains("IsDoor") Then .Cols("IsDoor").Width = .Width * 0.09
                 .Cols("UseRobot").Width = .Width * 0.02
             End If
 
@@ -502,11 +504,13 @@ PROC_EXIT:
 
 PROC_ERR:
         ' Errors whose message contains "Could not find" or "not found" still run the PROC_EXIT
-        ' steps. Any other error shows its message and leaves the method there.
+        ' steps. Any other error shows its message, ends the grid update and leaves the method there.
         If Err.Description.Contains("Could not find") Or Err.Description.Contains("not found") Then
             GoTo PROC_EXIT
         End If
         modDbsUtils.SafelyDisplayError(Err.Description, "")
+        btnSelectList.Enabled = True
+        If bGridUpdating Then fg1.EndUpdate()
         Exit Sub
         Resume
     End Sub
