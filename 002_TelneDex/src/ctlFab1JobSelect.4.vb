@@ -225,11 +225,11 @@ ErrHand:
                 e.Cancel = True
             Else
                 ' A row without a positive PKey has no stored order, so it only leaves the grid.
-                If NullCheckLong(fg1.Item(fg1.Row, "PKey")) > 0 Then
+                If NullCheckLong(fg1.Item(e.Row, "PKey")) > 0 Then
                     ExecuteSQL("DELETE FROM ORDERS WHERE PKey = " & NullCheckLong(fg1.Item(e.Row, "PKey")).ToString, DataDB)
                     ExecuteSQL("DELETE FROM CUTLIST WHERE OrderID = " & NullCheckLong(fg1.Item(e.Row, "PKey")).ToString, DataDB)
                     ExecuteSQL("DELETE FROM FabData WHERE OrderID = " & NullCheckLong(fg1.Item(e.Row, "PKey")).ToString, DataDB)
-                    ExecuteSQL("DELETE FROM ScanList WHERE OrderID = " & NullCheckLong(fg1.Item(fg1.Row, "PKey")).ToString, DataDB)
+                    ExecuteSQL("DELETE FROM ScanList WHERE OrderID = " & NullCheckLong(fg1.Item(e.Row, "PKey")).ToString, DataDB)
 
                 End If
             End If
