@@ -96,6 +96,10 @@ Partial Public Class ctlFab1JobSelect
         Dim MrfName As String
         Dim DVOrderInfo As DataView
         Dim RuleStick As Integer
+        Dim DC As DataCls = Nothing
+        Dim DC2 As DataCls = Nothing
+        Dim DC3 As DataCls = Nothing
+        Dim DVExtrusions As DataView = Nothing
 
 
         FileExt = ""
@@ -141,7 +145,7 @@ Partial Public Class ctlFab1JobSelect
 
             ' PKey = -1 loads the schema with no rows, as long as no key is -1, so the table holds
             ' only rows added here.
-            Dim DC As New DataCls("SELECT * FROM ORDERS WHERE PKey = -1", DataDB, True, True, False)
+            DC = New DataCls("SELECT * FROM ORDERS WHERE PKey = -1", DataDB, True, True, False)
             ' The new PKey is read from the row right after UpdateTable, so it must be written
             ' back into the row by the time UpdateTable returns.
             AddHandler DC.DA.RowUpdated, AddressOf OnRowUpdated_PKey
@@ -149,13 +153,13 @@ Partial Public Class ctlFab1JobSelect
             ' lookup work.
             DC.DT.DefaultView.Sort = "NAME"
 
-            Dim DC2 As New DataCls("SELECT * FROM CUTLIST WHERE PKey = -1", DataDB, True, True, False)
+            DC2 = New DataCls("SELECT * FROM CUTLIST WHERE PKey = -1", DataDB, True, True, False)
             AddHandler DC2.DA.RowUpdated, AddressOf OnRowUpdated_PKey
 
-            Dim DC3 As New DataCls("SELECT * FROM FabData WHERE PKey = -1", DataDB, True, True, False)
+            DC3 = New DataCls("SELECT * FROM FabData WHERE PKey = -1", DataDB, True, True, False)
             AddHandler DC3.DA.RowUpdated, AddressOf OnRowUpdated_PKey
 
-            Dim DVExtrusions As DataView = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
+            DVExtrusions = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
             ' Required for DVExtrusions.Find on the part name.
             DVExtrusions.Sort = "PART_NAME"
             Dim DVMerge As DataView = GetDataView("SELECT * FROM MergeInfo WHERE FileExtension = '" & FileExt.Replace("'", "''") & "'", DataDB, "", True)
@@ -336,7 +340,7 @@ Partial Public Class ctlFab1JobSelect
                 'get part information
                 If RemarksData.Count < 5 Then
                     'if Remarks is Empty, then set Bin, Machine and order to fab1 data
-                    If F_Bin > -1 Then
+                    If F_Bin > -1 AndAlso F_STICKID = -1 Then
                         BIN_INFO = FAB1Data(F_Bin).Trim
                         DataRow3("BIN_INFO") = BIN_INFO
                     End If
@@ -472,7 +476,7 @@ Partial Public Class ctlFab1JobSelect
                             PartHeight = NullCheckSingle(DVExtrusions.Item(FindRow).Item("Height"), 0)
                         End If
 
-                        If RemarksData.Count > 7 Then
+                        If RemarksData.Count > 14 Then
                             MilsHeight = Val(RemarksData(7))
                             MilsDepth = Val(RemarksData(14))
                             ' Values outside 0 to 11 are dropped and replaced from EXTRUSION. A
@@ -534,7 +538,7 @@ Partial Public Class ctlFab1JobSelect
 
 
                         ' One block adjustment comes off per non-square end, e.g. length 100, lead
-                        ' 45, trail 90 and block 0.5 give 99.5. With seven or fewer remarks
+                        ' 45, trail 90 and block 0.5 give 99.5. With fourteen or fewer remarks
                         ' fields, angles and block keep the previous line's values.
                         CutLength = Length
                         If LeadAngle <> 90 Then CutLength -= BlockAdjust
@@ -644,6 +648,10 @@ Partial Public Class ctlFab1JobSelect
         Return True
 
 ErrorHandler:
+        If DC IsNot Nothing Then DC.Dispose() : DC = Nothing
+        If DC2 IsNot Nothing Then DC2.Dispose() : DC2 = Nothing
+        If DC3 IsNot Nothing Then DC3.Dispose() : DC3 = Nothing
+        If DVExtrusions IsNot Nothing Then DVExtrusions.Dispose() : DVExtrusions = Nothing
         SafelyDisplayError(Err.Description, "")
 
         Return False
