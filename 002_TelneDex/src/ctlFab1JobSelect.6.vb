@@ -175,6 +175,10 @@ bye:
         Dim iCollectCode As Integer
         Dim iBlowCode As Integer
         Dim iBC As Integer
+        Dim csvreader As Microsoft.VisualBasic.FileIO.TextFieldParser
+        Dim mergeCutL As DataView
+        Dim mergefabdata As DataView
+        Dim mastergrid As DataView
 
         line = ""
         testval = False
@@ -195,7 +199,7 @@ bye:
             frmMain.Cursor = Cursors.WaitCursor
             My.Application.DoEvents()
             Dim strArray2() As String
-            Dim csvreader As New Microsoft.VisualBasic.FileIO.TextFieldParser(ob.FileName)
+            csvreader = New Microsoft.VisualBasic.FileIO.TextFieldParser(ob.FileName)
             csvreader.TextFieldType = FileIO.FieldType.Delimited
             csvreader.SetDelimiters(",")
 
@@ -216,10 +220,10 @@ bye:
             ' DataView.Find needs a Sort, and the order lookup below searches by NAME.
             fabEDS.DT.DefaultView.Sort = "NAME"
 
-            Dim mergeCutL As DataView = GetDataView("SELECT * FROM CUTLIST WHERE PKey = -1", DataDB, "", True)
+            mergeCutL = GetDataView("SELECT * FROM CUTLIST WHERE PKey = -1", DataDB, "", True)
             AddDataViewColumns(mergeCutL, "TempStickID", "GUID", "", "")
-            Dim mergefabdata As DataView = GetDataView("SELECT * FROM FabData WHERE PKey = -1", DataDB, "", True)
-            Dim mastergrid As DataView = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
+            mergefabdata = GetDataView("SELECT * FROM FabData WHERE PKey = -1", DataDB, "", True)
+            mastergrid = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
             mastergrid.Sort = "PART_NAME"
 
             groupno = 0
@@ -483,6 +487,12 @@ bye:
             SafelyDisplayError(Err.Description, "")
         End If
 
+        If Not csvreader Is Nothing Then csvreader.Dispose()
+        If Not fabEDS Is Nothing Then fabEDS.Dispose()
+        If Not mergeCutL Is Nothing Then mergeCutL.Dispose()
+        If Not mergefabdata Is Nothing Then mergefabdata.Dispose()
+        If Not mastergrid Is Nothing Then mastergrid.Dispose()
+
         Return False
         Resume
     End Function
@@ -503,6 +513,12 @@ bye:
 
         Dim s As String
         s = InputBox("ORDER NAME: ")
+        If s = "" Then
+            Orders.Dispose()
+            cutlist.Dispose()
+            btnCreateList.Enabled = True
+            Exit Sub
+        End If
         Dim NewRow As DataRow = Orders.DT.NewRow
         NewRow("NAME") = s
         NewRow("LoadDate") = Now.ToString
@@ -529,6 +545,8 @@ bye:
         FabRun.OrderID = NullCheckLong(Orders.DT.Rows(0)("PKey"))
         FabRun.OrderName = NullCheckStr(Orders.DT.Rows(0)("NAME"))
         FabRun.IsCustom = True
+        Orders.Dispose()
+        cutlist.Dispose()
 
         ShowScreen(ShowScreenTypes.Fab2CutList, True, False, True)
 
@@ -536,6 +554,8 @@ bye:
         Exit Sub
 bye:
         SafelyDisplayError(Err.Description, "")
+        If Not Orders Is Nothing Then Orders.Dispose()
+        If Not cutlist Is Nothing Then cutlist.Dispose()
         btnCreateList.Enabled = True
         Exit Sub
         Resume
