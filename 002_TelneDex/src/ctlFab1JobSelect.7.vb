@@ -131,13 +131,13 @@ Partial Public Class ctlFab1JobSelect
 
             frmProgress.CurIteration = rrow
             Row = Split(sLines(rrow), ",")
-            ' Fields 0 to 4 are read for every row, so shorter rows are skipped. Skipped rows do
+            ' Fields 0 to 8 are read for every row, so shorter rows are skipped. Skipped rows do
             ' not use up a StickID.
-            If Row.Count < 5 Then
+            If Row.Count < 9 Then
                 Continue For
             End If
             Dim curMachine As Integer = 0
-            If rrow = 0 Then
+            If data1.DT.Rows.Count = 0 Then
                 RowData = data1.DT.NewRow
                 Dim dv As DataView = GetDataView("SELECT * FROM Orders WHERE NAME = '" & sFileName.Replace("'", "''") & "'", DataDB, "", True)
                 If dv.Count > 0 Then
@@ -195,7 +195,7 @@ Partial Public Class ctlFab1JobSelect
                 RowData.Item("BIN_INFO") = L1
 
             End If
-            If posMachineNum > -1 Then
+            If posMachineNum = -1 Then
                 RowData.Item("MACHINE") = 1
             Else
                 RowData.Item("MACHINE") = CInt(Val(Row(posMachineNum)))
@@ -217,9 +217,9 @@ Partial Public Class ctlFab1JobSelect
 
             RowData.Item("ReinforcementCode") = Row(posDerects)
 
-            ' Fields 10 and above are read only when the row has more than 10 fields. Fields 20
-            ' and 22 are checked again because they lie past that bound.
-            If Row.Count > 10 Then
+            ' Fields 10 to 15 are read only when the row has more than 15 fields. Fields 17 and
+            ' above are checked again because they lie past that bound.
+            If Row.Count > 15 Then
 
                 RowData.Item("WindowHeight") = Row(posExtLoc)
                 RowData.Item("WindowWidth") = Row(posFace)
@@ -230,17 +230,17 @@ Partial Public Class ctlFab1JobSelect
 
                 RowData.Item("PartDescription") = Row(posDescription)
 
-                RowData.Item("LockSetting") = Row(posVendordata2)
+                If Not Row.Count - 1 < posVendordata2 Then RowData.Item("LockSetting") = Row(posVendordata2)
 
                 RowData.Item("Balance") = Row(posBalance)
 
-                RowData.Item("QASetting1") = Row(posIDFromVendor)
+                If Not Row.Count - 1 < posIDFromVendor Then RowData.Item("QASetting1") = Row(posIDFromVendor)
 
 
-                RowData.Item("DrillLocation1A") = Row(posIDA)
-                RowData.Item("DrillLocation2A") = Row(posIDB)
-                RowData.Item("DrillLocation3A") = Row(posIDC)
-                RowData.Item("DrillLocation4A") = Row(posIDD)
+                If Not Row.Count - 1 < posIDA Then RowData.Item("DrillLocation1A") = Row(posIDA)
+                If Not Row.Count - 1 < posIDB Then RowData.Item("DrillLocation2A") = Row(posIDB)
+                If Not Row.Count - 1 < posIDC Then RowData.Item("DrillLocation3A") = Row(posIDC)
+                If Not Row.Count - 1 < posIDD Then RowData.Item("DrillLocation4A") = Row(posIDD)
                 If Not Row.Count - 1 < posinfo4 Then RowData.Item("QASetting2") = Row(posinfo4)
                 If Not Row.Count - 1 < posVendordata1 Then RowData.Item("PartRouting") = Row(posVendordata1)
 
@@ -345,6 +345,7 @@ Partial Public Class ctlFab1JobSelect
         dvExturs.Dispose()
         dvExturs = Nothing
         frmProgress1.Close()
+        frmMain.Cursor = Cursors.Default
         LoadOrders(False)
         Return True
 
@@ -361,6 +362,12 @@ err_proc:
             Resume Next
         End If
 
+        If frmProgress1 IsNot Nothing AndAlso Not frmProgress1.IsDisposed Then frmProgress1.Close()
+        If data1 IsNot Nothing Then data1.Dispose()
+        If data3 IsNot Nothing Then data3.Dispose()
+        If data2 IsNot Nothing Then data2.Dispose()
+        If data4 IsNot Nothing Then data4.Dispose()
+        If dvExturs IsNot Nothing Then dvExturs.Dispose()
         Call SafelyDisplayError(Err.Description, "")
         Return False
         Resume
