@@ -391,7 +391,7 @@ Partial Public Class ctlFab1JobSelect
             End If
 
             prevOrderMach = 0
-            If VertBlindRoundDiamIdx = 0 Then
+            If TPSOrderNo = 0 Then
                 rowOrder = order.DT.NewRow
 
                 ' Quotes in the name are doubled for the SQL literal. If the user keeps the
@@ -417,7 +417,7 @@ Partial Public Class ctlFab1JobSelect
                 TPSOrderNo = NullCheckLong(rowOrder("PKey"))
             End If
 
-            If vData.Count < 11 Then
+            If vData.Count < 22 Then
                 Continue For
             End If
             rowCutList = curcutlist.DT.NewRow
@@ -456,7 +456,7 @@ Partial Public Class ctlFab1JobSelect
 
                 rowCutList("BIN_INFO") = BinInfo
             End If
-            If idxMachineNum > -1 Then
+            If idxMachineNum < 0 Then
                 rowCutList("MACHINE") = 1
             Else
                 rowCutList("MACHINE") = CInt(Val(vData(idxMachineNum)))
@@ -1111,6 +1111,19 @@ OnError:
             Resume Next
         End If
 
+        If Not frmProgress1 Is Nothing Then
+            frmProgress1.Close()
+        End If
+        If TPSOrderNo <> 0 Then
+            For Each sDelete As String In {"DELETE FROM ORDERS WHERE PKey = @OrderID", "DELETE FROM CUTLIST WHERE OrderID = @OrderID", "DELETE FROM FabData WHERE OrderID = @OrderID", "DELETE FROM ScanList WHERE OrderID = @OrderID"}
+                Dim cmdDelete As New SqlCommand(sDelete, DataDB)
+                cmdDelete.Parameters.AddWithValue("@OrderID", TPSOrderNo)
+                cmdDelete.ExecuteNonQuery()
+                cmdDelete.Dispose()
+            Next
+        End If
+        bMerging = False
+
         If Not RSMultiDataDB Is Nothing Then
             RSMultiDataDB.Close()
             RSMultiDataDB.Dispose()
@@ -1157,6 +1170,8 @@ MergeError:
         ExecuteSQL("DELETE FROM ScanList WHERE OrderID = " & TPSOrderNo.ToString, DataDB)
         btnMergeList.Enabled = True
         frmMain.Cursor = Cursors.Default
+        frmProgress1.Close()
+        bMerging = False
         Exit Function
         Resume
 
