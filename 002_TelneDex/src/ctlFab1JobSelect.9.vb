@@ -503,6 +503,8 @@ L0:
                                         sReinfCode400 = "62-0" & sReinfCodeSplit(0)
                                     ElseIf drv("Name").ToString.Contains("6231") Or drv("Name").ToString.Contains("6242") Then
                                         sReinfCode400 = "62-F-0" & sReinfCodeSplit(0)
+                                    Else
+                                        sReinfCode400 = "62-0" & sReinfCodeSplit(0)
                                     End If
                                 ElseIf sReinfCodeSplit(0) = 7 Then
                                     If drv("PartFunction").ToString.Contains("RIGHT") Then
@@ -519,7 +521,7 @@ L0:
                             ElseIf drv("Name").ToString.Contains("13") Then
                                 sReinfCode400 = "F-" & drv("Name").ToString.Substring(0, 4) & "-00" & sReinfCodeSplit(0)
                             Else
-                                sReinfCode400 = drv("Name").ToString.Substring(0, 2) & "-0"
+                                sReinfCode400 = drv("Name").ToString.Substring(0, 2) & "-0" & sReinfCodeSplit(0)
                             End If
                         Else
                             If drv("Name").ToString.Contains("62") Then
@@ -527,7 +529,7 @@ L0:
                             ElseIf drv("Name").ToString.Contains("61") Then
                                 sReinfCode400 = "61-" & sReinfCodeSplit(0)
                             Else
-                                sReinfCode400 = drv("Name").ToString.Substring(0, 2) & "-"
+                                sReinfCode400 = drv("Name").ToString.Substring(0, 2) & "-" & sReinfCodeSplit(0)
                             End If
                         End If
                     End If
@@ -592,6 +594,7 @@ L0:
         Return True
 
 VBErr_Handler1:
+        frmProgress1.Close()
         OPTMSG("MERGE FAILED", False)
         Return False
 
@@ -625,6 +628,7 @@ VBErr_Handler:
             Resume Next
 
         End If
+        If frmProgress1 IsNot Nothing Then frmProgress1.Close()
         SafelyDisplayError(Err.Description, "")
 
         Return False
