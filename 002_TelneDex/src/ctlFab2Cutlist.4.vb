@@ -36,7 +36,7 @@ Partial Public Class ctlFab2Cutlist
             saveFileDialog1.FilterIndex = 1
             saveFileDialog1.Title = "Export Cutlist:"
             saveFileDialog1.InitialDirectory = "C:\"
-            saveFileDialog1.ShowDialog()
+            If saveFileDialog1.ShowDialog() <> DialogResult.OK Then saveFileDialog1.FileName = ""
             filename = saveFileDialog1.FileName
             saveFileDialog1.Dispose()
             If filename = "" Then Exit Sub
@@ -109,7 +109,7 @@ L0:
             saveFileDialog1.FilterIndex = 1
             saveFileDialog1.Title = "Export Fab Info:"
             saveFileDialog1.InitialDirectory = "C:\"
-            saveFileDialog1.ShowDialog()
+            If saveFileDialog1.ShowDialog() <> DialogResult.OK Then saveFileDialog1.FileName = ""
             filename = saveFileDialog1.FileName
             saveFileDialog1.Dispose()
             If filename = "" Then Exit Sub
@@ -159,6 +159,8 @@ L0:
 
         If fgFabs.Item(fgFabs.Row, "ActionDescriptor").ToString.ToUpper = "PATTERN" Then
             btnViewPatternData.Visible = True
+        Else
+            btnViewPatternData.Visible = False
         End If
 
     End Sub
@@ -238,7 +240,7 @@ L0:
         If chkShowMore.Checked Then
             For i As Integer = 0 To fgCutList.Cols.Count - 1
                 fgCutList.Cols(i).Visible = False
-                If FabRun.IsCustom = False And My.Computer.Name <> "WORKSTATION-A" And My.Computer.Name.ToUpper <> "WORKSTATION-B" And My.Computer.Name <> "WORKSTATION-C" And My.Computer.Name.ToUpper <> "WORKSTATION-D" And My.Computer.Name <> "WORKSTATION-E" And My.Computer.Name <> "WORKSTATION-F" Or My.Computer.Name.ToUpper <> "WORKSTATION-G" Then
+                If FabRun.IsCustom = False And My.Computer.Name <> "WORKSTATION-A" And My.Computer.Name.ToUpper <> "WORKSTATION-B" And My.Computer.Name <> "WORKSTATION-C" And My.Computer.Name.ToUpper <> "WORKSTATION-D" And My.Computer.Name <> "WORKSTATION-E" And My.Computer.Name <> "WORKSTATION-F" Or My.Computer.Name.ToUpper = "WORKSTATION-G" Then
                     If fgCutList.Cols(i).Name.ToUpper = "QTY_CUT" OrElse fgCutList.Cols(i).Name.ToUpper = "LENGTH" OrElse fgCutList.Cols(i).Name.ToUpper = "QTY" OrElse fgCutList.Cols(i).Name.ToUpper = "NAME" OrElse fgCutList.Cols(i).Name.ToUpper = "FINISH" Then  ' to make these able to be edited so we don't have to go to an edit screen anymore, we can edit in this screen easily enough.
                         fgCutList.Cols(i).AllowEditing = True
                     Else
