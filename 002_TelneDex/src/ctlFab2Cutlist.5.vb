@@ -99,6 +99,7 @@ Err_Handler:
         ''---- get highlighted door frm
         frmWin.CutlistID = CInt(fgCutList(fgCutList.Row, "PKey"))
         frmWin.ShowDialog()
+        frmWin.Dispose()
         Exit Sub
 
 Err_Handler:
