@@ -80,6 +80,8 @@ ExitRoutine:
         Exit Sub
 
 vbErrHandler:
+        fgFabs.EndUpdate()
+        bLoadingFabs = False
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -147,7 +149,7 @@ vbErrHandler:
                                                          & " OR OrderLineWindow LIKE '%" & FS.ToString & "%'" _
                                                          & " OR PROJECTNAME LIKE '%" & FS.ToString & "%'" _
                                                          & " OR STICKID LIKE '%" & FS.ToString & "%'" _
-                                                        & " OR convert(LENGTH, 'System.String') LIKE '%" & FilterString.ToString & "%'"
+                                                        & " OR convert(LENGTH, 'System.String') LIKE '%" & FS.ToString & "%'"
 
         Else
             ' Doubles single quotes so a typed apostrophe can't end the string literal in the
@@ -176,6 +178,7 @@ ExitRoutine:
         Exit Sub
 
 vbErrHandler:
+        fgCutList.EndUpdate()
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume Next
