@@ -66,7 +66,7 @@ Public Class ctlFab3SelectBatch245
 
         On Error GoTo PROC_ERR
 
-        Dim dvT As DataView = GetDataView("SELECT * FROM Cutlist WHERE BATCH = '" & Replace(NullCheckStr(fg1(fg1.Row, "BATCH")), "'", "''") & "'", DataDB, "", True)
+        Dim dvT As DataView = GetDataView("SELECT * FROM Cutlist WHERE OrderID = " & FabRun.OrderID.ToString & " AND BATCH = '" & Replace(NullCheckStr(fg1(fg1.Row, "BATCH")), "'", "''") & "'", DataDB, "", True)
 
         If OptYesNo("YOU ARE ABOUT TO PRINT " & dvT.Count & " LABELS, WOULD YOU LIKE TO CONTINUE?", False, 0) = False Then Exit Sub
         For ii = 0 To dvT.Count - 1
@@ -194,6 +194,9 @@ PROC_ERR:
             ' The toggles are read once here, before either track is optimized.
             FabRun.UseDrops = tsUseDrops.Checked
             FabRun.DepleteDrops = tsDepleteDrops.Checked
+
+            dvTrack1PullList = Nothing
+            dvTrack2PullList = Nothing
 
             If dvTPartNamesTrack1.Count > 0 Then
 ' If OPTIMIZE fails and TrickOptimizer.RetryOptimization is set, both track 1 views are rebuilt
