@@ -70,7 +70,7 @@ Public Class ctlFab3SelectPart245
     Private Sub btnPrintBatch_Click(sender As System.Object, e As System.EventArgs) Handles btnPrintBatch.Click
         On Error GoTo L0
         Dim dv As System.Data.DataView
-        dv = GetDataView("SELECT * FROM Cutlist WHERE BATCH = '" & Replace(NullCheckStr(fg1(fg1.Row, "BATCH")), "'", "''") & "'", DataDB, "", True)
+        dv = GetDataView("SELECT * FROM Cutlist WHERE OrderID = " & FabRun.OrderID.ToString & " AND BATCH = '" & Replace(NullCheckStr(fg1(fg1.Row, "BATCH")), "'", "''") & "'", DataDB, "", True)
 
         Dim sRemarks, sPrintBarcode As String
 
@@ -152,6 +152,9 @@ L0:
 
             FabRun.UseDrops = tsUseDrops.Checked
             FabRun.DepleteDrops = tsDepleteDrops.Checked
+
+            dvTrack1PullList = Nothing
+            dvTrack2PullList = Nothing
 
             If dv.Count = 1 Then
                 ' OPTIMIZE is retried only while it returns False and
