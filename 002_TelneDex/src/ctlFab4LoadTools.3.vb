@@ -237,9 +237,8 @@ Partial Public Class ctlFab4LoadTools
             strFabLocation = dv.Item(ii)("FabLocation").ToString()
             Select Case strFabLocation
                 Case "TOP"
-                    ' TOP and FRONT pass the fab's own Depth, while BOTTOM passes
-                    ' tool(2).NewDrillDepth. TOP and BOTTOM are checked at ZLocation, FRONT at
-                    ' XLocation. BACK rows run no check.
+                    ' Each side passes the fab's own Depth. TOP and BOTTOM are checked at
+                    ' ZLocation, FRONT at XLocation. BACK rows run no check.
                     bCrash = CollisionChecker2(dv.Item(ii)("FabLocation").ToString(), _
                         NullCheckSingle(dv.Item(ii)("ZLocation")),
                         NullCheckSingle(drillData.Item(0)("HEIGHT")),
@@ -252,7 +251,7 @@ Partial Public Class ctlFab4LoadTools
                         NullCheckSingle(dv.Item(ii)("ZLocation")),
                         NullCheckSingle(drillData.Item(0)("HEIGHT")),
                         NullCheckSingle(drillData.Item(0)("DEPTH")), _
-                        tool(2).NewDrillDepth, tool(2).DrillName, _
+                        NullCheckSingle(dv.Item(ii)("Depth")), tool(2).DrillName, _
                         NullCheckSingle(drillData.Item(0)("IPLANEBOTTOM")), _
                         tableLib)
 
@@ -265,6 +264,7 @@ Partial Public Class ctlFab4LoadTools
                         NullCheckSingle(drillData.Item(0)("IPLANEFRONT")), _
                         tableLib)
                 Case "BACK"
+                    bCrash = True
             End Select
 
             ' A False result from CollisionChecker2 is what counts as a collision here. The fab's
