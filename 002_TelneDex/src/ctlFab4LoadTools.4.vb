@@ -34,6 +34,7 @@ Partial Public Class ctlFab4LoadTools
         Exit Sub
 
 ErrorHandler:
+        If DL IsNot Nothing Then DL.Dispose() : DL = Nothing
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -68,6 +69,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        If DL IsNot Nothing Then DL.Dispose() : DL = Nothing
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -256,7 +258,7 @@ ErrorHandler:
 
     Private Sub btnLoadBottom_Click(sender As Object, e As EventArgs) Handles btnLoadBottom.Click
         On Error GoTo ErrorHandler
-        frmMain.Cursor = Cursors.Default
+        frmMain.Cursor = Cursors.WaitCursor
         btnLoadBottom.Enabled = False
 
 ' Every motion step below jumps back here when SystemHalt is set, clearing it and restarting from
@@ -434,10 +436,10 @@ ErrorHandler:
     End Sub
 
     Private Sub SetToggleAnimation(ByVal SetTo As Boolean)
-        ' The top switch's current setting decides whether the front and bottom switches are
-        ' changed.
-        If tsTopOnOff.UseAnimation = SetTo Then Exit Sub
+        ' The switches are changed only when any of them differs from the requested setting.
+        If tsTopOnOff.UseAnimation = SetTo AndAlso tsFrontOnOff.UseAnimation = SetTo AndAlso tsBottomOnOff.UseAnimation = SetTo Then Exit Sub
 
+        tsTopOnOff.UseAnimation = SetTo
         tsFrontOnOff.UseAnimation = SetTo
         tsBottomOnOff.UseAnimation = SetTo
     End Sub
