@@ -84,9 +84,9 @@ Partial Public Class ctlFab4LoadToolsNew
             .Cols("2ndPass").Width = .Width * 0.06
             .Cols("Tap").Width = .Width * 0.035
             .Cols("Skip").Width = .Width * 0.035
-            .Cols("Clockwise").Width = Me.Width * 0.07
-            .Cols("SRaC").Width = Me.Width * 0.04
-            .Cols("SortOrder").Width = Me.Width * 0.04
+            .Cols("Clockwise").Width = .Width * 0.07
+            .Cols("SRaC").Width = .Width * 0.04
+            .Cols("SortOrder").Width = .Width * 0.04
             .Cols("SurfaceLocation").Width = .Width * 0.06
             .Cols("UniqueFabID").Visible = False
             .Cols("Skip").Move(0)
