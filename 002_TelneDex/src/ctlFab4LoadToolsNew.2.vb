@@ -848,9 +848,8 @@ Partial Public Class ctlFab4LoadToolsNew
                             Exit Sub
                         End If
                     End If
-                    ' BOTTOM passes dDepthCheck, not the row's Depth. On the robot that value is
-                    ' 0.
-                    bCollisionChecker = CollisionChecker2(dvXtreme(k)("FabLocation").ToString, NullCheckSingle(dvXtreme(k)("ZLocation"), 0), NullCheckSingle(dvExtrusion(0)("HEIGHT"), 0), NullCheckSingle(dvExtrusion(0)("DEPTH"), 0), dDepthCheck, drillName, NullCheckSingle(dvExtrusion(0)("IPLANEBOTTOM"), 0), dvTempDrillLib)
+                    ' BOTTOM passes the row's own Depth, as the other sides do.
+                    bCollisionChecker = CollisionChecker2(dvXtreme(k)("FabLocation").ToString, NullCheckSingle(dvXtreme(k)("ZLocation"), 0), NullCheckSingle(dvExtrusion(0)("HEIGHT"), 0), NullCheckSingle(dvExtrusion(0)("DEPTH"), 0), NullCheckSingle(dvXtreme(k)("Depth"), 0), drillName, NullCheckSingle(dvExtrusion(0)("IPLANEBOTTOM"), 0), dvTempDrillLib)
                 Case "FRONT"
                     If Not FabRun.UseRobot Then
                         ' FRONT and BACK wrap Steps in NullCheckLong. TOP and BOTTOM use the raw
