@@ -335,6 +335,7 @@ VBRigErrorHandler:
 
 VBRigErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If dc IsNot Nothing Then dc.Dispose()
         Exit Sub
         Resume
 
@@ -372,6 +373,7 @@ VBRigErrorHandler:
 
 VBRigErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If dc IsNot Nothing Then dc.Dispose()
         Exit Sub
         Resume
 
@@ -409,6 +411,7 @@ VBRigErrorHandler:
 
 VBRigErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If dc IsNot Nothing Then dc.Dispose()
         Exit Sub
         Resume
 
@@ -447,6 +450,7 @@ VBRigErrorHandler:
 
 VBRigErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If dc IsNot Nothing Then dc.Dispose()
         Exit Sub
         Resume
 
