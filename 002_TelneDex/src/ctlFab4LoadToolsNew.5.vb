@@ -190,6 +190,7 @@ Partial Public Class ctlFab4LoadToolsNew
             Dim sf As StackFrame = st.GetFrame(0)
             Dim intLine As Integer = sf.GetFileLineNumber()
             SafelyDisplayError("Line: " & intLine & " - " & ex.Message, "")
+            Return "Line: " & intLine & " - " & ex.Message
         End Try
 
     End Function
@@ -197,7 +198,7 @@ Partial Public Class ctlFab4LoadToolsNew
     Private Sub tmrAutoSelectPart_Tick(sender As Object, e As EventArgs) Handles tmrAutoSelectPart.Tick
 
         ' The timer is disabled before btnNext is called, so one arming advances by a single part.
-        If swAutoSelectPart.Elapsed.Seconds > 0.5 Then
+        If swAutoSelectPart.Elapsed.TotalSeconds > 0.5 Then
             tmrAutoSelectPart.Enabled = False
             swAutoSelectPart.Reset()
             swAutoSelectPart.Stop()
