@@ -102,7 +102,7 @@ ErrHand:
                 FabRun.Multiplier = 1
             End If
             If NullCheckNum(dv(0)("AccelMultiplier"), 0) > 0 Then
-                FabRun.AccelMultiplier = 1
+                FabRun.AccelMultiplier = dv(0)("AccelMultiplier")
             End If
             ' Keeps at least one cut step and a bottom retract that is not negative.
             If FabRun.CutSteps < 1 Then FabRun.CutSteps = 1
@@ -221,7 +221,9 @@ ErrHand:
             btnLeadTrim.Enabled = True
             txtLeadTrim.Enabled = True
             tsUseDrops.Enabled = True
-            tsDepleteDrops.Enabled = True
+            tsDepleteDrops.Enabled = tsUseDrops.Checked
+            btnStockLibrary.Enabled = True
+            btnExport.Enabled = True
         End If
 
         If Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("ELVOVIO") Then
@@ -311,10 +313,14 @@ ErrHand:
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg") Then
             Dim img As Image
             Using fs As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg")
-                img = Image.FromStream(fs)
+                Using tmp As Image = Image.FromStream(fs)
+                    img = New Bitmap(tmp)
+                End Using
                 fs.Close()
             End Using
+            Dim oldImage As Image = picDie.Image
             picDie.Image = img
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Else
             picDie.Image = Nothing
         End If
@@ -677,8 +683,11 @@ ErrHand:
         sfdExcel.FilterIndex = 1
         sfdExcel.Title = "Export Pull List:"
         sfdExcel.InitialDirectory = "C:\"
-        sfdExcel.ShowDialog()
-        sFileName = sfdExcel.FileName
+        If sfdExcel.ShowDialog() = DialogResult.OK Then
+            sFileName = sfdExcel.FileName
+        Else
+            sFileName = ""
+        End If
         sfdExcel.Dispose()
 
         If sFileName = "" Then Exit Sub
@@ -823,7 +832,7 @@ ErrHand:
                 .Cols("QTY").Width = (.Width) * 0.07
                 .Cols("RACK").Width = (.Width) * 0.17
                 .Cols("BinNumber").Width = (.Width) * 0.05
-                .Cols("StickID").Width = (.Width) * 0.07
+                If .Cols.Contains("StickID") Then .Cols("StickID").Width = (.Width) * 0.07
             Else
                 .Cols("NAME").Width = (.Width) * 0.22
                 .Cols("LENGTH").Width = (.Width) * 0.12
@@ -861,7 +870,7 @@ ErrHand:
                 .Cols("QTY").Width = (.Width) * 0.07
                 .Cols("RACK").Width = (.Width) * 0.17
                 .Cols("BinNumber").Width = (.Width) * 0.05
-                .Cols("StickID").Width = (.Width) * 0.07
+                If .Cols.Contains("StickID") Then .Cols("StickID").Width = (.Width) * 0.07
             Else
                 .Cols("NAME").Width = (.Width) * 0.22
                 .Cols("LENGTH").Width = (.Width) * 0.12
@@ -883,11 +892,10 @@ ErrHand:
     End Sub
 
     ''' <summary>
-    ''' Elapsed.Seconds is a whole-number part, so this fires once at least one full second has
-    ''' passed.
+    ''' Fires once more than half a second has passed.
     ''' </summary>
     Private Sub tmrAutoSelectPart_Tick(sender As Object, e As EventArgs) Handles tmrAutoSelectPart.Tick
-        If swAutoSelectPart.Elapsed.Seconds > 0.5 Then
+        If swAutoSelectPart.Elapsed.TotalSeconds > 0.5 Then
             tmrAutoSelectPart.Enabled = False
             swAutoSelectPart.Reset()
             swAutoSelectPart.Stop()
