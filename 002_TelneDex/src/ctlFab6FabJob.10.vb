@@ -25,6 +25,8 @@ Partial Public Class ctlFab6FabJob
                 txtDrillTemp.BackColor = Color.Yellow
             ElseIf Temps.Max > 110 Then
                 txtDrillTemp.BackColor = Color.Red
+            Else
+                txtDrillTemp.BackColor = Color.White
             End If
             ' Once the box is red from the high limit, the low-reading scan is skipped so the
             ' hottest value stays shown.
@@ -32,9 +34,9 @@ Partial Public Class ctlFab6FabJob
                 For i = 0 To Temps.Count - 1
                     ' Any reading above 0 and at or below 80 turns the box red and shows that
                     ' reading instead of the maximum. Readings 95, 70, 0, 0 show 70 in red unless
-                    ' the case for index 1 finds mTZ at -1, which skips that reading.
+                    ' the case for sensor 2 finds mBZ at -1, which skips that reading.
                     If Temps(i) > 0 AndAlso Temps(i) <= 80 Then
-                        Select Case i
+                        Select Case i + 1
                             Case 1
                                 If mTZ = -1 Then GoTo Skip Else Exit Select
                             Case 2
@@ -174,7 +176,7 @@ L0:
                         ' Operator and conveyor message forms are closed before each attempt.
                         Dim fcol As FormCollection = Application.OpenForms
                         Dim a As Integer
-                        For a = 0 To fcol.Count - 1
+                        For a = fcol.Count - 1 To 0 Step -1
                             If fcol(a).Name = frmOPTMSG.Name Or fcol(a).Name = frmConveyorMSG.Name Then
                                 fcol(a).Close()
                             End If
