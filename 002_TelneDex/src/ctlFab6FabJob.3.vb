@@ -20,6 +20,7 @@ Partial Public Class ctlFab6FabJob
         Dim dvPattern As DataView
         Dim PartDepth As Single
         Dim drv() As DataRowView
+        Dim bInUpdate As Boolean
 
         ' Do not rebuild the list while a fabrication run is in progress.
         If bFabRunning Then Exit Sub
@@ -78,6 +79,7 @@ Partial Public Class ctlFab6FabJob
 
         ' Clear grid
         fgFabList.BeginUpdate()
+        bInUpdate = True
         ' Unbind the old list before the new one is built.
         fgFabList.DataSource = Nothing
 
@@ -144,6 +146,7 @@ Partial Public Class ctlFab6FabJob
         End With
 
         fgFabList.EndUpdate()
+        bInUpdate = False
         My.Application.DoEvents()
 
         ' Only the new-load path reaches this, so dvPattern is always set here.
@@ -155,6 +158,10 @@ Partial Public Class ctlFab6FabJob
         Exit Sub
 
 PROC_ERR:
+        If bInUpdate Then
+            bInUpdate = False
+            fgFabList.EndUpdate()
+        End If
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -308,11 +315,15 @@ PROC_ERR:
             If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg") = True Then
                 Dim newImage As Image
                 Using fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg")
-                    newImage = Image.FromStream(fs)
+                    Using srcImage As Image = Image.FromStream(fs)
+                        newImage = New Bitmap(srcImage)
+                    End Using
                     fs.Close()
                 End Using
 
+                Dim oldImage As Image = picDie.Image
                 picDie.Image = newImage
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             Else
                 picDie.Image = Nothing
             End If
