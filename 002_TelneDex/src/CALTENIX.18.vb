@@ -297,21 +297,21 @@ Module CALTENIX
                         ' A candidate matches a batch when every tool it names equals the batch's
                         ' tool, or the batch slot is blank or 'ANY'. Slots the candidate leaves
                         ' blank are not tested.
-                        If NullCheckStr(rowzAlpha.Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & rowzAlpha.Item("TopTool") & "')"
+                        If NullCheckStr(rowzAlpha.Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(rowzAlpha.Item("TopTool"), "'", "''") & "')"
 
                         If NullCheckStr(rowzAlpha.Item("FrontTool")) <> "" Then
                             If sFilter.Length > 0 Then sFilter &= " AND "
-                            sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & rowzAlpha.Item("FrontTool") & "')"
+                            sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(rowzAlpha.Item("FrontTool"), "'", "''") & "')"
                         End If
 
                         If NullCheckStr(rowzAlpha.Item("BottomTool")) <> "" Then
                             If sFilter.Length > 0 Then sFilter &= " AND "
-                            sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & rowzAlpha.Item("BottomTool") & "')"
+                            sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(rowzAlpha.Item("BottomTool"), "'", "''") & "')"
                         End If
 
                         If NullCheckStr(rowzAlpha.Item("BackTool")) <> "" Then
                             If sFilter.Length > 0 Then sFilter &= " AND "
-                            sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & rowzAlpha.Item("BackTool") & "')"
+                            sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(rowzAlpha.Item("BackTool"), "'", "''") & "')"
                         End If
 
                         dvBatches.RowFilter = sFilter
@@ -374,21 +374,21 @@ Module CALTENIX
                     ' A row with no tools builds an empty filter, which matches every batch. It
                     ' therefore joins the first batch in the view.
                     sFilter = ""
-                    If NullCheckStr(dc.DT.Rows(i).Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & dc.DT.Rows(i).Item("TopTool") & "')"
+                    If NullCheckStr(dc.DT.Rows(i).Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(dc.DT.Rows(i).Item("TopTool"), "'", "''") & "')"
 
                     If NullCheckStr(dc.DT.Rows(i).Item("FrontTool")) <> "" Then
                         If sFilter.Length > 0 Then sFilter &= " AND "
-                        sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & dc.DT.Rows(i).Item("FrontTool") & "')"
+                        sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(dc.DT.Rows(i).Item("FrontTool"), "'", "''") & "')"
                     End If
 
                     If NullCheckStr(dc.DT.Rows(i).Item("BottomTool")) <> "" Then
                         If sFilter.Length > 0 Then sFilter &= " AND "
-                        sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & dc.DT.Rows(i).Item("BottomTool") & "')"
+                        sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(dc.DT.Rows(i).Item("BottomTool"), "'", "''") & "')"
                     End If
 
                     If NullCheckStr(dc.DT.Rows(i).Item("BackTool")) <> "" Then
                         If sFilter.Length > 0 Then sFilter &= " AND "
-                        sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & dc.DT.Rows(i).Item("BackTool") & "')"
+                        sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(dc.DT.Rows(i).Item("BackTool"), "'", "''") & "')"
                     End If
 
                     dvBatches.RowFilter = sFilter
@@ -428,21 +428,21 @@ Module CALTENIX
                         sFilter = ""
                         dvBatches.RowFilter = ""
 
-                        If NullCheckStr(rowzAlpha.Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & rowzAlpha.Item("TopTool") & "')"
+                        If NullCheckStr(rowzAlpha.Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(rowzAlpha.Item("TopTool"), "'", "''") & "')"
 
                         If NullCheckStr(rowzAlpha.Item("FrontTool")) <> "" Then
                             If sFilter.Length > 0 Then sFilter &= " AND "
-                            sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & rowzAlpha.Item("FrontTool") & "')"
+                            sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(rowzAlpha.Item("FrontTool"), "'", "''") & "')"
                         End If
 
                         If NullCheckStr(rowzAlpha.Item("BottomTool")) <> "" Then
                             If sFilter.Length > 0 Then sFilter &= " AND "
-                            sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & rowzAlpha.Item("BottomTool") & "')"
+                            sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(rowzAlpha.Item("BottomTool"), "'", "''") & "')"
                         End If
 
                         If NullCheckStr(rowzAlpha.Item("BackTool")) <> "" Then
                             If sFilter.Length > 0 Then sFilter &= " AND "
-                            sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & rowzAlpha.Item("BackTool") & "')"
+                            sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(rowzAlpha.Item("BackTool"), "'", "''") & "')"
                         End If
 
                         dvBatches.RowFilter = sFilter
@@ -510,21 +510,21 @@ Module CALTENIX
                     End If
 
                     sFilter = ""
-                    If NullCheckStr(dc.DT.Rows(i).Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & dc.DT.Rows(i).Item("TopTool") & "')"
+                    If NullCheckStr(dc.DT.Rows(i).Item("TopTool")) <> "" Then sFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(dc.DT.Rows(i).Item("TopTool"), "'", "''") & "')"
 
                     If NullCheckStr(dc.DT.Rows(i).Item("FrontTool")) <> "" Then
                         If sFilter.Length > 0 Then sFilter &= " AND "
-                        sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & dc.DT.Rows(i).Item("FrontTool") & "')"
+                        sFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(dc.DT.Rows(i).Item("FrontTool"), "'", "''") & "')"
                     End If
 
                     If NullCheckStr(dc.DT.Rows(i).Item("BottomTool")) <> "" Then
                         If sFilter.Length > 0 Then sFilter &= " AND "
-                        sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & dc.DT.Rows(i).Item("BottomTool") & "')"
+                        sFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(dc.DT.Rows(i).Item("BottomTool"), "'", "''") & "')"
                     End If
 
                     If NullCheckStr(dc.DT.Rows(i).Item("BackTool")) <> "" Then
                         If sFilter.Length > 0 Then sFilter &= " AND "
-                        sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & dc.DT.Rows(i).Item("BackTool") & "')"
+                        sFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(dc.DT.Rows(i).Item("BackTool"), "'", "''") & "')"
                     End If
 
                     dvBatches.RowFilter = sFilter

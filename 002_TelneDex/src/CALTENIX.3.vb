@@ -51,19 +51,19 @@ Partial Module CALTENIX
                         If NullCheckStr(BTDV(j)("TopTool")) <> "" Then
                             ' A tool only has to match a batch slot that is blank, ANY or the same
                             ' tool. Tools left blank put no limit on the match.
-                            ToolFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & BTDV(j)("TopTool") & "')"
+                            ToolFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(BTDV(j)("TopTool"), "'", "''") & "')"
                         End If
                         If NullCheckStr(BTDV(j)("FrontTool")) <> "" Then
                             If ToolFilter.Length > 0 Then ToolFilter &= " AND "
-                            ToolFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & BTDV(j)("FrontTool") & "')"
+                            ToolFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(BTDV(j)("FrontTool"), "'", "''") & "')"
                         End If
                         If NullCheckStr(BTDV(j)("BottomTool")) <> "" Then
                             If ToolFilter.Length > 0 Then ToolFilter &= " AND "
-                            ToolFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & BTDV(j)("BottomTool") & "')"
+                            ToolFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(BTDV(j)("BottomTool"), "'", "''") & "')"
                         End If
                         If NullCheckStr(BTDV(j)("BackTool")) <> "" Then
                             If ToolFilter.Length > 0 Then ToolFilter &= " AND "
-                            ToolFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & BTDV(j)("BackTool") & "')"
+                            ToolFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(BTDV(j)("BackTool"), "'", "''") & "')"
                         End If
                         BTDVFabOnly.RowFilter = ToolFilter
                         ' No compatible batch exists, so a new one is made. Blank tools are stored
@@ -104,18 +104,18 @@ Partial Module CALTENIX
                     ' A part with no tools builds an empty filter, which matches every batch, so
                     ' the part goes to the first one.
                     Dim CListFilter As String = ""
-                    If NullCheckStr(C.DT.Rows(k)("TopTool")) <> "" Then CListFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & C.DT.Rows(k)("TopTool") & "')"
+                    If NullCheckStr(C.DT.Rows(k)("TopTool")) <> "" Then CListFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(C.DT.Rows(k)("TopTool"), "'", "''") & "')"
                     If NullCheckStr(C.DT.Rows(k)("FrontTool")) <> "" Then
                         If CListFilter.Length > 0 Then CListFilter &= " AND "
-                        CListFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & C.DT.Rows(k)("FrontTool") & "')"
+                        CListFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(C.DT.Rows(k)("FrontTool"), "'", "''") & "')"
                     End If
                     If NullCheckStr(C.DT.Rows(k)("BottomTool")) <> "" Then
                         If CListFilter.Length > 0 Then CListFilter &= " AND "
-                        CListFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & C.DT.Rows(k)("BottomTool") & "')"
+                        CListFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(C.DT.Rows(k)("BottomTool"), "'", "''") & "')"
                     End If
                     If NullCheckStr(C.DT.Rows(k)("BackTool")) <> "" Then
                         If CListFilter.Length > 0 Then CListFilter &= " AND "
-                        CListFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & C.DT.Rows(k)("BackTool") & "')"
+                        CListFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(C.DT.Rows(k)("BackTool"), "'", "''") & "')"
                     End If
                     BTDVFabOnly.RowFilter = CListFilter
                     ' No batch fits this part's tools. It takes the first batch in the table, or
@@ -135,6 +135,7 @@ Partial Module CALTENIX
                 ' The regular-part assignments are saved here, before C is replaced by the 'Fab
                 ' Only' query.
                 C.UpdateTable()
+                C.Dispose()
 
                 ' Get dataview for this orders list of jobs
                 C = New DataCls("SELECT * FROM Cutlist WHERE Batch = 'Fab Only' AND OrderID = " & OrderID & " AND Name = '" & Replace(CListList(n)("Name").ToString(), "'", "''") & "' AND Finish = '" & Replace(CListList(n)("Finish").ToString(), "'", "''") & "' ORDER BY NAME, FINISH, Orientation, TopTool, FrontTool, BottomTool, BackTool", DataDB, True, True, True)
@@ -151,19 +152,19 @@ Partial Module CALTENIX
                         Dim ToolFilterFab As String = ""
                         BTDVFabOnly.RowFilter = ""
                         If NullCheckStr(BTDV(j)("TopTool")) <> "" Then
-                            ToolFilterFab &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & BTDV(j)("TopTool") & "')"
+                            ToolFilterFab &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(BTDV(j)("TopTool"), "'", "''") & "')"
                         End If
                         If NullCheckStr(BTDV(j)("FrontTool")) <> "" Then
                             If ToolFilterFab.Length > 0 Then ToolFilterFab &= " AND "
-                            ToolFilterFab &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & BTDV(j)("FrontTool") & "')"
+                            ToolFilterFab &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(BTDV(j)("FrontTool"), "'", "''") & "')"
                         End If
                         If NullCheckStr(BTDV(j)("BottomTool")) <> "" Then
                             If ToolFilterFab.Length > 0 Then ToolFilterFab &= " AND "
-                            ToolFilterFab &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & BTDV(j)("BottomTool") & "')"
+                            ToolFilterFab &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(BTDV(j)("BottomTool"), "'", "''") & "')"
                         End If
                         If NullCheckStr(BTDV(j)("BackTool")) <> "" Then
                             If ToolFilterFab.Length > 0 Then ToolFilterFab &= " AND "
-                            ToolFilterFab &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & BTDV(j)("BackTool") & "')"
+                            ToolFilterFab &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(BTDV(j)("BackTool"), "'", "''") & "')"
                         End If
                         BTDVFabOnly.RowFilter = ToolFilterFab
                         If BTDVFabOnly.Count = 0 Then
@@ -205,18 +206,18 @@ Partial Module CALTENIX
                         Continue For
                     End If
                     Dim CListFilter As String = ""
-                    If NullCheckStr(C.DT.Rows(k)("TopTool")) <> "" Then CListFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & C.DT.Rows(k)("TopTool") & "')"
+                    If NullCheckStr(C.DT.Rows(k)("TopTool")) <> "" Then CListFilter &= "(TopTool = '' OR TopTool = 'ANY' OR TopTool = '" & Replace(C.DT.Rows(k)("TopTool"), "'", "''") & "')"
                     If NullCheckStr(C.DT.Rows(k)("FrontTool")) <> "" Then
                         If CListFilter.Length > 0 Then CListFilter &= " AND "
-                        CListFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & C.DT.Rows(k)("FrontTool") & "')"
+                        CListFilter &= "(FrontTool = '' OR FrontTool = 'ANY' OR FrontTool = '" & Replace(C.DT.Rows(k)("FrontTool"), "'", "''") & "')"
                     End If
                     If NullCheckStr(C.DT.Rows(k)("BottomTool")) <> "" Then
                         If CListFilter.Length > 0 Then CListFilter &= " AND "
-                        CListFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & C.DT.Rows(k)("BottomTool") & "')"
+                        CListFilter &= "(BottomTool = '' OR BottomTool = 'ANY' OR BottomTool = '" & Replace(C.DT.Rows(k)("BottomTool"), "'", "''") & "')"
                     End If
                     If NullCheckStr(C.DT.Rows(k)("BackTool")) <> "" Then
                         If CListFilter.Length > 0 Then CListFilter &= " AND "
-                        CListFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & C.DT.Rows(k)("BackTool") & "')"
+                        CListFilter &= "(BackTool = '' OR BackTool = 'ANY' OR BackTool = '" & Replace(C.DT.Rows(k)("BackTool"), "'", "''") & "')"
                     End If
                     BTDVFabOnly.RowFilter = CListFilter
                     If BTDVFabOnly.Count = 0 Then
