@@ -351,15 +351,15 @@ ErrorHandler:
             .BeginUpdate()
 
             Dim FilterString2 As String = FilterString.Trim.Replace(",", "")
-            ' For numeric input, commas are stripped for the text columns but kept for LENGTH. For
-            ' example, "1,200" searches rack, part and finish for "1200" and length for "1,200".
+            ' For numeric input, commas are stripped. For example, "1,200" searches rack, part,
+            ' finish and length for "1200".
             If IsNumeric(FilterString) Then
                 FilterString2 = FilterString.Replace(",", "")
                 'Filter String is a Number
                 dcStock.DT.DefaultView.RowFilter = "RACKNAME LIKE '%" & FilterString2.ToString & "%' OR " &
                     "PARTNAME LIKE '%" & FilterString2.ToString & "%' OR " &
                     "FINISH LIKE '%" & FilterString2.ToString & "%' OR " &
-                    "convert(LENGTH, 'System.String') LIKE '%" & FilterString.ToString & "%'"
+                    "convert(LENGTH, 'System.String') LIKE '%" & FilterString2.ToString & "%'"
 
             Else
                 'Filter String is not a Number

@@ -78,7 +78,7 @@ Public Class frmCutlist
                             & " OR OrderLineWindow LIKE '%" & RepText.ToString() & "%'" _
                             & " OR PROJECTNAME LIKE '%" & RepText.ToString() & "%'" _
                             & " OR STICKID LIKE '%" & RepText.ToString() & "%'" _
-                            & " OR convert(LENGTH, 'System.String') LIKE '%" & FilterString.ToString().Replace("'", "''") & "%'"
+                            & " OR convert(LENGTH, 'System.String') LIKE '%" & RepText.ToString() & "%'"
         Else
             dvCutlist.RowFilter = "NAME LIKE '%" & RepText.ToString() & "%'" _
                             & " OR FINISH LIKE '%" & RepText.ToString() & "%'" _
