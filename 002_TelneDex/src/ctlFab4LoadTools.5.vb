@@ -54,8 +54,8 @@ Partial Public Class ctlFab4LoadTools
             fg.Cols.Item("2ndPass").Width = fg.Width * 0.1
             fg.Cols.Item("Tap").Width = fg.Width * 0.06
             fg.Cols.Item("Skip").Width = fg.Width * 0.06
-            fg.Cols.Item("Clockwise").Width = Me.Width * 0.08
-            fg.Cols.Item("SRaC").Width = Me.Width * 0.06
+            fg.Cols.Item("Clockwise").Width = fg.Width * 0.08
+            fg.Cols.Item("SRaC").Width = fg.Width * 0.06
 
             fg.Cols.Item("UniqueFabID").Visible = False
             ' Skip goes first, then ActionDescriptor into position 1; reversing the moves would

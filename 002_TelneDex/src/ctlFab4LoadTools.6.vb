@@ -89,8 +89,8 @@ Partial Public Class ctlFab4LoadTools
             .Cols("2ndPass").Width = CInt(.Width * 0.1)
             .Cols("Tap").Width = CInt(.Width * 0.06)
             .Cols("Skip").Width = CInt(.Width * 0.06)
-            .Cols("Clockwise").Width = CInt(Me.Width * 0.08)
-            .Cols("SRaC").Width = CInt(Me.Width * 0.06)
+            .Cols("Clockwise").Width = CInt(.Width * 0.08)
+            .Cols("SRaC").Width = CInt(.Width * 0.06)
             .Cols("UniqueFabID").Visible = False
             ' Skip has to move before ActionDescriptor. Otherwise the Move(1) index would point at
             ' a different slot.

@@ -106,11 +106,12 @@ Partial Public Class ctlFab4LoadToolsNew
 
         Catch ex As Exception
             ' GetFileLineNumber gives 0 when no debug symbols are available. After the error is
-            ' shown, the function returns Nothing, not "GOOD".
+            ' shown, the function returns the error text, not "GOOD".
             Dim st As New System.Diagnostics.StackTrace(ex, True)
             Dim sf As StackFrame = st.GetFrame(0)
             Dim iLine As Integer = sf.GetFileLineNumber()
             modDbsUtils.SafelyDisplayError("Line: " & iLine & " - " & ex.Message, "")
+            Return "Line: " & iLine & " - " & ex.Message
         End Try
 
     End Function

@@ -104,7 +104,9 @@ Public Class ctlFab5MakeCuts245
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & txtPartNumber1.Text & ".jpg") = True Then
                     Dim MyImage As System.Drawing.Image
                     Using MyStream As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & txtPartNumber1.Text & ".jpg")
-                        MyImage = System.Drawing.Image.FromStream(MyStream)
+                        Using tmpImage As Image = System.Drawing.Image.FromStream(MyStream)
+                            MyImage = New Bitmap(tmpImage)
+                        End Using
                         MyStream.Close()
                     End Using
                     picDie1.Image = MyImage
@@ -119,7 +121,9 @@ Public Class ctlFab5MakeCuts245
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & txtPartNumber2.Text & ".jpg") = True Then
                     Dim MyImage As System.Drawing.Image
                     Using MyStream As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & txtPartNumber2.Text & ".jpg")
-                        MyImage = System.Drawing.Image.FromStream(MyStream)
+                        Using tmpImage As Image = System.Drawing.Image.FromStream(MyStream)
+                            MyImage = New Bitmap(tmpImage)
+                        End Using
                         MyStream.Close()
                     End Using
                     picDie2.Image = MyImage

@@ -427,7 +427,7 @@ RunEngines:
                                     ' Open message and conveyor forms are closed by name at
                                     ' the start of each pass.
                                     oForms = Application.OpenForms
-                                    For iForms = 0 To oForms.Count - 1
+                                    For iForms = oForms.Count - 1 To 0 Step -1
                                         If oForms(iForms).Name = frmOPTMSG.Name Or oForms(iForms).Name = frmConveyorMSG.Name Then
                                             oForms(iForms).Close()
                                         End If
@@ -1544,7 +1544,7 @@ RunEngines:
                                     ' Message forms opened during cutting are closed before
                                     ' drilling.
                                     oForms = Application.OpenForms
-                                    For iForms = 0 To oForms.Count - 1
+                                    For iForms = oForms.Count - 1 To 0 Step -1
                                         If oForms(iForms).Name = frmOPTMSG.Name Or oForms(iForms).Name = frmConveyorMSG.Name Then
                                             oForms(iForms).Close()
                                         End If

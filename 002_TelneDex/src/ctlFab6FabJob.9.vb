@@ -259,7 +259,7 @@ TOPOFLOOP1:
                             'close all optmsg
                             Collection = Application.OpenForms
                             'displayed messages
-                            For J = 0 To Collection.Count - 1
+                            For J = Collection.Count - 1 To 0 Step -1
                                 ' Closes any option or conveyor messages left open by an
                                 ' interrupted step so they do not linger over the next position.
                                 If Collection.Item(J).Name = frmOPTMSG.Name Or Collection.Item(J).Name = frmConveyorMSG.Name Then
@@ -1096,7 +1096,7 @@ NextPS1:
 
                             Collection = Application.OpenForms
                             'displayed messages
-                            For K = 0 To Collection.Count - 1
+                            For K = Collection.Count - 1 To 0 Step -1
                                 If Collection.Item(K).Name = frmOPTMSG.Name Or Collection.Item(K).Name = frmConveyorMSG.Name Then
                                     'close them
                                     Collection.Item(K).Close()

@@ -416,7 +416,9 @@ PROC_ERR:
             Dim Stream As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & SelectedPart & ".jpg")
 
             Using Stream
-                DieImage = Image.FromStream(Stream)
+                Using tmpImage As Image = Image.FromStream(Stream)
+                    DieImage = New Bitmap(tmpImage)
+                End Using
                 Stream.Close()
             End Using
             picDie.Image = DieImage

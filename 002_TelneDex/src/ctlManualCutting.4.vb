@@ -106,7 +106,9 @@ PROC_ERR:
             If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & SelectedPart & ".jpg") Then
                 Dim dieImage As Image
                 Using fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & SelectedPart & ".jpg")
-                    dieImage = Image.FromStream(fs)
+                    Using tmpImage As Image = Image.FromStream(fs)
+                        dieImage = New Bitmap(tmpImage)
+                    End Using
                     fs.Close()
                 End Using
                 Me.picDie1.Image = dieImage

@@ -143,7 +143,9 @@ EH:
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & fg1.Item(fg1.Row, "NAME") & ".jpg") Then
             Dim imgDie As Image
             Using objImage As IO.Stream = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & fg1.Item(fg1.Row, "NAME") & ".jpg")
-                imgDie = Image.FromStream(objImage)
+                Using tmpImage As Image = Image.FromStream(objImage)
+                    imgDie = New Bitmap(tmpImage)
+                End Using
                 objImage.Close()
             End Using
             picDie.Image = imgDie

@@ -26,7 +26,9 @@ Public Class frmMatchPart
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & sPart & ".jpg") Then
             Dim stream As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & sPart & ".jpg")
             Try
-                Img = Image.FromStream(stream)
+                Using tmpImage As Image = Image.FromStream(stream)
+                    Img = New Bitmap(tmpImage)
+                End Using
                 stream.Close()
             Finally
                 If stream IsNot Nothing Then DirectCast(stream, IDisposable).Dispose()
@@ -47,7 +49,9 @@ Public Class frmMatchPart
             If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & sPart & ".jpg") Then
                 Dim stream As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & sPart & ".jpg")
                 Try
-                    Img = Image.FromStream(stream)
+                    Using tmpImage As Image = Image.FromStream(stream)
+                        Img = New Bitmap(tmpImage)
+                    End Using
                     stream.Close()
                 Finally
                     If stream IsNot Nothing Then DirectCast(stream, IDisposable).Dispose()
@@ -66,7 +70,9 @@ Public Class frmMatchPart
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & sPart & ".jpg") Then
                     Dim stream As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & sPart & ".jpg")
                     Try
-                        Img = Image.FromStream(stream)
+                        Using tmpImage As Image = Image.FromStream(stream)
+                            Img = New Bitmap(tmpImage)
+                        End Using
                         stream.Close()
                     Finally
                         If stream IsNot Nothing Then DirectCast(stream, IDisposable).Dispose()

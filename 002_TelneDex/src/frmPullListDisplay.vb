@@ -210,7 +210,10 @@ Public Class frmPullListDisplay
 
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg") Then
             Using fs = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg")
-                Dim oImage = Image.FromStream(fs)
+                Dim oImage As Image
+                Using tmpImage As Image = Image.FromStream(fs)
+                    oImage = New Bitmap(tmpImage)
+                End Using
                 fs.Close()
                 picDie.Image = oImage
             End Using
@@ -375,7 +378,10 @@ Public Class frmPullListDisplay
 
                         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iRowIndex).Item("PartName") & ".jpg") Then
                             Using fs = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iRowIndex).Item("PartName") & ".jpg")
-                                Dim oImage = Image.FromStream(fs)
+                                Dim oImage As Image
+                                Using tmpImage As Image = Image.FromStream(fs)
+                                    oImage = New Bitmap(tmpImage)
+                                End Using
                                 fs.Close()
                                 picDie.Image = oImage
                             End Using
@@ -446,7 +452,10 @@ Public Class frmPullListDisplay
 
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg") Then
                     Using fs = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg")
-                        Dim oImage = Image.FromStream(fs)
+                        Dim oImage As Image
+                        Using tmpImage As Image = Image.FromStream(fs)
+                            oImage = New Bitmap(tmpImage)
+                        End Using
                         fs.Close()
                         picDie.Image = oImage
                     End Using

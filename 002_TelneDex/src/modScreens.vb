@@ -658,7 +658,7 @@ Module modScreens
         Dim form As FormCollection
         form = Application.OpenForms
 
-        For i As Integer = 0 To form.Count - 1
+        For i As Integer = form.Count - 1 To 0 Step -1
             If form(i).Name = frmPullListDisplay.Name Then
                 ' Invoke runs CloseForm on the thread that owns the form and blocks until it
                 ' returns, so this can be called from a worker thread. Each open form whose Name
