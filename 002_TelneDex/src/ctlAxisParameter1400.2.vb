@@ -33,7 +33,6 @@ PROC_ERR:
     ''' </summary>
     Private Sub btnFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFront.Click
         On Error GoTo ErrLine
-        btnDrive.Visible = False
         ' Pending edits must be resolved before the fields are overwritten with another axis's
         ' values. Yes saves them through btnUpdate_Click and No discards them. Cancel exits before
         ' any of the selection, picture or fields change.
@@ -48,6 +47,7 @@ PROC_ERR:
                 Exit Sub
             End If
         End If
+        btnDrive.Visible = False
         ' bLoading stays True while buttons and fields are rewritten. It is cleared before
         ' WhitenTextboxes runs on the freshly loaded values.
         bLoading = True
@@ -162,9 +162,8 @@ PROC_ERR:
         Exit Sub
 ErrLine:
         SafelyDisplayError(Err.Description, "")
-        ' Resume without Next runs the statement that raised the error again after the message is
-        ' shown.
-        Resume
+        ' Resume Next goes on after the statement that raised the error once the message is shown.
+        Resume Next
     End Sub
 
     ''' <summary>
@@ -174,7 +173,6 @@ ErrLine:
     ''' </summary>
     Private Sub btnBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom.Click
         On Error GoTo ErrLine
-        btnDrive.Visible = False
         If TxtEdited.Count > 0 Then
             Dim iResponse As Integer
             iResponse = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
@@ -186,6 +184,7 @@ ErrLine:
                 Exit Sub
             End If
         End If
+        btnDrive.Visible = False
         bLoading = True
         btnConveyor.Enabled = True
         btnPusher.Enabled = True
@@ -286,7 +285,7 @@ ErrLine:
         Exit Sub
 ErrLine:
         SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
     ''' <summary>
@@ -408,7 +407,7 @@ ErrLine:
         Exit Sub
 ErrLine:
         SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
     ''' <summary>
@@ -417,7 +416,6 @@ ErrLine:
     ''' </summary>
     Private Sub btnPusher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPusher.Click
         On Error GoTo ErrLine
-        btnDrive.Visible = False
         If TxtEdited.Count > 0 Then
             Dim iResponse As Integer
             iResponse = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
@@ -429,6 +427,7 @@ ErrLine:
                 Exit Sub
             End If
         End If
+        btnDrive.Visible = False
         bLoading = True
         btnConveyor.Enabled = True
         btnPusher.Enabled = False
@@ -524,7 +523,7 @@ ErrLine:
         Exit Sub
 ErrLine:
         SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
 End Class

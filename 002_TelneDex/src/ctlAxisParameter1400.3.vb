@@ -13,8 +13,6 @@ Partial Public Class ctlAxisParameter1400
         ' and skips the remaining steps.
         On Error GoTo error_handler
 
-        btnDrive.Visible = False
-
         ' Asking before anything is loaded keeps unsaved edits from being overwritten. Yes saves
         ' through btnUpdate_Click with no sender, No clears the edit highlighting, and Cancel
         ' leaves the current axis and its boxes as they were.
@@ -25,6 +23,7 @@ Partial Public Class ctlAxisParameter1400
                 Case MsgBoxResult.Cancel : Exit Sub
             End Select
         End If
+        btnDrive.Visible = False
 
         bLoading = True
 
@@ -145,8 +144,6 @@ error_handler:
         On Error GoTo error_handler
 
 
-        btnDrive.Visible = False
-
         If TxtEdited.Count > 0 Then
             Select Case MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
                 Case MsgBoxResult.Yes : btnUpdate_Click(Nothing, Nothing)
@@ -154,6 +151,7 @@ error_handler:
                 Case MsgBoxResult.Cancel : Exit Sub
             End Select
         End If
+        btnDrive.Visible = False
 
 
         bLoading = True

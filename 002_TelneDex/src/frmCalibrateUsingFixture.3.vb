@@ -330,6 +330,8 @@ errHandler:
         DC_Log = Nothing
         Exit Sub
 errHandler:
+        If DC_Log IsNot Nothing Then DC_Log.Dispose()
+        DC_Log = Nothing
         SafelyDisplayError(Err.Description, "")
         Enabled = True
     End Sub

@@ -345,6 +345,8 @@ L0:
 
         Exit Sub
 L0:
+        If DC IsNot Nothing Then DC.Dispose()
+        DC = Nothing
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Exit Sub
