@@ -334,6 +334,8 @@ DrillStep1:
                         Case Else
                             OPTMSG("INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A BACK " & NCStr(dvBackFabs(iFubBack).Item("Type")).ToUpper.Trim, False)
                             Stop
+                            bDrillNotCompleted(iFubBack) = 1
+                            Continue For
                     End Select
 
             End Select
@@ -388,7 +390,13 @@ DrillStep1:
             ' After the clamp waits, a Y or Z axis more than 0.003 from the start is moved again.
             ' Y is compared only when a back Y axis exists; Z is always compared.
             If (mBackY <> -1 AndAlso Math.Abs(SMPosition(mBackY, False) - RoutY0) > 0.003) Or Math.Abs(SMPosition(mBackZ, False) - RoutZ0) > 0.003 Then
-                SMDualMove(mBackY, RoutY0, mBackZ, RoutZ0, False, 0, 0, False, False)
+                If Not SMDualMove(mBackY, RoutY0, mBackZ, RoutZ0, False, 0, 0, False, False) Then
+                    If Stop_Button(0) Then Exit Sub
+                    If SystemHalt Then GoTo DrillStep1
+                    ParkDrills("BACK")
+                    bDrillNotCompleted(iFubBack) = 1
+                    Continue For
+                End If
                 If Stop_Button(0) Then Exit Sub
                 If SystemHalt Then GoTo DrillStep1
             End If
@@ -443,9 +451,9 @@ DrillStep1:
                     End If
                 End If
 
-                ' Depth is counted from the found surface. Example: found at 10.2 with DrillDepth
-                ' 0.5 gives 10.7.
-                Tap_Pos = TapY_Pos + DrillDepth
+                ' Depth is counted from the found surface, one step deep. Example: found at 10.2
+                ' with DrillDepth 0.5 in one step gives 10.7.
+                Tap_Pos = TapY_Pos + Rout_Depth
             Else
                 RoutX0 = ToolIndex(mBackX) - tool(4).DrillLen - PreDrillOffset - chuck(4).Dim2 + back_X_D
                 ' Depth is counted from RoutX0 plus the pre-drill offset that RoutX0 subtracted.
@@ -816,7 +824,7 @@ DrillStep1:
                                         If (FEED_LEFT_TO_RIGHT And ClockwiseBack) Or
                                                 ((Not FEED_LEFT_TO_RIGHT) And (Not ClockwiseBack)) Then
                                             If Not SMDualMove(mBackZ, Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2 - (FirstPassDeduction * 2),
-                                                              mBackY, Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2), False, 0, 0, False, False) Then
+                                                              mBackY, Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2) + BackY_Pos, False, 0, 0, False, False) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo DrillStep1
                                                 ParkDrills("BACK")
@@ -901,7 +909,7 @@ DrillStep1:
                             If bIsSRaC Then
                                 If (FEED_LEFT_TO_RIGHT And ClockwiseBack) Or
                                 ((Not FEED_LEFT_TO_RIGHT) And (Not ClockwiseBack)) Then
-                                    If Not SMDualMove(mBackZ, Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2, mBackY, Back_Width - tool(4).DrillDia, False, 0, 0, False, False) Then
+                                    If Not SMDualMove(mBackZ, Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2, mBackY, Back_Width - tool(4).DrillDia + BackY_Pos, False, 0, 0, False, False) Then
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo DrillStep1
                                         ParkDrills("BACK")
@@ -1098,7 +1106,7 @@ DrillStep1:
                                     If bIsSRaC Then
                                         If (FEED_LEFT_TO_RIGHT And ClockwiseBack) Or
                                                 ((Not FEED_LEFT_TO_RIGHT) And (Not ClockwiseBack)) Then
-                                            If Not SMDualMove(mBackZ, Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2, mBackY, Back_Width - tool(4).DrillDia, False, 0, 0, False, False) Then
+                                            If Not SMDualMove(mBackZ, Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2, mBackY, Back_Width - tool(4).DrillDia + BackY_Pos, False, 0, 0, False, False) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo DrillStep1
                                                 ParkDrills("BACK")
