@@ -246,6 +246,26 @@ Public Class CalibrationTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' ADJUST ORIGIN with the measured angle box left empty changes nothing: the miter keeps its
+    ''' origin, so its reading stays where it was.
+    ''' </summary>
+    <Fact>
+    Public Sub SawCalibrationAdjustOriginWithNoMeasuredAngleKeepsTheMiterOrigin()
+        Try
+            TestHost.UseModel(RV.v1350)
+            TestHost.AnswerKeypad(CStr(MainPasscode))
+            Dim cal As ctlCalibrateSaw = OpenFromMenu(Of ctlCalibrateSaw)(Function(m) m.btnCalibrateSaw)
+            Dim before As Double = Yas1.YasReadPosition(mMiter, False)
+            cal.txtTargetCutAngle.Text = "45"
+            cal.txtMeasuredCutAngle.Text = ""
+            TestHost.Click(cal.btnAdjustOrigin)
+            Assert.Equal(before, Yas1.YasReadPosition(mMiter, False), 3)
+        Finally
+            TestHost.UseSeedModel()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TorqueAutoSetDrivesTheTopZToTheEndOfItsSlideAndSavesTheTorqueFound()
         Dim was As Double = CalibrationTorque(mTZ)

@@ -287,6 +287,16 @@ Public Class DataScreenTests
         Assert.Equal({"7", "91.5", "40", "35"}, shown)
     End Sub
 
+    ''' <summary>Writes the one-line job file and merges it by MERGE LIST with the profile DEFAULT (the merge format).</summary>
+    Private Shared Sub MergeListWithTheDefaultProfile(file As String, line As String)
+        IO.File.WriteAllText(file, line & vbCrLf)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        js.cboMergeProfiles.Text = "DEFAULT"
+        AnswerFileDialog(file, "Open")
+        TestHost.ClickAndAnswer(js.btnMergeList)
+    End Sub
+
     <Fact>
     Public Sub MergeFormatFromSystemSettingsSetsTheColumnsMergeListReads()
         ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
@@ -299,13 +309,18 @@ Public Class DataScreenTests
         TestHost.Click(mf.btnUpdate)
 
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexMap.DAT")
-        IO.File.WriteAllText(file, "PARTM,WHITE,3,50,MAP ORDER" & vbCrLf)
-        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
-        js.cboMergeProfiles.Text = "DEFAULT"
-        AnswerFileDialog(file, "Open")
-        TestHost.ClickAndAnswer(js.btnMergeList)
+        MergeListWithTheDefaultProfile(file, "PARTM,WHITE,3,50,MAP ORDER")
         Assert.Equal(1, Rows("SELECT * FROM CUTLIST WHERE NAME = @p0 AND FINISH = @p1 AND QTY = 3 AND LENGTH = 50 AND OrderID IN (SELECT PKey FROM Orders WHERE NAME = @p2)", "PARTM", "WHITE", "MAP ORDER").Count)
+    End Sub
+
+    <Fact>
+    Public Sub MergeListReadsAPartWhoseRemarksHaveNineFields()
+        ' A merge format whose sixth column holds the caret-separated remarks.
+        Sql("INSERT INTO MergeInfo (FileExtension, F_Delimiter, SkipLine, F_Name, F_Finish, F_Quantity, F_Length, F_Order, F_Remarks) VALUES (@p0, ',', 0, 1, 2, 3, 4, 5, 6)", ".TXR")
+        ' Nine remarks fields: order, frame set, frame name, panel, row, function, stick, height, fab data.
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexRemarks.TXR")
+        MergeListWithTheDefaultProfile(file, "PARTQ,WHITE,2,60,REMARKS ORDER,REMARKS ORDER^FS1^FN1^0^0^SILL^4^2.5^")
+        Assert.Equal(1, Rows("SELECT * FROM CUTLIST WHERE NAME = @p0 AND QTY = 2 AND LENGTH = 60 AND PartHeight = 2.5 AND OrderID IN (SELECT PKey FROM Orders WHERE NAME = @p1)", "PARTQ", "REMARKS ORDER").Count)
     End Sub
 
     <Fact>

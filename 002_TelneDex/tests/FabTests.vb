@@ -44,9 +44,8 @@ Public Class FabTests
         Return screen.Controls.Find(sName, True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid).First()
     End Function
 
-    <Fact>
-    Public Sub AJobFileMergesAndRunsFromCutListToTheFabJob()
-        ' A merge profile: comma separated, header row, five CUTLIST columns.
+    ''' <summary>A merge profile: comma separated, header row, five CUTLIST columns (NAME, FINISH, QTY, LENGTH, BATCH).</summary>
+    Private Shared Sub UseTestMergeProfile()
         modDbsUtils.ExecuteSQL("DELETE FROM MergeProfileDetails", modDbsUtils.DataDB)
         modDbsUtils.ExecuteSQL("DELETE FROM MergeProfiles", modDbsUtils.DataDB)
         modDbsUtils.ExecuteSQL("INSERT INTO MergeProfiles (ProfileName, FileExtension, Delimiter, SkipHeader, MachineIdentifier) VALUES ('TEST', '.csv', ',', 1, '')", modDbsUtils.DataDB)
@@ -56,14 +55,23 @@ Public Class FabTests
             modDbsUtils.ExecuteSQL("INSERT INTO MergeProfileDetails (MergeProfileID, ColumnName, ColumnNumber) VALUES (" & id & ", '" & cols(i) & "', '" & (i + 1) & "')", modDbsUtils.DataDB)
         Next
         modDbsUtils.ExecuteSQL("UPDATE Options SET MergeProfile = 'TEST'", modDbsUtils.DataDB)
+    End Sub
+
+    Private Shared Sub UseNewMergeFolder()
+        MergeLocation = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexMerge" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(MergeLocation)
+        PID_TPS.Update_defaults()
+    End Sub
+
+    <Fact>
+    Public Sub AJobFileMergesAndRunsFromCutListToTheFabJob()
+        UseTestMergeProfile()
         ' Stock of the part to cut from: three 72" lengths (the pusher backs up to stock + 47" and reaches 120").
         modDbsUtils.ExecuteSQL("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY) VALUES ('PARTA', 'WHITE', 72, 3)", modDbsUtils.DataDB)
         ' The part in the parts library.
         modDbsUtils.ExecuteSQL("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH) VALUES ('PARTA', 'WHITE', 2, 2)", modDbsUtils.DataDB)
         ' The job file is dropped in the merge folder.
-        MergeLocation = IO.Path.Combine(IO.Path.GetTempPath(), "TelneDexMerge" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(MergeLocation)
-        PID_TPS.Update_defaults()
+        UseNewMergeFolder()
         Dim sFile As String = IO.Path.Combine(MergeLocation, "JOB1.csv")
         IO.File.WriteAllText(sFile, "NAME,FINISH,QTY,LENGTH,BATCH" & vbCrLf & "PARTA,WHITE,2,40.5,A" & vbCrLf & "PARTA,WHITE,1,30,A" & vbCrLf)
 
@@ -134,6 +142,27 @@ Public Class FabTests
         Application.DoEvents()
         Assert.Equal(Format(Yas1.SMPosition(mPusher, True), "0.000"), fj.txtPusherPosition.Text)
         Assert.Equal(Format(Yas1.SMPosition(mMiter), "0.00"), fj.txtAngle.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AJobFilesTwoBatchesOfOnePartStayTwoBatches()
+        UseTestMergeProfile()
+        UseNewMergeFolder()
+        ' One part and finish in two customer batches, "1" and "A": the batch check relabels them
+        ' A and B, and they must stay two batches.
+        Dim sFile As String = IO.Path.Combine(MergeLocation, "JOB22.csv")
+        IO.File.WriteAllText(sFile, "NAME,FINISH,QTY,LENGTH,BATCH" & vbCrLf & "PARTB,WHITE,2,40.5,1" & vbCrLf & "PARTB,WHITE,1,30,A" & vbCrLf)
+
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        AnswerDialog("Open", sFile)
+        TestHost.Click(js.btnMergeList)
+
+        Dim dvOrder As DataView = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOB22'", modDbsUtils.DataDB, "", True)
+        Assert.Equal(1, dvOrder.Count)
+        Dim dvLines As DataView = modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & dvOrder(0)("PKey") & " ORDER BY LENGTH DESC", modDbsUtils.DataDB, "", True)
+        Assert.Equal(2, dvLines.Count)
+        Assert.NotEqual(dvLines(0)("BATCH").ToString, dvLines(1)("BATCH").ToString)
     End Sub
 
     <Fact>

@@ -325,4 +325,16 @@ Public Class OptimiseTests
         Assert.Empty(TestHost.Messages.Skip(nMessages))
         Assert.Equal(nUsers, Rows("SELECT * FROM Users").Count)
     End Sub
+
+    <Fact>
+    Public Sub AddingTheUnloaderColumnKeepsTheMotorsSavedAutoCalibrationPositions()
+        ' A database from before UnloaderOutsidePos: the update adds that column and leaves the
+        ' auto-calibration positions the motors have saved as they were.
+        Sql("UPDATE MotorSettings SET AutoCalibrationPosition = @p0 WHERE motor_name = @p1", 12.5, "pusher")
+        Sql("ALTER TABLE MotorSettings DROP COLUMN UnloaderOutsidePos")
+        CALTENIX.UpdateDatabaseTables()
+        Dim pusher As DataRowView = Rows("SELECT AutoCalibrationPosition, UnloaderOutsidePos FROM MotorSettings WHERE motor_name = @p0", "pusher")(0)
+        Assert.Equal(12.5, CDbl(pusher("AutoCalibrationPosition")))
+        Assert.Equal(0.0, CDbl(pusher("UnloaderOutsidePos")))
+    End Sub
 End Class

@@ -126,6 +126,30 @@ Public Class TwoTrackTests
         Shown(Of ctlFab4PullList245)()
     End Sub
 
+    <Fact>
+    Public Sub ABatchWithNoTrack2PartsShowsNoTrack2PullListAfterAnotherBatch()
+        Dim lOrder As Integer = NewJob("TWO4", {"6225A", 40, 2}, {"6223B", 30, 3})
+        ' Batch 2 of the same job holds a track 1 part only.
+        Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, LENGTH, OPTLength, CutLength, QTY, QTY_CUT, QtyUsed, BATCH, LeadAngle, TrailAngle) " &
+            "VALUES (@p0, 'TWO4', '6225A', 'WHITE', 50, 50, 50, 1, 0, 0, '2', 90, 90)", lOrder)
+        Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect("TWO4")
+        Dim batches As C1.Win.C1FlexGrid.C1FlexGrid = Grid(sb, "fg1")
+        batches.Row = batches.FindRow("1", 1, batches.Cols.IndexOf("BATCH"), False)
+        TestHost.Click(sb.btnSelect)
+        Assert.True(Shown(Of ctlFab4PullList245)().fgTrack2.Rows.Count > 1, "track 2 pull list of batch 1 is empty")
+
+        ' Back on the batch select, the operator takes batch 2: track 2 has nothing to pull.
+        ShowScreen(ShowScreenTypes.Back)
+        Assert.Same(sb, Shown(Of ctlFab3SelectBatch245)())
+        batches.Row = batches.FindRow("2", 1, batches.Cols.IndexOf("BATCH"), False)
+        TestHost.Click(sb.btnSelect)
+        Assert.Equal("2", FabRun.Batch)
+        Assert.Equal("", sb.sT2PartName)
+        Dim pl As ctlFab4PullList245 = Shown(Of ctlFab4PullList245)()
+        Assert.True(pl.fgTrack1.Rows.Count > 1, "track 1 pull list is empty")
+        Assert.True(pl.fgTrack2.Rows.Count <= 1, "track 2 shows batch 1's pull list")
+    End Sub
+
     ''' <summary>With the system setting MULTITHREADING on the two tracks' drops are handled in threads, off in turn.</summary>
     <Theory>
     <InlineData(True)>
