@@ -104,9 +104,7 @@ Public Class ctlFab5MakeCuts245
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & txtPartNumber1.Text & ".jpg") = True Then
                     Dim MyImage As System.Drawing.Image
                     Using MyStream As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & txtPartNumber1.Text & ".jpg")
-                        Using tmpImage As Image = System.Drawing.Image.FromStream(MyStream)
-                            MyImage = New Bitmap(tmpImage)
-                        End Using
+                        MyImage = ImageFromStreamCopy(MyStream)
                         MyStream.Close()
                     End Using
                     picDie1.Image = MyImage
@@ -121,9 +119,7 @@ Public Class ctlFab5MakeCuts245
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & txtPartNumber2.Text & ".jpg") = True Then
                     Dim MyImage As System.Drawing.Image
                     Using MyStream As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & txtPartNumber2.Text & ".jpg")
-                        Using tmpImage As Image = System.Drawing.Image.FromStream(MyStream)
-                            MyImage = New Bitmap(tmpImage)
-                        End Using
+                        MyImage = ImageFromStreamCopy(MyStream)
                         MyStream.Close()
                     End Using
                     picDie2.Image = MyImage

@@ -313,9 +313,7 @@ ErrHand:
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg") Then
             Dim img As Image
             Using fs As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg")
-                Using tmp As Image = Image.FromStream(fs)
-                    img = New Bitmap(tmp)
-                End Using
+                img = ImageFromStreamCopy(fs)
                 fs.Close()
             End Using
             Dim oldImage As Image = picDie.Image

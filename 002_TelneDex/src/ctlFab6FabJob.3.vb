@@ -315,9 +315,7 @@ PROC_ERR:
             If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg") = True Then
                 Dim newImage As Image
                 Using fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & FabRun.PartName & ".jpg")
-                    Using srcImage As Image = Image.FromStream(fs)
-                        newImage = New Bitmap(srcImage)
-                    End Using
+                    newImage = ImageFromStreamCopy(fs)
                     fs.Close()
                 End Using
 

@@ -416,9 +416,7 @@ PROC_ERR:
             Dim Stream As System.IO.Stream = System.IO.File.OpenRead(GetAppPath(True) & "\DIES\" & SelectedPart & ".jpg")
 
             Using Stream
-                Using tmpImage As Image = Image.FromStream(Stream)
-                    DieImage = New Bitmap(tmpImage)
-                End Using
+                DieImage = ImageFromStreamCopy(Stream)
                 Stream.Close()
             End Using
             picDie.Image = DieImage

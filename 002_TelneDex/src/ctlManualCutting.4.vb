@@ -106,9 +106,7 @@ PROC_ERR:
             If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & SelectedPart & ".jpg") Then
                 Dim dieImage As Image
                 Using fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & SelectedPart & ".jpg")
-                    Using tmpImage As Image = Image.FromStream(fs)
-                        dieImage = New Bitmap(tmpImage)
-                    End Using
+                    dieImage = ImageFromStreamCopy(fs)
                     fs.Close()
                 End Using
                 Me.picDie1.Image = dieImage

@@ -143,9 +143,7 @@ EH:
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & fg1.Item(fg1.Row, "NAME") & ".jpg") Then
             Dim imgDie As Image
             Using objImage As IO.Stream = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & fg1.Item(fg1.Row, "NAME") & ".jpg")
-                Using tmpImage As Image = Image.FromStream(objImage)
-                    imgDie = New Bitmap(tmpImage)
-                End Using
+                imgDie = ImageFromStreamCopy(objImage)
                 objImage.Close()
             End Using
             picDie.Image = imgDie

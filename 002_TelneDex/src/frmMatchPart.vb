@@ -26,9 +26,7 @@ Public Class frmMatchPart
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & sPart & ".jpg") Then
             Dim stream As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & sPart & ".jpg")
             Try
-                Using tmpImage As Image = Image.FromStream(stream)
-                    Img = New Bitmap(tmpImage)
-                End Using
+                Img = ImageFromStreamCopy(stream)
                 stream.Close()
             Finally
                 If stream IsNot Nothing Then DirectCast(stream, IDisposable).Dispose()
@@ -49,9 +47,7 @@ Public Class frmMatchPart
             If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & sPart & ".jpg") Then
                 Dim stream As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & sPart & ".jpg")
                 Try
-                    Using tmpImage As Image = Image.FromStream(stream)
-                        Img = New Bitmap(tmpImage)
-                    End Using
+                    Img = ImageFromStreamCopy(stream)
                     stream.Close()
                 Finally
                     If stream IsNot Nothing Then DirectCast(stream, IDisposable).Dispose()
@@ -70,9 +66,7 @@ Public Class frmMatchPart
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & sPart & ".jpg") Then
                     Dim stream As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & sPart & ".jpg")
                     Try
-                        Using tmpImage As Image = Image.FromStream(stream)
-                            Img = New Bitmap(tmpImage)
-                        End Using
+                        Img = ImageFromStreamCopy(stream)
                         stream.Close()
                     Finally
                         If stream IsNot Nothing Then DirectCast(stream, IDisposable).Dispose()

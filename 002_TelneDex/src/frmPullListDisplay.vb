@@ -211,9 +211,7 @@ Public Class frmPullListDisplay
         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg") Then
             Using fs = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg")
                 Dim oImage As Image
-                Using tmpImage As Image = Image.FromStream(fs)
-                    oImage = New Bitmap(tmpImage)
-                End Using
+                oImage = ImageFromStreamCopy(fs)
                 fs.Close()
                 picDie.Image = oImage
             End Using
@@ -379,9 +377,7 @@ Public Class frmPullListDisplay
                         If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iRowIndex).Item("PartName") & ".jpg") Then
                             Using fs = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iRowIndex).Item("PartName") & ".jpg")
                                 Dim oImage As Image
-                                Using tmpImage As Image = Image.FromStream(fs)
-                                    oImage = New Bitmap(tmpImage)
-                                End Using
+                                oImage = ImageFromStreamCopy(fs)
                                 fs.Close()
                                 picDie.Image = oImage
                             End Using
@@ -453,9 +449,7 @@ Public Class frmPullListDisplay
                 If My.Computer.FileSystem.FileExists(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg") Then
                     Using fs = IO.File.OpenRead(GetAppPath(True) & "\DIES\" & dvGlobalPatterns.Item(iPatternIndex).Item("PartName") & ".jpg")
                         Dim oImage As Image
-                        Using tmpImage As Image = Image.FromStream(fs)
-                            oImage = New Bitmap(tmpImage)
-                        End Using
+                        oImage = ImageFromStreamCopy(fs)
                         fs.Close()
                         picDie.Image = oImage
                     End Using

@@ -815,6 +815,16 @@ ErrHandler:
 #End Region
 
 #Region "-------------------GENERAL PURPOSE FUNCTIONS----------------------------------------------------------------------------------"
+    ''' <summary>
+    ''' Reads an image from the stream and returns a copy that does not need the stream, so the
+    ''' caller may close it (an image read from a stream needs it open as long as it is drawn).
+    ''' </summary>
+    Public Function ImageFromStreamCopy(ByVal s As IO.Stream) As Image
+        Using streamImage As Image = Image.FromStream(s)
+            Return New Bitmap(streamImage)
+        End Using
+    End Function
+
     Public Function GetAppPath(Optional ByVal RemoveDebugFolder As Boolean = True) As String
         On Error GoTo ErrHandler
 
