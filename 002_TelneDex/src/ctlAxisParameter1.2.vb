@@ -232,10 +232,7 @@ PROC_ERR:
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
-        btnToolIndex.Visible = True
-        txtToolIndex.Visible = True
-        btnMaximum.Enabled = True
-        txtMaximum.Enabled = True
+        ShowToolIndexAndMaximum()
 
         ' The selected axis and head are green with black text. Every other selector is dim gray
         ' with white text.
@@ -387,10 +384,7 @@ PROC_ERR:
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
-        btnToolIndex.Visible = True
-        txtToolIndex.Visible = True
-        btnMaximum.Enabled = True
-        txtMaximum.Enabled = True
+        ShowToolIndexAndMaximum()
 
         btnX.BackColor = Color.Green
         btnY.BackColor = Color.DimGray
@@ -514,10 +508,7 @@ PROC_ERR:
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
-        btnToolIndex.Visible = True
-        txtToolIndex.Visible = True
-        btnMaximum.Enabled = True
-        txtMaximum.Enabled = True
+        ShowToolIndexAndMaximum()
 
         btnX.BackColor = Color.Green
         btnY.BackColor = Color.DimGray

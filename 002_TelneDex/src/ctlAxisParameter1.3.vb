@@ -81,10 +81,7 @@ Partial Public Class ctlAxisParameter1
         btnToolIndex.Enabled = True
         txtConveyorStep.Enabled = False
         txtToolIndex.Enabled = True
-        btnToolIndex.Visible = True
-        txtToolIndex.Visible = True
-        btnMaximum.Enabled = True
-        txtMaximum.Enabled = True
+        ShowToolIndexAndMaximum()
 
         ' The selected station is green with black text; the other buttons are DimGray with white
         ' text.
@@ -186,10 +183,7 @@ L0:     SafelyDisplayError(Err.Description, "")
         btnToolIndex.Enabled = False
         txtConveyorStep.Enabled = True
         txtToolIndex.Enabled = False
-        btnToolIndex.Visible = True
-        txtToolIndex.Visible = True
-        btnMaximum.Enabled = True
-        txtMaximum.Enabled = True
+        ShowToolIndexAndMaximum()
 
         btnX.BackColor = Color.DimGray
         btnY.BackColor = Color.DimGray
@@ -219,6 +213,17 @@ L0:     SafelyDisplayError(Err.Description, "")
         Exit Sub
 L0:     SafelyDisplayError(Err.Description, "")
         Resume Next
+    End Sub
+
+    ''' <summary>
+    ''' On door machines the miter station hides the tool index and locks the maximum; every other
+    ''' station shows and unlocks them again.
+    ''' </summary>
+    Private Sub ShowToolIndexAndMaximum()
+        btnToolIndex.Visible = True
+        txtToolIndex.Visible = True
+        btnMaximum.Enabled = True
+        txtMaximum.Enabled = True
     End Sub
 
     Private Sub btnMiter_Click_1(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
