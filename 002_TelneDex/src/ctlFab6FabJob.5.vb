@@ -61,6 +61,8 @@ Partial Public Class ctlFab6FabJob
 
 EZError:
         SafelyDisplayError(Err.Description)
+        Me.Cursor = Cursors.Default
+        Me.Enabled = True
     End Sub
     ''' <summary>
     ''' Redraws the extrusion as one bar per section: lead trim, each pattern length in grid order,
@@ -389,15 +391,14 @@ EXIT_SUB:
         Exit Sub
 EZError:
         SafelyDisplayError(Err.Description)
-        ' Every error, whether 3011, 3356 or any other, shows the message and resumes at the next
-        ' statement, so the rest of the end-of-job sequence still runs.
+        ' Errors 3011 and 3356 show the message and resume at the next statement, so the rest of
+        ' the end-of-job sequence still runs; any other error shows the message and leaves the sub.
         Select Case Err.Number
             Case 3011
                 Resume Next
             Case 3356
                 Resume Next
             Case Else
-                Resume Next
                 Resume EXIT_SUB
         End Select
     End Sub
@@ -409,8 +410,8 @@ EZError:
     Sub REMOVE_DROP(Index As Integer, Drop_Size As Single, Optional PartName As String = "", Optional Finish As String = "")
         Dim bRemoved As Boolean
         bRemoved = False
-        ' A failing statement is skipped and the next one runs, so a failed lookup or update
-        ' leaves bRemoved and the tables as they were at that point.
+        ' While the multiplier is read, a failing statement is skipped and the next one runs;
+        ' later errors go to EZError.
         On Error Resume Next
 
         If PartName = "" Then PartName = FabRun.PartName
@@ -423,6 +424,7 @@ EZError:
         ' like a null Multiplier, that falls back to 1.
         MULTIPLE = NullCheckNum(dvMult(0).Item("Multiplier"))
         If MULTIPLE = 0 Then MULTIPLE = 1
+        On Error GoTo EZError
 
         'First, look in the Drops Table
         Dim dcTemp As DataCls
@@ -430,13 +432,13 @@ EZError:
         ' does not.
         If Dir(GetAppPath() & "\DROP.Log") <> "" Then
             My.Computer.FileSystem.WriteAllText(GetAppPath() & "\DROP.Log", Today & "," & Now.ToString("HH:mm tt") & "," & Drop_Size & "," & Part_Name(Index) & "," & _
-                                                FabRun.Finish, True)
+                                                FabRun.Finish & vbCrLf, True)
         End If
         Dim strSelect As String
         Dim sLogLine As String
 
         ' LENGTH is compared as quoted text here but as a number in the STOCK query below.
-        strSelect = "SELECT * FROM DROPS WHERE (LENGTH = '" & Drop_Size & "') AND (PARTNAME = '" & Replace(FabRun.PartName, "'", "''") & "') AND (FINISH = '" & Replace(FabRun.Finish, "'", "''") & "') AND (QTY > 0)"
+        strSelect = "SELECT * FROM DROPS WHERE (LENGTH = '" & Drop_Size & "') AND (PARTNAME = '" & Replace(PartName, "'", "''") & "') AND (FINISH = '" & Replace(Finish, "'", "''") & "') AND (QTY > 0)"
         dcTemp = New DataCls(strSelect, DataDB, False, True, True)
         If dcTemp.DT.Rows.Count > 0 Then
 
@@ -464,7 +466,7 @@ EZError:
             If Dir(GetAppPath() & "\DROP.Log") <> "" Then
                 sLogLine = "Drop_SIZE= " & Math.Round(Val(txtStockSize.Text), 1) & "  - " & Now.ToString
                 sLogLine = sLogLine & "    " & strSelect
-                My.Computer.FileSystem.WriteAllText(GetAppPath() & "\DROP.Log", sLogLine, True)
+                My.Computer.FileSystem.WriteAllText(GetAppPath() & "\DROP.Log", sLogLine & vbCrLf, True)
             End If
         End If
         dcTemp.Dispose()
@@ -480,7 +482,7 @@ EZError:
 
         ' Stock is touched only when no drop was found, and never when stock is unlimited.
         If Not bRemoved And Not bUnlimitedStock Then  'look in the stock table
-            strSelect = "SELECT * FROM STOCK WHERE (LENGTH = " & Drop_Size & ") AND (PARTNAME = '" & Replace(FabRun.PartName, "'", "''") & "') AND (FINISH = '" & Replace(FabRun.Finish, "'", "''") & "') AND (QTY > 0)"
+            strSelect = "SELECT * FROM STOCK WHERE (LENGTH = " & Drop_Size & ") AND (PARTNAME = '" & Replace(PartName, "'", "''") & "') AND (FINISH = '" & Replace(Finish, "'", "''") & "') AND (QTY > 0)"
             dcTemp = New DataCls(strSelect, DataDB, False, True, True)
             If dcTemp.DT.Rows.Count > 0 Then
                 If NullCheckLong(dcTemp.DT.Rows(0).Item("QTY")) > 0 Then
@@ -500,7 +502,7 @@ EZError:
             If Dir(GetAppPath() & "\DROP.Log") <> "" Then
                 sLogLine = "Drop_SIZE= " & Math.Round(Val(txtStockSize.Text), 1) & "  - " & Now.ToString
                 sLogLine = sLogLine & "    " & strSelect
-                My.Computer.FileSystem.WriteAllText(GetAppPath() & "\DROP.Log", sLogLine, True)
+                My.Computer.FileSystem.WriteAllText(GetAppPath() & "\DROP.Log", sLogLine & vbCrLf, True)
             End If
         End If
 
@@ -513,7 +515,7 @@ EZError:
             End If
 
             Dim dcInventory As DataCls
-            dcInventory = New DataCls("SELECT * FROM [PP_EXTRU INVENTORY] WHERE Name = '" & Replace(FabRun.PartName, "'", "''") & "' AND Finish = '" & Replace(FabRun.Finish, "'", "''") & "' AND Length = " & Drop_Size, PPDB, True, True, True)
+            dcInventory = New DataCls("SELECT * FROM [PP_EXTRU INVENTORY] WHERE Name = '" & Replace(PartName, "'", "''") & "' AND Finish = '" & Replace(Finish, "'", "''") & "' AND Length = " & Drop_Size, PPDB, True, True, True)
             If Not dcInventory Is Nothing AndAlso dcInventory.DT.Rows.Count > 0 Then
 
                 dcInventory.DT.Rows(0).Item("QUAN HAND") -= 1
