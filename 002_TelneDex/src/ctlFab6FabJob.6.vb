@@ -55,25 +55,33 @@ Partial Public Class ctlFab6FabJob
             If mRoller2 > -1 Then InRollerTorqueMove(mRoller2) = False
             If mRoller3 > -1 Then InRollerTorqueMove(mRoller3) = False
             If mRoller4 > -1 Then InRollerTorqueMove(mRoller4) = False
-            modFenveTra.Output_Array(100 + mRoller1) = False
-            modFenveTra.Output_Array(100 + mRoller2) = False
-            modFenveTra.Output_Array(100 + mRoller3) = False
-            modFenveTra.Output_Array(100 + mRoller4) = False
+            If mRoller1 > -1 Then modFenveTra.Output_Array(100 + mRoller1) = False
+            If mRoller2 > -1 Then modFenveTra.Output_Array(100 + mRoller2) = False
+            If mRoller3 > -1 Then modFenveTra.Output_Array(100 + mRoller3) = False
+            If mRoller4 > -1 Then modFenveTra.Output_Array(100 + mRoller4) = False
             modFenveTra.Output_Array(104) = False
             ' Each roller backs off 5 from its current position, but never below 0.125. For
             ' example, 12 goes to 7, and 3 goes to -2, which is raised to 0.125.
-            I = modFenveTra.Yas1.SMPosition(mRoller1, False) - 5
-            If I < 0.125 Then I = 0.125
-            modFenveTra.Yas1.Y_UnattendedMove(mRoller1, I, 40, False)
-            I = modFenveTra.Yas1.SMPosition(mRoller2, False) - 5
-            If I < 0.125 Then I = 0.125
-            modFenveTra.Yas1.Y_UnattendedMove(mRoller2, I, 40, False)
-            I = modFenveTra.Yas1.SMPosition(mRoller3, False) - 5
-            If I < 0.125 Then I = 0.125
-            modFenveTra.Yas1.Y_UnattendedMove(mRoller3, I, 40, False)
-            I = modFenveTra.Yas1.SMPosition(mRoller4, False) - 5
-            If I < 0.125 Then I = 0.125
-            modFenveTra.Yas1.Y_UnattendedMove(mRoller4, I, 40, False)
+            If mRoller1 > -1 Then
+                I = modFenveTra.Yas1.SMPosition(mRoller1, False) - 5
+                If I < 0.125 Then I = 0.125
+                modFenveTra.Yas1.Y_UnattendedMove(mRoller1, I, 40, False)
+            End If
+            If mRoller2 > -1 Then
+                I = modFenveTra.Yas1.SMPosition(mRoller2, False) - 5
+                If I < 0.125 Then I = 0.125
+                modFenveTra.Yas1.Y_UnattendedMove(mRoller2, I, 40, False)
+            End If
+            If mRoller3 > -1 Then
+                I = modFenveTra.Yas1.SMPosition(mRoller3, False) - 5
+                If I < 0.125 Then I = 0.125
+                modFenveTra.Yas1.Y_UnattendedMove(mRoller3, I, 40, False)
+            End If
+            If mRoller4 > -1 Then
+                I = modFenveTra.Yas1.SMPosition(mRoller4, False) - 5
+                If I < 0.125 Then I = 0.125
+                modFenveTra.Yas1.Y_UnattendedMove(mRoller4, I, 40, False)
+            End If
         End If
         modFenveTra.LOADER_TURNED_ON = False
         modFenveTra.AUTO_LOADER_LOADED = False
@@ -180,10 +188,11 @@ ErrorHandler:
     Private Sub btnChangeMillSize_Click(sender As Object, e As EventArgs) Handles btnChangeMillSize.Click
         ' Change stock length, and update reserved qty
         On Error GoTo ErrorHandler
+        Dim dcDrops As DataCls = Nothing
         'Shortening stock length may be allowed (e.g. Hammer damage on log end)
         If Me.btnChangeMillSize.Text.ToUpper().Contains("DROP") Then
             'SELECT A DROP QUANTITY FOR THE FINISHED PART....:
-            Dim dcDrops As DataCls : Dim drv As DataRowView 'Modified for MySQL
+            Dim drv As DataRowView 'Modified for MySQL
             ' Captured before the text box changes, so the reservation on the old length can still
             ' be found and released.
             Dim dOldStockLength As Double = modDbsUtils.NullCheckNum(Me.txtStockSize.Text, 0)
@@ -204,13 +213,15 @@ ErrorHandler:
                     'Update stock length and (un)reserve drops:
                     dcDrops = New DataCls("SELECT * FROM Drops WHERE PartName = '" & Replace(modFenveTra.FabRun.PartName, "'", "''") & "'", modDbsUtils.DataDB, True, False, False) 'Modified for MySQL
                     ' Releases one reservation on the old length before reserving the new one. If
-                    ' no reserved row has the old length, indexing the empty view raises an error,
-                    ' and the handler exits before the new drop is reserved.
+                    ' no reserved row has the old length, nothing is released and the new drop is
+                    ' still reserved.
                     dcDrops.DT.DefaultView.RowFilter = "Length = '" & dOldStockLength & "' AND QtyReserved > 0"
-                    drv = dcDrops.DT.DefaultView(0)
-                    drv("QtyReserved") -= 1
-                    drv.EndEdit()
-                    dcDrops.UpdateTable()
+                    If dcDrops.DT.DefaultView.Count > 0 Then
+                        drv = dcDrops.DT.DefaultView(0)
+                        drv("QtyReserved") -= 1
+                        drv.EndEdit()
+                        dcDrops.UpdateTable()
+                    End If
                     ' Reserves one piece of the newly chosen length. Only rows with a free piece
                     ' (QtyReserved < Qty) can match.
                     dcDrops.DT.DefaultView.RowFilter = "Length = '" & Me.txtStockSize.Text & "' AND QtyReserved < Qty"
@@ -236,6 +247,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If dcDrops IsNot Nothing Then dcDrops.Dispose() : dcDrops = Nothing
         Exit Sub
         Resume
     End Sub
@@ -416,7 +428,10 @@ ErrorHandler:
         SaveFileDialog1.FilterIndex = 1
         SaveFileDialog1.Title = "Set Time Log Location:"
         SaveFileDialog1.InitialDirectory = "C:\"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            SaveFileDialog1.Dispose()
+            Exit Sub
+        End If
 
         strFile = SaveFileDialog1.FileName
         ' Rebuilds the folder from every path segment except the last one, the file name. For
@@ -426,7 +441,7 @@ ErrorHandler:
         For i = 0 To strarray.Count - 2
             If i = 0 Then
                 If strFile.Substring(0, 2) = "\\" Then
-                    modFenveTra.FabLogLocation = "\\" & strarray(i)
+                    modFenveTra.FabLogLocation = ""
                 Else
                     modFenveTra.FabLogLocation = strarray(i)
                 End If
