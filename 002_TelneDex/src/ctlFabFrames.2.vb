@@ -127,10 +127,11 @@ Public Class ctlFabFrames
             End If
         End If
 
-        ' InputBox returns an empty string on Cancel, so Cancel asks again instead of leaving;
+        ' InputBox returns an empty string on Cancel, so Cancel leaves without creating the job;
         ' only a non-empty name gets past this loop.
         While sOrderName = ""
             sOrderName = InputBox("PLEASE ENTER A NAME FOR THIS PROJECT")
+            If sOrderName = "" Then Exit Sub
         End While
     
         'need to make a new order
