@@ -121,6 +121,7 @@ err_:
   Private Sub RefreshCutlist()
     Dim sSplit() As String
     Dim sCheckedNode As String
+    On Error GoTo err_
     bLoading = True
 
     If dvCutlist IsNot Nothing Then
@@ -190,6 +191,7 @@ err_:
     bLoading = False
     Exit Sub
 err_:
+    bLoading = False
     SafelyDisplayError(Err.Description, "")
   End Sub
 
@@ -274,9 +276,10 @@ err_:
       End If
     End If
 
-    ' InputBox returns an empty string on Cancel, so the prompt repeats until a name is given.
+    ' InputBox returns an empty string on Cancel, so Cancel leaves without creating the job.
     Do While sProj = ""
       sProj = InputBox("PLEASE ENTER A NAME FOR THIS PROJECT")
+      If sProj = "" Then Exit Sub
     Loop
 
     'create a row to add to Orders/Runlist table
