@@ -15,7 +15,7 @@ Public Class ctlFabJobSelect2
 
 
         End If
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
 
@@ -89,7 +89,7 @@ localerror:
             fg1.Select(fg1.Row - 1, 1)
 
         End If
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
         Exit Sub
