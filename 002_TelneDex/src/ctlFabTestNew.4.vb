@@ -324,7 +324,7 @@ Partial Public Class ctlFabTestNew
             OilPulseSetInterval(OIL_BACK, tool(4).OilPPM)
             bPulseOil = True
         Else
-            bPulseOil = True
+            bPulseOil = False
         End If
 
         LastFabCheck()
