@@ -97,7 +97,7 @@ Partial Public Class ctlFabTestNew
 
 VBRigErrorHandler:
         SafelyDisplayError(Err.Description, "")
-        Return "GOOD"
+        Return Err.Description
 
 
     End Function
@@ -144,8 +144,8 @@ VBRigErrorHandler:
     End Sub
 
     Private Sub GoToEstop()
-        ' Any failure jumps to the handler and skips every later step, including thread abort, the
-        ' motion log and turning off DUST.
+        ' Any failure is shown by the handler and the remaining steps still run, including thread
+        ' abort, the motion log and turning off DUST.
         On Error GoTo VBRigErrorHandler
 
         Call Yas1.YasTriggerJog(SAW_MOTOR, False)
@@ -171,7 +171,7 @@ VBRigErrorHandler:
         Exit Sub
 VBRigErrorHandler:
         SafelyDisplayError(Err.Description, "")
-        Exit Sub
+        Resume Next
     End Sub
     Private Sub btnCutTest_Click(sender As Object, e As EventArgs) Handles btnCutTest.Click
         frmCutTest.ShowDialog()
