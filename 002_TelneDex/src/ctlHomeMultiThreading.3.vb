@@ -41,6 +41,7 @@ Hydraulic_retry:
             Yas1.TURN_HEAT_EXCHANGER_ON()
             ' Polls up to 21 times at 0.3 s, about 6.3 s, for the sensor to clear after the
             ' exchanger is switched on.
+            Count = 0
             Do While Yas1.LOW_FLUID_SENSOR()
                 Wait(0.3)
                 Count = Count + 1
@@ -387,6 +388,16 @@ Hydraulic_retry:
                             aHomeStatus(mBevelStroke) = "Complete"
                         End If
                     End If
+                    If Stop_Button(0) Then
+                        btnHome.Enabled = True
+                        frmMain.Cursor = Cursors.Default
+                        Me.Enabled = True
+                        Exit Sub
+                    End If
+                    If SystemHalt Then
+                        SystemHalt = False
+                        GoTo hmDR
+                    End If
                 End If
             End If
 
@@ -448,6 +459,13 @@ Hydraulic_retry:
                 Wait(0.25)
             Loop
 
+            If Stop_Button(0) Then
+                btnHome.Enabled = True
+                frmMain.Cursor = Cursors.Default
+                Me.Enabled = True
+                Exit Sub
+            End If
+
         End If
 
         If OffloaderSystem And bUseUnloader And tsGripperOn.Checked Then
@@ -497,6 +515,7 @@ Hydraulic_retry:
             frmOPTMSG.TopMost = True
             Application.DoEvents()
             Yas1.TURN_HEAT_EXCHANGER_ON()
+            Count2 = 0
             Do While Yas1.LOW_FLUID_SENSOR
                 Wait(0.3)
                 Count2 = Count2 + 1
