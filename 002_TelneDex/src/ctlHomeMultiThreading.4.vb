@@ -85,7 +85,7 @@ Partial Public Class ctlHomeMultiThreading
                     tSaw.Join()
                     aHomeStatus(mStroke) = "Complete"
                 End If
-                If mBevel <> -1 Then
+                If mBevel <> -1 AndAlso (RhinoVersion <> RV.v1650 OrElse tsBevelOn.Checked) Then
                     tBevel.Join()
                     aHomeStatus(mBevelStroke) = "Complete"
                 End If
