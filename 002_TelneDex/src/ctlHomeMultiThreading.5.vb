@@ -301,6 +301,16 @@ Public Class ctlHomeMultiThreading
                             Yas1.SMHome(mBevelStroke, False)
                             aHomeStatus(mBevelStroke) = "Complete"
                         End If
+                        If Stop_Button(0) = True Then
+                            btnHome.Enabled = True
+                            My.Forms.frmMain.Cursor = Cursors.Default
+                            Me.Enabled = True
+                            Exit Sub
+                        End If
+                        If SystemHalt = True Then
+                            SystemHalt = False
+                            Continue Do
+                        End If ' finish the loop
                     End If
                 End If
 
@@ -346,6 +356,12 @@ Public Class ctlHomeMultiThreading
             Do While aHomeStatus.Contains("Homing...")
                 Wait(0.25)
             Loop
+            If Stop_Button(0) = True Then
+                btnHome.Enabled = True
+                My.Forms.frmMain.Cursor = Cursors.Default
+                Me.Enabled = True
+                Exit Sub
+            End If
         End If
         'do a little backup
 
