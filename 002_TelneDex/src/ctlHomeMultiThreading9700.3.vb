@@ -178,8 +178,7 @@ Partial Public Class ctlHomeMultiThreading9700
                 End If
             End If
 
-            ' Roller3 and Roller4 are joined only for these versions, and Roller4 also needs the
-            ' offloader.
+            ' Roller3 and Roller4 are joined only for these versions.
             If RhinoVersion = RV.v9600 OrElse RhinoVersion = RV.v9600FS _
                 OrElse RhinoVersion = RV.v9700 OrElse RhinoVersion = RV.v9700FS Then
                 'Roller3 Join
@@ -190,7 +189,7 @@ Partial Public Class ctlHomeMultiThreading9700
                     End If
                 End If
                 'Roller4 Join
-                If mRoller4 <> -1 AndAlso OffloaderSystem And bUseUnloader Then
+                If mRoller4 <> -1 Then
                     If tsRollerOn.Checked Then
                         tRoller4.Join()
                         aHomeStatus(mRoller4) = "Complete"
@@ -469,13 +468,13 @@ Err_:
         End If
         If bHasDoorMachineCabinet Then
             'Roller 1
-            lblRoller1Status.Text = aHomeStatus(mRoller1)
+            If mRoller1 <> -1 Then lblRoller1Status.Text = aHomeStatus(mRoller1)
             'Roller 2
-            lblRoller2Status.Text = aHomeStatus(mRoller2)
+            If mRoller2 <> -1 Then lblRoller2Status.Text = aHomeStatus(mRoller2)
             'Roller 3
-            lblRoller3Status.Text = aHomeStatus(mRoller3)
+            If mRoller3 <> -1 Then lblRoller3Status.Text = aHomeStatus(mRoller3)
             'Roller 4
-            lblRoller4Status.Text = aHomeStatus(mRoller4)
+            If mRoller4 <> -1 Then lblRoller4Status.Text = aHomeStatus(mRoller4)
         End If
         If mBevelStroke <> -1 Then
             ' On versions outside this list the bevel status goes to lblBackXStatus, overwriting
