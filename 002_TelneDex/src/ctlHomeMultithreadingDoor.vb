@@ -300,6 +300,7 @@ Partial Public Class ctlHomeMultithreadingDoor
                     Me.Enabled = True
                     Exit Sub
                 ElseIf SystemHalt = True Then
+                    btnHome.Enabled = True
                     SystemHalt = False
                     Exit Sub
                 End If
@@ -335,6 +336,7 @@ Partial Public Class ctlHomeMultithreadingDoor
                 Me.Enabled = True
                 Exit Sub
             ElseIf SystemHalt = True Then
+                btnHome.Enabled = True
                 SystemHalt = False
                 Exit Sub
             End If
@@ -433,10 +435,10 @@ Partial Public Class ctlHomeMultithreadingDoor
 
         ' Roller labels are filled only on the door machine.
         If RhinoVersion = RV.vDoorMachine Then
-            lblRoller1Status.Text = aHomeStatus(mRoller1)
-            lblRoller2Status.Text = aHomeStatus(mRoller2)
-            lblRoller3Status.Text = aHomeStatus(mRoller3)
-            lblRoller4Status.Text = aHomeStatus(mRoller4)
+            If mRoller1 <> -1 Then lblRoller1Status.Text = aHomeStatus(mRoller1)
+            If mRoller2 <> -1 Then lblRoller2Status.Text = aHomeStatus(mRoller2)
+            If mRoller3 <> -1 Then lblRoller3Status.Text = aHomeStatus(mRoller3)
+            If mRoller4 <> -1 Then lblRoller4Status.Text = aHomeStatus(mRoller4)
         End If
 
         ' This runs after the back group so the bevel stroke's status overwrites Back X.
