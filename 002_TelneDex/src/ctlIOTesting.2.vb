@@ -78,6 +78,7 @@ err_handler:
         If Input_Array(12) Then btnINPUT13.BackColor = Color.Green Else btnINPUT13.BackColor = Color.DimGray
         If Input_Array(13) Then btnINPUT14.BackColor = Color.Green Else btnINPUT14.BackColor = Color.DimGray
         If Input_Array(14) Then btnINPUT15.BackColor = Color.Green Else btnINPUT15.BackColor = Color.DimGray
+        If Input_Array(15) Then btnINPUT16.BackColor = Color.Green Else btnINPUT16.BackColor = Color.DimGray
 
         If Output_Array(0) Then btnOUTPUT1.BackColor = Color.Green Else btnOUTPUT1.BackColor = Color.DimGray
         If Output_Array(1) Then btnOUTPUT2.BackColor = Color.Green Else btnOUTPUT2.BackColor = Color.DimGray
