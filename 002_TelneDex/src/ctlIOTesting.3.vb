@@ -152,8 +152,9 @@ ErrHandler:
         If (D1on = True) Then
             txtTopDrill.Text = "0"
         End If
-        ' Only the exact text "0" means off. Any other text starts the drill at Val of that text.
-        If txtTopDrill.Text = "0" Then
+        ' Any text Val reads as 0, an empty box included, means off. Other text starts the drill at
+        ' Val of that text.
+        If Val(txtTopDrill.Text) = 0 Then
             D1on = False
         Else
             D1on = True
@@ -182,7 +183,7 @@ ErrHandler:
         If (D3on = True) Then
             txtFrontDrill.Text = "0"
         End If
-        If txtFrontDrill.Text = "0" Then
+        If Val(txtFrontDrill.Text) = 0 Then
             D3on = False
         Else
             D3on = True
@@ -211,7 +212,7 @@ ErrHandler:
         If (D2on = True) Then
             txtBottomDrill.Text = "0"
         End If
-        If txtBottomDrill.Text = "0" Then
+        If Val(txtBottomDrill.Text) = 0 Then
             D2on = False
         Else
             D2on = True
@@ -250,19 +251,19 @@ ErrHandler:
         ' a stop or halt after the move ends the sequence before the clamps and oil are released.
         If mStroke <> -1 Then
             Yas1.SMMove(0.25, mStroke, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo RestoreScreen
             If SystemHalt = True Then
                 ' The halt flag is cleared once it has ended this sequence.
                 SystemHalt = False
-                Exit Sub
+                GoTo RestoreScreen
             End If
         End If
         If mStroke2 <> -1 Then
             Yas1.SMMove(0.25, mStroke2, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo RestoreScreen
             If SystemHalt = True Then
                 SystemHalt = False
-                Exit Sub
+                GoTo RestoreScreen
             End If
         End If
         ' Clamps and all four oil pulses are released only after the stroke moves have finished
@@ -273,6 +274,7 @@ ErrHandler:
         Yas1.OilPulseOff(OIL_BTM)
         Yas1.OilPulseOff(OIL_BACK)
 
+RestoreScreen:
         Enabled = True
         Cursor = Cursors.Default
         Exit Sub
