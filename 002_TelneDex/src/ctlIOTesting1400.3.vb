@@ -389,8 +389,6 @@ Partial Public Class ctlIOTesting1400
             lblSpindleTempBottom.Text = "0"
             lblSpindleTempBack.Text = "0"
         End If
-        'Bevel RPM
-        lblBevelRPM.Text = Yas1.YasReadVelocity(mBevelDrive)
 
 
         ' The timer is turned back on only after a pass that finishes without error.
