@@ -868,10 +868,12 @@ Partial Public Class ctlIOTesting1400
                 Exit Sub
             End If
 
-            ' A speed of 0 or less releases the jog trigger before the jog command below is sent
-            ' with that speed.
-            If nFWD_SPeed < 1 Then Yas1.YasTriggerJog(SAW_MOTOR2, False)
-            ' The button turns green after this call returns, whatever speed was sent.
+            ' A speed of 0 or less releases the jog trigger and leaves without starting the motor.
+            If nFWD_SPeed < 1 Then
+                Yas1.YasTriggerJog(SAW_MOTOR2, False)
+                Exit Sub
+            End If
+            ' The button turns green after this call returns.
             Yas1.SMJog(SAW_MOTOR2, nFWD_SPeed, 0)
 
             btnTopDrill.BackColor = System.Drawing.Color.Green
@@ -880,9 +882,9 @@ Partial Public Class ctlIOTesting1400
             ' reads as off. A click therefore always stops a running drill, and the speed has to
             ' be typed again before the next start.
             If D1on = True Then txtTopDrill.Text = "0" 'This zeros it
-            ' Only the exact text "0" means off. Any other text, including an empty box or "0.0",
+            ' Any text Val reads as 0, including an empty box or "0.0", means off. Other text
             ' sets D1on, and Drill_ON is called with whatever Val reads from it.
-            If txtTopDrill.Text = "0" Then D1on = False Else D1on = True
+            If Val(txtTopDrill.Text) = 0 Then D1on = False Else D1on = True
             btnTopDrill.BackColor = System.Drawing.Color.LimeGreen
 
             If D1on = True Then
