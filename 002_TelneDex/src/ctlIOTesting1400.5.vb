@@ -14,7 +14,7 @@ Partial Public Class ctlIOTesting1400
         End If
 
         'determine toggle state
-        If Me.txtFrontDrill.Text = "0" Then
+        If Val(Me.txtFrontDrill.Text) = 0 Then
             D3on = False
         Else
             D3on = True
@@ -52,7 +52,7 @@ ErrorHandler:
         End If
 
         'determine toggle state
-        If Me.txtBottomDrill.Text = "0" Then
+        If Val(Me.txtBottomDrill.Text) = 0 Then
             D2on = False
         Else
             D2on = True
@@ -89,7 +89,7 @@ ErrorHandler:
         End If
 
         'determine toggle state
-        If Me.txtBackDrill.Text = "0" Then
+        If Val(Me.txtBackDrill.Text) = 0 Then
             D4on = False
         Else
             D4on = True
@@ -323,12 +323,14 @@ ErrorHandler:
             btnMiterSaw.BackColor = Color.DimGray
         Else
             ' Small RPM values round to zero. At the 1/30 rate anything up to 15 RPM gives 0, so
-            ' the jog is stopped before SMJog is called with a zero speed.
+            ' the jog is stopped and SMJog is not called with a zero speed.
             If nSpeedConvertFactor < 1 Then
                 Yas1.YasTriggerJog(SAW_MOTOR, False)
+                btnMiterSaw.BackColor = Color.DimGray
+            Else
+                Yas1.SMJog(SAW_MOTOR, nSpeedConvertFactor, 0)
+                btnMiterSaw.BackColor = Color.Green
             End If
-            Yas1.SMJog(SAW_MOTOR, nSpeedConvertFactor, 0)
-            btnMiterSaw.BackColor = Color.Green
         End If
 
         Exit Sub
@@ -375,6 +377,7 @@ ErrorHandler:
         Dim WhatStatus As String
         Dim i As Integer
         Dim temp As Single
+        Dim bHeatOn As Boolean = False
 
         ' The button stays disabled through DoEvents and the wait, so a second click cannot start
         ' another warm-up on top of this one.
@@ -388,6 +391,7 @@ ErrorHandler:
 
             Yas1.WARM_UP_DRILLS(True, True, True, True, 0)
             Yas1.TURN_HEAT_EXCHANGER_ON()
+            bHeatOn = True
             ' The heat sensors are read only after this wait, with the heat exchanger running.
             Wait(3)
             WhatStatus = ""
@@ -430,6 +434,7 @@ ErrorHandler:
                 End If
 WarmupDrillsSkip:
             Next i
+            bHeatOn = False
             Yas1.TURN_HEAT_EXCHANGER_OFF()
 
             OptOK(WhatStatus, False, 0)
@@ -444,6 +449,7 @@ WarmupDrillsSkip:
 ' The button is restored so the warm-up can be tried again after an error.
 HandleErrors:
         SafelyDisplayError(Err.Description, "")
+        If bHeatOn Then Yas1.TURN_HEAT_EXCHANGER_OFF()
         btnWarmUpDrills.BackColor = Color.DimGray
         btnWarmUpDrills.Enabled = True
         Exit Sub
