@@ -105,7 +105,6 @@ Partial Public Class ctlIOTesting32
             End If
         End If
 
-        lblBevelRPM.Text = Yas1.YasReadVelocity(mBevelDrive)
         Timer1.Enabled = True
         Exit Sub
 errHandler:
