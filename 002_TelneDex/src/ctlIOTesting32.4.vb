@@ -82,6 +82,7 @@ ErrHandler:
 
 
     Private Sub btnOilBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOUTPUT12.Click
+        On Error GoTo ErrHandler
 
         If Demo = True Then Exit Sub
         Output_Array(11) = Not Output_Array(11)
@@ -293,22 +294,23 @@ ErrHandler:
                 btnTopDrill.BackColor = Color.DimGray
             Else
                 ' An entry that rounds below 1, such as 20 at the 1/60 factor, clears jog
-                ' triggering before the near-zero jog is sent.
+                ' triggering and sends no jog.
                 If hz < 1 Then
                     Yas1.YasTriggerJog(SAW_MOTOR2, False)
+                    btnTopDrill.BackColor = Color.DimGray
+                Else
+                    Yas1.SMJog(SAW_MOTOR2, hz, 0.0F)
+                    btnTopDrill.BackColor = Color.Green
                 End If
-                Yas1.SMJog(SAW_MOTOR2, hz, 0.0F)
-                btnTopDrill.BackColor = Color.Green
             End If
             Exit Sub
 
         End If
         'Turn on the drill bit
         If D1on = True Then txtTopDrill.Text = "0"
-        ' Stopping works by forcing the text to "0", which discards the entered speed. Only the
-        ' exact text "0" counts as off. "00" or blank text starts the spindle at Val of the text,
-        ' which may be 0.
-        If txtTopDrill.Text = "0" Then D1on = False Else D1on = True
+        ' Stopping works by forcing the text to "0", which discards the entered speed. Any text
+        ' Val reads as 0, "00" or blank text included, counts as off.
+        If Val(txtTopDrill.Text) = 0 Then D1on = False Else D1on = True
         btnTopDrill.BackColor = Color.LimeGreen
         'sets on/off
         If D1on = True Then
@@ -337,7 +339,7 @@ ErrHandler:
 
         'Turn on the drill bit
         If D3on = True Then txtFrontDrill.Text = "0"
-        If txtFrontDrill.Text = "0" Then D3on = False Else D3on = True
+        If Val(txtFrontDrill.Text) = 0 Then D3on = False Else D3on = True
         btnFrontDrill.BackColor = Color.LimeGreen
         'sets on/off
         If D3on = True Then
@@ -363,7 +365,7 @@ ErrHandler:
 
         'Turn on the drill bit
         If D2on = True Then txtBottomDrill.Text = "0"
-        If txtBottomDrill.Text = "0" Then D2on = False Else D2on = True
+        If Val(txtBottomDrill.Text) = 0 Then D2on = False Else D2on = True
         btnBottomDrill.BackColor = Color.LimeGreen
         'sets on/off
         If D2on = True Then
@@ -391,7 +393,7 @@ ErrHandler:
 
         'Turn on the drill bit
         If D4on = True Then txtBackDrill.Text = "0"
-        If txtBackDrill.Text = "0" Then D4on = False Else D4on = True
+        If Val(txtBackDrill.Text) = 0 Then D4on = False Else D4on = True
         btnBackDrill.BackColor = Color.LimeGreen
         'sets on/off
         If D4on = True Then
