@@ -209,14 +209,14 @@ LoadScreen_Error:
             Yas1.YasTriggerJog(SAW_MOTOR, False)
             btnMiterSaw.BackColor = Color.DimGray
         Else
-            ' For zero or a negative entry, a stop is issued, and then SMJog is still called with
-            ' that value.
+            ' For zero or a negative entry, a stop is issued and SMJog is not called.
             If RPM < 1 Then
                 Yas1.YasTriggerJog(SAW_MOTOR, False)
+                btnMiterSaw.BackColor = Color.DimGray
+            Else
+                Yas1.SMJog(SAW_MOTOR, RPM, 0)
+                btnMiterSaw.BackColor = Color.Green
             End If
-
-            Yas1.SMJog(SAW_MOTOR, RPM, 0)
-            btnMiterSaw.BackColor = Color.Green
         End If
 
 btnMiterSaw_Click_Resume:
@@ -267,6 +267,7 @@ btnBevel_Click_Error:
         Dim iDrill As Integer
         Dim DrillDesc As String
         Dim TEMP As Single
+        Dim bHeatOn As Boolean = False
 
         On Error GoTo btnWarmUp_Error
 
@@ -279,6 +280,7 @@ btnBevel_Click_Error:
 
             Yas1.WARM_UP_DRILLS(True, True, True, True, 0)
             Yas1.TURN_HEAT_EXCHANGER_ON()
+            bHeatOn = True
 
             Wait(3)
             OpMsg = ""
@@ -318,6 +320,7 @@ btnBevel_Click_Error:
                 End If
             Next
 
+            bHeatOn = False
             Yas1.TURN_HEAT_EXCHANGER_OFF()
 
             OptOK(OpMsg, False, 0)
@@ -331,6 +334,7 @@ btnWarmUp_Resume:
 ' Restores the button on failure so the warm-up can be tried again.
 btnWarmUp_Error:
         Call SafelyDisplayError(Err.Description, "")
+        If bHeatOn Then Yas1.TURN_HEAT_EXCHANGER_OFF()
         btnWarmUpDrills.BackColor = Color.DimGray
         btnWarmUpDrills.Enabled = True
         Resume btnWarmUp_Resume
