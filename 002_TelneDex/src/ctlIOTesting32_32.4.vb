@@ -63,6 +63,8 @@ Error_proc:
     End Sub
 
     Private Sub btnOilBottom_Click(sender As Object, e As EventArgs) Handles btnOUTPUT12.Click
+        On Error GoTo Error_proc
+
         If Demo Then Exit Sub
 
         Output_Array(11) = Not Output_Array(11)
@@ -286,10 +288,14 @@ Error_proc:
                 btnTopDrill.BackColor = Color.DimGray
             Else
                 ' A value below 1, such as one from an empty or tiny entry, releases the trigger
-                ' before the jog is sent.
-                If Value < 1 Then Yas1.YasTriggerJog(SAW_MOTOR2, False)
-                Yas1.SMJog(SAW_MOTOR2, Value, 0)
-                btnTopDrill.BackColor = Color.Green
+                ' and sends no jog.
+                If Value < 1 Then
+                    Yas1.YasTriggerJog(SAW_MOTOR2, False)
+                    btnTopDrill.BackColor = Color.DimGray
+                Else
+                    Yas1.SMJog(SAW_MOTOR2, Value, 0)
+                    btnTopDrill.BackColor = Color.Green
+                End If
             End If
         Else
             ' A press while the spindle is on clears the speed to "0", which turns it off below.
@@ -297,9 +303,9 @@ Error_proc:
             If D1on = True Then
                 txtTopDrill.Text = "0"
             End If
-            ' Only the exact text "0" means off. Any other text starts the spindle at Val of that
-            ' text.
-            If txtTopDrill.Text = "0" Then
+            ' Any text Val reads as 0, an empty box included, means off. Other text starts the
+            ' spindle at Val of that text.
+            If Val(txtTopDrill.Text) = 0 Then
                 D1on = False
             Else
                 D1on = True
@@ -330,7 +336,7 @@ Error_proc:
         If D3on = True Then
             txtFrontDrill.Text = "0"
         End If
-        If txtFrontDrill.Text = "0" Then
+        If Val(txtFrontDrill.Text) = 0 Then
             D3on = False
         Else
             D3on = True
@@ -359,7 +365,7 @@ Error_proc:
         If D2on = True Then
             txtBottomDrill.Text = "0"
         End If
-        If txtBottomDrill.Text = "0" Then
+        If Val(txtBottomDrill.Text) = 0 Then
             D2on = False
         Else
             D2on = True
@@ -389,7 +395,7 @@ Error_proc:
         If D4on = True Then
             txtBackDrill.Text = "0"
         End If
-        If txtBackDrill.Text = "0" Then
+        If Val(txtBackDrill.Text) = 0 Then
             D4on = False
         Else
             D4on = True
