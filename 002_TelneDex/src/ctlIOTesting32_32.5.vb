@@ -223,10 +223,14 @@ ErrHandler:
         Else
 
             ' A dir below 1 covers a blank box, negative entries and small entries rounded down to
-            ' 0. In that case the jog trigger is switched off before SMJog is sent.
-            If dir < 1 Then Yas1.YasTriggerJog(SAW_MOTOR, False)  'TURN THE MOTOR OFF FIRST
-            Yas1.SMJog(SAW_MOTOR, dir, 0) 'assume dir is in degrees/sec
-            btnMiterSaw.BackColor = Color.Green
+            ' 0. In that case the jog trigger is switched off and SMJog is not sent.
+            If dir < 1 Then
+                Yas1.YasTriggerJog(SAW_MOTOR, False)  'TURN THE MOTOR OFF
+                btnMiterSaw.BackColor = Color.DimGray
+            Else
+                Yas1.SMJog(SAW_MOTOR, dir, 0) 'assume dir is in degrees/sec
+                btnMiterSaw.BackColor = Color.Green
+            End If
         End If
 
         Exit Sub
@@ -266,6 +270,8 @@ ErrHandler:
     Private Sub btnWarmUpDrills_Click(sender As Object, e As EventArgs) Handles btnWarmUpDrills.Click
         On Error GoTo ErrHandler
 
+        Dim bHeatOn As Boolean = False
+
         ' DoEvents below pumps queued clicks. Keeping the button disabled stops a second warm-up
         ' from starting while this one runs.
         btnWarmUpDrills.Enabled = False
@@ -287,6 +293,7 @@ ErrHandler:
 
             'TURN ON HEAT EXCHANGER
             Yas1.TURN_HEAT_EXCHANGER_ON()
+            bHeatOn = True
 
             'ADD A 3 SECOND WAIT TO GIVE TIME FOR THE SPINDLES TO WEM UP
             Wait(3)
@@ -348,6 +355,7 @@ NextDrillSpindle:
             Next i
 
             'TURN OFF THE HEATER
+            bHeatOn = False
             Yas1.TURN_HEAT_EXCHANGER_OFF()
             ' If all four spindle axes are -1, the message shown is empty.
             OptOK(sOVERALL_MSG, False, 0)
@@ -359,6 +367,10 @@ NextDrillSpindle:
 
         Exit Sub
 ErrHandler:
+        If bHeatOn Then
+            bHeatOn = False
+            Yas1.TURN_HEAT_EXCHANGER_OFF()
+        End If
         SafelyDisplayError(Err.Description, "")
         ' On failure the button is restored so another warm-up can be tried.
         btnWarmUpDrills.BackColor = Color.DimGray
