@@ -118,7 +118,7 @@ Partial Public Class ctlJogAxis
         Exit Sub
 err_:
         SafelyDisplayError(Err.Description, "")
-        Resume
+        Resume Next
     End Sub
 
 End Class
