@@ -549,6 +549,10 @@ modErrHandler:
         ' being handled.
         If Stop_Button(0) Then JogDir = 0
 
+        ' The motor that the last SMJog was sent to, so it can be stopped if another axis is
+        ' pressed before a stop tick.
+        Static JogStartedMotor As Integer = -1
+
         If JogDir = 0 Then
             ' This stop is sent on every tick while no button is held and an axis has been
             ' selected, not only on the tick where the button is released.
@@ -556,12 +560,18 @@ modErrHandler:
             MotorON = False
         Else
             ' SMJog is sent once per press, not on every tick. While MotorON is set, a new
-            ' direction, axis or speed is ignored until a stop tick clears it.
+            ' direction or speed is ignored until a stop tick clears it. A new axis first stops
+            ' the motor that is still jogging.
+            If MotorON AndAlso JogStartedMotor <> -1 AndAlso JogMotor <> JogStartedMotor Then
+                Yas1.YasTriggerJog(JogStartedMotor, False)
+                MotorON = False
+            End If
             If Not MotorON Then
                 If SystemHalt Then SystemHalt = False
                 ' The signed speed sets the direction. For example, a speed of 2.5 with JogDir -1
                 ' sends -2.5.
                 Yas1.SMJog(JogMotor, speed * JogDir, 0)
+                JogStartedMotor = JogMotor
                 MotorON = True
             End If
         End If
