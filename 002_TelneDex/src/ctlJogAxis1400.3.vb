@@ -377,11 +377,11 @@ errHandler:
         ' An axis index of -1 means that axis is not fitted. pos(-1) would throw, so each optional
         ' axis is guarded before it is read.
         If bHasDrills = True Then
-            pos(mTX) = Yas1.SMPosition(mTX, False)
+            If mTX <> -1 Then pos(mTX) = Yas1.SMPosition(mTX, False)
             If mTY <> -1 Then
                 pos(mTY) = Yas1.SMPosition(mTY, False)
             End If
-            pos(mTZ) = Yas1.SMPosition(mTZ, False)
+            If mTZ <> -1 Then pos(mTZ) = Yas1.SMPosition(mTZ, False)
             If mFX <> -1 Then pos(mFX) = Yas1.SMPosition(mFX, False)
             If mFY <> -1 Then pos(mFY) = Yas1.SMPosition(mFY, False)
             If mFZ <> -1 Then pos(mFZ) = Yas1.SMPosition(mFZ, False)
@@ -492,14 +492,24 @@ errHandler:
         ' tick.
         If Stop_Button(0) Then JogDir = 0  'This is in case the user does not let go of the stop
 
+        ' The motor that the last SMJog was sent to, so it can be stopped if another axis is
+        ' pressed before a stop tick.
+        Static JogStartedMotor As Integer = -1
+
         If JogDir = 0 Then
             Yas1.YasTriggerJog(JogMotor, False)
             MotorON = False
         Else
             ' MotorON makes this a one-shot: SMJog is sent once per press, and later ticks with
-            ' the same JogDir send nothing. A speed or RPM changed during a press is therefore
-            ' only used on the next press. JogDir = 0 calls YasTriggerJog and clears the latch.
-            If MotorON = False Then
+            ' the same JogDir send nothing, except a stroke jog, which re-checks its limit. A speed
+            ' or RPM changed during a press is therefore only used on the next press. JogDir = 0
+            ' calls YasTriggerJog and clears the latch. A new axis first stops the motor that is
+            ' still jogging.
+            If MotorON AndAlso JogStartedMotor <> -1 AndAlso JogMotor <> JogStartedMotor Then
+                Yas1.YasTriggerJog(JogStartedMotor, False)
+                MotorON = False
+            End If
+            If MotorON = False Or JogMotor = mStroke Then
 
                 If SystemHalt Then SystemHalt = 0
                 Select Case JogMotor
@@ -520,7 +530,7 @@ errHandler:
                         Yas1.SMJog(JogMotor, bevelDriveRPM * JogDir, 0)
 
                     Case mStroke
-                        ' The stroke soft limit is checked only when the jog starts. Jogging
+                        ' The stroke soft limit is checked on every tick of the jog. Jogging
                         ' positive within 4 units of MaxDim runs at 0.25, and at 0.125 or less
                         ' from MaxDim it does not move. Example: MaxDim 20, pos 17.0 gives a gap
                         ' of 3, so it jogs at 0.25; pos 19.9 is at least 19.875, so it stops.
@@ -541,6 +551,7 @@ errHandler:
                         Yas1.SMJog(JogMotor, speed * JogDir, 0)
                 End Select
 
+                JogStartedMotor = JogMotor
                 MotorON = True
             End If
         End If
