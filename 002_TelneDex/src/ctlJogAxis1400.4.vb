@@ -278,9 +278,11 @@ Err_Handler:
             lblPusherPos.Text = My.Forms.frmKeypad.sValue
             Yas1.SMMove(CSng(Val(My.Forms.frmKeypad.sValue)), mPusher, False, False, pusherVelocity)
             If Stop_Button(0) Then
+                btnPusherMove.Enabled = True
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                btnPusherMove.Enabled = True
                 Exit Sub
             End If
 
@@ -309,34 +311,34 @@ Err_Handler:
 
         '******************** MOVE DEPTH STOP Z DOWN********************
         Yas1.SMMove(0.125, mBZ) 'Bottom Z
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         Yas1.SMMove(0.125, mTZ) 'TOP Z
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         Yas1.SMMoveAxisToHomePosition(mFX)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         Yas1.SMMove(0.125, mTX)  'TX
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         Yas1.SMMoveAxisToHomePosition(mBX)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         Yas1.SMMove(0.125, mFZ) 'Fz
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         If bHasMiter Then
             Yas1.SMMove(0.25, mStroke)
         End If
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
+        If SystemHalt Then SystemHalt = False : btnHomePusher.Enabled = True : My.Forms.frmMain.Cursor = Cursors.Default : Exit Sub
 
         '************ OIL OFF***************************************
         'Turn off all oil, dust, clamp, and dust solenoids.
@@ -435,9 +437,10 @@ Err_Handler:
                     Exit Sub
                 End If
                 Yas1.SMMove(CSng(Val(My.Forms.frmKeypad.sValue)), mMiter)
-                If Stop_Button(0) Then Exit Sub
+                If Stop_Button(0) Then btnAngleMove.Enabled = True : Exit Sub
                 If SystemHalt = True Then
                     SystemHalt = False
+                    btnAngleMove.Enabled = True
                     Exit Sub
                 End If
             ElseIf bevelClicked Then
@@ -446,14 +449,17 @@ Err_Handler:
                 ' through SMBevelAngleMove.
                 If Val(My.Forms.frmKeypad.sValue) = 180 Then
                     Yas1.SMMove(180, mBevel)
-                    If Stop_Button(0) Then Exit Sub
+                    If Stop_Button(0) Then btnAngleMove.Enabled = True : Exit Sub
                     If SystemHalt = True Then
                         SystemHalt = False
+                        btnAngleMove.Enabled = True
                         Exit Sub
                     End If
                 ElseIf Val(My.Forms.frmKeypad.sValue) > 155 Then
                     s1 = "INVALID ANGLE ENTERED"
                     OPTMSG(s1)
+                    btnAngleMove.Enabled = True
+                    Exit Sub
                 End If
                 Yas1.SMBevelAngleMove(CSng(Val(My.Forms.frmKeypad.sValue)))
             End If
@@ -492,9 +498,11 @@ Err_Handler:
                 lblStrokePos.Text = My.Forms.frmKeypad.sValue
                 Yas1.SMMove(CSng(Val(My.Forms.frmKeypad.sValue)), mBevelStroke)
                 If Stop_Button(0) Then
+                    btnStrokeMove.Enabled = True
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    btnStrokeMove.Enabled = True
                     Exit Sub
                 End If
             End If
@@ -593,7 +601,7 @@ Err_Handler:
         btnBevelDrive.Enabled = True
 
         ' With no top Y axis (-1), the Y jog and move controls are disabled and the TP21 picture
-        ' is shown. Otherwise the picture follows FEED_LEFT_TO_RIGHT.
+        ' is shown. Otherwise they are enabled and the picture follows FEED_LEFT_TO_RIGHT.
         If mTY = -1 Then
             btnYMoveTo.Enabled = False
             btnYNeg.Enabled = False
@@ -602,6 +610,11 @@ Err_Handler:
             Label3.BackColor = Color.DimGray
             picFab.Image = My.Resources.RF1400_500_TP21
         Else
+            btnYMoveTo.Enabled = True
+            btnYNeg.Enabled = True
+            btnYPos.Enabled = True
+            lblYPos.Enabled = True
+            Label3.BackColor = Color.Red
             If FEED_LEFT_TO_RIGHT Then
                 picFab.Image = My.Resources.RF1400_500_TP31L
             Else
