@@ -28,8 +28,8 @@ Partial Public Class ctlJogAxis1400
         btnBack.Enabled = True
         btnBevelDrive.Enabled = True
         ' When mFY is -1, the Y jog and move controls are disabled and a separate picture is
-        ' shown. The other branch picks the picture by feed direction but does not re-enable the Y
-        ' controls, so they stay as an earlier click left them.
+        ' shown. The other branch re-enables the Y controls and picks the picture by feed
+        ' direction.
         If mFY = -1 Then
             btnYMoveTo.Enabled = False
             btnYNeg.Enabled = False
@@ -38,6 +38,11 @@ Partial Public Class ctlJogAxis1400
             Label3.BackColor = Color.DimGray
             picFab.Image = My.Resources.RF1400_500_FT21
         Else
+            btnYMoveTo.Enabled = True
+            btnYNeg.Enabled = True
+            btnYPos.Enabled = True
+            lblYPos.Enabled = True
+            Label3.BackColor = Color.Red
             If FEED_LEFT_TO_RIGHT Then
                 picFab.Image = My.Resources.RF1400_500_FT31L
             Else
@@ -83,6 +88,12 @@ ErrHandler:
             btnYPos.Enabled = False
             lblYPos.Enabled = False
             Label3.BackColor = Color.DimGray
+        Else
+            btnYMoveTo.Enabled = True
+            btnYNeg.Enabled = True
+            btnYPos.Enabled = True
+            lblYPos.Enabled = True
+            Label3.BackColor = Color.Red
         End If
         lblFabPosition.Text = "BACK"
         If mBackY = -1 Then
@@ -135,6 +146,11 @@ ErrHandler:
             Label3.BackColor = Color.DimGray
             picFab.Image = My.Resources.RF1400_500_BT21
         Else
+            btnYMoveTo.Enabled = True
+            btnYNeg.Enabled = True
+            btnYPos.Enabled = True
+            lblYPos.Enabled = True
+            Label3.BackColor = Color.Red
             If FEED_LEFT_TO_RIGHT Then
                 picFab.Image = My.Resources.RF1400_500_BT31L
             Else
@@ -317,16 +333,23 @@ ErrHandler:
                 End If
 
             ' The bevel drive move skips CheckMoveTo and is a velocity move at the speed in
-            ' txtBevelRPM. CSng raises an error on empty or non-numeric text, and this sub has no
-            ' error handler.
+            ' txtBevelRPM. CSng raises an error on empty or non-numeric text; that error is shown
+            ' and no move is made.
             Case bevelDriveClicked = True
                 If SystemHalt Then SystemHalt = False
                 frmKeypad.sValue = lblXPos.Text
                 frmKeypad.bPassCode = False
                 frmKeypad.ShowDialog()
                 If frmKeypad.sValue <> lblXPos.Text Then
+                    Dim bevelRPM As Single
+                    Try
+                        bevelRPM = CSng(txtBevelRPM.Text)
+                    Catch ex As Exception
+                        SafelyDisplayError(ex.Message, "")
+                        Exit Sub
+                    End Try
                     lblXPos.Text = frmKeypad.sValue
-                    Yas1.SMVelMove(Val(frmKeypad.sValue), mBevelDrive, CSng(txtBevelRPM.Text), False, False, -1)
+                    Yas1.SMVelMove(Val(frmKeypad.sValue), mBevelDrive, bevelRPM, False, False, -1)
                     ' A stop during a bevel drive move halts all runs, not just this move.
                     If Stop_Button(0) Then
                         Halt_ALL_Runs()
