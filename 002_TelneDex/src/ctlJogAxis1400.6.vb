@@ -168,7 +168,7 @@ modErr:
         Exit Sub
 modErr:
         SafelyDisplayError(Err.Description)
-        txtPusherVelocity.Enabled = True
+        btnPusherVelocity.Enabled = True
         Exit Sub
         Resume
     End Sub
@@ -413,13 +413,14 @@ modErr:
             End If
             'SMMove and check stop condition or halt condition
             Yas1.SMMove(Val(frmKeypad.sValue), mGripper, False)
-            ' A stop or halt returns here with btnGripperMove still disabled and the V clamp left
-            ' as it was.
+            ' A stop or halt returns here with the V clamp left as it was.
             If Stop_Button(0) = True Then
+                btnGripperMove.Enabled = True
                 Exit Sub
             End If
             If SystemHalt Then
                 SystemHalt = False
+                btnGripperMove.Enabled = True
                 Exit Sub
             End If
             'If no Stop and no Halt then turn off Gripper Vclamp
@@ -460,7 +461,7 @@ modErr:
         ' afterwards.
         SystemHalt = False
 
-        ' Every exit after this point except Halt_ALL_Runs resets the cursor to Default.
+        ' Every exit after this point resets the cursor to Default.
         frmMain.Cursor = Cursors.WaitCursor
 
         ' The position timer rests while the gripper homes, as during its own tick.
@@ -475,8 +476,10 @@ modErr:
             Exit Sub
         End If
         'If Halted then exit
-        If Stop_Button(0) Then
+        If SystemHalt Then
             Halt_ALL_Runs()
+            btnHomeGripper.Enabled = True
+            frmMain.Cursor = Cursors.Default
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
@@ -529,7 +532,7 @@ modErr:
 modErr:
 
         SafelyDisplayError(Err.Description)
-        txtGripperVelocity.Enabled = True
+        btnGripperVelocity.Enabled = True
         Exit Sub
         Resume
     End Sub
