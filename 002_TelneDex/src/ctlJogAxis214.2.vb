@@ -107,6 +107,7 @@ Public Class ctlJogAxis214
 
 
         Finally
+            btnPusherMove.Enabled = True
 
         End Try
     End Sub
@@ -147,6 +148,7 @@ Public Class ctlJogAxis214
 
 
         Finally
+            btnStroke2Move.Enabled = True
 
         End Try
     End Sub
@@ -185,6 +187,7 @@ Public Class ctlJogAxis214
 
 
         Finally
+            btnStroke1Move.Enabled = True
 
         End Try
     End Sub
