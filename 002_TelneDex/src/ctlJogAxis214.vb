@@ -107,6 +107,7 @@ IgnoreAll:
             Dim line As Integer = sf.GetFileLineNumber()
             SafelyDisplayError("Line: " & line & " - " & ex.Message, "")
         Finally
+            btnPusherMove.Enabled = True
         End Try
     End Sub
 
@@ -137,6 +138,7 @@ IgnoreAll:
             Dim line As Integer = sf.GetFileLineNumber()
             SafelyDisplayError("Line: " & line & " - " & ex.Message, "")
         Finally
+            btnStroke2Move.Enabled = True
         End Try
     End Sub
 
@@ -167,6 +169,7 @@ IgnoreAll:
             Dim line As Integer = sf.GetFileLineNumber()
             SafelyDisplayError("Line: " & line & " - " & ex.Message, "")
         Finally
+            btnStroke1Move.Enabled = True
         End Try
     End Sub
 
