@@ -9,6 +9,9 @@ Partial Public Class ctlJogAxis9700
     Private Sub tmrJog_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrJog.Tick
         On Error GoTo Err_Renamed
         Dim YasDone As Boolean
+        ' The motor that the last SMJog was sent to, so it can be stopped if another axis is
+        ' pressed before a stop tick.
+        Static JogStartedMotor As Integer = -1
 
         ' A stop press or a system halt clears the jog direction, so the next tick that gets past
         ' the checks sends the stop command to the motor.
@@ -38,11 +41,11 @@ Partial Public Class ctlJogAxis9700
             pos(mStroke) = Yas1.SMPosition(mStroke, False)
         End If
         If bHasDrills Then
-            pos(mTX) = Yas1.SMPosition(mTX, False)
+            If mTX <> -1 Then pos(mTX) = Yas1.SMPosition(mTX, False)
             If mTY <> -1 Then
                 pos(mTY) = Yas1.SMPosition(mTY, False)
             End If
-            pos(mTZ) = Yas1.SMPosition(mTZ, False)
+            If mTZ <> -1 Then pos(mTZ) = Yas1.SMPosition(mTZ, False)
             If mFX <> -1 Then
                 pos(mFX) = Yas1.SMPosition(mFX, False)
             End If
@@ -71,6 +74,7 @@ Partial Public Class ctlJogAxis9700
         If mBevel <> -1 Then
             pos(mBevel) = Yas1.SMPosition(mBevel, False)
             pos(mBevelStroke) = Yas1.SMPosition(mBevelStroke, False)
+            If bevelDriveClicked Then pos(mBevelDrive) = Yas1.SMPosition(mBevelDrive, False)
         End If
 
         If OffloaderSystem And bUseUnloader Then lblGripperPos.Text = Format(pos(mGripper), UoMformat)
@@ -162,9 +166,14 @@ Partial Public Class ctlJogAxis9700
             MotorON = False
             GoTo JogLoop
         End If
-        ' A running jog is not sent again on each tick. Only a change to zero direction sends
-        ' another command.
-        If MotorON Then GoTo JogLoop
+        ' A running jog is not sent again on each tick, except a stroke jog, which re-checks its
+        ' limit. Otherwise only a change to zero direction sends another command. A new axis first
+        ' stops the motor that is still jogging.
+        If MotorON AndAlso JogStartedMotor <> -1 AndAlso JogMotor <> JogStartedMotor Then
+            Yas1.YasTriggerJog(JogStartedMotor, False)
+            MotorON = False
+        End If
+        If MotorON And JogMotor <> mStroke And JogMotor <> mBevelStroke Then GoTo JogLoop
 StartMotor:
         If SystemHalt Then SystemHalt = False
         Select Case JogMotor
@@ -216,6 +225,7 @@ StartMotor:
                     Yas1.SMJog(JogMotor, speed * JogDir, 0)
                 End If
         End Select
+        JogStartedMotor = JogMotor
         MotorON = True
 JogLoop:
         tmrJog.Enabled = True
@@ -252,62 +262,62 @@ PusherHome:
         ' the next action.
         Yas1.SMMove(0.125!, mBZ, False, False, 0, False, False, 0)
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         Yas1.SMMove(0.125!, mTZ, False, False, 0, False, False, 0)
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         Yas1.SMMove(0.125!, mBackX, False, False, 0, False, False, 0)
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         Yas1.SMMoveAxisToHomePosition(mFX, 0.125!)
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         Yas1.SMMove(0.125!, mTX, False, False, 0, False, False, 0)
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         ' With a shared front drill, mBX is not moved to home here.
         If Not bHasSharedFrontDrill Then
             Yas1.SMMoveAxisToHomePosition(mBX, 0)
 
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo HomeDone
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo HomeDone
             End If
         End If
 
         Yas1.SMMove(0.125!, mFZ, False, False, 0, False, False, 0)
 
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         ' The stroke goes to 0.25 only on machines with a miter. The stop check after it still
@@ -316,10 +326,10 @@ PusherHome:
             Yas1.SMMove(0.25!, mStroke, False, False, 0, False, False, 0)
         End If
 
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo HomeDone
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo HomeDone
         End If
 
         'note, no need to home 9700 conveyor
@@ -359,6 +369,7 @@ PusherHome:
             frmMain.Cursor = Cursors.Default
             Exit Sub
         End If
+HomeDone:
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
         Exit Sub
