@@ -273,9 +273,10 @@ L0:
             Me.lblPusherPos.Text = frmKeypad.sValue
 
             Yas1.SMMove(CSng(Val(frmKeypad.sValue)), mPusher, False, False, 0.0F, False, False, 0.0)
-            If Stop_Button(0) Then Exit Sub  'emergency stop
+            If Stop_Button(0) Then Me.btnPusherMove.Enabled = True : Exit Sub  'emergency stop
             If SystemHalt Then
                 SystemHalt = False
+                Me.btnPusherMove.Enabled = True
                 Exit Sub
             End If
         End If
@@ -316,9 +317,10 @@ L0:
             End If
             ' Changed 7/28
             Yas1.SMMove(CSng(Val(frmKeypad.sValue)), mMiter, False, False, 0.0F, False, False, 0.0)
-            If Stop_Button(0) Then Exit Sub  'emergency stop
+            If Stop_Button(0) Then Me.btnAngleMove.Enabled = True : Exit Sub  'emergency stop
             If SystemHalt Then
                 SystemHalt = False
+                Me.btnAngleMove.Enabled = True
                 Exit Sub
             End If
 
@@ -349,26 +351,29 @@ L0:
             ' falls through to the angle move below with the same value.
             If Val(frmKeypad.sValue) = 180 Then
                 If Yas1.MoveBevelGateDown(-1, True) = False Then
+                    Me.btnAngleMoveBevel.Enabled = True
                     Exit Sub
                 End If
                 ' Changed 7/28
                 Yas1.SMMove(180, mBevel, False, False, 0.0F, False, False, 0.0)
-                If Stop_Button(0) Then Exit Sub  'emergency stop
+                If Stop_Button(0) Then Me.btnAngleMoveBevel.Enabled = True : Exit Sub  'emergency stop
                 If SystemHalt Then
                     SystemHalt = False
+                    Me.btnAngleMoveBevel.Enabled = True
                     Exit Sub
                 End If
             ElseIf Val(frmKeypad.sValue) > 155 Then
                 Dim sMessage As String = "INVALID ANGLE ENTERED"
 
                 OPTMSG(sMessage, False)
+                Me.btnAngleMoveBevel.Enabled = True
                 Exit Sub
             End If
 
 
             ' The bevel gate must be down before any bevel angle move. If it fails to lower, the
             ' move is abandoned.
-            If Yas1.MoveBevelGateDown(-1, True) = False Then Exit Sub ' 7-27-2017 2.1.14
+            If Yas1.MoveBevelGateDown(-1, True) = False Then Me.btnAngleMoveBevel.Enabled = True : Exit Sub ' 7-27-2017 2.1.14
             Yas1.SMBevelAngleMove(CSng(Val(frmKeypad.sValue)))
         End If
 
@@ -405,9 +410,10 @@ L0:
 
             Me.lblStrokePos.Text = frmKeypad.sValue
             Yas1.SMMove(CSng(Val(frmKeypad.sValue)), mStroke, False, False, 0.0F, False, False, 0.0)
-            If Stop_Button(0) Then Exit Sub  'emergency stop
+            If Stop_Button(0) Then Me.btnStrokeMove.Enabled = True : Exit Sub  'emergency stop
             If SystemHalt Then
                 SystemHalt = False
+                Me.btnStrokeMove.Enabled = True
                 Exit Sub
             End If
 
@@ -441,11 +447,12 @@ L0:
 
             ' The box already shows the new stroke here, before the gate is lowered and before the
             ' axis moves.
-            If Yas1.MoveBevelGateDown(-1, True) = False Then Exit Sub
+            If Yas1.MoveBevelGateDown(-1, True) = False Then Me.btnStrokeMoveBevel.Enabled = True : Exit Sub
             Yas1.SMMove(CSng(Val(frmKeypad.sValue)), mBevelStroke, False, False, 0.0F, False, False, 0.0)
-            If Stop_Button(0) Then Exit Sub  'emergency stop
+            If Stop_Button(0) Then Me.btnStrokeMoveBevel.Enabled = True : Exit Sub  'emergency stop
             If SystemHalt Then
                 SystemHalt = False
+                Me.btnStrokeMoveBevel.Enabled = True
                 Exit Sub
             End If
         End If
@@ -550,7 +557,8 @@ L0:
         Me.btnBack.Enabled = True
         Me.btnBevelDrive.Enabled = True
         ' With no top Y axis, the Y controls are greyed out and the two-axis picture is shown.
-        ' Otherwise the three-axis picture matches the feed direction.
+        ' Otherwise the Y controls are enabled and the three-axis picture matches the feed
+        ' direction.
         If mTY = -1 Then
             Me.btnYMoveTo.Enabled = False
             Me.btnYNeg.Enabled = False
@@ -560,6 +568,11 @@ L0:
             Me.picFab.Image = My.Resources.RF1400_500_TP21
 
         Else
+            Me.btnYMoveTo.Enabled = True
+            Me.btnYNeg.Enabled = True
+            Me.btnYPos.Enabled = True
+            Me.lblYPos.Enabled = True
+            Me.lblY.BackColor = Color.Red
             If FEED_LEFT_TO_RIGHT = True Then
                 Me.picFab.Image = My.Resources.RF1400_500_TP31L
             Else
@@ -620,7 +633,7 @@ L0:
         Me.btnBack.Enabled = True
         Me.btnBevelDrive.Enabled = True
         ' With no front Y axis, the Y controls are greyed out and the two-axis front picture is
-        ' shown.
+        ' shown; otherwise the Y controls are enabled.
         If mFY = -1 Then
             Me.btnYMoveTo.Enabled = False
             Me.btnYNeg.Enabled = False
@@ -630,6 +643,11 @@ L0:
             Me.picFab.Image = My.Resources.RF1400_500_FT21
 
         Else
+            Me.btnYMoveTo.Enabled = True
+            Me.btnYNeg.Enabled = True
+            Me.btnYPos.Enabled = True
+            Me.lblYPos.Enabled = True
+            Me.lblY.BackColor = Color.Red
             If FEED_LEFT_TO_RIGHT = True Then
                 Me.picFab.Image = My.Resources.RF1400_500_FT31L
             Else
