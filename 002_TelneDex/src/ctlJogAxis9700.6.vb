@@ -34,15 +34,20 @@ Partial Public Class ctlJogAxis9700
         btnBottom.Enabled = True
         btnBack.Enabled = False
 
-        ' When mBackY is -1, the Y jog, move-to and entry controls are disabled. Nothing here
-        ' re-enables them otherwise, so they keep the state left by the previous station unless
-        ' the shared drill block below turns them on.
+        ' When mBackY is -1, the Y jog, move-to and entry controls are disabled; otherwise they
+        ' are enabled.
         If mBackY = -1 Then
             btnYMoveTo.Enabled = False
             btnYNeg.Enabled = False
             btnYPos.Enabled = False
             lblYPos.Enabled = False
             lblY.BackColor = Color.DimGray
+        Else
+            btnYMoveTo.Enabled = True
+            btnYNeg.Enabled = True
+            btnYPos.Enabled = True
+            lblYPos.Enabled = True
+            lblY.BackColor = Color.Red
         End If
 
         lblFabPosition.Text = "BACK"
@@ -123,7 +128,7 @@ Resume
         btnBevelDrive.Enabled = True
 
         ' Here one test on mBY decides both the Y controls and the picture. When mBY is not -1 the
-        ' Y controls are left as they were.
+        ' Y controls are enabled.
         If mBY = -1 Then
             btnYMoveTo.Enabled = False
             btnYNeg.Enabled = False
@@ -132,6 +137,11 @@ Resume
             lblY.BackColor = Color.DimGray
             picFab.Image = My.Resources.RF1400_500_BT21
         Else
+            btnYMoveTo.Enabled = True
+            btnYNeg.Enabled = True
+            btnYPos.Enabled = True
+            lblYPos.Enabled = True
+            lblY.BackColor = Color.Red
             If FEED_LEFT_TO_RIGHT Then
                 picFab.Image = My.Resources.RF1400_500_BT31L
             Else
