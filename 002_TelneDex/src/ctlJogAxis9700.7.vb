@@ -260,6 +260,7 @@ Err:
         Dim o As TextBox = New TextBox
         o.Text = ""
         Dim nMotor As Integer
+        Dim bRetry As Boolean = False
 
         Select Case True
             Case b.Name.ToUpper.Contains("ROLLER1")
@@ -294,14 +295,14 @@ Retry:
         If SystemHalt = True Then
             SystemHalt = False
         End If
-        ' A move is sent only if the keypad value differs from the shown position. The shown text
-        ' is then set to the target, not to a measured position.
-        If frmKeypad.sValue <> o.Text Then
+        ' A move is sent only if the keypad value differs from the shown position, or when retrying
+        ' after a halt. The shown text is then set to the target, not to a measured position.
+        If bRetry OrElse frmKeypad.sValue <> o.Text Then
             o.Text = frmKeypad.sValue
             If nMotor = mRoller1 OrElse _
             nMotor = mRoller2 OrElse _
             nMotor = mRoller3 OrElse _
-                mRoller4 <> 0 Then
+                nMotor = mRoller4 Then
                 Yas1.SMMove(CSng(Val(frmKeypad.sValue)), nMotor, False, False, 50, False, False, 0)
             Else
                 Yas1.SMMove(CSng(Val(frmKeypad.sValue)), nMotor, False, False, 0, False, False, 0)
@@ -317,7 +318,10 @@ Retry:
             Exit Sub
         End If
 
-        If SystemHalt Then GoTo Retry
+        If SystemHalt Then
+            bRetry = True
+            GoTo Retry
+        End If
 
         b.Enabled = True
 
