@@ -143,9 +143,13 @@ ErrorHandler:
 
             ' A stop or halt returns here, before the release check, so the clamp and stopper keep
             ' whatever state they were given above.
-            If Stop_Button(0) = True Then Exit Sub
+            If Stop_Button(0) = True Then
+                btnGripperMove.Enabled = True
+                Exit Sub
+            End If
             If SystemHalt Then
                 SystemHalt = False
+                btnGripperMove.Enabled = True
                 Exit Sub
             End If
             ' The release is decided from the position the axis reports after the move, not from
@@ -186,8 +190,10 @@ ErrorHandler:
             Exit Sub
         End If
 
-        If Stop_Button(0) = True Then
+        If SystemHalt Then
             Halt_ALL_Runs()
+            btnHomeGripper.Enabled = True
+            frmMain.Cursor = Cursors.Default
             Exit Sub
         End If
         If SystemHalt Then
@@ -232,7 +238,7 @@ ErrorHandler:
 ErrorHandler:
         SafelyDisplayError(Err.Description)
 
-        txtGripperVelocity.Enabled = True
+        btnGripperVelocity.Enabled = True
 
     End Sub
 
