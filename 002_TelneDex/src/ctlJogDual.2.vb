@@ -126,10 +126,11 @@ Partial Public Class ctlJogDual
         If bMultiThreading Then
             ' Both homing threads start before either is joined, so the two tracks home together.
             ' A Thread can be started only once.
+            InitializeFabThreads()
             t1.Start(mPusher)
             t2.Start(mPusher2)
-            t1.Join(mPusher)
-            t2.Join(mPusher2)
+            t1.Join()
+            t2.Join()
         Else
             ' Track 2's home call is made only after track 1's call returns.
             Yas1.SMHome(mPusher, False)
@@ -183,8 +184,8 @@ Partial Public Class ctlJogDual
 #Region "MULTI THREADING"
 
     Private Sub InitializeFabThreads()
-        t1 = New Thread(AddressOf Yas1.ManageDropMultiThread)
-        t2 = New Thread(AddressOf YasPusherDLL.ManageDropMultiThread)
+        t1 = New Thread(AddressOf Yas1.SMHome)
+        t2 = New Thread(AddressOf YasPusherDLL.SMHome)
     End Sub
 #End Region
 
