@@ -11,10 +11,10 @@ Public Class ctlKeypad2
     Public bCancel As Boolean = False
     Public bIsOrder As Boolean = False
     ''' <summary>
-    ''' An upper bound of 28 gives 29 slots, one for each entry set in Load. Until Load runs, every
+    ''' An upper bound of 30 gives 31 slots, one for each entry set in Load. Until Load runs, every
     ''' slot is 0.
     ''' </summary>
-    Dim AcceptableKeys(28) As Integer
+    Dim AcceptableKeys(30) As Integer
     Dim bPasscode As Boolean
     Property IsPasscode() As Boolean
         Get
@@ -45,6 +45,7 @@ Public Class ctlKeypad2
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As System.Windows.Forms.Keys) As Boolean
         If sKeypadValue.Length > 1 And keyData = Keys.Return Then
             btnEnter_Click(Nothing, Nothing)
+            Return True
         Else
             ' keyData carries modifier bits, so a key held with Shift or Ctrl does not match the
             ' list. Listed keys move focus to the text box. Other keys, except F21 and Return,
@@ -93,6 +94,8 @@ Public Class ctlKeypad2
         AcceptableKeys(26) = 219
         AcceptableKeys(27) = 220
         AcceptableKeys(28) = 222
+        AcceptableKeys(29) = 48
+        AcceptableKeys(30) = 49
 
     End Sub
 
