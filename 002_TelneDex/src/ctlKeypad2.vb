@@ -18,7 +18,7 @@ Public Class ctlKeypad2
         End Get
         Set(value As Boolean)
             bPasscode = value
-            ' Switching passcode mode off only clears UseSystemPasswordChar; the buttons come back
+            ' Switching passcode mode off clears the password characters; the buttons come back
             ' only through Load.
             If bPasscode Then
                 TextBox1.PasswordChar = "*"c
@@ -29,6 +29,7 @@ Public Class ctlKeypad2
                 btnAdd.Visible = False
                 btnSub.Visible = False
             Else
+                TextBox1.PasswordChar = ChrW(0)
                 TextBox1.UseSystemPasswordChar = False
             End If
         End Set
@@ -264,7 +265,7 @@ Whoa:
         ' and falls to the last branch.
         If sKeypadValue.Length > 1 And keyData = Keys.Enter Then
             btnEnter_Click(Nothing, Nothing)
-            Return False
+            Return True
         ElseIf AcceptableKeys.Contains(keyData) Then
             TextBox1.Focus()
         ElseIf keyData = Keys.F21 Then
@@ -356,10 +357,11 @@ Whoa:
                 ' The part after the first space is taken as the inches fraction.
                 inc = Val(foot) + Val(CALTENIX.FracToDec(sKeypadValue.Substring(sKeypadValue.IndexOf(" ") + 1)))
             Else
-                inc = Val(foot)
+                inc = Val(foot) + Val(sKeypadValue.Substring(sKeypadValue.IndexOf("'") + 1))
             End If
             sKeypadValue = inc.ToString
         End If
+        Dim bDecimalAndFraction As Boolean = sKeypadValue.Contains(".") AndAlso sKeypadValue.Contains("/")
         If sKeypadValue.Contains("/") = True Then
             For x = 0 To sKeypadValue.Length - 1
                 If sKeypadValue(x) = "/" Then
@@ -374,7 +376,8 @@ Whoa:
             sKeypadValue = "0" & sKeypadValue
         End If
         Dim result As Integer
-        ' These warnings check the value after conversion. Yes closes with bEnter set; No returns
+        ' The space warning checks the value after conversion; the decimal and fraction warning
+        ' uses the value from before the fraction was converted. Yes closes with bEnter set; No returns
         ' and leaves the keypad open for editing.
         If sKeypadValue.Contains(" ") = True AndAlso sKeypadValue.Contains("/") = False Then
             result = MsgBox("You have a space with no fraction, are you sure you wish to continue?",
@@ -388,7 +391,7 @@ Whoa:
                 Exit Sub
             End If
         End If
-        If sKeypadValue.Contains(".") = True AndAlso sKeypadValue.Contains("/") = True Then
+        If bDecimalAndFraction Then
             result = MsgBox("You have a decimal and a fraction, are you sure you wish to continue?",
             MsgBoxStyle.YesNo)
             If result = MsgBoxResult.Yes Then
