@@ -30,8 +30,8 @@ Inherits BaseUC
             toggleUseUnloader.Visible = True
             toggleUseUnloader.UseAnimation = False
             SetupToggleSwitches(toggleUseUnloader, False)
-            toggleUseUnloader.UseAnimation = True
             toggleUseUnloader.Checked = True
+            toggleUseUnloader.UseAnimation = True
         End If
 
 
