@@ -106,7 +106,7 @@ Public Class ctlManualCuttingStop
                 If SystemHalt = True Then
                     ' Restores the merchant subtraction before retrying, for the same reason as
                     ' the cut loop below.
-                    MASTER_POSITION(0) = MASTER_POSITION(0) + (sglMerchA + AngleCutAdd(sglCutA, sglPrevA, False) + AngleKerf(sglCutA, 90 + sglMerchA))
+                    If FEED_LEFT_TO_RIGHT = False Then MASTER_POSITION(0) = MASTER_POSITION(0) + (sglMerchA + AngleCutAdd(sglCutA, sglPrevA, False) + AngleKerf(sglCutA, 90 + sglMerchA))
                 Else
                     Exit Do
                 End If
@@ -420,6 +420,7 @@ PROC_ERR:
         For i = 1 To Val(txtRepeat.Text)
 
             Do
+                If SystemHalt = True Then SystemHalt = False
                 MASTER_POSITION(0) = CSng(Val(txtCutLength.Text))
                 ' Targets below the pusher minimum need the jig tool, and every move is then
                 ' offset by Jigtool.
