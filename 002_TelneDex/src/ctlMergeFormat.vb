@@ -43,10 +43,6 @@ Public Class ctlMergeFormat
         Me.cboFileExtension.Items.Clear()
         Me.cboFileExtension.Items.Add(".DAT")
         Me.cboFileExtension.Items.Add(".CSV")
-        ' Setting Text raises cboFileExtension_TextChanged, which loads the saved mapping for this
-        ' extension into the column combos.
-        Me.cboFileExtension.Text = ".DAT"
-
 
         Me.cboDelimiter.Items.Clear()
         Me.cboDelimiter.Items.Add(",")
@@ -54,6 +50,10 @@ Public Class ctlMergeFormat
         Me.cboDelimiter.Items.Add("'")
         Me.cboDelimiter.Items.Add("""")
         Me.cboDelimiter.Text = ","
+
+        ' Setting Text raises cboFileExtension_TextChanged, which loads the saved mapping for this
+        ' extension into the column combos.
+        Me.cboFileExtension.Text = ".DAT"
 
         Call Load_Defaults(False)
 
@@ -84,6 +84,7 @@ ErrHandler:
 
             dr = ds.DT.NewRow
             dr("SkipLine") = NullCheckBool(Me.tsSkipHeaderRow.Checked)
+            dr("DelOldFile") = NullCheckBool(Me.tsDeleteFilesAfterMerge.Checked)
             dr("FileExtension") = NullCheckStr(Me.cboFileExtension.Text)
             dr("F_Delimiter") = NullCheckStr(Me.cboDelimiter.Text)
             ' "N/A" is saved as 0, and the load side reads 0 or null back as "N/A". So 0 means the
@@ -177,6 +178,7 @@ ErrHandler:
             dr = ds.DT.Rows(0)
 
             dr("SkipLine") = NullCheckBool(Me.tsSkipHeaderRow.Checked)
+            dr("DelOldFile") = NullCheckBool(Me.tsDeleteFilesAfterMerge.Checked)
             dr("FileExtension") = NullCheckStr(Me.cboFileExtension.Text)
             dr("F_Delimiter") = NullCheckStr(Me.cboDelimiter.Text)
             If Me.cboPart.Text = "N/A" Then
@@ -323,7 +325,7 @@ ErrHandler:
             Else
                 Me.cboRemarks.Text = dv(0)("F_Remarks")
             End If
-            If dv(0)("F_Batch") = 0 Then
+            If NullCheckNum(dv(0)("F_Batch"), 0) = 0 Then
                 Me.cboBatch.Text = "N/A"
             Else
                 Me.cboBatch.Text = dv(0)("F_Batch")
@@ -456,6 +458,7 @@ ErrHandler:
         Exit Sub
 
 ErrorHandler:
+        frmMain.Cursor = Cursors.Default
         Call SafelyDisplayError(Err.Description, "")
         'Resume
 
