@@ -19,6 +19,7 @@ Public Class ctlMergeFormatNew
 
         Do
             NewProfileName = InputBox("ENTER NEW MERGE PROFILE NAME")
+            If NewProfileName.Trim() = "" Then Exit Sub
             If Not cboMergeProfiles.Items.Contains(NewProfileName) Then Exit Do
             CALTENIX.OPTMSG("THIS PROFILE NAME ALREADY EXISTS, PLEASE CHOOSE A NEW ONE", False)
         Loop
@@ -39,10 +40,13 @@ Public Class ctlMergeFormatNew
     Private Sub btnDeleteProfile_Click(sender As Object, e As EventArgs) Handles btnDeleteProfile.Click
         ' The row is looked up by the combo's selected index, so the combo items must stay in the
         ' same order as the dvMergeProfiles rows.
-        ExecuteSQL("DELETE FROM MergeProfiles WHERE ID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
-        ExecuteSQL("DELETE FROM MergeProfileDetails WHERE MergeProfileID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
-        ' Refresh only after both deletes, since both read the ID from the old view.
-        dvMergeProfiles = GetDataView("SELECT * FROM MergeProfiles", DataDB, "", True)
+        If cboMergeProfiles.SelectedIndex < 0 Then Exit Sub
+        If cboMergeProfiles.SelectedIndex < dvMergeProfiles.Count Then
+            ExecuteSQL("DELETE FROM MergeProfiles WHERE ID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
+            ExecuteSQL("DELETE FROM MergeProfileDetails WHERE MergeProfileID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
+            ' Refresh only after both deletes, since both read the ID from the old view.
+            dvMergeProfiles = GetDataView("SELECT * FROM MergeProfiles", DataDB, "", True)
+        End If
         cboMergeProfiles.Items.Remove(cboMergeProfiles.Text)
         ' With no profiles left, nothing is selected.
         If cboMergeProfiles.Items.Count > 0 Then cboMergeProfiles.SelectedIndex = 0
