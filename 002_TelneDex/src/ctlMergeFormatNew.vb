@@ -203,18 +203,21 @@ errhandler:
 
                 Dim vals As String() = Split(lines(i), cboDelimiter.Text.Trim)
 
-                ' Row 0 of fg1 is the header, so with 4 mapping rows Rows.Count is 5 and lines
-                ' with fewer than 5 fields, such as a trailing empty line, are skipped.
-                If vals.Count < fg1.Rows.Count Then Continue For
+                ' Lines with fewer fields than there are mapping rows (the rows of the view; fg1
+                ' adds its header and add-new rows), such as a trailing empty line, are skipped.
+                If vals.Count < dvMergeProfileDetails.Count Then Continue For
 
                 Dim dr As DataRowView = dvTestMerge.AddNew
+                Dim col As Integer = 0
 
                 For j = 1 To fg1.Rows.Count - 1
 
+                    If NullCheckStr(fg1.Rows(j)("ColumnName")) = "" Then Continue For
+                    col += 1
                     If fg1.Rows(j)("ColumnNumber") Is Nothing Then Continue For
-                    ' Preview columns follow the named grid rows in order, so grid row j fills
-                    ' column j-1. ColumnNumber is 1-based: a value of 3 reads vals(2).
-                    dr(j - 1) = vals(fg1.Rows(j)("ColumnNumber") - 1)
+                    ' Preview columns follow the named grid rows in order, so the nth named grid
+                    ' row fills column n-1. ColumnNumber is 1-based: a value of 3 reads vals(2).
+                    dr(col - 1) = vals(fg1.Rows(j)("ColumnNumber") - 1)
 
                 Next
 
@@ -231,6 +234,7 @@ errhandler:
 
         Exit Sub
 errhandler:
+        My.Forms.frmMain.Cursor = System.Windows.Forms.Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -284,11 +288,13 @@ errhandler:
 
         Dim idx As Integer = -1
         For i = 0 To dvMergeProfileDetails.Count - 1
-            ' Details are matched by ColumnName, not ID: renaming a row in the grid inserts a new
-            ' row and leaves the old one in place. Rows added earlier in this loop are in the
+            ' Details are matched by ColumnName, not ID: a row renamed in the grid is found by
+            ' the name it was loaded with. Rows added earlier in this loop are in the
             ' sorted view too, so two grid rows with the same name end as one row holding the
             ' later values.
-            idx = dcDetails.DT.DefaultView.Find(dvMergeProfileDetails(i)("ColumnName"))
+            Dim findName As Object = dvMergeProfileDetails(i)("ColumnName")
+            If dvMergeProfileDetails(i).Row.HasVersion(DataRowVersion.Original) Then findName = dvMergeProfileDetails(i).Row("ColumnName", DataRowVersion.Original)
+            idx = dcDetails.DT.DefaultView.Find(findName)
 
             If idx = -1 Then
                 Dim dr2 As DataRow = dcDetails.DT.NewRow
@@ -331,6 +337,7 @@ errhandler:
         Dim value As String
         Do
             value = InputBox("ENTER NEW MERGE PROFILE NAME")
+            If value.Trim = "" Then Exit Sub
             ' Contains compares with Equals, so a name differing only in case is accepted.
             If cboMergeProfiles.Items.Contains(value) Then
                 CALTENIX.OPTMSG("THIS PROFILE NAME ALREADY EXISTS, PLEASE CHOOSE A NEW ONE", False)
@@ -352,13 +359,16 @@ errhandler:
     End Sub
 
     Private Sub btnDeleteProfile_Click(sender As Object, e As EventArgs) Handles btnDeleteProfile.Click
+        If cboMergeProfiles.SelectedIndex < 0 Then Exit Sub
+        ' A new profile not saved yet has no row in dvMergeProfiles: only its name is removed.
+        If cboMergeProfiles.SelectedIndex < dvMergeProfiles.Count Then
+            ExecuteSQL("DELETE FROM MergeProfiles WHERE ID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
+            ExecuteSQL("DELETE FROM MergeProfileDetails WHERE MergeProfileID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
 
-        ExecuteSQL("DELETE FROM MergeProfiles WHERE ID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
-        ExecuteSQL("DELETE FROM MergeProfileDetails WHERE MergeProfileID = " & dvMergeProfiles(cboMergeProfiles.SelectedIndex)("ID"), DataDB)
-
-        ' Reloading keeps the row order of dvMergeProfiles in step with the combo items after the
-        ' removal.
-        dvMergeProfiles = GetDataView("SELECT * FROM MergeProfiles", DataDB, "", True)
+            ' Reloading keeps the row order of dvMergeProfiles in step with the combo items after the
+            ' removal.
+            dvMergeProfiles = GetDataView("SELECT * FROM MergeProfiles", DataDB, "", True)
+        End If
         cboMergeProfiles.Items.Remove(cboMergeProfiles.Text)
         If cboMergeProfiles.Items.Count > 0 Then cboMergeProfiles.SelectedIndex = 0
 
