@@ -69,7 +69,7 @@ Partial Public Class ctlPartsLibrary
 
             ' Every caption starts as the uppercased column name, and the assignments below
             ' override it for chosen columns.
-            For i = 1 To fg1.Cols.Count - 1
+            For i = 0 To fg1.Cols.Count - 1
                 .Cols(i).Caption = .Cols(i).Name.ToUpper
             Next
 
