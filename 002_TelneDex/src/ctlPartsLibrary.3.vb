@@ -213,7 +213,7 @@ PROC_ERR:
 
         picDie.Refresh()
         My.Application.DoEvents()
-        My.Computer.FileSystem.DeleteFile(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
+        File.Delete(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
         My.Computer.FileSystem.RenameFile(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & "-copy.jpg", NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
 
         Dim fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
@@ -295,6 +295,7 @@ PROC_ERR:
 
             ' Commas are removed only from the part-name pattern. "1,250" matches PART_NAME on
             ' "1250" but the other columns on "1,250".
+            FilterString = EscapeLikeValue(FilterString)
             s = FilterString.Trim.Replace(",", "")
 
 
@@ -315,8 +316,23 @@ PROC_EXIT:
 
 PROC_ERR:
         SafelyDisplayError(Err.Description, "")
+        Me.fg1.EndUpdate()
         Resume PROC_EXIT
     End Sub
+    Private Function EscapeLikeValue(ByVal Value As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each ch As Char In Value
+            Select Case ch
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(ch).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(ch)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
     Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCopy.Click
         On Error GoTo PROC_ERR
 
