@@ -45,9 +45,10 @@ Public Class ctlRacks
 
 #Region "Grid Events"
     Private Sub fg1_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg1.AfterEdit
-        ' Only the second-to-last grid row is treated as the new row. A blank name sends the
+        ' Only the second-to-last grid row, just typed into the add-new row, is treated as the new
+        ' row, and only while it has no RackID. A blank name sends the
         ' cursor back to it and leaves RackID unassigned.
-        If e.Row = fg1.Rows.Count - 2 Then 'new row
+        If e.Row = fg1.Rows.Count - 2 AndAlso IsDBNull(fg1.Item(e.Row, "RackID")) Then 'new row
             If NullCheckStr(fg1.Rows(e.Row)("RACKNAME")) = "" Then
                 MsgBox("PLEASE ENTER A RACK NAME TO CONTINUE")
                 fg1.Row = fg1.Rows.Count - 2
@@ -76,7 +77,7 @@ Public Class ctlRacks
         DataChanged = True
     End Sub
 
-    Private Sub btnScrollDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.Click
+    Private Sub btnScrollDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollDown
         If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then
             fg1.Select(fg1.Row + 1, 1)
