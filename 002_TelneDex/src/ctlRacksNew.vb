@@ -72,7 +72,7 @@ ErrorHandler:
             Dim g As Guid = Guid.NewGuid
             ' Grid row 0 is the header, so grid row e.Row maps to dvRacks(e.Row - 1); grid row 3
             ' is dvRacks(2).
-            dvRacks(e.Row - 1)("TempID") = g
+            dvRacks(e.Row - 1)("TempID") = g.ToString
             dvRacks(e.Row - 1).EndEdit()
         End If
         If modDbsUtils.NullCheckStr(fgRacks(e.Row, "Capacity")) = "" Then
@@ -196,6 +196,7 @@ ErrorHandler:
         dt1 = New DataCls("SELECT * FROM Racks", modDbsUtils.DataDB, True, True, True)
         AddHandler dt1.DA.RowUpdated, AddressOf modDbsUtils.OnRowUpdated_ID
         dt2 = New DataCls("SELECT * FROM RackDetails", modDbsUtils.DataDB, True, True, True)
+        AddHandler dt2.DA.RowUpdated, AddressOf modDbsUtils.OnRowUpdated_ID
 
         ' DataView.Find needs a sort on the searched column, so both sorts must come before the
         ' loops.
@@ -216,6 +217,8 @@ ErrorHandler:
                 row("Type") = dvRacks(x)("Type")
                 row("Capacity") = dvRacks(x)("Capacity")
                 dt1.AddRow(row)
+                dvRacks(x)("ID") = row("ID")
+                dvRacks(x).EndEdit()
             Else
                 rowview = dt1.DT.DefaultView.Item(index)
                 rowview("Name") = dvRacks(x)("Name")
@@ -253,6 +256,8 @@ ErrorHandler:
                     row2("MinLength") = dvRackDetails(y)("MinLength")
                     row2("MaxLength") = dvRackDetails(y)("MaxLength")
                     dt2.AddRow(row2)
+                    dvRackDetails(y)("ID") = row2("ID")
+                    dvRackDetails(y).EndEdit()
                 Else
                     rowview2 = dt2.DT.DefaultView.Item(index)
                     If row Is Nothing Then
