@@ -81,7 +81,6 @@ Public Class ctlRecut
                     OrderNeedsCreated = False
                 End If
 
-                Cutlist.DT.Rows.Add() 'Add a new orderline
                 ' dtNewCutLists was built from dvRecuts in view order, so the same index picks the
                 ' matching row in both. Filtering either one after the copy would break this.
                 CutListRow = dtNewCutLists.Rows(iCutList)
@@ -115,6 +114,7 @@ Public Class ctlRecut
             End If
         Next
 
+        If OrderNeedsCreated = True Then Exit Sub
         FabData.DT.DefaultView.RowFilter = ""
         ' Cutlist and FabData must both be saved before the UPDATE, which joins on their saved
         ' TempID values.
