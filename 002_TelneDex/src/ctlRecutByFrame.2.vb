@@ -10,17 +10,19 @@ Partial Public Class ctlRecutByFrame
 
     Private Sub fgJobs_AfterEdit(sender As Object, e As RowColEventArgs) Handles fgJobs.AfterEdit
         ' Copies the edited Qty into every checked row under this one, down to grandchildren, by
-        ' counting rows below it.
+        ' walking its child nodes.
         If e.Col = fgJobs.Cols.IndexOf("Qty") Then
             If fgJobs.Rows(e.Row).Node.Children > 0 Then
-                For i = 1 To fgJobs.Rows(e.Row).Node.Children
-                    If fgJobs.GetCellCheck(e.Row + i, 0) = CheckEnum.Checked Then
-                        fgJobs.Item(e.Row + i, "Qty") = fgJobs.Item(e.Row, "Qty")
+                For i = 0 To fgJobs.Rows(e.Row).Node.Children - 1
+                    Dim iChildRow As Integer = fgJobs.Rows(e.Row).Node.Nodes(i).Row.Index
+                    If fgJobs.GetCellCheck(iChildRow, 0) = CheckEnum.Checked Then
+                        fgJobs.Item(iChildRow, "Qty") = fgJobs.Item(e.Row, "Qty")
                     End If
-                    If fgJobs.Rows(e.Row + i).Node.Children > 0 Then
-                        For j = 1 To fgJobs.Rows(e.Row + i).Node.Children
-                            If fgJobs.GetCellCheck(e.Row + i + j, 0) = CheckEnum.Checked Then
-                                fgJobs.Item(e.Row + i + j, "Qty") = fgJobs.Item(e.Row, "Qty")
+                    If fgJobs.Rows(iChildRow).Node.Children > 0 Then
+                        For j = 0 To fgJobs.Rows(iChildRow).Node.Children - 1
+                            Dim iGrandRow As Integer = fgJobs.Rows(iChildRow).Node.Nodes(j).Row.Index
+                            If fgJobs.GetCellCheck(iGrandRow, 0) = CheckEnum.Checked Then
+                                fgJobs.Item(iGrandRow, "Qty") = fgJobs.Item(e.Row, "Qty")
                             End If
                         Next
                     End If
