@@ -114,15 +114,17 @@ errHandler:
         If e.Col = fgJobs.Cols.IndexOf("Qty") Then
             If fgJobs.Rows(e.Row).Node.Children > 0 Then
                 For j As Int32 = 1 To fgJobs.Rows(e.Row).Node.Children
+                    Dim iChild As Int32 = fgJobs.Rows(e.Row).Node.Nodes(j - 1).Row.Index
 
-                    If fgJobs.GetCellCheck(e.Row + j, 0) = CheckEnum.Checked Then
-                        fgJobs.Item(e.Row + j, "Qty") = fgJobs.Item(e.Row, "Qty")
+                    If fgJobs.GetCellCheck(iChild, 0) = CheckEnum.Checked Then
+                        fgJobs.Item(iChild, "Qty") = fgJobs.Item(e.Row, "Qty")
                     End If
 
-                    If fgJobs.Rows(e.Row + j).Node.Children > 0 Then
-                        For k As Int32 = 1 To fgJobs.Rows(e.Row + j).Node.Children
-                            If fgJobs.GetCellCheck(e.Row + j + k, 0) = CheckEnum.Checked Then
-                                fgJobs.Item(e.Row + j + k, "Qty") = fgJobs.Item(e.Row, "Qty")
+                    If fgJobs.Rows(iChild).Node.Children > 0 Then
+                        For k As Int32 = 1 To fgJobs.Rows(iChild).Node.Children
+                            Dim iGrand As Int32 = fgJobs.Rows(iChild).Node.Nodes(k - 1).Row.Index
+                            If fgJobs.GetCellCheck(iGrand, 0) = CheckEnum.Checked Then
+                                fgJobs.Item(iGrand, "Qty") = fgJobs.Item(e.Row, "Qty")
                             End If
                         Next
                     End If
@@ -163,34 +165,36 @@ errHandler:
         If fgJobs.Rows(e.Row).Node.Children > 0 Then
 
             For q As Int32 = 1 To fgJobs.Rows(e.Row).Node.Children
-                fgJobs.SetCellCheck(e.Row + q, 0, z)
-                Dim evt = New RowColEventArgs(e.Row + q, 0)
+                Dim iChild As Int32 = fgJobs.Rows(e.Row).Node.Nodes(q - 1).Row.Index
+                fgJobs.SetCellCheck(iChild, 0, z)
+                Dim evt = New RowColEventArgs(iChild, 0)
                 ' Each descendant runs through this handler itself, so it records its own path
                 ' before this row records its path further down.
                 fgJobs_CellChecked(fgJobs, evt)
 
                 If z = CheckEnum.Checked Then
-                    If fgJobs.Item(e.Row + q, "Qty") = 0 Then
-                        fgJobs.Item(e.Row + q, "Qty") = 1
+                    If fgJobs.Item(iChild, "Qty") = 0 Then
+                        fgJobs.Item(iChild, "Qty") = 1
                     End If
                 Else
-                    fgJobs.Item(e.Row + q, "Qty") = 0
+                    fgJobs.Item(iChild, "Qty") = 0
                 End If
 
-                If fgJobs.Rows(e.Row + q).Node.Children > 0 Then
+                If fgJobs.Rows(iChild).Node.Children > 0 Then
 
 
-                    For r As Int32 = 1 To fgJobs.Rows(e.Row + q).Node.Children
-                        fgJobs.SetCellCheck(e.Row + q + r, 0, z)
-                        Dim evt2 = New RowColEventArgs(e.Row + q + r, 0)
+                    For r As Int32 = 1 To fgJobs.Rows(iChild).Node.Children
+                        Dim iGrand As Int32 = fgJobs.Rows(iChild).Node.Nodes(r - 1).Row.Index
+                        fgJobs.SetCellCheck(iGrand, 0, z)
+                        Dim evt2 = New RowColEventArgs(iGrand, 0)
                         fgJobs_CellChecked(fgJobs, evt2)
 
                         If z = CheckEnum.Checked Then
-                            If fgJobs.Item(e.Row + q + r, "Qty") = 0 Then
-                                fgJobs.Item(e.Row + q + r, "Qty") = 1
+                            If fgJobs.Item(iGrand, "Qty") = 0 Then
+                                fgJobs.Item(iGrand, "Qty") = 1
                             End If
                         Else
-                            fgJobs.Item(e.Row + q + r, "Qty") = 0
+                            fgJobs.Item(iGrand, "Qty") = 0
                         End If
 
 
@@ -232,10 +236,12 @@ errHandler:
                     dvCheckedNodes.Delete(y)
                 End If
 
-                drv = dvCheckedNodes.AddNew
-                drv("Path") = sFullpath
-                drv("Qty") = fgJobs.Item(e.Row, "Qty")
-                drv.EndEdit()
+                If fgJobs.Rows(e.Row).Node.Children = 0 Then
+                    drv = dvCheckedNodes.AddNew
+                    drv("Path") = sFullpath
+                    drv("Qty") = fgJobs.Item(e.Row, "Qty")
+                    drv.EndEdit()
+                End If
 
                 If aCheckedNodes.Contains(sLevel2Path) Then aCheckedNodes.Remove(sLevel2Path)
                 If Not aCheckedNodes.Contains(sFullpath) Then aCheckedNodes.Add(sFullpath)
