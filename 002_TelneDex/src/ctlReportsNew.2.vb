@@ -4,12 +4,14 @@ Imports C1.Win.C1FlexGrid
 Public Class ctlReportsNew
     Dim dvFabLog As DataView
     Dim dvTotals As DataView
+    Dim dvExport As DataView
     Dim bAnyDate As Boolean = True
     Dim tExportReport As Thread
     Dim bExporting As Boolean
     Dim FileName As String
     Dim sWhere As String = ""
     Dim bShowIncomplete As Boolean
+    Dim bSettingDates As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -35,7 +37,7 @@ Public Class ctlReportsNew
         ' disable the export button.
         bExporting = True
 
-        CreateFabLog(dvFabLog, "", FabLogLocation, True, FabLogLocation & "\" & FileName & ".xlsx")
+        CreateFabLog(dvExport, "", FabLogLocation, True, FabLogLocation & "\" & FileName & ".xlsx")
 
         bExporting = False
 
@@ -43,6 +45,7 @@ Public Class ctlReportsNew
 
     Private Sub cboDates_TextChanged(sender As Object, e As EventArgs) Handles cboDates.TextChanged
 
+        bSettingDates = True
         If cboDates.Text = "This Year" Then
             dtFromDate.Text = "1/1/" & Now.Year.ToString
             bAnyDate = False
@@ -57,7 +60,7 @@ Public Class ctlReportsNew
         ElseIf cboDates.Text = "This Week" Then
             Dim today = Date.Today
             ' This gives the distance back to Monday. On a Wednesday (3), it is 2 days.
-            Dim Diff As Integer = today.DayOfWeek - 1
+            Dim Diff As Integer = (today.DayOfWeek + 6) Mod 7
             Dim Monday = today.AddDays(-Diff)
             dtFromDate.Text = Monday
             bAnyDate = False
@@ -90,16 +93,19 @@ Public Class ctlReportsNew
         If cboDates.Text <> "Yesterday" Then
             dtToDate.Text = Now
         End If
+        bSettingDates = False
 
     End Sub
 
     Private Sub dtFromDate_TextChanged(sender As Object, e As EventArgs) Handles dtFromDate.TextChanged
-        ' Any change to this picker sets the span to Custom, including a change made by
+        ' Any change to this picker sets the span to Custom, except a change made by
         ' cboDates_TextChanged.
+        If bSettingDates Then Exit Sub
         cboDates.Text = "Custom"
     End Sub
 
     Private Sub dtToDate_TextChanged(sender As Object, e As EventArgs) Handles dtToDate.TextChanged
+        If bSettingDates Then Exit Sub
         cboDates.Text = "Custom"
     End Sub
 
@@ -109,39 +115,44 @@ Public Class ctlReportsNew
         ' click.
         Enabled = False
         frmMain.Cursor = Cursors.WaitCursor
+        Try
 
-        ' The typed location is stored as the default before exporting, with no confirmation
-        ' prompt.
-        FabLogLocation = NullCheckStr(txtExportLocation.Text)
-        Update_defaults()
+            ' The typed location is stored as the default before exporting, with no confirmation
+            ' prompt.
+            FabLogLocation = NullCheckStr(txtExportLocation.Text)
+            Update_defaults()
 
-        ' ExportReport reads the shared FileName field. Waiting for the previous totals thread
-        ' keeps it from picking up the new name before it has finished.
-        If Not tExportReport Is Nothing Then
-            tExportReport.Join()
-        End If
+            ' ExportReport reads the shared FileName field. Waiting for the previous totals thread
+            ' keeps it from picking up the new name before it has finished.
+            If Not tExportReport Is Nothing Then
+                tExportReport.Join()
+            End If
 
-        FileName = ""
-        FileName = Now.ToString
+            FileName = ""
+            FileName = Now.ToString
 
-        FileName = FileName.Replace("/", "-")
-        ' Windows file names cannot contain ":", so it is swapped for a look-alike colon
-        ' character. A time of 2:07:09 becomes 2꞉07꞉09, and "/" in the date part becomes "-".
-        FileName = FileName.Replace(":", "꞉")
+            FileName = FileName.Replace("/", "-")
+            ' Windows file names cannot contain ":", so it is swapped for a look-alike colon
+            ' character. A time of 2:07:09 becomes 2꞉07꞉09, and "/" in the date part becomes "-".
+            FileName = FileName.Replace(":", "꞉")
 
-        ' The grid is saved first. The totals thread is then given the same folder and file path.
-        fg1.SaveExcel(FabLogLocation & "\" & FileName & ".xlsx", FileFlags.IncludeFixedCells)
-        If Not chkRawOnly.Checked Then
-            InitializeExportReport()
-            tExportReport.Name = "Totals"
-            ' As a background thread it will not keep the process alive if the app closes
-            ' mid-export.
-            tExportReport.IsBackground = True
-            tExportReport.Start()
-        End If
+            ' The grid is saved first. The totals thread is then given the same folder and file path.
+            fg1.SaveExcel(FabLogLocation & "\" & FileName & ".xlsx", FileFlags.IncludeFixedCells)
+            If Not chkRawOnly.Checked Then
+                InitializeExportReport()
+                tExportReport.Name = "Totals"
+                ' As a background thread it will not keep the process alive if the app closes
+                ' mid-export.
+                tExportReport.IsBackground = True
+                ' The worker reads its own copy of the visible rows, taken here on the UI thread.
+                dvExport = New DataView(dvFabLog.ToTable())
+                tExportReport.Start()
+            End If
 
-        frmMain.Cursor = Cursors.Default
-        Enabled = True
+        Finally
+            frmMain.Cursor = Cursors.Default
+            Enabled = True
+        End Try
 
     End Sub
 
@@ -259,6 +270,8 @@ Public Class ctlReportsNew
         If fbd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtExportLocation.Text = fbd.SelectedPath
         End If
+        fbd.Dispose()
+        saveFileDialog1.Dispose()
     End Sub
 
     Private Sub lvTypes_ItemChecked(sender As Object, e As ItemCheckedEventArgs) Handles lvTypes.ItemChecked
