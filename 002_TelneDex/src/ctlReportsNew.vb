@@ -12,6 +12,7 @@ Public Class ctlReportsNew
 
     Dim dvFabLog As DataView
     Dim dvTotals As DataView
+    Dim dvExport As DataView
     Dim bAnyDate As Boolean = True
     Dim tExportReport As Threading.Thread
     Dim bExporting As Boolean
@@ -27,6 +28,7 @@ Public Class ctlReportsNew
     ''' </summary>
     Dim sWhere As String = ""
     Dim bShowIncomplete As Boolean
+    Dim bSettingDates As Boolean
 
     Private Sub frmFabLog_Load(sender As Object, e As EventArgs) Handles Me.Load
         CurctlReports = Me
@@ -375,7 +377,7 @@ L0:
         ' export button until it is cleared.
         bExporting = True
 
-        CreateFabLog(dvFabLog, "", FabLogLocation, True, FabLogLocation & "\" & FileName & ".xlsx")
+        CreateFabLog(dvExport, "", FabLogLocation, True, FabLogLocation & "\" & FileName & ".xlsx")
 
         bExporting = False
     End Sub
@@ -540,6 +542,7 @@ L0:
 
         Dim iCurrentMonth As Integer
         Dim iCurrentYear As Integer
+        bSettingDates = True
         If cboDates.Text = "This Year" Then
             iCurrentYear = Now.Year
             dtFromDate.Value = "1/1/" & iCurrentYear.ToString
@@ -559,7 +562,7 @@ L0:
             dTo = Date.Today
             ' Counts back to Monday. On a Wednesday DayOfWeek is 3, so iDay is 2 and the range
             ' starts two days earlier.
-            Dim iDay As Integer = dTo.DayOfWeek - 1
+            Dim iDay As Integer = (dTo.DayOfWeek + 6) Mod 7
             dFrom = dTo.AddDays(0 - iDay)
             dtFromDate.Value = dFrom
             bAnyDate = False
@@ -590,17 +593,21 @@ L0:
         If cboDates.Text <> "Yesterday" Then
             dtToDate.Value = Now
         End If
+        bSettingDates = False
 
     End Sub
 
     ''' <summary>
-    ''' Any manual date change marks the span as Custom.
+    ''' Any manual date change marks the span as Custom; a change made by cboDates_TextChanged
+    ''' does not.
     ''' </summary>
     Private Sub dtFromDate_TextChanged(sender As Object, e As EventArgs) Handles dtFromDate.TextChanged
+        If bSettingDates Then Exit Sub
         cboDates.Text = "Custom"
     End Sub
 
     Private Sub dtToDate_TextChanged(sender As Object, e As EventArgs) Handles dtToDate.TextChanged
+        If bSettingDates Then Exit Sub
         cboDates.Text = "Custom"
     End Sub
 
@@ -609,36 +616,41 @@ L0:
         ' grid while it is written.
         Me.Enabled = False
         My.Forms.frmMain.Cursor = Cursors.WaitCursor
+        Try
 
-        FabLogLocation = NullCheckStr(txtExportLocation.Text)
-        Update_defaults()
+            FabLogLocation = NullCheckStr(txtExportLocation.Text)
+            Update_defaults()
 
-        ' Waits for the previous totals export to finish before FileName is overwritten, because
-        ' that thread still reads it to build its path.
-        If tExportReport Is Nothing = False Then tExportReport.Join()
+            ' Waits for the previous totals export to finish before FileName is overwritten, because
+            ' that thread still reads it to build its path.
+            If tExportReport Is Nothing = False Then tExportReport.Join()
 
-        FileName = ""
-        FileName = Now.ToString
-        ' Windows file names cannot contain "/" or ":", so the current time's separators are
-        ' swapped for "-" and a colon-like character that is allowed.
-        FileName = FileName.Replace("/", "-")
-        FileName = FileName.Replace(":", "꞉")
+            FileName = ""
+            FileName = Now.ToString
+            ' Windows file names cannot contain "/" or ":", so the current time's separators are
+            ' swapped for "-" and a colon-like character that is allowed.
+            FileName = FileName.Replace("/", "-")
+            FileName = FileName.Replace(":", "꞉")
 
-        ' The raw grid is saved synchronously under the same path that ExportReport later passes
-        ' to CreateFabLog. With "Raw Data Only" checked this is the only file written.
-        Call fg1.SaveExcel(FabLogLocation & "\" & FileName & ".xlsx", FileFlags.IncludeFixedCells)
+            ' The raw grid is saved synchronously under the same path that ExportReport later passes
+            ' to CreateFabLog. With "Raw Data Only" checked this is the only file written.
+            Call fg1.SaveExcel(FabLogLocation & "\" & FileName & ".xlsx", FileFlags.IncludeFixedCells)
 
-        If chkRawOnly.Checked = False Then
-            InitializeExportReport()
-            tExportReport.Name = "Totals"
-            ' A background thread does not keep the process alive, so exiting the program does not
-            ' wait for this export.
-            tExportReport.IsBackground = True
-            tExportReport.Start()
-        End If
+            If chkRawOnly.Checked = False Then
+                InitializeExportReport()
+                tExportReport.Name = "Totals"
+                ' A background thread does not keep the process alive, so exiting the program does not
+                ' wait for this export.
+                tExportReport.IsBackground = True
+                ' The worker reads its own copy of the visible rows, taken here on the UI thread.
+                dvExport = New DataView(dvFabLog.ToTable())
+                tExportReport.Start()
+            End If
 
-        My.Forms.frmMain.Cursor = Cursors.Default
-        Me.Enabled = True
+        Finally
+            My.Forms.frmMain.Cursor = Cursors.Default
+            Me.Enabled = True
+        End Try
 
     End Sub
 
@@ -756,6 +768,8 @@ L0:
             Update_defaults()
 
         End If
+        fbd.Dispose()
+        sfd.Dispose()
     End Sub
 
 
@@ -862,8 +876,9 @@ L0:
         fg1.BeginUpdate()
         Dim bTemp As Boolean
 
-        ' Commas are removed, so a typed number with thousands separators still matches.
-        Dim sFilter As String = FilterString.Trim.Replace(",", "")
+        ' Commas are removed, so a typed number with thousands separators still matches, and
+        ' single quotes doubled for the RowFilter literal.
+        Dim sFilter As String = FilterString.Trim.Replace(",", "").Replace("'", "''")
 
         If IsNumeric(FilterString) Then
             sFilter = FilterString.Replace(",", "")
@@ -881,6 +896,7 @@ L0:
         Exit Sub
 L2:
         SafelyDisplayError(Err.Description, "")
+        fg1.EndUpdate()
         Exit Sub
         Resume Next
         Resume
