@@ -1,6 +1,8 @@
 Partial Public Class ctlRobotCalibration
     Inherits BaseUC
 
+    Private mbRobotPositionReached As Boolean
+
     ''' <summary>
     ''' Writes the panel values into the existing RobotSlidePositions rows for this machine.
     ''' First-panel boxes go to TOPBACK rows and second-panel boxes go to BOTTOMFRONT rows. Rows are
@@ -124,6 +126,7 @@ Partial Public Class ctlRobotCalibration
         Cursor = Cursors.Default
         Exit Sub
 Err_Handler:
+        If dcTopBackLoad IsNot Nothing Then dcTopBackLoad.Dispose()
         Enabled = True
         Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
@@ -201,10 +204,12 @@ Err_Handler:
             End If
         Next
 
+        dcCalOffset.Dispose()
         Enabled = True
         Cursor = Cursors.Default
         Exit Sub
 Err_Handler:
+        If dcCalOffset IsNot Nothing Then dcCalOffset.Dispose()
         Enabled = True
         Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
@@ -217,6 +222,7 @@ Err_Handler:
     ''' </summary>
     Private Sub CheckRobotPosition()
         On Error GoTo Err_Handler
+        mbRobotPositionReached = False
 
         Dim iRobotCurrentPosition As Object
         iRobotCurrentPosition = Yas1.Read_robot_position(True)
@@ -232,6 +238,7 @@ Err_Handler:
             Yas1.Read_Robot_Last_Valid_Position()
             If Stop_Button(0) Or SystemHalt Then Exit Sub
         End If
+        mbRobotPositionReached = True
         Exit Sub
 
 Err_Handler:
@@ -245,8 +252,13 @@ Err_Handler:
         Cursor = Cursors.WaitCursor
         Enabled = False
         ' CheckRobotPosition reports its own errors and exits early on a stop, returning normally
-        ' in both cases, so HomeCarousel runs after it every time.
+        ' in both cases, so HomeCarousel runs only when the robot reached position 43.
         CheckRobotPosition()
+        If Not mbRobotPositionReached Then
+            Enabled = True
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         HomeCarousel()
         Enabled = True
         Cursor = Cursors.Default
