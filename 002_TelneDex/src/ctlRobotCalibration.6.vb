@@ -100,6 +100,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -115,6 +117,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -131,6 +135,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -146,6 +152,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -162,6 +170,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -177,6 +187,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -192,6 +204,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -207,6 +221,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -314,6 +330,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -329,6 +347,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -344,6 +364,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -359,6 +381,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -374,6 +398,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -389,6 +415,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -404,6 +432,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -419,6 +449,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -434,6 +466,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -449,6 +483,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -466,6 +502,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -481,6 +519,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -496,6 +536,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -511,6 +553,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -526,6 +570,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -541,6 +587,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -558,6 +606,8 @@ ErrorHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
