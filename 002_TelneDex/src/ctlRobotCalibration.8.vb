@@ -118,8 +118,8 @@ ErrHandler:
                 OPTMSG(tmpMsg, False)
             Else
                 If (Gripper_C1_Name <> "EMPTY") Then
-                    ' Here C2 has no row, so Blue shows only the blank cross state and no name.
-                    tmpMsg = "Load the Following Tools Back In: " & vbCrLf & " Gripper Red: " & Gripper_C1_Name & "," & Gripper_C1_CrossState & " " & vbCrLf & "Gripper Blue: " & Gripper_C2_CrossState & ""
+                    ' Here C2 has no row, so Blue shows "EMPTY" with no cross state.
+                    tmpMsg = "Load the Following Tools Back In: " & vbCrLf & " Gripper Red: " & Gripper_C1_Name & "," & Gripper_C1_CrossState & " " & vbCrLf & "Gripper Blue: " & Gripper_C2_Name & ""
                     OPTMSG(tmpMsg, False)
                 Else
                     'Both Tools are empty!!!!
