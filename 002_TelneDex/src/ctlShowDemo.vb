@@ -1,6 +1,7 @@
 Public Class ctlShowDemo
 
     Private bCancelDemo As Boolean
+    Private bMoveStopped As Boolean
 
     Private Sub ctlShowDemo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Enabled = True
@@ -63,7 +64,13 @@ Public Class ctlShowDemo
                 Exit Sub
             End If
 
+            bCancelDemo = True
             Call ParkSlidesForRobot()
+            If bCancelDemo = True Then
+                Me.Enabled = True
+                frmMain.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             bOK = Yas1.YasControlSigma7.xWriteRobotAccel(100)
             bOK = Yas1.YasControlSigma7.xWriteRobotSpeed(CType(Robot_Speed, Single))
@@ -204,6 +211,7 @@ ErrorHandler:
             Exit Sub
         End If
 
+        bCancelDemo = False
     End Sub
 
     Private Sub ParkUnpark(ByVal vii_Location1 As Integer, ByVal vii_Location2 As Integer, ByVal vii_Location3 As Integer, ByVal vii_Location4 As Integer)
@@ -229,10 +237,13 @@ ErrorHandler:
         End If
 
         Call MoveToNextPosition(vii_Location1)
+        If bMoveStopped = True Then Exit Sub
 
         Call MoveToNextPosition(vii_Location2)
+        If bMoveStopped = True Then Exit Sub
 
         Call MoveToNextPosition(vii_Location3)
+        If bMoveStopped = True Then Exit Sub
 
         Call MoveToNextPosition(vii_Location4)
 
@@ -274,6 +285,8 @@ ErrorHandler:
         Const FLT_Wait_Value As Single = 0.05
         Const FLT_Wait_Value2 As Single = 0.15
 
+        bMoveStopped = False
+
         ' The trigger is dropped before the new location is selected and raised only after the
         ' wait, so each move gets its own False-to-True change of the trigger.
         Yas1.YasControlSigma7.xWriteRobotMoveToPosition(False, False)
@@ -287,6 +300,7 @@ ErrorHandler:
 
         ' Mask 2 only; the trigger is cleared below only once that bit is no longer reported.
         If WaitForRobotToContinue(2) = False Then
+            bMoveStopped = True
             MessageBox.Show("WaitForRobotToContinue ended on e-stop")
             Exit Sub
         End If
