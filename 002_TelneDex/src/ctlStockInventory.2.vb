@@ -126,6 +126,7 @@ Partial Public Class ctlStockInventory
         Dim ColCount As Integer
         Dim delimitedFile As String() = {","}
 
+        Try
         While Not textFieldParser.EndOfData
 
             'Loop thru each line of text file.
@@ -160,9 +161,9 @@ Partial Public Class ctlStockInventory
 
                     'populate data into Table
                     TempDataRow = fileTable.NewRow()
-                    ' The column count is fixed by the first line, so every later line needs at
-                    ' least that many fields. Only MalformedLineException is caught and skipped.
-                    For lngCount = 0 To ColCount
+                    ' The column count is fixed by the first line; a later line with fewer fields
+                    ' leaves its remaining columns empty. Only MalformedLineException is caught and skipped.
+                    For lngCount = 0 To Math.Min(ColCount, currentRow.GetUpperBound(0))
                         TempDataRow("Column" & lngCount) = currentRow(lngCount).ToString
                     Next
                     fileTable.Rows.Add(TempDataRow)
@@ -173,11 +174,13 @@ Partial Public Class ctlStockInventory
         End While
 
 
+        Finally
         textFieldParser.Dispose()
+        End Try
 
         ' Starts at 1 so the first line of the file is treated as column headers and skipped.
         ' Fields map by position: rack, bin, part, length, finish, quantity.
-        For i = 1 To fileTable.Rows.Count - 1
+        For i = 1 To If(fileTable Is Nothing, 0, fileTable.Rows.Count) - 1
 
             TempDataRow = dcStock.DT.NewRow
             TempDataRow("RackName") = fileTable.Rows(i).Item(0)
