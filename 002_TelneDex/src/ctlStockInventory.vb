@@ -168,6 +168,13 @@ ErrorHandler:
 
     End Sub
 
+    Private Function GridRowOf(ByVal dr As DataRow) As Integer
+        For i As Integer = 0 To dcStock.DT.DefaultView.Count - 1
+            If dcStock.DT.DefaultView(i).Row Is dr Then Return i + fg1.Rows.Fixed
+        Next
+        Return -1
+    End Function
+
     Private Sub GoToPart(ByVal PartName As String)
         On Error Resume Next
 
@@ -385,6 +392,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        fg1.EndUpdate()
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume Next
@@ -411,8 +419,8 @@ ErrorHandler:
 
         dcStock.DT.Rows.Add(row)
 
-        ' The new row lands just above the add-new row at the bottom.
-        fg1.Row = fg1.Rows.Count - 2
+        ' The new row is selected at its place in the bound view, which follows any sort.
+        fg1.Row = GridRowOf(row)
         bChanged = True
         btnCopy.Enabled = True
         Exit Sub
@@ -465,8 +473,9 @@ ErrorHandler:
         End If
 
 
-        Dim MyReader As Microsoft.VisualBasic.FileIO.TextFieldParser
+        Dim MyReader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing
 
+        Try
         MyReader = New Microsoft.VisualBasic.FileIO.TextFieldParser(filename)
         MyReader.TextFieldType = FieldType.Delimited
         MyReader.SetDelimiters(",")
@@ -549,7 +558,13 @@ ErrorHandler:
         bChanged = True
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
-
+        Catch ex As Exception
+            SafelyDisplayError(ex.Message, "")
+        Finally
+            If MyReader IsNot Nothing Then MyReader.Dispose()
+            Me.Enabled = True
+            frmMain.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
@@ -589,6 +604,8 @@ ErrorHandler:
 
         Dim keys As System.Data.DataRowView()
         Dim bDup As Boolean = False
+        Dim drEdited As DataRow
+        Dim iRow As Integer = e.Row
 
         ' Counts rows in the table that match the edited row on all five fields: rack, bin, part,
         ' length and finish. Quotes are doubled for the filter expression, and a null bin or
@@ -624,19 +641,20 @@ ErrorHandler:
             ' FindRows needs the view sorted on the key it searches. The grid is bound to this
             ' same view, so the grid order changes too. The sort is set back to PKey afterwards,
             ' not to whatever sort was active before.
+            drEdited = dcStock.DT.DefaultView(e.Row - fg1.Rows.Fixed).Row
             dcStock.DT.DefaultView.Sort = "PARTNAME"
-            keys = dcStock.DT.DefaultView.FindRows(fg1.Item(e.Row, "PARTNAME"))
+            keys = dcStock.DT.DefaultView.FindRows(drEdited("PARTNAME"))
 
             Dim i As Integer
 
-            For i = 1 To keys.Count - 1
+            For i = 0 To keys.Count - 1
 
-                If i = e.Row Then Continue For
-                If NullCheckStr(keys(i)("RACKNAME")) = NullCheckStr(fg1.Item(e.Row, "RACKNAME")) And
-                    NullCheckStr(keys(i)("BINNO")) = NullCheckStr(fg1.Item(e.Row, "BINNO")) And
-                    NullCheckStr(keys(i)("PARTNAME")).Trim.ToUpper = NullCheckStr(fg1.Item(e.Row, "PARTNAME")).Trim.ToUpper And
-                    NullCheckSingle(keys(i)("LENGTH"), 0) = NullCheckSingle(fg1.Item(e.Row, "LENGTH"), 0) And
-                    NullCheckStr(keys(i)("FINISH")) = NullCheckStr(fg1.Item(e.Row, "FINISH")) Then
+                If keys(i).Row Is drEdited Then Continue For
+                If NullCheckStr(keys(i)("RACKNAME")) = NullCheckStr(drEdited("RACKNAME")) And
+                    NullCheckStr(keys(i)("BINNO")) = NullCheckStr(drEdited("BINNO")) And
+                    NullCheckStr(keys(i)("PARTNAME")).Trim.ToUpper = NullCheckStr(drEdited("PARTNAME")).Trim.ToUpper And
+                    NullCheckSingle(keys(i)("LENGTH"), 0) = NullCheckSingle(drEdited("LENGTH"), 0) And
+                    NullCheckStr(keys(i)("FINISH")) = NullCheckStr(drEdited("FINISH")) Then
 
                     ' Merging a duplicate adds one to the matching row's QTY and removes the
                     ' edited grid row. Part names are compared trimmed and upper-cased; the other
@@ -645,7 +663,7 @@ ErrorHandler:
                     keys(i)("QTY") = NullCheckLong(keys(i)("QTY")) + 1
 
                     keys(i).EndEdit()
-                    fg1.Rows.Remove(e.Row)
+                    fg1.Rows.Remove(GridRowOf(drEdited))
                     fg1.Refresh()
                     fg1.FinishEditing()
                     Exit For
@@ -653,6 +671,11 @@ ErrorHandler:
             Next
 
             dcStock.DT.DefaultView.Sort = "PKey"
+            iRow = GridRowOf(drEdited)
+            If iRow = -1 Then
+                bChanged = True
+                Exit Sub
+            End If
         End If
 
         Dim sc As C1.Win.C1FlexGrid.CellStyle = fg1.Styles.Add("Yellow")
@@ -660,15 +683,15 @@ ErrorHandler:
 
         ' Rows not yet saved have no PKey. Each edit on one gets the next temporary key, counting
         ' down from -1 (-1, -2, ...), so the edit lists still hold a distinct key for it.
-        If IsDBNull(fg1.Item(e.Row, "PKEY")) Then
+        If IsDBNull(fg1.Item(iRow, "PKEY")) Then
             PKeyEdited.Add(tempPKey)
             tempPKey += -1
         Else
-            PKeyEdited.Add(NullCheckLong(fg1.Item(e.Row, "PKEY")))
+            PKeyEdited.Add(NullCheckLong(fg1.Item(iRow, "PKEY")))
         End If
         ColumnEdited.Add(e.Col)
 
-        fg1.SetCellStyle(e.Row, e.Col, sc)
+        fg1.SetCellStyle(iRow, e.Col, sc)
 
         My.Application.DoEvents()
         bChanged = True
@@ -794,6 +817,8 @@ ErrorHandler:
             PartToAdd = ""
             PartToAddFinish = ""
             PartToAddBatch = ""
+            PKeyEdited.Clear()
+            ColumnEdited.Clear()
 
             ' The navigation stack is rebuilt so Back from the next screen walks through the
             ' fabrication screens. MainMenu sits at the bottom and Fab3SelectPart on top.
@@ -979,6 +1004,7 @@ ErrorHandler:
         sJobPartName = ""
         sJobFinish = ""
         CheckIfDataChanged()
+        If bChanged Then Exit Sub
         ShowScreen(30, True, False, True)
 
     End Sub
@@ -1011,7 +1037,7 @@ ErrorHandler:
             End If
 
         End If
-        bChanged = False
+        If Not bFixValues Then bChanged = False
         Exit Sub
 
 ErrorHandler:
@@ -1024,9 +1050,13 @@ ErrorHandler:
     Private Sub cboRackNames_TextChanged(sender As Object, e As EventArgs) Handles cboRackNames.TextChanged
         If bLoading Then Exit Sub
         If cboRackNames.Text <> "All" Then
-            ' The rack and search text are joined with a space and matched as one substring. Rack
-            ' "R1" with an empty search is trimmed to "R1".
-            FilterTool(cboRackNames.Text & " " & txtFilter.Text)
+            ' The search text is applied first, then rows are limited to the chosen rack.
+            FilterTool(txtFilter.Text)
+            If dcStock.DT.DefaultView.RowFilter = "" Then
+                dcStock.DT.DefaultView.RowFilter = "RACKNAME = '" & cboRackNames.Text.Replace("'", "''") & "'"
+            Else
+                dcStock.DT.DefaultView.RowFilter = "(" & dcStock.DT.DefaultView.RowFilter & ") AND RACKNAME = '" & cboRackNames.Text.Replace("'", "''") & "'"
+            End If
         Else
             FilterTool(txtFilter.Text)
         End If
