@@ -68,6 +68,7 @@ Public Class ctlSystemSettingsDoor
         txtPreDrillOffset.Text = PreDrillOffset
         txtFirstPassDeduction.Text = FirstPassDeduction
         txtMeasureVelocity.Text = MeasureVelocity
+        txtMeasureTolerance.Text = dMeasureTolerance
         txtBackupVelocity.Text = dBackupVelocity
         txtAccountNumber.Text = PursuitAccountNumber
         txtDustFabTime.Text = dDustFabTime
@@ -117,8 +118,9 @@ Err_Handler:
         Backup = NullCheckSingle(txtBackupDistance.Text, 3)
         PreDrillOffset = NullCheckSingle(txtPreDrillOffset.Text, 3)
         FirstPassDeduction = NullCheckSingle(txtFirstPassDeduction.Text, 3)
+        MeasureVelocity = NullCheckSingle(txtMeasureVelocity.Text, 3)
         dBackupVelocity = NullCheckSingle(txtBackupVelocity.Text, 3)
-        PursuitAccountNumber = CInt(NullCheckSingle(txtAccountNumber.Text, 0))
+        PursuitAccountNumber = CInt(Val(txtAccountNumber.Text))
         dDustFabTime = NullCheckSingle(txtDustFabTime.Text, 3)
         dPreRollerClampOffset = NullCheckSingle(txtPreClampOffset.Text, 3)
         RecessedDrillLength = NullCheckSingle(txtRecessedDrillLength.Text, 0)
