@@ -210,9 +210,8 @@ ErrHand:
 
         End If
 
-        ' Every edit that passes the name checks gets a fresh DrillID from GetNextID, on existing
-        ' rows as well as new ones.
-        fg1(e.Row, "DrillID") = GetNextID()
+        ' A row that has no DrillID yet gets one from GetNextID; an existing tool keeps its own.
+        If NullCheckLong(fg1(e.Row, "DrillID")) = 0 Then fg1(e.Row, "DrillID") = GetNextID()
 
         ' This uses the current row rather than e.Row. ResourceManager.GetObject returns Nothing
         ' for an unknown name, which clears the picture.
@@ -238,8 +237,7 @@ ErrHand:
 
     Private Sub fg1_BeforeAddRow(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fg1.BeforeAddRow
 
-        ' Rows added through the grid get an ID before any edit. AfterEdit assigns another one
-        ' later.
+        ' Rows added through the grid get an ID before any edit, which AfterEdit keeps.
         fg1(e.Row, "DrillID") = GetNextID()
 
     End Sub
@@ -522,6 +520,12 @@ ErrHand:
 
         ' RowSel is the end of the current row selection. Only that one row is removed, and
         ' DataChanged marks the library for saving.
+        If fg1.RowSel < fg1.Rows.Fixed OrElse fg1.RowSel >= fg1.Rows.Count - 1 Then
+
+            Exit Sub
+
+        End If
+
         fg1.Rows.Remove(fg1.RowSel)
 
         DataChanged = True
