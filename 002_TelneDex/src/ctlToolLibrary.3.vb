@@ -30,9 +30,10 @@ Partial Public Class ctlToolLibrary
 
         dcToolLib.DT.Rows.Add(r)
 
-        ' Rows.Count - 2 lands on the row just added when the view lists it last. The restyle
-        ' loops below also stop one short of the final grid row.
-        fg1.Row = fg1.Rows.Count - 2
+        ' The copy is selected where the bound view lists it, which follows any sort.
+        For i As Integer = 0 To dcToolLib.DT.DefaultView.Count - 1
+            If dcToolLib.DT.DefaultView(i).Row Is r Then fg1.Row = i + fg1.Rows.Fixed
+        Next
 
         DataChanged = True
 
@@ -161,6 +162,10 @@ ErrorHandler:
         If SelectToolBool Then btnSelect.Visible = True
         SelectedTool = ""
     End Sub
+    Private Function IsIDInTable(ByVal id As Integer) As Boolean
+        Return dcToolLib.DT.Select("DrillID = " & id).Length > 0
+    End Function
+
     Public Function GetNextID() As Integer
         On Error GoTo ErrorHandler
         Dim dv1 As DataView = modDbsUtils.GetDataView("SELECT DRILLID FROM DrillLib ORDER BY DRILLID Asc", DataDB, "", True)
@@ -171,6 +176,9 @@ ErrorHandler:
         If dv1.Count > 0 Then
             Dim expectedDrill As Integer = 1
             For i As Integer = 0 To dv1.Count - 1
+                Do While expectedDrill < NullCheckLong(dv1(i)("DRILLID")) AndAlso IsIDInTable(expectedDrill)
+                    expectedDrill += 1
+                Loop
                 If NullCheckLong(dv1(i)("DRILLID")) <> expectedDrill Then
                     'Tool = 0 is used as no selection, so the id will never be 0 even when there are no rows in the database
                     GetNextID = expectedDrill
@@ -187,6 +195,9 @@ ErrorHandler:
         Else
             GetNextID = 1
         End If
+        Do While IsIDInTable(GetNextID)
+            GetNextID += 1
+        Loop
 
         If dv1 IsNot Nothing Then
             dv1.Dispose()
@@ -195,14 +206,16 @@ ErrorHandler:
 
         Exit Function
 ErrorHandler:
-        SafelyDisplayError(Err.Description, "")
-        Resume Next
+        Dim errNumber As Integer = Err.Number
+        Dim errText As String = Err.Description
+        SafelyDisplayError(errText, "")
+        Err.Raise(errNumber, , errText)
     End Function
 
     Private Sub btnUpdate_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdate.Click
         On Error GoTo ErrorHandler
 
-        fg1.Rows(fg1.Row)("DrillID") = GetNextID()
+        If NullCheckLong(fg1.Rows(fg1.Row)("DrillID")) = 0 Then fg1.Rows(fg1.Row)("DrillID") = GetNextID()
         fg1.Rows(fg1.Row)("DrillName") = txtToolName.Text.Trim
         fg1.Rows(fg1.Row)("DrillLen") = txtDim2.Text
         fg1.Rows(fg1.Row)("DrillDia") = txtDim1.Text
