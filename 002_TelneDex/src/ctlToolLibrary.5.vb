@@ -75,6 +75,7 @@ Public Class ctlToolLibrary
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         ' Removes only the selected grid row; DataChanged lets CheckIfDataChanged catch it on
         ' exit.
+        If fg1.RowSel < fg1.Rows.Fixed Then Exit Sub
         fg1.Rows.Remove(fg1.RowSel)
         DataChanged = True
     End Sub
