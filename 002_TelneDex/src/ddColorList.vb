@@ -233,7 +233,8 @@ L0:
 
     ' Keys pressed in the grid are redirected into the search box. "NumPad7" contributes its last
     ' character, "7". Operator keys add their symbol, and single-character key names such as "A"
-    ' are appended as they are. Changing Text fires TextChanged, which refilters the list.
+    ' are appended as they are; main-row digits such as "D7" add their digit. Changing Text fires
+    ' TextChanged, which refilters the list.
     If e.KeyCode.ToString Like "NumPad?" Then
       WaterMarkTextBox1.Text = WaterMarkTextBox1.Text & e.KeyCode.ToString.Substring(e.KeyCode.ToString.Length - 1)
     Else
@@ -252,6 +253,7 @@ L0:
           If e.KeyCode.ToString.Length = 1 Then
             WaterMarkTextBox1.Text = WaterMarkTextBox1.Text & e.KeyCode.ToString
           End If
+          If e.KeyCode >= Keys.D0 AndAlso e.KeyCode <= Keys.D9 Then WaterMarkTextBox1.Text = WaterMarkTextBox1.Text & e.KeyCode.ToString.Substring(1)
       End Select
 
     End If
@@ -345,6 +347,7 @@ L0:
     If fg1.MouseRow > -1 Then
       f = New Font(fg1.Cols(e.Col).Style.Font.Name, fg1.Cols(e.Col).Style.Font.Size)
       Size = TextRenderer.MeasureText(fg1(e.Row, e.Col).ToString, f)
+      f.Dispose()
       ' The tooltip shows the full cell text for entries too long for their column.
       ToolTip1.SetToolTip(fg1, fg1(e.Row, e.Col).ToString)
     End If
@@ -502,6 +505,7 @@ L0:
     Exit Sub
 L0:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
+    fg1.EndUpdate()
 
     Exit Sub
     Resume Next
@@ -540,7 +544,7 @@ L0:
       ' RowFilter.
       sTemp = sTemp.Replace("'", "''")
       'need this one for "like"
-      sTemp = sTemp.Replace("%", "%%")
+      sTemp = sTemp.Replace("%", "[%]").Replace("*", "[*]")
       CheckValue = sTemp
 
     Else
