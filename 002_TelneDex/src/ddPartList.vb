@@ -237,8 +237,10 @@ SafelyDisplayError:
                 Case "MULTIPLY"
                     WaterMarkTextBox1.Text &= "*"
                 Case Else
-                    ' Only key names one character long, such as "A", are added as typed text.
+                    ' Only key names one character long, such as "A", and main-row digits, such as
+                    ' "D7", are added as typed text.
                     If e.KeyCode.ToString.Length = 1 Then WaterMarkTextBox1.Text &= e.KeyCode.ToString
+                    If e.KeyCode >= Keys.D0 AndAlso e.KeyCode <= Keys.D9 Then WaterMarkTextBox1.Text &= e.KeyCode.ToString.Substring(1)
             End Select
         End If
         WaterMarkTextBox1.Focus()
@@ -336,6 +338,7 @@ SafelyDisplayError:
         If Me.fg1.MouseRow > -1 Then
             Dim fntMyFont As New Font(Me.fg1.Cols(e.Col).Style.Font.Name, Me.fg1.Cols(e.Col).Style.Font.Size)
             Dim sizef As System.Drawing.SizeF = TextRenderer.MeasureText(Me.fg1(e.Row, e.Col).ToString, fntMyFont)
+            fntMyFont.Dispose()
             ToolTip1.SetToolTip(Me.fg1, Me.fg1(e.Row, e.Col).ToString)
         End If
     End Sub
@@ -478,6 +481,7 @@ SafelyDisplayError:
         Exit Sub
 SafelyDisplayError:
         SafelyDisplayError(Err.Description, "")
+        Me.fg1.EndUpdate()
         Exit Sub
         Resume Next
         Resume
@@ -510,7 +514,7 @@ SafelyDisplayError:
             Dim retval = value.Replace("[", lead).Replace("]", ending).Replace(lead, "[[]").Replace(ending, "[]]")
             ' Quote for SQL
             retval = retval.Replace("'", "''")
-            retval = retval.Replace("%", "%%")
+            retval = retval.Replace("%", "[%]").Replace("*", "[*]")
 
             Return retval
         Else
