@@ -57,6 +57,7 @@ Public NotInheritable Class frmAboutBox
         Dim ControllerIP As String
         Dim Avg1 As Single, Avg2 As Single, Avg3 As Single
         Dim Diff1 As Single, Diff2 As Single, Diff3 As Single
+        Dim Count1 As Integer, Count2 As Integer, Count3 As Integer
 
 
         ControllerIP = My.Settings.ControllerIPAddress
@@ -73,15 +74,23 @@ Public NotInheritable Class frmAboutBox
             reply1 = Pinger.Send(ControllerIP, 1000)
             reply2 = Pinger.Send(Controller2IP, 1000)
             reply3 = Pinger.Send(Controller3IP, 1000)
-            ' A failed ping reports a RoundtripTime of 0, which pulls the average down instead of
-            ' being excluded.
-            Diff1 += reply1.RoundtripTime
-            Diff2 += reply2.RoundtripTime
-            Diff3 += reply3.RoundtripTime
+            ' A failed ping reports a RoundtripTime of 0, so only successful pings are averaged.
+            If reply1.Status = IPStatus.Success Then
+                Diff1 += reply1.RoundtripTime
+                Count1 += 1
+            End If
+            If reply2.Status = IPStatus.Success Then
+                Diff2 += reply2.RoundtripTime
+                Count2 += 1
+            End If
+            If reply3.Status = IPStatus.Success Then
+                Diff3 += reply3.RoundtripTime
+                Count3 += 1
+            End If
         Next
-        Avg1 = Diff1 / 10
-        Avg2 = Diff2 / 10
-        Avg3 = Diff3 / 10
+        Avg1 = If(Count1 > 0, Diff1 / Count1, 0)
+        Avg2 = If(Count2 > 0, Diff2 / Count2, 0)
+        Avg3 = If(Count3 > 0, Diff3 / Count3, 0)
 
         TextBoxDescription.Visible = True
         ' The status shown is the one from the last of the ten pings only.
@@ -91,10 +100,13 @@ Public NotInheritable Class frmAboutBox
                                   "Controller 3: " & "Status - " & reply3.Status.ToString & " " & Avg3 & "ms"
 
         Me.Cursor = Cursors.Default
+        Pinger.Dispose()
 
         Exit Sub
 
 ErrHandler:
+        Me.Cursor = Cursors.Default
+        If Pinger IsNot Nothing Then Pinger.Dispose()
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
