@@ -41,7 +41,8 @@ Public Class frmAddPart
         Return
 ErrHandler:
         SafelyDisplayError(Err.Description, "")
-        Resume
+        bCanceled = True
+        Exit Sub
     End Sub
 
     Private Sub frmAddPart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
