@@ -20,14 +20,16 @@ Public Class frmAdjustSawCalibration
         txtBevelZOffsetNew.Text = dBevelZOffset
         txtMiterBladeThickness.Text = MiterBladeThickness
         txtMiterBladeThicknessNew.Text = MiterBladeThickness
-        txtRotationalOffset.Text = YOffset(mBevel)
-        txtRotationalOffsetNew.Text = YOffset(mBevel)
+        If mBevel <> -1 Then
+            txtRotationalOffset.Text = YOffset(mBevel)
+            txtRotationalOffsetNew.Text = YOffset(mBevel)
+            txtBevelStrokeYOffset.Text = YOffset(mBevelStroke)
+            txtBevelStrokeYOffsetNew.Text = YOffset(mBevelStroke)
+        End If
         txtSawKerf.Text = Saw_Kerf
         txtSawKerfNew.Text = Saw_Kerf
         txtSawXOffset.Text = FenceOffset
         txtSawXOffsetNew.Text = FenceOffset
-        txtBevelStrokeYOffset.Text = YOffset(mBevelStroke)
-        txtBevelStrokeYOffsetNew.Text = YOffset(mBevelStroke)
 
         'add new fields
         modDbsUtils.AddDataViewColumns(dvFabList, "NewPosition,OrigMove,NewMove,OrigLength,NewLength", "SINGLE,SINGLE,SINGLE,SINGLE,SINGLE", "", "")
@@ -46,7 +48,7 @@ Public Class frmAdjustSawCalibration
             If StickEnd = "" OrElse StickEnd = "TRAIL" Then
                 'So the JPP to work with is a TRAIL or a Blank End JPP
                 'collect the Next JPPs stickend
-                StickEndp1 = NullCheckStr(dvFabList(i - 1)("StickEnd")).Trim
+                If i > 0 Then StickEndp1 = NullCheckStr(dvFabList(i - 1)("StickEnd")).Trim
 
                 'this determines the original length shift
                 Select Case StickEndp1
@@ -151,7 +153,7 @@ ErrHandler:
             If StickEnd = "" OrElse StickEnd = "TRAIL" Then
                 'So the JPP to work with is a TRAIL or a Blank End JPP
                 'collect the Next JPPs stickend
-                StickEndp1 = NullCheckStr(dvFabList(i - 1)("StickEnd")).Trim
+                If i > 0 Then StickEndp1 = NullCheckStr(dvFabList(i - 1)("StickEnd")).Trim
 
                 'this determines the old and new length shift
                 Select Case StickEndp1
