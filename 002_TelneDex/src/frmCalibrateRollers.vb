@@ -509,6 +509,13 @@ LocalError:
         Dim DA As DataCls
         Dim idx As Integer
 
+        ' Every torque text present is converted once before anything is opened or changed.
+        Dim dTorqueCheck As Double
+        If mRoller1 <> -1 Then dTorqueCheck = CDbl(txtRoller1Torque.Text)
+        If mRoller2 <> -1 Then dTorqueCheck = CDbl(txtRoller2Torque.Text)
+        If mRoller3 <> -1 Then dTorqueCheck = CDbl(txtRoller3Torque.Text)
+        If mRoller4 <> -1 Then dTorqueCheck = CDbl(txtRoller4Torque.Text)
+
         DA = New DataCls("SELECT PKey, Motor_Number, Max_Dim, Tool_Index, CalibrationTorque FROM MotorSettings WHERE MachineNumber = " & CInt(RhinoVersion), DataDB, True, True, True)
         With DA
             ' DataView.Find searches the sort key, so the sort must be set before any Find call.
@@ -942,18 +949,18 @@ LocalError:
             Yas1.SMMove(ToolIndex(mRoller1) - fPartDepth - 4.0F, mRoller1, , , 40.0F)
             Yas1.SMMove(ToolIndex(mRoller2) - fPartDepth - 4.0F, mRoller2, , , 40.0F)
             Yas1.SMMove(ToolIndex(mRoller3) - fPartDepth - 4.0F, mRoller3, , , 40.0F)
-            Yas1.SMMove(ToolIndex(mRoller4) - fPartDepth - 4.0F, mRoller4, , , 40.0F)
+            If mRoller4 <> -1 Then Yas1.SMMove(ToolIndex(mRoller4) - fPartDepth - 4.0F, mRoller4, , , 40.0F)
         Else
             Yas1.SMMove(ToolIndex(mRoller1) - fPartDepth - 4.0F, mRoller1)
             Yas1.SMMove(ToolIndex(mRoller2) - fPartDepth - 4.0F, mRoller2)
             Yas1.SMMove(ToolIndex(mRoller3) - fPartDepth - 4.0F, mRoller3)
-            Yas1.SMMove(ToolIndex(mRoller4) - fPartDepth - 4.0F, mRoller4)
+            If mRoller4 <> -1 Then Yas1.SMMove(ToolIndex(mRoller4) - fPartDepth - 4.0F, mRoller4)
         End If
 
         Yas1.TurnOnRollerDoor(mRoller1, True)
         Yas1.TurnOnRollerDoor(mRoller2, True)
         Yas1.TurnOnRollerDoor(mRoller3, True)
-        Yas1.TurnOnRollerDoor(mRoller4, True)
+        If mRoller4 <> -1 Then Yas1.TurnOnRollerDoor(mRoller4, True)
         ' The 2 second wait runs before the positions are sampled.
         Wait(2.0F)
 
@@ -962,7 +969,7 @@ LocalError:
         NewToolIndexes(0) = CSng((Yas1.SMPosition(mRoller1) + fPartDepth).ToString("0.###"))
         NewToolIndexes(1) = CSng((Yas1.SMPosition(mRoller2) + fPartDepth).ToString("0.###"))
         NewToolIndexes(2) = CSng((Yas1.SMPosition(mRoller3) + fPartDepth).ToString("0.###"))
-        NewToolIndexes(3) = CSng((Yas1.SMPosition(mRoller4) + fPartDepth).ToString("0.###"))
+        If mRoller4 <> -1 Then NewToolIndexes(3) = CSng((Yas1.SMPosition(mRoller4) + fPartDepth).ToString("0.###")) Else NewToolIndexes(3) = OriginalToolIndexes(3)
         Wait(1.0F)
 
         sText = ""
@@ -991,19 +998,19 @@ LocalError:
         Yas1.ResetTorqueMove(mRoller1)
         Yas1.ResetTorqueMove(mRoller2)
         Yas1.ResetTorqueMove(mRoller3)
-        Yas1.ResetTorqueMove(mRoller4)
+        If mRoller4 <> -1 Then Yas1.ResetTorqueMove(mRoller4)
 
         ' After the torque moves are reset, each roller backs off 4 from wherever it stopped.
         If DoorRollerType = 1 Then
             Yas1.SMMove(Yas1.SMPosition(mRoller1) - 4.0F, mRoller1, , , 40.0F)
             Yas1.SMMove(Yas1.SMPosition(mRoller2) - 4.0F, mRoller2, , , 40.0F)
             Yas1.SMMove(Yas1.SMPosition(mRoller3) - 4.0F, mRoller3, , , 40.0F)
-            Yas1.SMMove(Yas1.SMPosition(mRoller4) - 4.0F, mRoller4, , , 40.0F)
+            If mRoller4 <> -1 Then Yas1.SMMove(Yas1.SMPosition(mRoller4) - 4.0F, mRoller4, , , 40.0F)
         Else
             Yas1.SMMove(Yas1.SMPosition(mRoller1) - 4.0F, mRoller1)
             Yas1.SMMove(Yas1.SMPosition(mRoller2) - 4.0F, mRoller2)
             Yas1.SMMove(Yas1.SMPosition(mRoller3) - 4.0F, mRoller3)
-            Yas1.SMMove(Yas1.SMPosition(mRoller4) - 4.0F, mRoller4)
+            If mRoller4 <> -1 Then Yas1.SMMove(Yas1.SMPosition(mRoller4) - 4.0F, mRoller4)
         End If
 
         gbFindRollerToolIndexes.Enabled = True
