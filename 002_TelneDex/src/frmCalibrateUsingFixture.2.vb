@@ -289,6 +289,7 @@ CalibratechuckFirst:
 
             Yas1.SMMove(Backup - 15, mPusher, False, False, 0, False, False, 0)
             If Stop_Button(0) Then
+                Halt_ALL_Runs()
                 Enabled = True
                 frmMain.Cursor = Cursors.Default : Exit Sub
             End If
@@ -507,6 +508,7 @@ RetryStep:
                         GoTo ExitSub
                     End If
                     If SystemHalt = True Then
+                        SystemHalt = False
                         GoTo RetryStep
                     End If
 
@@ -545,6 +547,7 @@ RetryStep:
                         GoTo ExitSub
                     End If
                     If SystemHalt = True Then
+                        SystemHalt = False
                         GoTo RetryStep
                     End If
 
@@ -803,6 +806,7 @@ RetryStep:
                     GoTo NextStep
 
                 Case 4
+                    If mBackX = -1 Then GoTo NextStep
 
                     Yas1.LoadTools("BACK", -1, "DOWLPEN", False, False)
 
