@@ -26,12 +26,12 @@ Public Class frmCalibrationTorque
 
     Private Sub frmCalibrationTorque_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' Shown as whole numbers rounded to nearest, ties to even (12.5 shows 12), so updating
-        ' writes the rounded value back.
-        txtTopTorque.Text = CType(ATISTopTorque, Integer)
-        txtFrontTorque.Text = CType(ATISFrontTorque, Integer)
-        txtBottomTorque.Text = CType(ATISBottomTorque, Integer)
-        txtBackTorque.Text = CType(ATISBackTorque, Integer)
+        ' Shown with any fractional part kept, so updating
+        ' writes the stored value back.
+        txtTopTorque.Text = CType(ATISTopTorque, String)
+        txtFrontTorque.Text = CType(ATISFrontTorque, String)
+        txtBottomTorque.Text = CType(ATISBottomTorque, String)
+        txtBackTorque.Text = CType(ATISBackTorque, String)
 
     End Sub
 
