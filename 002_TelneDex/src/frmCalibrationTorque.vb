@@ -151,7 +151,9 @@ TryAgain:
         ' These return moves run only after the operator declines a retry.
         Yas1.SMMove(MinDim(mTZ) + 0.125, mTZ, False, False, 0, False, False, 0)
         Yas1.SMMove(MinDim(mTX) + 0.125, mTX, False, False, 0, False, False, 0)
-        Yas1.SMMove(MinDim(mTY) + 0.125, mTY, False, False, 0, False, False, 0)
+        If mTY <> -1 Then
+            Yas1.SMMove(MinDim(mTY) + 0.125, mTY, False, False, 0, False, False, 0)
+        End If
 
         If Stop_Button(0) = True Then
             Me.Enabled = True
@@ -232,7 +234,9 @@ TryAgain:
 
         Yas1.SMMove(MinDim(mBZ) + 0.125, mBZ, False, False, 0, False, False, 0)
         Yas1.SMMove(MinDim(mBX) + 0.125, mBX, False, False, 0, False, False, 0)
-        Yas1.SMMove(MinDim(mBY) + 0.125, mBY, False, False, 0, False, False, 0)
+        If mBY <> -1 Then
+            Yas1.SMMove(MinDim(mBY) + 0.125, mBY, False, False, 0, False, False, 0)
+        End If
 
         If Stop_Button(0) = True Then
             Me.Enabled = True
@@ -313,7 +317,9 @@ TryAgain:
 
         Yas1.SMMove(MinDim(mBackX) + 0.125, mBackX, False, False, 0, False, False, 0)
         Yas1.SMMove(MinDim(mBackZ) + 0.125, mBackZ, False, False, 0, False, False, 0)
-        Yas1.SMMove(MinDim(mBackY) + 0.125, mBackY, False, False, 0, False, False, 0)
+        If mBackY <> -1 Then
+            Yas1.SMMove(MinDim(mBackY) + 0.125, mBackY, False, False, 0, False, False, 0)
+        End If
 
         If Stop_Button(0) = True Then
             Me.Enabled = True
@@ -407,7 +413,9 @@ TryAgain:
         Yas1.SMMoveAxisToHomePosition(mFX, 0)
         Yas1.SMMove(MinDim(mFZ) + 0.125, mFZ, False, False, 0, False, False, 0)
 
-        Yas1.SMMove(MinDim(mFY) + 0.125, mFY, False, False, 0, False, False, 0)
+        If mFY <> -1 Then
+            Yas1.SMMove(MinDim(mFY) + 0.125, mFY, False, False, 0, False, False, 0)
+        End If
 
         If Stop_Button(0) = True Then
             Me.Enabled = True
@@ -441,6 +449,7 @@ LocalError:
         On Error GoTo LocalError
         Dim DataClass1 As DataCls
         Dim nRow As Integer
+        Dim TopValue, FrontValue, BottomValue, BackValue As Double
 
         DataClass1 = New DataCls("SELECT PKey, Motor_Number, CalibrationTorque FROM MotorSettings WHERE MachineNumber = " &
                     RhinoVersion, DataDB, True, True, True)
@@ -449,30 +458,33 @@ LocalError:
 
         If mTZ <> -1 Then
             nRow = DataClass1.DT.DefaultView.Find(mTZ)
-            ' A non-numeric entry makes CDbl raise. The handler shows it and the table is not
-            ' written, but the CalibrationTorque entries set above for earlier axes keep their new
-            ' values.
-            CalibrationTorque(mTZ) = CDbl(txtTopTorque.Text)
+            ' A non-numeric entry makes CDbl raise. The handler shows it and neither the table
+            ' nor the CalibrationTorque entries are written.
+            TopValue = CDbl(txtTopTorque.Text)
             DataClass1.DT.DefaultView.Item(nRow).Item("CalibrationTorque") = txtTopTorque.Text
         End If
         If mFX <> -1 Then
             nRow = DataClass1.DT.DefaultView.Find(mFX)
-            CalibrationTorque(mFX) = CDbl(txtFrontTorque.Text)
+            FrontValue = CDbl(txtFrontTorque.Text)
             DataClass1.DT.DefaultView.Item(nRow).Item("CalibrationTorque") = txtFrontTorque.Text
         End If
         If mBZ <> -1 Then
             nRow = DataClass1.DT.DefaultView.Find(mBZ)
-            CalibrationTorque(mBZ) = CDbl(txtBottomTorque.Text)
+            BottomValue = CDbl(txtBottomTorque.Text)
             DataClass1.DT.DefaultView.Item(nRow).Item("CalibrationTorque") = txtBottomTorque.Text
         End If
         If mBackX <> -1 Then
             nRow = DataClass1.DT.DefaultView.Find(mBackX)
-            CalibrationTorque(mBackX) = CDbl(txtBackTorque.Text)
+            BackValue = CDbl(txtBackTorque.Text)
             DataClass1.DT.DefaultView.Item(nRow).Item("CalibrationTorque") = txtBackTorque.Text
         End If
 
         ' Nothing reaches the database until this call, after all four rows are edited.
         DataClass1.UpdateTable()
+        If mTZ <> -1 Then CalibrationTorque(mTZ) = TopValue
+        If mFX <> -1 Then CalibrationTorque(mFX) = FrontValue
+        If mBZ <> -1 Then CalibrationTorque(mBZ) = BottomValue
+        If mBackX <> -1 Then CalibrationTorque(mBackX) = BackValue
         DataClass1.Dispose()
         DataClass1 = Nothing
 
@@ -482,6 +494,7 @@ LocalError:
         Me.Close()
         Exit Sub
 LocalError:
+        If Not DataClass1 Is Nothing Then DataClass1.Dispose()
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
