@@ -313,7 +313,7 @@ LocalErr:
     End Sub
     Private Sub btnVSawIn_Click(sender As Object, e As EventArgs) Handles btnVSawIn.Click
         On Error GoTo LocalErr
-        Yas1.Yas_ReadOutput(CLAMP_SAW_IN)
+        If btnVSawIn.Text = "V-SAW-IN" Then Yas1.Yas_ReadOutput(CLAMP_SAW_IN) Else Yas1.Yas_ReadOutput(CLAMP_SAW)
 
         ' The button text acts as the mode flag set in frmCutTest_Load. Changing the text changes
         ' which output is driven.
@@ -446,7 +446,7 @@ M30:
                     Exit Function
                 ElseIf SystemHalt Then
                     SystemHalt = False
-                    GoTo M10
+                    GoTo M30
                 ElseIf Not mBevelStroke = -1 Then
                     If Not Yas1.SMMove(0.125, mBevelStroke) Then
                         Return False
@@ -456,7 +456,7 @@ M30:
                     Exit Function
                 ElseIf SystemHalt Then
                     SystemHalt = False
-                    GoTo M10
+                    GoTo M30
                 End If
 
                 If Not Yas1.SMBevelAngleMove(CutAngle) Then
