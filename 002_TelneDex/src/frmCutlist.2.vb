@@ -41,6 +41,7 @@ Public Class frmCutlist
 
     Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click
         ' Any screen other than Manual sends the choice to label setup.
+        If fgCutList.Row < fgCutList.Rows.Fixed Then Return
         If CurScreen = ShowScreenTypes.Manual Then
             CurctlManualCutting.CutlistID = fgCutList(fgCutList.Row, "PKey")
         Else
