@@ -1,5 +1,6 @@
 Public Class frmDiagnostic
     Dim iCurrentMotor As Integer
+    Dim lMotorNumbers As New List(Of Integer)
 
     Public Sub New()
         InitializeComponent()
@@ -13,6 +14,7 @@ Public Class frmDiagnostic
         dvGlobalMotorSettings.Sort = "Motor_Number"
         For i = 0 To dvGlobalMotorSettings.Count - 1
             If Not dvGlobalMotorSettings(i).Item("Motor_Name").ToString.ToUpper.Contains("BEVELDRIVE") And Not dvGlobalMotorSettings(i).Item("Motor_Name").ToString.ToUpper.Contains("BEVELANGLE") And Not dvGlobalMotorSettings(i).Item("Motor_Name").ToString.ToUpper.Contains("DRILL") And Not dvGlobalMotorSettings(i).Item("Motor_Name").ToString.ToUpper.Contains("SAW") Then
+                lMotorNumbers.Add(CInt(dvGlobalMotorSettings(i).Item("Motor_Number")))
                 cbMotors.Items.Add(dvGlobalMotorSettings(i).Item("Motor_Name"))
             End If
         Next i
@@ -72,7 +74,7 @@ Public Class frmDiagnostic
         ' The sort is set again so row positions follow the same Motor_Number order used to fill
         ' the list.
         dvGlobalMotorSettings.Sort = "Motor_Number"
-        iCurrentMotor = dvGlobalMotorSettings(cbMotors.SelectedIndex).Item("Motor_Number")
+        iCurrentMotor = lMotorNumbers(cbMotors.SelectedIndex)
         lblMotor.Text = "Motor #" & iCurrentMotor
         If (iCurrentMotor = mPusher Or iCurrentMotor = mPusher2) And (Not RhinoVersion = RV.v900_2 And Not RhinoVersion = RV.vRhinoStop_1 And Not RhinoVersion = RV.vRhinoStop_2) Then
             txtVirtPos.Visible = True
