@@ -215,8 +215,12 @@ L0:
         Next
         Wait(1)
         Dim bBuildReadSuccess As Boolean = Yas1.YasControlSigma7.xWriteRefindMotors()
-        Wait(2)
-        Yas1.FindYasMotors(True)
+        If Not bBuildReadSuccess Then
+            SafelyDisplayError("REFIND MOTORS WRITE TO CONTROLLER FAILED", "")
+        Else
+            Wait(2)
+            Yas1.FindYasMotors(True)
+        End If
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         frmMain.Cursor = Cursors.Default
