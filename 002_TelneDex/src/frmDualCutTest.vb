@@ -55,8 +55,8 @@ Public Class frmDualCutTest
         Me.Enabled = False
 
         Yas1.SMStop(0, False)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then Exit Sub
+        If Stop_Button(0) Then Me.Enabled = True : Exit Sub
+        If SystemHalt Then Me.Enabled = True : Exit Sub
 
         FabRun.Oil = tsOil.Checked
         FabRun.PartHeight = Val(txtHeight.Text)
@@ -112,6 +112,7 @@ Public Class frmDualCutTest
         Exit Sub
 L0:
         SafelyDisplayError(Err.Description, "")
+        Me.Enabled = True
         Exit Sub
         Resume
     End Sub
