@@ -1,6 +1,7 @@
 Public Class frmFabLog
     Dim dvFabLog As DataView
     Dim bAnyDate As Boolean = True
+    Dim bSettingDates As Boolean = False
 
     Public Sub New()
         InitializeComponent()
@@ -32,6 +33,7 @@ Public Class frmFabLog
         Dim CurrentMonth As Integer
         Dim CurrentYear As Integer
 
+        bSettingDates = True
         If cboDates.Text = "This Year" Then
             CurrentYear = Now.Year
             dtFromDate.Text = "1/1/" & CurrentYear.ToString
@@ -58,7 +60,8 @@ Public Class frmFabLog
         ElseIf cboDates.Text = "This Month" Then
             CurrentMonth = Now.Month
             CurrentYear = Now.Year
-            dtFromDate.Text = CurrentMonth.ToString & "/" & FirstOfMonth.ToString & "/" & CurrentYear.ToString
+            dtFromDate.Text = New Date(CurrentYear, CurrentMonth, FirstOfMonth)
+            bAnyDate = False
         ElseIf cboDates.Text = "Past Week" Then
             dtFromDate.Text = Now.AddDays(-7)
             bAnyDate = False
@@ -81,14 +84,15 @@ Public Class frmFabLog
         If cboDates.Text <> "Yesterday" Then
             dtToDate.Text = Now
         End If
+        bSettingDates = False
     End Sub
 
     Private Sub dtFromDate_TextChanged(sender As Object, e As EventArgs) Handles dtFromDate.TextChanged
-        cboDates.Text = "Custom"
+        If Not bSettingDates Then cboDates.Text = "Custom"
     End Sub
 
     Private Sub dtToDate_TextChanged(sender As Object, e As EventArgs) Handles dtToDate.TextChanged
-        cboDates.Text = "Custom"
+        If Not bSettingDates Then cboDates.Text = "Custom"
     End Sub
 
     Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
