@@ -1,6 +1,7 @@
 Public Class frmFabLog
     Dim dvFabLog As DataView
     Dim bAnyDate As Boolean = True
+    Dim bSettingDates As Boolean = False
 
     Private Sub frmFabLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo Err_Handler
@@ -262,6 +263,7 @@ Err_Handler:
     End Sub
 
     Private Sub cboDates_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDates.TextChanged
+        bSettingDates = True
         If cboDates.Text = "This Year" Then
             Dim iCurrentYear As Integer = Now.Year
             dtFromDate.Text = ("1/1/" & iCurrentYear.ToString)
@@ -280,7 +282,7 @@ Err_Handler:
         ElseIf cboDates.Text = "This Week" Then
             Dim sunday As DateTime = DateTime.Today
             ' Counts back to Monday; on a Wednesday DayOfWeek is 3, so 2 days are taken off.
-            Dim todaysWeekDay As Integer = sunday.DayOfWeek - 1
+            Dim todaysWeekDay As Integer = (sunday.DayOfWeek + 6) Mod 7
             Dim firstDayOfTheWeek As DateTime = sunday.AddDays(-todaysWeekDay)
             dtFromDate.Text = firstDayOfTheWeek
             bAnyDate = False
@@ -288,7 +290,8 @@ Err_Handler:
             Dim iFirstOfMonth As Integer = 1
             Dim iCurrentMonth As Integer = Now.Month
             Dim iCurrentYear As Integer = Now.Year
-            dtFromDate.Text = (iCurrentMonth.ToString & "/" & iFirstOfMonth.ToString & "/" & iCurrentYear.ToString)
+            dtFromDate.Text = New DateTime(iCurrentYear, iCurrentMonth, iFirstOfMonth)
+            bAnyDate = False
         ElseIf cboDates.Text = "Past Week" Then
 
             dtFromDate.Text = Now.AddDays(-7)
@@ -317,16 +320,17 @@ Err_Handler:
         If cboDates.Text <> "Yesterday" Then
             dtToDate.Text = Now
         End If
+        bSettingDates = False
     End Sub
 
     Private Sub dtFromDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtFromDate.TextChanged
         ' Editing either picker switches the span to Custom, which keeps bAnyDate False so the
         ' picked range is used.
-        cboDates.Text = "Custom"
+        If Not bSettingDates Then cboDates.Text = "Custom"
     End Sub
 
     Private Sub dtToDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtToDate.TextChanged
-        cboDates.Text = "Custom"
+        If Not bSettingDates Then cboDates.Text = "Custom"
     End Sub
 
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
@@ -335,7 +339,7 @@ Err_Handler:
     End Sub
 
     Private Sub cboAutoExport_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAutoExport.SelectedValueChanged
-        If cboAutoExport.Text = "Daily" Then
+        If cboAutoExport.Text <> "None" And cboAutoExport.Text <> "Every Job" Then
             dtExportTime.Visible = True
         Else
             dtExportTime.Visible = False
