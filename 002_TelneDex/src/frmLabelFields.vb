@@ -70,8 +70,8 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        ' Rebuilds the list in grid row order. With no rows, FieldNames keeps the value that was
-        ' loaded.
+        ' Rebuilds the list in grid row order. With no rows, FieldNames is empty.
+        FieldNames = ""
         For i As Integer = 0 To Me.dvCurrentFields.Count - 1
             If i = 0 Then
                 FieldNames = dvCurrentFields(i)("Field Name")
@@ -102,6 +102,7 @@ ErrorHandler:
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         ' The grid is bound to dvCurrentFields, so the row leaves the list that is saved.
+        If fg1.Row < 0 Then Exit Sub
         fg1.Rows.Remove(fg1.Row)
     End Sub
 End Class
