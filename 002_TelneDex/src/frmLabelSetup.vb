@@ -165,6 +165,7 @@ Public Class frmLabelSetup
         Dim row As System.Data.DataRow
 
         sNewLabel = InputBox("New Label Name:")
+        If sNewLabel = "" Then Exit Sub
         lbLabelName.Items.Add(sNewLabel)
         row = dcLabels.DT.NewRow
         row.Item("LabelName") = sNewLabel
@@ -211,6 +212,7 @@ Public Class frmLabelSetup
         Dim dt As Date
         Dim value As Single
         Dim bool As Boolean
+        Dim drField() As System.Data.DataRow
 
         NumLabels = 0
 
@@ -329,30 +331,31 @@ Public Class frmLabelSetup
                     End If
                 Else
                     sValue = ""
+                    drField = dvFields.Table.Select("FieldGUID = '" & NullCheckStr(dvBarcodes.Item(i).Item("FieldGUID")) & "'")
                     For x As Integer = 0 To aFields.Count - 1
                         If dvCutlist.Table.Columns.Contains(aFields(x)) Then
-                            If dvFields.Item(i).Item("FracDec") = "Frac" Then
+                            If NullCheckStr(drField(0).Item("FracDec")) = "Frac" Then
                                 value = NullCheckNum(dvCutlist.Item(0).Item(aFields(x)), 0)
                                 bool = False
                                 sValue = sValue & FRAC(value, bool)
-                            ElseIf dvFields.Item(i).Item("FracDec") = "Dec" Then
+                            ElseIf NullCheckStr(drField(0).Item("FracDec")) = "Dec" Then
                                 sValue = sValue & FracToDec(NullCheckStr(dvCutlist.Item(0).Item(aFields(x))))
                             Else
                                 sValue = sValue & NullCheckStr(dvCutlist.Item(0).Item(aFields(x)))
                             End If
                         ElseIf dvExtrusion.Table.Columns.Contains(aFields(x)) Then
-                            If dvFields.Item(i).Item("FracDec") = "Frac" Then
+                            If NullCheckStr(drField(0).Item("FracDec")) = "Frac" Then
                                 value = NullCheckNum(dvExtrusion.Item(0).Item(aFields(x)), 0)
                                 bool = False
                                 sValue = sValue & FRAC(value, bool)
-                            ElseIf dvFields.Item(i).Item("FracDec") = "Dec" Then
+                            ElseIf NullCheckStr(drField(0).Item("FracDec")) = "Dec" Then
                                 sValue = sValue & FracToDec(NullCheckStr(dvExtrusion.Item(0).Item(aFields(x))))
                             Else
                                 sValue = sValue & NullCheckStr(dvExtrusion.Item(0).Item(aFields(x)))
                             End If
                         End If
                         If x < aFields.Count - 1 Then
-                            sValue = sValue & dvFields.Item(i).Item("Delimiter")
+                            sValue = sValue & NullCheckStr(drField(0).Item("Delimiter"))
                         End If
 
                     Next
@@ -448,6 +451,14 @@ PrintError:
                 If index <> -1 Then
                     fgFields.Item(e.Row, "FieldTable") = dvColumns.Item(index).Item("TableName")
                 End If
+                If fgFields.Item(e.Row, "IsBarcode") = True Then
+                    dvBarcodes.Sort = "FieldGUID"
+                    index = dvBarcodes.Find(fgFields.Item(e.Row, "FieldGUID"))
+                    If index <> -1 Then
+                        dvBarcodes.Item(index).Item("BarcodeName") = fgFields.Item(e.Row, "FieldName")
+                        dvBarcodes.Item(index).EndEdit()
+                    End If
+                End If
 
             Case "FieldName", "Horizontal", "Vertical", "Rotation", "TestData"
                 If fgFields.Item(e.Row, "IsBarcode") = True Then
@@ -501,6 +512,8 @@ Err:
         ' Grid row e.Row matches view row e.Row - 1 because the grid has one header row. FieldName
         ' is read back from the view after the dialog closes.
         fgFields.Item(e.Row, "FieldName") = dvFields.Item(e.Row - 1).Item("FieldName")
+        ' A value set in code raises no AfterEdit, so its barcode row is brought along here.
+        Call fgFields_AfterEdit(sender, e)
         Exit Sub
 Err:
         SafelyDisplayError(Err.Description, "")
@@ -694,9 +707,9 @@ Err:
 
             If row.Item("IsBarcode") = True Then
                 ' Barcode settings are taken from the first LabelBarcodes row with this
-                ' BarcodeName, from any label. If no row matches, Rows(0) raises and the error
+                ' BarcodeName on the source label. If no row matches, Rows(0) raises and the error
                 ' handler stops the copy part way.
-                dcBarcodes = New DataCls("SELECT * FROM LabelBarcodes WHERE BarcodeName = '" & Replace(NullCheckStr(dcFields.DT.Rows(i).Item("FieldName")), "'", "''") & "'", DataDB, True, True, True)
+                dcBarcodes = New DataCls("SELECT * FROM LabelBarcodes WHERE LabelID = " & LabelID & " AND BarcodeName = '" & Replace(NullCheckStr(dcFields.DT.Rows(i).Item("FieldName")), "'", "''") & "'", DataDB, True, True, True)
                 row = dcBarcodes.DT.NewRow
                 row.Item("LabelID") = NewLabelID
                 row.Item("BarcodeName") = NullCheckStr(dcFields.DT.Rows(i).Item("FieldName"))
@@ -727,6 +740,13 @@ Err:
         Dim sNewLabel As String
 
         sNewLabel = InputBox("New Label Name:")
+        If sNewLabel = "" Or lbLabelName.SelectedItem Is Nothing Then Exit Sub
+        ' Parts name their custom label, so they follow the rename.
+        Dim cmd As New SqlClient.SqlCommand("UPDATE Extrusion SET CustomLabel = @NewName WHERE CustomLabel = @OldName", DataDB)
+        cmd.Parameters.AddWithValue("@NewName", sNewLabel)
+        cmd.Parameters.AddWithValue("@OldName", CStr(lbLabelName.SelectedItem))
+        cmd.ExecuteNonQuery()
+        cmd.Dispose()
         ExecuteSQL("UPDATE Labels SET LabelName = '" & Replace(sNewLabel, "'", "''") & "' WHERE ID = " & LabelID, DataDB)
 
         ' Reloading selects the first label again.
