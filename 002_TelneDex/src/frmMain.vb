@@ -52,9 +52,10 @@ Public Class frmMain
         ' KeyPreview is on, so this sees scanner keystrokes before the focused control does. Keys
         ' are buffered only on the manual screen, or on the Fab2 cut list in fab-only mode.
         If (FabOnly AndAlso CurScreen = ShowScreenTypes.Fab2CutList) OrElse CurScreen = ShowScreenTypes.Manual Then
-            ScanTimer.Enabled = True
+            ScanTimer.Stop()
+            ScanTimer.Start()
             ' Enter ends a scan and is swallowed so it is never added to the buffer.
-            If e.KeyChar = vbCrLf Then
+            If e.KeyChar = ControlChars.Cr Then
                 e.KeyChar = ""
                 e.Handled = True
             Else
@@ -116,7 +117,8 @@ Public Class frmMain
     End Sub
 
     Private Sub C1TabCenter_TabPageClosing(ByVal sender As Object, ByVal e As C1.Win.C1Command.TabPageCancelEventArgs) Handles C1TabCenter.TabPageClosing
-        For Each c As Control In e.TabPage.Controls
+        For i As Integer = e.TabPage.Controls.Count - 1 To 0 Step -1
+            Dim c As Control = e.TabPage.Controls(i)
             c.Visible = False
             c.Dispose()
             c = Nothing
@@ -126,8 +128,8 @@ Public Class frmMain
     Private Sub ScanTimer_Tick(sender As Object, e As EventArgs) Handles ScanTimer.Tick
         If Mfg.ToUpper.Contains("EVLETIA") AndAlso QCType.ToUpper = "TIME" Then
             Dim ts As TimeSpan = swQuality.Elapsed
-            ' TimeSpan.Minutes is the 0-59 part of the elapsed time, not the total minutes.
-            If ts.Minutes > QCAmount Then
+            ' TimeSpan.TotalMinutes is the whole elapsed time in minutes, not only the 0-59 part.
+            If ts.TotalMinutes > QCAmount Then
                 CALTENIX.OptOK("QUALITY CONTROL CHECK", False)
                 swQuality.Restart()
             End If
