@@ -110,6 +110,7 @@ L0:
                             ' This returns before Update_defaults and LogToolIndices, so nothing
                             ' from this click is saved or logged. Changes already made to the
                             ' arrays in this click are not undone.
+                            btnEnterValues.Enabled = True
                             Exit Sub
                         End If
                     End If
@@ -170,12 +171,15 @@ L0:
                             'IF ACTION BRINGS SAW TO DRILL OFFSET AWAY FROM OR, SHOW ERROR
                             SAW_TO_DRILL_OFFSET = SAW_TO_DRILL_OFFSET - Diff
                             ToolIndex(mFY) += Diff
-                            ToolIndex(mTY) += Diff
+                            If mTY <> -1 Then
+                                ToolIndex(mTY) += Diff
+                            End If
                             If mBackY <> -1 Then
                                 ToolIndex(mBackY) += Diff
                             End If
                             Msg = "SAW TO DRILL OFFSET WAS INCORRECT, YOU MUST RECALIBRATE"
                             OPTMSG(Msg, False)
+                            btnEnterValues.Enabled = True
                             Exit Sub
                         End If
                     End If
