@@ -65,11 +65,13 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         ' Rebuilds both fields in grid order, joined by "|". For example, rows (A, X) and (B, Y)
-        ' give "A|B" and "X|Y". With no rows, the fields keep the values loaded at open.
+        ' give "A|B" and "X|Y". With no rows, both fields are saved empty.
+        MatchParts = ""
+        MatchFinishes = ""
         For i As Integer = 0 To dvMatchParts.Count - 1
             If i = 0 Then
-                MatchParts = dvMatchParts(i)("Part Name")
-                MatchFinishes = dvMatchParts(i)("Finish")
+                MatchParts = NullCheckStr(dvMatchParts(i)("Part Name"))
+                MatchFinishes = NullCheckStr(dvMatchParts(i)("Finish"))
             Else
                 MatchParts &= "|" & dvMatchParts(i)("Part Name")
                 MatchFinishes &= "|" & dvMatchParts(i)("Finish")
@@ -127,6 +129,8 @@ ErrHandler:
     End Sub
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
-        fg1.Rows.Remove(fg1.Row)
+        If fg1.Row <> -1 Then
+            fg1.Rows.Remove(fg1.Row)
+        End If
     End Sub
 End Class
