@@ -93,7 +93,7 @@ Public Class frmMotionLog
         ' The fractions add up to 0.93, and ExtendLastCol fills the remainder.
         fgMotionLog.Cols("TimeOfMove").Width = fgMotionLog.Width * 0.12
         fgMotionLog.Cols("TimeOfMove").DataType = GetType(System.DateTime)
-        fgMotionLog.Cols("TimeOfMove").Format = "MM/dd/yyyy hh:mm:ss"
+        fgMotionLog.Cols("TimeOfMove").Format = "MM/dd/yyyy HH:mm:ss"
         fgMotionLog.Cols("OrderName").Width = fgMotionLog.Width * 0.18
         fgMotionLog.Cols("PartName").Width = fgMotionLog.Width * 0.21
         fgMotionLog.Cols("MotorName").Width = fgMotionLog.Width * 0.08
@@ -117,7 +117,7 @@ ErrHandler:
     Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
         ' This clears the view's filter and resets each list to its sentinel text, matching the
         ' defaults set in LoadScreen.
-        dvMotionLog.RowFilter = ""
+        If dvMotionLog IsNot Nothing Then dvMotionLog.RowFilter = ""
 
         cboAxis.Text = "Any Axis"
         cboDual.Text = "Either"
