@@ -14,6 +14,9 @@ Public Class frmNewParts
     Public dvNewParts As DataView
     Public dvNewStock As DataView
 
+    Private PartsSaved As Boolean
+    Private StockSaved As Boolean
+
     ''' <summary>
     ''' Runs on every close, including Cancel and after UPDATE, so the merge option is always
     ''' rewritten and the pending parts list is always cleared. The option stored is the inverse of
@@ -26,6 +29,8 @@ Public Class frmNewParts
 
         ExecuteSQL("UPDATE Options SET AddPartsOnMerge = '" & AddParts & "'", DataDB)
         CurctlFab1JobSelect.ClearPartsToAdd()
+        ' The form is shown again for the next merge's parts, which are not saved yet.
+        PartsSaved = False
 
     End Sub
 
@@ -203,6 +208,7 @@ Public Class frmNewParts
         'set to nothing here
         pl = Nothing
 
+        UpdateParts = True
         Exit Function
 UpdatePartsErr:
         SafelyDisplayError(Err.Description, "")
@@ -213,6 +219,8 @@ UpdatePartsErr:
     Private Sub UpdateStock()
 
         On Error GoTo UpdateStockErr
+
+        StockSaved = False
 
         Dim pl As DataCls
         Dim Row As DataRow
@@ -244,8 +252,7 @@ UpdatePartsErr:
             End If
 
             ' A missing finish or part name stops the save of all stock rows. Control then returns
-            ' to btnUpdate_Click, which still clears the pending parts and closes the form, and
-            ' parts saved earlier stay saved.
+            ' to btnUpdate_Click, which keeps the form open, and parts saved earlier stay saved.
             If IsDBNull(fgStock(i, "FINISH")) = True Then
                 fgStock.Select(i, fgStock.Cols.IndexOf("FINISH"))
                 MsgBox("PLEASE ENTER A FINISH")
@@ -273,6 +280,7 @@ UpdatePartsErr:
 
                 If j.Count > 0 Then
                     fgStock(i, "RACKNAME") = j(0)("RACKNAME")
+                    fgStock(i, "RACKID") = j(0)("RACKID")
                 End If
 
             Else
@@ -314,6 +322,7 @@ UpdatePartsErr:
         'set to nothing here
         pl = Nothing
 
+        StockSaved = True
         Exit Sub
 
 UpdateStockErr:
@@ -836,9 +845,21 @@ StockGridErr:
         Me.Cursor = Cursors.WaitCursor
 
         ' Parts are saved before stock, and a stock failure does not undo the saved parts.
-        UpdateParts()
+        If PartsSaved = False Then
+            PartsSaved = UpdateParts()
+        End If
+        If PartsSaved = False Then
+            Me.Enabled = True
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         UpdateStock()
+        If StockSaved = False Then
+            Me.Enabled = True
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         CurctlFab1JobSelect.ClearPartsToAdd()
 
         Me.Enabled = True
@@ -846,9 +867,9 @@ StockGridErr:
 
         ' Closing still raises FormClosing, which writes the merge option and clears the pending
         ' parts again.
-        Dispose()
-
         Me.Close()
+
+        Dispose()
 
         Exit Sub
 
