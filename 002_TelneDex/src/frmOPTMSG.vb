@@ -142,7 +142,11 @@ Err_Handler:
             Yas1.Read_Inputs()
             ' A physical continue press counts as clicking OK, so ReturnKeyStr gets the label
             ' text.
-            If Input_Array(CONTINU) = True Then btnAffirmative_Click(Nothing, Nothing)
+            If Input_Array(CONTINU) = False Then bWatchForContinueButton = True
+            If Input_Array(CONTINU) = True And bWatchForContinueButton = True Then
+                btnAffirmative_Click(Nothing, Nothing)
+                Exit Sub
+            End If
         End If
 
         If bCheckForEStop = True Then
@@ -151,6 +155,7 @@ Err_Handler:
             ' Stop button 0 counts as answering NO.
             If Stop_Button(0) = True Then
                 btnNegative_Click(Nothing, Nothing)
+                Exit Sub
             End If
         End If
 
@@ -305,7 +310,7 @@ Err_Handler:
                 iESTOPCount += 1
             End If
 
-            If ESTOP_INFEED_BUTTON_BOX > -1 AndAlso Input_Array(ESTOP_INFEED_BUTTON_BOX) = True Then
+            If ESTOP_INFEED_BUTTON_BOX > -1 AndAlso Input_Array(ESTOP_INFEED_BUTTON_BOX) = True AndAlso InStr(sTemp, "INFEED BUTTON BOX E-STOP IS PUSHED") = 0 Then
                 If sTemp = "" Then
                     sTemp = "INFEED BUTTON BOX E-STOP IS PUSHED"
                 Else
