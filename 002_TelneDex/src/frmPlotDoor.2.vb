@@ -123,11 +123,13 @@ Public Class frmPlotDoor
             modDbsUtils.ExecuteSQL("UPDATE PatternDetails SET PatternNumber = " & CStr(i + 1) & " WHERE PatternID = " & dvPatterns(i).Item("PKey"), DataDB)
             ' The NOT IN list is built from the keys in order; keys 7 and 9 give (7,9).
             If i = 0 Then
-                DontUpdatePatterns = "(" & dvPatterns(i).Item("PKey") & ","
+                DontUpdatePatterns = "(" & dvPatterns(i).Item("PKey")
             Else
-                DontUpdatePatterns = DontUpdatePatterns & dvPatterns(i).Item("PKey") & ")"
+                DontUpdatePatterns = DontUpdatePatterns & "," & dvPatterns(i).Item("PKey")
             End If
         Next
+        If DontUpdatePatterns = "" Then DontUpdatePatterns = "(SELECT PKey FROM Patterns WHERE PKey IS NULL"
+        DontUpdatePatterns = DontUpdatePatterns & ")"
         'CLEAR OUT REMAINING PATTERNS
         modDbsUtils.ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & DontUpdatePatterns, DataDB)
         modDbsUtils.ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & DontUpdatePatterns, DataDB)
@@ -153,7 +155,7 @@ Public Class frmPlotDoor
         If dvCutlist(0).Item("StartPoint") = "LOCK" Then
             sMsg = "ARE YOU SURE YOU WOULD LIKE TO FAB THE HINGE SIDE FIRST?"
             If CALTENIX.OptYesNo(sMsg, False) Then
-                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'HINGE'", DataDB)
+                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'HINGE' WHERE DoorGuid = '" & Replace(sDoorGUID, "'", "''") & "'", DataDB)
                 'REORDER THE PATTERNS
                 DontUpdatePatterns = "" : ii = -1
                 ' Find searches the Sort column, so the sort must be set before each Find.
@@ -175,7 +177,7 @@ Public Class frmPlotDoor
         ElseIf dvCutlist(0).Item("StartPoint") = "HINGE" Then
             sMsg = "ARE YOU SURE YOU WOULD LIKE TO FAB THE LOCK SIDE FIRST?"
             If CALTENIX.OptYesNo(sMsg, False) Then
-                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'LOCK'", DataDB)
+                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'LOCK' WHERE DoorGuid = '" & Replace(sDoorGUID, "'", "''") & "'", DataDB)
                 'REORDER THE PATTERNS
                 DontUpdatePatterns = "" : ii = -1
                 dvPatterns.Sort = "DoorSide"
