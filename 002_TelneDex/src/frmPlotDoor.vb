@@ -28,7 +28,7 @@ Public Class frmPlotDoor
 
     ''' <summary>
     ''' Number of fab data views still non-empty after load, from 1 to 4. GetNewPatternNums calls
-    ''' GetNextPattern this many times.
+    ''' GetNextPattern one time fewer than this, and at least once.
     ''' </summary>
     Private iMaxPattern As Integer = 0
 
@@ -517,14 +517,16 @@ ProcError:
             ExecuteSQL("UPDATE PatternDetails SET PatternNumber = " & iRun + 1 & " WHERE PatternID = " & drvDoorPatterns.Item(iRun).Item("PKey"), DataDB)
 
             If iRun = 0 Then
-                newPatternNums = "(" & drvDoorPatterns.Item(iRun).Item("PKey") & ","
+                newPatternNums = "(" & drvDoorPatterns.Item(iRun).Item("PKey")
             Else
-                newPatternNums &= drvDoorPatterns.Item(iRun).Item("PKey") & ")"
+                newPatternNums &= "," & drvDoorPatterns.Item(iRun).Item("PKey")
             End If
         Next
+        If newPatternNums = "" Then newPatternNums = "(SELECT PKey FROM Patterns WHERE PKey IS NULL"
+        newPatternNums &= ")"
 
         ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
         Me.Close()
     End Sub
@@ -535,7 +537,7 @@ ProcError:
 
         If dvCutlist.Item(0).Item("StartPoint") = "LOCK" Then
             If OptYesNo("ARE YOU SURE YOU WOULD LIKE TO FAB THE HINGE SIDE FIRST?", False, 0) Then
-                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'HINGE'", DataDB)
+                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'HINGE' WHERE (DoorGUID = '" & Replace(sDoorGUID, "'", "''") & "')", DataDB)
 
                 Dim newPatternNums As String = ""
                 Dim iRun As Integer = -1
@@ -559,13 +561,13 @@ ProcError:
                 newPatternNums &= drvDoorPatterns.Item(iRun).Item("PKey") & ")"
 
                 ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-                ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+                ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
                 Me.Close()
             End If
         ElseIf dvCutlist.Item(0).Item("StartPoint") = "HINGE" Then
             If OptYesNo("ARE YOU SURE YOU WOULD LIKE TO FAB THE LOCK SIDE FIRST?", False, 0) Then
-                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'LOCK'", DataDB)
+                ExecuteSQL("UPDATE Cutlist SET StartPoint = 'LOCK' WHERE (DoorGUID = '" & Replace(sDoorGUID, "'", "''") & "')", DataDB)
 
                 Dim newPatternNums As String = ""
                 Dim iRun As Integer = -1
@@ -588,7 +590,7 @@ ProcError:
                 newPatternNums &= drvDoorPatterns.Item(iRun).Item("PKey") & ")"
 
                 ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-                ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+                ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
                 Me.Close()
             End If
@@ -691,9 +693,9 @@ ProcError:
 
         'Ensure no other members are within processing
         ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-        ' Like the Patterns update above, this has no door filter: every row whose PKey is not in
-        ' the list is set to 99.
-        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+        ' Like the Patterns update above, this has no door filter: every row whose PatternID is not
+        ' in the list is set to 99.
+        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
         Me.Close()
 
@@ -799,7 +801,7 @@ ErrHandle:
 
         'Update all other patterns to ensure they are not fabbed within another run
         ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
         Me.Close()
 
@@ -888,7 +890,7 @@ ErrHandle:
 
         'Ensure other members are not within fabbing
         ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
         Me.Close()
 
@@ -898,8 +900,7 @@ ErrHandle:
     End Sub
 
     ''' <summary>
-    ''' Second-member counterpart of btnSecondSide1_Click. Rows keep the order the query returns,
-    ''' since no Sort is set.
+    ''' Second-member counterpart of btnSecondSide1_Click. Rows are sorted by Pattern, as there.
     ''' </summary>
     Private Sub btnSecondSide2_Click(sender As Object, e As EventArgs) Handles btnSecondSide2.Click
         On Error GoTo ErrHandle
@@ -909,6 +910,8 @@ ErrHandle:
 
         'Get all patterns within project
         drvDoorPatterns = GetDataView("SELECT Patterns.PatternNumber, PatternDetails.CutlistID, Cutlist.Pattern, Patterns.PKey, Cutlist.DoorSide FROM Patterns INNER JOIN PatternDetails ON PatternDetails.PatternID = Patterns.PKey INNER JOIN Cutlist ON Cutlist.PKey = PatternDetails.CutlistID WHERE DoorGuid = '" & Replace(sDoorGUID, "'", "''") & "'", DataDB, "", True)
+        ' Sorted by Pattern so rows line up with newPatterns slots in the update loop.
+        drvDoorPatterns.Sort = "Pattern"
 
         'Selected second side first - Toggle door sides and current main side for fabrication
         If dvCutlist.Item(0).Item("StartPoint") = "LOCK" Then
@@ -986,7 +989,7 @@ ErrHandle:
 
         'Update all other patterns to ensure they are not fabbed within another run
         ExecuteSQL("UPDATE Patterns SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
-        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PKey NOT IN " & newPatternNums, DataDB)
+        ExecuteSQL("UPDATE PatternDetails SET PatternNumber = 99 WHERE PatternID NOT IN " & newPatternNums, DataDB)
 
         Me.Close()
 
@@ -1014,7 +1017,7 @@ ErrHandle:
 
         ' Any 0 from GetNextPattern, meaning no next pattern, replaces the whole result with the
         ' failure marker.
-        For i As Integer = 0 To iMaxPattern - 1
+        For i As Integer = 0 To Math.Max(iMaxPattern - 2, 0)
             CurrentPattern = GetNextPattern(CurrentPattern, newPatternNums)
 
             If CurrentPattern = 0 Then
