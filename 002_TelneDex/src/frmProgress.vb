@@ -10,7 +10,7 @@ Public Class frmProgress
             Me.ProgressBar1.Value = 99
             My.Application.DoEvents()
         Else
-            If (Me.CurIteration / Me.TotalIterations > (Me.ProgressBar1.Value + 1) / 100) Then
+            If (Me.CurIteration / Me.TotalIterations <= (Me.ProgressBar1.Value + 1) / 100) Then
             Else
                 Me.ProgressBar1.Value += 1
             End If
