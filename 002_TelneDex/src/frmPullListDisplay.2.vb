@@ -93,7 +93,11 @@ BadDispose:
         iButtonsHit = YasPLD.YasReadIOCountInputOnQty(PART_LOADED)
         If Demo Then iButtonsHit = 6
 
-        If iButtonsHit < 1 Then Exit Sub       'no buttons; exit sub
+        If iButtonsHit < 1 Then                'no buttons; exit sub
+            Timer1.Enabled = True
+            Timer1.Start()
+            Exit Sub
+        End If
 
         ' Presses already used by completed patterns are dropped; e.g. 8 counted with 6 completed
         ' leaves 2, lighting checks 0 and 1.
