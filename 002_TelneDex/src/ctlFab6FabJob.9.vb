@@ -606,8 +606,8 @@ TOPOFLOOP1:
                                             End If
                                         End If
 
-                                        dvFabList(dvFabList.Find(dvNextPart(0).Item("FabID"))).Item("EndTime") = Now.ToString("MM/dd/yyyy HH:mm:ss")
-                                        dvFabList(dvFabList.Find(dvNextPart(0).Item("FabID"))).Item("IsComplete") = True
+                                        dvFabList(dvFabList.Find(dvNextPart(J).Item("FabID"))).Item("EndTime") = Now.ToString("MM/dd/yyyy HH:mm:ss")
+                                        dvFabList(dvFabList.Find(dvNextPart(J).Item("FabID"))).Item("IsComplete") = True
                                     Else
                                         Yas1.CheckPusherPosition()
                                         If Stop_Button(0) = True Then
@@ -976,7 +976,7 @@ TOPOFLOOP1:
                                                 ' are preset for the next row's lead end.
                                                 If fgPatternDetails.Row + 1 <> fgPatternDetails.Rows.Count Then 'not last click.
                                                     If (dvNextPart(J).Item("Location") = "MITER" AndAlso Val(fgPatternDetails.Item(fgPatternDetails.Row + 1, "LeadAngle")) > MinDim(mMiter)) And
-                                                        Val(fgPatternDetails.Item(fgPatternDetails.Row + 1, "TrailAngle")) < MaxDim(mMiter) Then
+                                                        Val(fgPatternDetails.Item(fgPatternDetails.Row + 1, "LeadAngle")) < MaxDim(mMiter) Then
                                                         Yas1.Y_UnattendedMove(mMiter, Val(fgPatternDetails.Item(fgPatternDetails.Row + 1, "LeadAngle")))
                                                     End If
 
@@ -998,7 +998,7 @@ TOPOFLOOP1:
                                                             Yas1.Y_UnattendedMove(mBevel, 180)
                                                         ElseIf dvNextPart(J).Item("Location") = "BEVEL" Then
                                                             Yas1.SMJog(SAW_MOTOR, 0, 0)
-                                                            Yas1.Y_UnattendedMove(0, mStroke)
+                                                            Yas1.Y_UnattendedMove(mStroke, 0.125)
                                                         End If
                                                     End If
                                                 End If 'not last click
@@ -1134,10 +1134,10 @@ NextPS1:
                                             Yas1.RunBackFabs(rs)
                                         End If
                                 End Select
-                                ' A stop here calls GoToEstop without leaving the loop. The exit
-                                ' happens at the checks after the loop.
+                                ' A stop here calls GoToEstop and leaves the method at once.
                                 If Stop_Button(0) = True Then
                                     GoToEstop()
+                                    Exit Sub
                                 End If
                                 ' On a halt the drills are parked before this position is redone.
                                 If SystemHalt Then
