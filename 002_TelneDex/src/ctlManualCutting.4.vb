@@ -10,7 +10,7 @@ Partial Public Class ctlManualCutting
 
         ' Values written while the screen is loading must not trigger the check or its popup.
         If bLoading Then Exit Sub
-        bCancelStart = True
+        bCancelStart = False
 
         ' RhinoStop machines skip the cut-versus-stock check.
         If Not RhinoVersion = RV.vRhinoStop_1 And Not RhinoVersion = RV.vRhinoStop_2 Then
