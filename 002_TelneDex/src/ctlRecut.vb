@@ -35,7 +35,7 @@ Public Class ctlRecut
         If sWhere = "" Then
             sWhere = "WHERE IsRecut = 0 AND OrderLineWindow LIKE '" & OrderNumber & "%'"
         Else
-            sWhere = sWhere & "OR OrderLineWindow LIKE '" & OrderNumber & "%'"
+            sWhere = sWhere & " OR (IsRecut = 0 AND OrderLineWindow LIKE '" & OrderNumber & "%')"
         End If
 
         If Not dvRecuts Is Nothing Then
@@ -251,7 +251,6 @@ EH:
                 End If
 
                 'Make a copy of current row
-                myDa.DT.Rows.Add()
                 dCutlist = dt.Rows(i)
                 dCutlist("OrderID") = NullCheckLong(myOrders.DT.Rows(0)("PKey"))
                 dCutlist("IsRecut") = True
@@ -280,6 +279,10 @@ EH:
 
             End If
         Next
+        If bCreate = False Then
+            Exit Sub
+        End If
+
         ' The filter is cleared before saving so the view no longer hides rows.
         myFab.DT.DefaultView.RowFilter = ""
 
