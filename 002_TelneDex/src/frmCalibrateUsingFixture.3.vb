@@ -10,6 +10,13 @@ Partial Public Class frmCalibrateUsingFixture
         Dim DV_Motors3 As DataView
         Dim MTQ As Integer
 
+        ' Save copies NewCalibrationPositions back into AutoCalibrationPosition. Seeding it here
+        ' means a save on this form keeps each position as loaded unless NewCalibrationPositions
+        ' is changed after this copy.
+        For I As Integer = 0 To AutoCalibrationPosition.Count() - 1
+            NewCalibrationPositions(I) = AutoCalibrationPosition(I)
+        Next
+
         ' Only motors for the current machine number are loaded. The view is disposed once the
         ' torques are read.
         DV_Motors3 = GetDataView("SELECT PKey, Motor_Number, CalibrationTorque FROM MotorSettings WHERE MachineNumber = " & CStr(RhinoVersion), DataDB, "", True)
@@ -97,13 +104,6 @@ Partial Public Class frmCalibrateUsingFixture
             txtChangeBackZ.Text = 0
         End If
 
-        ' Save copies NewCalibrationPositions back into AutoCalibrationPosition. Seeding it here
-        ' means a save on this form keeps each position as loaded unless NewCalibrationPositions
-        ' is changed after this copy.
-        For I As Integer = 0 To AutoCalibrationPosition.Count() - 1
-            NewCalibrationPositions(I) = AutoCalibrationPosition(I)
-        Next
-
         ' Once the form has loaded, this starts the two-second stop command to the motion
         ' controller.
         Timer1.Interval = 2000
@@ -115,6 +115,7 @@ Partial Public Class frmCalibrateUsingFixture
         Exit Sub
 errHandler:
         SafelyDisplayError(Err.Description, "")
+        If DV_Motors3 IsNot Nothing Then DV_Motors3.Dispose()
         frmMain.Cursor = Cursors.Default
     End Sub
 
