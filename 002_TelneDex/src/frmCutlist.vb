@@ -62,9 +62,9 @@ Public Class frmCutlist
 
         fgCutList.BeginUpdate()
 
-        ' Commas are dropped and single quotes doubled for the RowFilter literal, so "1,250"
-        ' becomes "1250" and "O'Neil" becomes "O''Neil".
-        Dim RepText As String = FilterString.Trim.Replace(",", "").Replace("'", "''")
+        ' Commas are dropped, single quotes doubled and [ ] * % bracketed for the RowFilter
+        ' literal, so "1,250" becomes "1250", "O'Neil" becomes "O''Neil" and "2*4" becomes "2[*]4".
+        Dim RepText As String = System.Text.RegularExpressions.Regex.Replace(FilterString.Trim.Replace(",", "").Replace("'", "''"), "[\[\]*%]", "[$0]")
 
         If IsNumeric(FilterString) Then
             RepText = FilterString.Replace(",", "").Replace("'", "''")
@@ -89,7 +89,7 @@ Public Class frmCutlist
                             & " OR OrderLineWindow LIKE '%" & RepText.ToString() & "%'" _
                             & " OR PROJECTNAME LIKE '%" & RepText.ToString() & "%'" _
                             & " OR STICKID LIKE '%" & RepText.ToString() & "%'" _
-                            & " OR convert(LENGTH, 'System.String') LIKE '%" & FilterString.ToString().Replace("'", "''") & "%'"
+                            & " OR convert(LENGTH, 'System.String') LIKE '%" & RepText.ToString() & "%'"
         End If
 
 
@@ -105,6 +105,7 @@ errHand:
     End Sub
 
     Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click
+        If fgCutList.Row < 1 Then Exit Sub
         ' CurScreen decides which screen receives the PKey.
         If CurScreen = ShowScreenTypes.Manual Then
             CurctlManualCutting.CutlistID = fgCutList(fgCutList.Row, "PKey")
