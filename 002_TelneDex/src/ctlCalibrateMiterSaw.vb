@@ -166,7 +166,7 @@ Err_Renamed:
     End Sub
 
     ''' <summary>
-    ''' An error in any step jumps to the handler, so the steps after it do not run.
+    ''' An error in any step is shown and the steps after it still run.
     ''' </summary>
     Public Sub GoToEstop()
         On Error GoTo Err_Renamed
@@ -187,7 +187,7 @@ Err_Renamed:
         Exit Sub
 Err_Renamed:
         SafelyDisplayError(Err.Description, "GoToEStop")
-        Exit Sub
+        Resume Next
         Resume
     End Sub
 

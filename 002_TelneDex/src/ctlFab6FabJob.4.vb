@@ -283,6 +283,8 @@ Err_:
 
 Err_:
         SafelyDisplayError(Err.Description, "")
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         Exit Sub
         Resume
     End Sub

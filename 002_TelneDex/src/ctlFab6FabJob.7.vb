@@ -2045,10 +2045,10 @@ RunEngines:
         If bHasDoorMachineCabinet Then 'IF THIS IS DOOR MACHINE, TURN OFF ONLY FAB DOOR ROLLERS -- THE FAB RUN IS FINISHED AND WE NEED TO LET STUFF ROLL/RUN OUT.
             ' Door roller outputs sit in Output_Array at 100 plus their motor numbers and are
             ' cleared directly. Other outputs stay as they are so the machine can run out.
-            Output_Array(100 + mRoller1) = False
-            Output_Array(100 + mRoller2) = False
-            Output_Array(100 + mRoller3) = False
-            Output_Array(100 + mRoller4) = False
+            If mRoller1 > -1 Then Output_Array(100 + mRoller1) = False
+            If mRoller2 > -1 Then Output_Array(100 + mRoller2) = False
+            If mRoller3 > -1 Then Output_Array(100 + mRoller3) = False
+            If mRoller4 > -1 Then Output_Array(100 + mRoller4) = False
             Output_Array(104) = False 'CAROUSEL LIFT OFF
         End If
 

@@ -108,7 +108,7 @@ PROC_EXIT:
         Exit Sub
 PROC_ERR:
         SafelyDisplayError(Err.Description, "")
-        GoTo PROC_EXIT
+        Resume Next
     End Sub
 
     ''' <summary>

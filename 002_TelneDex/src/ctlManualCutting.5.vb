@@ -5,8 +5,8 @@ Partial Public Class ctlManualCutting
   Inherits BaseUC
 
   Public Sub GoToEstop()
-    ' Any failing step shows the error and skips every later step, including the dust shutoff and
-    ' the return to main.
+    ' Any failing step shows the error and the later steps still run, including the dust shutoff
+    ' and the return to main.
     On Error GoTo PROC_ERR
     ' goes to the Estop routine
 
@@ -42,7 +42,7 @@ PROC_EXIT:
 
 PROC_ERR:
     SafelyDisplayError(Err.Description, "")
-    GoTo PROC_EXIT
+    Resume Next
     Resume
 
   End Sub

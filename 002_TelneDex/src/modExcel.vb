@@ -260,7 +260,7 @@ errHandler:
         For i = 0 To myArray.Count - 2
             If i = 0 Then
                 If sHold.Substring(0, 2) = "\\" Then
-                    FabLogLocation = "\\" & myArray(i)
+                    FabLogLocation = ""
                 Else
                     FabLogLocation = myArray(i)
                 End If
