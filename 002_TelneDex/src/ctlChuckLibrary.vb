@@ -214,8 +214,8 @@ PROC_ERR:
         fg1.BeginUpdate()
 
         ' Single quotes are doubled so the text stays inside the RowFilter literal: 5' jaw becomes
-        ' 5'' jaw.
-        FilterString = FilterString.Replace("'", "''")
+        ' 5'' jaw; [ ] * % go in brackets so LIKE takes them as text.
+        FilterString = System.Text.RegularExpressions.Regex.Replace(FilterString.Replace("'", "''"), "[\[\]*%]", "[$0]")
         ' Text columns are matched without commas, while numeric columns, converted to strings,
         ' are matched against the text as typed. For example, "1,250" searches the names for
         ' "1250".
@@ -284,9 +284,10 @@ PROC_ERR:
 
         bChanged = True
 
-        ' AllowAddNew keeps an empty new-row line at the bottom of the grid, so the row just added
-        ' sits at Count - 2.
-        fg1.Row = fg1.Rows.Count - 2
+        ' The copy is selected where the bound view lists it, which follows any sort.
+        For i As Integer = 0 To dcChuckLib.DT.DefaultView.Count - 1
+            If dcChuckLib.DT.DefaultView(i).Row Is drn Then fg1.Row = i + fg1.Rows.Fixed
+        Next
 
         btnCopy.Enabled = True
         Exit Sub

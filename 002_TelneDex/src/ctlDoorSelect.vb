@@ -117,7 +117,7 @@ Err_Renamed:
         End If
         ' The press moves one row at once. The timer then repeats the move while the button stays
         ' held.
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
     End Sub
@@ -153,7 +153,7 @@ Err_Renamed:
             fg1.Select(fg1.Row - 1, 1)
         End If
 
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
     End Sub

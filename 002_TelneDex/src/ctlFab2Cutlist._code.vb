@@ -153,8 +153,8 @@ vbErrHandler:
 
         Else
             ' Doubles single quotes so a typed apostrophe can't end the string literal in the
-            ' RowFilter expression, e.g. 6'8 becomes 6''8.
-            FS = FS.Replace("'", "''")
+            ' RowFilter expression, e.g. 6'8 becomes 6''8; [ ] * % go in brackets.
+            FS = System.Text.RegularExpressions.Regex.Replace(FS.Replace("'", "''"), "[\[\]*%]", "[$0]")
             dcCutlist.DT.DefaultView.RowFilter = "NAME LIKE '%" & FS.ToString & "%'" _
                                     & " OR FINISH LIKE '%" & FS.ToString & "%'" _
                                                         & " OR BIN_INFO LIKE '%" & FS.ToString & "%'" _
@@ -164,7 +164,7 @@ vbErrHandler:
                                                          & " OR OrderLineWindow LIKE '%" & FS.ToString & "%'" _
                                                          & " OR PROJECTNAME LIKE '%" & FS.ToString & "%'" _
                                                          & " OR STICKID LIKE '%" & FS.ToString & "%'" _
-                                                        & " OR convert(LENGTH, 'System.String') LIKE '%" & FilterString.Replace("'", "''") & "%'"
+                                                        & " OR convert(LENGTH, 'System.String') LIKE '%" & FS.ToString & "%'"
         End If
 
 

@@ -408,7 +408,7 @@ ErrHand:
             fg1.Select(fg1.Row + 1, 1)
         End If
 
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
     End Sub
@@ -442,7 +442,7 @@ ErrHand:
             fg1.Select(fg1.Row - 1, 1)
         End If
 
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
     End Sub

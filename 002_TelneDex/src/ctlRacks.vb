@@ -139,8 +139,8 @@ PROC_ERR:
 
 
         ' Rows.Count - 2 is the last data row, the one just typed into the add-new row. It needs a
-        ' name before it gets a RackID.
-        If e.Row = fg1.Rows.Count - 2 Then
+        ' name before it gets a RackID, and a rack that has one keeps it.
+        If e.Row = fg1.Rows.Count - 2 AndAlso IsDBNull(fg1.Item(e.Row, "RackID")) Then
             If NullCheckStr(fg1.Rows(e.Row).Item("RACKNAME")) = "" Then
                 MsgBox("PLEASE ENTER A RACK NAME TO CONTINUE")
                 fg1.Row = fg1.Rows.Count - 2
@@ -230,11 +230,11 @@ PROC_ERR:
         GoTo PROC_EXIT
     End Sub
 
-    Private Sub btnScrollDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.Click
+    Private Sub btnScrollDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollDown
         ' Moves one row at once, then starts the hold-to-repeat timer.
         If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then fg1.Select(fg1.Row + 1, 1)
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
     End Sub
@@ -267,7 +267,7 @@ PROC_ERR:
             fg1.Select(fg1.Row - 1, 1)
         End If
 
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
     End Sub
@@ -322,9 +322,9 @@ PROC_ERR:
         Dim bFound As Boolean
         Dim sCondition As String = FilterString.Trim
 
-        ' Commas are removed and single quotes doubled for the RowFilter literal. For example,
-        ' "O'BRIEN, A" becomes RACKNAME LIKE '%O''BRIEN A%'.
-        sCondition = sCondition.Replace(",", "")
+        ' Commas are removed, [ ] * % bracketed and single quotes doubled for the RowFilter
+        ' literal. For example, "O'BRIEN, A" becomes RACKNAME LIKE '%O''BRIEN A%'.
+        sCondition = System.Text.RegularExpressions.Regex.Replace(sCondition.Replace(",", ""), "[\[\]*%]", "[$0]")
 
         dcRacks.DT.DefaultView.RowFilter = "RACKNAME LIKE '%" & sCondition.ToString.Replace("'", "''") & "%'"
         fg1.Refresh()
@@ -362,7 +362,9 @@ PROCERR:
 
         dcRacks.DT.Rows.Add(dr)
 
-        fg1.Row = fg1.Rows.Count - 2
+        For i As Integer = 0 To dcRacks.DT.DefaultView.Count - 1
+            If dcRacks.DT.DefaultView(i).Row Is dr Then fg1.Row = i + fg1.Rows.Fixed
+        Next
 
         DataChanged = True
 

@@ -200,7 +200,7 @@ ErrorHandler:
 
         ' The first step happens on press. The timer then repeats once the stopwatch passes 250
         ' ms, every 100 ms after that.
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
 
@@ -266,7 +266,7 @@ ErrorHandler:
 
         End If
 
-        MousedownStopWatch.Start()
+        MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
 

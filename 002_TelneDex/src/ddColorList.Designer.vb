@@ -23,7 +23,7 @@ Partial Class ddColorList
   Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
   Private Sub InitializeComponent()
     Me.components = New System.ComponentModel.Container()
-    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ddPartList))
+    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ddColorList))
     Me.fg1 = New C1.Win.C1FlexGrid.C1FlexGrid()
     Me.WaterMarkTextBox1 = New TelneDex.WaterMarkTextBox()
     Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)

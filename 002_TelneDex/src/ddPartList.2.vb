@@ -57,7 +57,7 @@ Partial Public Class ddPartList
             g = value.Replace("[", strRange2).Replace("]", strRange1).Replace(strRange2, "[[]").Replace(strRange1, "[]]")
 
             g = g.Replace("'", "''")
-            g = g.Replace("%", "%%")
+            g = g.Replace("%", "[%]").Replace("*", "[*]")
 
             Return g
         Else

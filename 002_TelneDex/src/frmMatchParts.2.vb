@@ -41,7 +41,7 @@ Public Class frmMatchParts
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         ' Removes the current row from the grid only; nothing is written to the database here.
-        Me.fg1.Rows.Remove(Me.fg1.Row)
+        If Me.fg1.Row <> -1 Then Me.fg1.Rows.Remove(Me.fg1.Row)
     End Sub
 
 End Class
