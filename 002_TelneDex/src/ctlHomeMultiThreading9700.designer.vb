@@ -777,7 +777,7 @@ Partial Class ctlHomeMultiThreading9700
         Me.tlpSaw.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.tlpSaw.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.tlpSaw.Controls.Add(Me.Label30, 0, 1)
-        Me.tlpSaw.Controls.Add(Me.lblAngleStatus, 0, 2)
+        Me.tlpSaw.Controls.Add(Me.lblAngleStatus, 1, 2)
         Me.tlpSaw.Controls.Add(Me.Label31, 0, 2)
         Me.tlpSaw.Controls.Add(Me.Label5, 0, 0)
         Me.tlpSaw.Controls.Add(Me.tsSawOn, 1, 0)

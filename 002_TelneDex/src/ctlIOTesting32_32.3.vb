@@ -196,6 +196,11 @@ Partial Class ctlIOTesting32_32
         Else
             btnINPUT31.BackColor = System.Drawing.Color.Gray
         End If
+        If Input_Array(31) Then
+            btnINPUT32.BackColor = System.Drawing.Color.Green
+        Else
+            btnINPUT32.BackColor = System.Drawing.Color.Gray
+        End If
 
         Dim b As Button
         Dim i As Integer

@@ -202,13 +202,13 @@ Err_Handler:
     End Sub
     Private Sub btnHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHome.Click
         If bMultiThreading = True Then
-
+            InitializeFabThreads()
             t1.Start(mPusher)
-            t1.Start(mPusher2)
+            t2.Start(mPusher2)
 
 
-            t1.Join(mPusher)
-            t2.Join(mPusher2)
+            t1.Join()
+            t2.Join()
         Else
             Yas1.SMHome(mPusher, False)
             Yas1.SMHome(mPusher2, False)
@@ -279,11 +279,11 @@ Err_Handler:
     Private Sub InitializeFabThreads()
         Dim localYAS1 As YASKAWA = Yas1
 
-        t1 = New Thread(Sub(a0 As Object) localYAS1.ManageDropMultiThread(a0))
+        t1 = New Thread(Sub(a0 As Object) localYAS1.SMHome(a0))
 
         Dim localYasPusher As YASKAWA = YasPusherDLL
 
-        t2 = New Thread(Sub(a0 As Object) localYasPusher.ManageDropMultiThread(a0))
+        t2 = New Thread(Sub(a0 As Object) localYasPusher.SMHome(a0))
 
     End Sub
 

@@ -64,6 +64,8 @@ Partial Public Class ctlRobotCalibration
 ' On error the position box is not refreshed and keeps its previous value, so it may not match the
 ' slide after a partial move.
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -89,6 +91,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -112,6 +116,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -136,6 +142,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -161,6 +169,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -187,6 +197,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -213,6 +225,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -242,6 +256,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -266,6 +282,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -291,6 +309,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -316,6 +336,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -341,6 +363,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -366,6 +390,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -396,6 +422,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -422,6 +450,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -447,6 +477,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -473,6 +505,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -499,6 +533,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -525,6 +561,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -551,6 +589,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -577,6 +617,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -602,6 +644,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -628,6 +672,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -656,6 +702,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -681,6 +729,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -711,6 +761,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -736,6 +788,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -762,6 +816,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -788,6 +844,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -812,6 +870,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -836,6 +896,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -937,6 +999,8 @@ ErrHandle:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -969,6 +1033,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -1002,6 +1068,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -1040,6 +1108,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        Me.Enabled = True
+        Me.Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
