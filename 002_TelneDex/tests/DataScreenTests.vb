@@ -314,6 +314,19 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub MergeFormatShowsTheSavedDelimiterAndSavesItBack()
+        ' The .DAT files' format is split on "/"; its batch column was never set.
+        Restore = Sub() Sql("DELETE FROM MergeInfo WHERE FileExtension = @p0", ".DAT")
+        Restore()
+        Sql("INSERT INTO MergeInfo (FileExtension, F_Delimiter, SkipLine, F_Name, F_Finish, F_Quantity, F_Length) VALUES (@p0, '/', 0, 1, 2, 3, 4)", ".DAT")
+        ShowScreen(ShowScreenTypes.MergeFileFormat, True, False, True)
+        Dim mf As ctlMergeFormat = Shown(Of ctlMergeFormat)()
+        Assert.Equal("/", mf.cboDelimiter.Text)
+        TestHost.Click(mf.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM MergeInfo WHERE FileExtension = @p0 AND F_Delimiter = '/'", ".DAT").Count)
+    End Sub
+
+    <Fact>
     Public Sub MergeListReadsAPartWhoseRemarksHaveNineFields()
         ' A merge format whose sixth column holds the caret-separated remarks.
         Sql("INSERT INTO MergeInfo (FileExtension, F_Delimiter, SkipLine, F_Name, F_Finish, F_Quantity, F_Length, F_Order, F_Remarks) VALUES (@p0, ',', 0, 1, 2, 3, 4, 5, 6)", ".TXR")
@@ -524,6 +537,19 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub EditingTheLastRackInTheGridKeepsItsRackID()
+        Restore = Sub() Sql("DELETE FROM RackNames WHERE RackName = @p0", "ZZ DROP RACK")
+        Sql("INSERT INTO RackNames (RACKID, RackName, RACKTYPE, DEFAULTRACK, MinSize, MaxSize, NoBins, PartsPerBin) VALUES (1, @p0, 'DROP', 0, 30, 240, 4, 10)", "ZZ DROP RACK")
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
+        ' The last rack sits above the add-new row.
+        Dim r As Integer = Grid(scr).Rows.Count - 2
+        Assert.Equal("ZZ DROP RACK", Grid(scr)(r, "RACKNAME"))
+        TypeIn(Grid(scr), r, "NOBINS", "6")
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM RackNames WHERE RackName = @p0 AND RACKID = 1 AND NoBins = 6", "ZZ DROP RACK").Count)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
@@ -623,5 +649,54 @@ Public Class DataScreenTests
         TestHost.ClickAndAnswer(scr.btnLabelSetup)
         Dim id As Integer = CInt(Rows("SELECT ID FROM Labels WHERE LabelName = @p0", "DOOR LABEL")(0)(0))
         Assert.Equal(1, Rows("SELECT * FROM LabelFields WHERE FieldName = @p0 AND FracDec = @p1 AND LabelID = @p2", "NAME", "N/A", id).Count)
+    End Sub
+
+    <Fact>
+    Public Sub DoorMachineSettingsUpdateKeepsTheMeasureToleranceAndSavesTheMeasureVelocity()
+        ' A measure tolerance of 0 turns the stock length check off (modFabFunctions), so UPDATE must keep the stored one.
+        Dim oldVelocity As Single = MeasureVelocity
+        Restore = Sub()
+                      Sql("UPDATE OPTIONS SET MeasureTolerance = NULL")
+                      Sql("UPDATE SystemSettings SET MeasureVelocity = @p0", oldVelocity)
+                      TestHost.UseSeedModel()
+                  End Sub
+        Sql("UPDATE OPTIONS SET MeasureTolerance = 0.25")
+        TestHost.UseModel(RV.vDoorMachine)
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettingsDoor = ScreenList(CurScreen)
+
+        scr.txtMeasureVelocity.Text = "2.5"
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal(1, Rows("SELECT * FROM OPTIONS WHERE MeasureTolerance = 0.25").Count)
+        Assert.Equal(1, Rows("SELECT * FROM SystemSettings WHERE MeasureVelocity = 2.5").Count)
+    End Sub
+
+    <Fact>
+    Public Sub RenamingALabelKeepsItOnThePartsThatPrintIt()
+        ' RENAME asks the new name in an input box; a part that prints the label as its custom label follows it.
+        Restore = AddressOf TestHost.UseSeedModel
+        TestHost.UseModel(RV.vDoorMachine)
+        Sql("INSERT INTO Labels (LabelName) VALUES ('OLD LABEL')")
+        Sql("INSERT INTO EXTRUSION (PART_NAME, CustomLabel) VALUES ('LABEL PART', 'OLD LABEL')")
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettingsDoor = ScreenList(CurScreen)
+        TestHost.Answers.Add(Function(f)
+                                 If TypeOf f IsNot frmLabelSetup Then Return False
+                                 Dim ls As frmLabelSetup = f
+                                 ls.BeginInvoke(Sub()
+                                                    TestHost.Answers.Add(Function(ib)
+                                                                             If ib.GetType() IsNot GetType(Form) OrElse TestHost.Find(Of TextBox)(ib).Count = 0 Then Return False
+                                                                             TestHost.Find(Of TextBox)(ib).First().Text = "NEW LABEL"
+                                                                             TestHost.Find(Of Button)(ib).First(Function(b) b.Text = "OK").PerformClick()
+                                                                             Return True
+                                                                         End Function)
+                                                    ls.lbLabelName.SelectedItem = "OLD LABEL"
+                                                    ls.btnRename.PerformClick()
+                                                    ls.Close()
+                                                End Sub)
+                                 Return True
+                             End Function)
+        TestHost.ClickAndAnswer(scr.btnLabelSetup)
+        Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = @p0 AND CustomLabel = @p1", "LABEL PART", "NEW LABEL").Count)
     End Sub
 End Class

@@ -267,6 +267,35 @@ Public Class FabTests
     End Sub
 
     <Fact>
+    Public Sub ARecutDoneWithNoLineMarkedMakesNothingAndOneMarkedLineMakesOneCopy()
+        Dim cmd As New SqlClient.SqlCommand("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES ('JOBD', @d, 0, 0)", modDbsUtils.DataDB)
+        cmd.Parameters.AddWithValue("@d", Now.ToString)
+        cmd.ExecuteNonQuery()
+        Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBD'", modDbsUtils.DataDB, "", True)(0)("PKey")
+        modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH, OrderLineWindow, IsRecut) VALUES (" & lOrder & ", 'JOBD', 'PARTD', 'WHITE', 2, 2, 33.5, 'A', 'JOBD.1.1', 0)", modDbsUtils.DataDB)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow("JOBD", 1, jobs.Cols.IndexOf("NAME"), False)
+        TestHost.Click(js.btnRecut)
+        Dim rc As ctlRecut = Shown(Of ctlRecut)()
+        Dim iOrders As Integer = modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True).Count
+        Dim iLines As Integer = modDbsUtils.GetDataView("SELECT * FROM CUTLIST", modDbsUtils.DataDB, "", True).Count
+
+        ' DONE with no line marked makes no order and stays on the recut screen.
+        TestHost.Click(rc.btnDone)
+        Assert.Equal(ShowScreenTypes.Recut, CurScreen)
+        Assert.Equal(iOrders, modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True).Count)
+
+        ' REDO ONE and DONE add exactly one cut-list line, the copy.
+        Grid(rc, "fg1").Row = 1
+        TestHost.Click(rc.btnRedoOne)
+        TestHost.Click(rc.btnDone)
+        Assert.Equal(ShowScreenTypes.Fab2CutList, CurScreen)
+        Assert.Equal(iLines + 1, modDbsUtils.GetDataView("SELECT * FROM CUTLIST", modDbsUtils.DataDB, "", True).Count)
+    End Sub
+
+    <Fact>
     Public Sub MergeWithAnUnknownProfileSaysSoAndMakesNoJob()
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
         Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()

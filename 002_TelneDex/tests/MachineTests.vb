@@ -130,6 +130,27 @@ Public Class MachineTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' JOG AXIS: an axis pressed right after another is let go, before the screen's next tick,
+    ''' first stops the axis let go: the pusher stands still once the miter's jog is over.
+    ''' </summary>
+    <Fact>
+    Public Sub JogPressedRightAfterAnotherAxisIsLetGoStopsThatAxis()
+        Dim jog As ctlJogAxis = FromSetupMenu(Of ctlJogAxis)("btnJogAxis")
+        Dim mouse = Sub(c As Control, e As String) GetType(Control).GetMethod(e, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Yas1.SMMove(50, mPusher)
+        mouse(jog.btnPusherPos, "OnMouseDown")
+        WaitFor(Function() Yas1.YasReadPosition(mPusher) > 50.1, 5)
+        mouse(jog.btnPusherPos, "OnMouseUp")
+        mouse(jog.btnAnglePos, "OnMouseDown")
+        WaitFor(Function() False, 0.5)
+        mouse(jog.btnAnglePos, "OnMouseUp")
+        WaitFor(Function() False, 0.5)
+        Dim p As Double = Yas1.YasReadPosition(mPusher)
+        WaitFor(Function() False, 0.5)
+        Assert.Equal(p, Yas1.YasReadPosition(mPusher), 3)
+    End Sub
+
     <Fact>
     Public Sub IOTestingOutputButtonSwitchesItsOutputOnAndOff()
         ShowScreen(ShowScreenTypes.IOTesting, True, False, True)
@@ -738,6 +759,28 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' START of the dual cut test while a halt is pending returns at once and leaves the dialog
+    ''' usable, so the operator can start again or close it.
+    ''' </summary>
+    <Fact>
+    Public Sub DualCutTestStartWithAHaltPendingLeavesTheDialogUsable()
+        UseModel(RV.v214, Motors:="stroke2 20, saw_motor2 35")
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+        Dim menu As ctlMachineSetupMenu = Shown(Of ctlMachineSetupMenu)()
+        Dim usable As Boolean
+        TestHost.AnswerDialog(Of frmDualCutTest)(Sub(f)
+                                                     SystemHalt = True
+                                                     f.btnStart.PerformClick()
+                                                     SystemHalt = False
+                                                     usable = f.Enabled
+                                                     ' A disabled dialog does not close; the test closes it either way.
+                                                     f.Enabled = True
+                                                 End Sub)
+        TestHost.ClickAndAnswer(menu.btnCutTest)
+        Assert.True(usable)
+    End Sub
+
+    ''' <summary>
     ''' The seed plate saw's (v145) jog screen shows what its model case turns on: the saw picture,
     ''' the angle jog, its velocity, the stroke jog and HOME MITER are each on screen, with no other
     ''' control over them, as an operator sees them; HOME MITER, answered NO (stroke and angle),
@@ -799,6 +842,22 @@ Public Class MachineTests
         Next
         Assert.Equal(MinDim(mTX) + 0.125, Yas1.YasReadPosition(mTX), 2)
         Assert.Equal(CDbl(Backup), Yas1.YasReadPosition(mPusher), 2)
+        Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+    End Sub
+
+    ''' <summary>
+    ''' HOME AXIS on a door machine without roller axes opens its homing screen, whose status timer
+    ''' shows the axes the machine has without an error.
+    ''' </summary>
+    <Fact>
+    Public Sub DoorHomeScreenOfAMachineWithoutRollersShowsItsAxesWithoutAnError()
+        Dim before As Integer = TestHost.Messages.Count
+        UseModel(RV.vDoorMachine)
+        ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnHomeAxis)
+        Dim home As ctlHomeMultithreadingDoor = Shown(Of ctlHomeMultithreadingDoor)()
+        Assert.False(home.tsRollerOn.Enabled)
+        WaitFor(Function() TestHost.Messages.Count > before, 2)
         Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
     End Sub
 End Class
