@@ -38,6 +38,16 @@ Public Class DataScreenTests
                     End Function)
     End Sub
 
+    ''' <summary>Answers the next input box as the operator does: types Text and presses OK.</summary>
+    Private Shared Sub AnswerInputBox(Text As String)
+        TestHost.Answers.Add(Function(ib)
+                        If ib.GetType() IsNot GetType(Form) OrElse TestHost.Find(Of TextBox)(ib).Count = 0 Then Return False
+                        TestHost.Find(Of TextBox)(ib).First().Text = Text
+                        TestHost.Find(Of Button)(ib).First(Function(b) b.Text = "OK").PerformClick()
+                        Return True
+                    End Function)
+    End Sub
+
     ''' <summary>Types Text into a grid cell as the operator does: the cell editor opens, takes the text, closes.</summary>
     Private Shared Sub TypeIn(g As C1.Win.C1FlexGrid.C1FlexGrid, r As Integer, col As String, text As String)
         g.Select(r, g.Cols.IndexOf(col))
@@ -626,12 +636,7 @@ Public Class DataScreenTests
                                  If TypeOf f IsNot frmLabelSetup Then Return False
                                  Dim ls As frmLabelSetup = f
                                  ls.BeginInvoke(Sub()
-                                                    TestHost.Answers.Add(Function(ib)
-                                                                             If ib.GetType() IsNot GetType(Form) OrElse TestHost.Find(Of TextBox)(ib).Count = 0 Then Return False
-                                                                             TestHost.Find(Of TextBox)(ib).First().Text = "DOOR LABEL"
-                                                                             TestHost.Find(Of Button)(ib).First(Function(b) b.Text = "OK").PerformClick()
-                                                                             Return True
-                                                                         End Function)
+                                                    AnswerInputBox("DOOR LABEL")
                                                     ls.btnNewLabel.PerformClick()
                                                     ' The field name's button opens the field list of that field.
                                                     TestHost.AnswerDialog(Of frmLabelFields)(Sub(lf)
@@ -684,12 +689,7 @@ Public Class DataScreenTests
                                  If TypeOf f IsNot frmLabelSetup Then Return False
                                  Dim ls As frmLabelSetup = f
                                  ls.BeginInvoke(Sub()
-                                                    TestHost.Answers.Add(Function(ib)
-                                                                             If ib.GetType() IsNot GetType(Form) OrElse TestHost.Find(Of TextBox)(ib).Count = 0 Then Return False
-                                                                             TestHost.Find(Of TextBox)(ib).First().Text = "NEW LABEL"
-                                                                             TestHost.Find(Of Button)(ib).First(Function(b) b.Text = "OK").PerformClick()
-                                                                             Return True
-                                                                         End Function)
+                                                    AnswerInputBox("NEW LABEL")
                                                     ls.lbLabelName.SelectedItem = "OLD LABEL"
                                                     ls.btnRename.PerformClick()
                                                     ls.Close()

@@ -236,20 +236,25 @@ Public Class FabTests
         js.chkShowComplete.Checked = False
     End Sub
 
-    <Fact>
-    Public Sub ARecutOfAJobsLinesMakesARecutOrderWithNothingCut()
-        Dim cmd As New SqlClient.SqlCommand("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES ('JOBC', @d, 0, 0)", modDbsUtils.DataDB)
-        cmd.Parameters.AddWithValue("@d", Now.ToString)
-        cmd.ExecuteNonQuery()
-        Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBC'", modDbsUtils.DataDB, "", True)(0)("PKey")
-        modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH, OrderLineWindow, IsRecut) VALUES (" & lOrder & ", 'JOBC', 'PARTC', 'WHITE', 2, 2, 33.5, 'A', 'JOBC.1.1', 0)", modDbsUtils.DataDB)
+    ''' <summary>
+    ''' A job of one line of Part, 2 of 2 cut, selected in SELECT JOB and RECUT pressed; returns the job's order.
+    ''' </summary>
+    Private Shared Function RecutOfANewJob(Job As String, Part As String) As Long
+        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", Job, Now.ToString)
+        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = @p0", Job)(0)("PKey")
+        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH, OrderLineWindow, IsRecut) VALUES (@p0, @p1, @p2, 'WHITE', 2, 2, 33.5, 'A', @p3, 0)", lOrder, Job, Part, Job & ".1.1")
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
         Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
-        jobs.Row = jobs.FindRow("JOBC", 1, jobs.Cols.IndexOf("NAME"), False)
-
-        ' RECUT lists the job's lines; REDO ALL and DONE make the recut order and open its cut list.
+        jobs.Row = jobs.FindRow(Job, 1, jobs.Cols.IndexOf("NAME"), False)
         TestHost.Click(js.btnRecut)
+        Return lOrder
+    End Function
+
+    <Fact>
+    Public Sub ARecutOfAJobsLinesMakesARecutOrderWithNothingCut()
+        ' RECUT lists the job's lines; REDO ALL and DONE make the recut order and open its cut list.
+        Dim lOrder As Long = RecutOfANewJob("JOBC", "PARTC")
         Dim rc As ctlRecut = Shown(Of ctlRecut)()
         Assert.Equal(2, Grid(rc, "fg1").Rows.Count)
         TestHost.Click(rc.btnRedoAll)
@@ -268,16 +273,7 @@ Public Class FabTests
 
     <Fact>
     Public Sub ARecutDoneWithNoLineMarkedMakesNothingAndOneMarkedLineMakesOneCopy()
-        Dim cmd As New SqlClient.SqlCommand("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES ('JOBD', @d, 0, 0)", modDbsUtils.DataDB)
-        cmd.Parameters.AddWithValue("@d", Now.ToString)
-        cmd.ExecuteNonQuery()
-        Dim lOrder As Long = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOBD'", modDbsUtils.DataDB, "", True)(0)("PKey")
-        modDbsUtils.ExecuteSQL("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH, OrderLineWindow, IsRecut) VALUES (" & lOrder & ", 'JOBD', 'PARTD', 'WHITE', 2, 2, 33.5, 'A', 'JOBD.1.1', 0)", modDbsUtils.DataDB)
-        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
-        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
-        jobs.Row = jobs.FindRow("JOBD", 1, jobs.Cols.IndexOf("NAME"), False)
-        TestHost.Click(js.btnRecut)
+        RecutOfANewJob("JOBD", "PARTD")
         Dim rc As ctlRecut = Shown(Of ctlRecut)()
         Dim iOrders As Integer = modDbsUtils.GetDataView("SELECT * FROM ORDERS", modDbsUtils.DataDB, "", True).Count
         Dim iLines As Integer = modDbsUtils.GetDataView("SELECT * FROM CUTLIST", modDbsUtils.DataDB, "", True).Count
