@@ -215,7 +215,7 @@ PROC_ERR:
 
         ' Single quotes are doubled so the text stays inside the RowFilter literal: 5' jaw becomes
         ' 5'' jaw; [ ] * % go in brackets so LIKE takes them as text.
-        FilterString = System.Text.RegularExpressions.Regex.Replace(FilterString.Replace("'", "''"), "[\[\]*%]", "[$0]")
+        FilterString = EscapeLikeValue(FilterString)
         ' Text columns are matched without commas, while numeric columns, converted to strings,
         ' are matched against the text as typed. For example, "1,250" searches the names for
         ' "1250".

@@ -154,7 +154,7 @@ vbErrHandler:
         Else
             ' Doubles single quotes so a typed apostrophe can't end the string literal in the
             ' RowFilter expression, e.g. 6'8 becomes 6''8; [ ] * % go in brackets.
-            FS = System.Text.RegularExpressions.Regex.Replace(FS.Replace("'", "''"), "[\[\]*%]", "[$0]")
+            FS = EscapeLikeValue(FS)
             dcCutlist.DT.DefaultView.RowFilter = "NAME LIKE '%" & FS.ToString & "%'" _
                                     & " OR FINISH LIKE '%" & FS.ToString & "%'" _
                                                         & " OR BIN_INFO LIKE '%" & FS.ToString & "%'" _

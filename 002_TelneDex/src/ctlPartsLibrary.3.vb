@@ -319,20 +319,6 @@ PROC_ERR:
         Me.fg1.EndUpdate()
         Resume PROC_EXIT
     End Sub
-    Private Function EscapeLikeValue(ByVal Value As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each ch As Char In Value
-            Select Case ch
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(ch).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(ch)
-            End Select
-        Next
-        Return sb.ToString
-    End Function
     Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCopy.Click
         On Error GoTo PROC_ERR
 

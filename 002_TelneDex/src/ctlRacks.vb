@@ -324,9 +324,9 @@ PROC_ERR:
 
         ' Commas are removed, [ ] * % bracketed and single quotes doubled for the RowFilter
         ' literal. For example, "O'BRIEN, A" becomes RACKNAME LIKE '%O''BRIEN A%'.
-        sCondition = System.Text.RegularExpressions.Regex.Replace(sCondition.Replace(",", ""), "[\[\]*%]", "[$0]")
+        sCondition = EscapeLikeValue(sCondition.Replace(",", ""))
 
-        dcRacks.DT.DefaultView.RowFilter = "RACKNAME LIKE '%" & sCondition.ToString.Replace("'", "''") & "%'"
+        dcRacks.DT.DefaultView.RowFilter = "RACKNAME LIKE '%" & sCondition & "%'"
         fg1.Refresh()
         fg1.EndUpdate()
 

@@ -64,7 +64,7 @@ Public Class frmCutlist
 
         ' Commas are dropped, single quotes doubled and [ ] * % bracketed for the RowFilter
         ' literal, so "1,250" becomes "1250", "O'Neil" becomes "O''Neil" and "2*4" becomes "2[*]4".
-        Dim RepText As String = System.Text.RegularExpressions.Regex.Replace(FilterString.Trim.Replace(",", "").Replace("'", "''"), "[\[\]*%]", "[$0]")
+        Dim RepText As String = EscapeLikeValue(FilterString.Trim.Replace(",", ""))
 
         If IsNumeric(FilterString) Then
             RepText = FilterString.Replace(",", "").Replace("'", "''")

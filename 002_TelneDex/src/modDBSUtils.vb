@@ -825,6 +825,14 @@ ErrHandler:
         End Using
     End Function
 
+    ''' <summary>
+    ''' Text for a RowFilter LIKE literal: single quotes are doubled and [ ] * % go in brackets, so
+    ''' LIKE takes them as text. "O'Neil 2*4" becomes "O''Neil 2[*]4".
+    ''' </summary>
+    Public Function EscapeLikeValue(ByVal Value As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(Value.Replace("'", "''"), "[\[\]*%]", "[$0]")
+    End Function
+
     Public Function GetAppPath(Optional ByVal RemoveDebugFolder As Boolean = True) As String
         On Error GoTo ErrHandler
 
