@@ -414,11 +414,14 @@ Public Class MachineTests
             TestHost.ClickAndAnswer(ft.btnPusherPos)
             Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
 
+            ' The screen's timer writes the pusher's position into the same box; it waits while the reset is read.
+            ft.Timer1.Stop()
             ft.txtPusherPos.Text = CStr(MaxDim(mPusher) + 10)
             GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ft.txtPusherPos, New Object() {EventArgs.Empty})
             Application.DoEvents()
             Assert.Contains("POSITION TOO LARGE!", TestHost.Messages)
             Assert.Equal("50", ft.txtPusherPos.Text)
+            ft.Timer1.Start()
 
             Yas1.SMMove(3, mTZ)
             TestHost.Click(ft.btnFunctionsFabPart)
