@@ -32,6 +32,7 @@ Partial Public Class frmQCMessage
 
         'Log the result
         Dim Data As New DataCls("SELECT * FROM QCLog WHERE ID = -1", DataDB, True, True, True)
+        Try
 
         Dim drRow As DataRow = Data.DT.NewRow
 
@@ -47,9 +48,10 @@ Partial Public Class frmQCMessage
         ' The time is the caller-set string, not the moment OK is pressed.
         drRow("Time") = sQCCTime
         Data.AddRow(drRow)
-
-        Data.Dispose()
-        Data = Nothing
+        Finally
+            Data.Dispose()
+            Data = Nothing
+        End Try
 
         Me.Dispose()
         Me.Close()
