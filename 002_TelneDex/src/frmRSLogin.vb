@@ -58,6 +58,7 @@ errHandler:
             frmMain.Cursor = Cursors.WaitCursor
             Application.DoEvents()
             txtRSMultiLocation.Text = fdlg.FileName
+            frmMain.Cursor = Cursors.Default
         Else
             Exit Sub
         End If
