@@ -200,13 +200,13 @@ Partial Public Class frmRobotCalibration
                             If FEED_LEFT_TO_RIGHT Then
                                 ExecuteSQL("INSERT RobotSlidePositions (Motor_Number, Motor_Name, Position, LoadType, MachineNumber) VALUES (" &
                                            NullCheckLong(dvMotorInfo.Item(i).Item("motor_number")) &
-                                           ", " & NullCheckLong(dvMotorInfo.Item(i).Item("motor_name")) &
+                                           ", '" & Replace(Convert.ToString(dvMotorInfo.Item(i).Item("motor_name")), "'", "''") & "'" &
                                            ", 5.17, " &  ' Default to a good spot on the left side
                                            "'LEFT', " & RhinoVersion & ")", DataDB)
                             Else
                                 ExecuteSQL("INSERT RobotSlidePositions (Motor_Number, Motor_Name, Position, LoadType, MachineNumber) VALUES (" &
                                            NullCheckLong(dvMotorInfo.Item(i).Item("motor_number")) &
-                                           ", " & NullCheckLong(dvMotorInfo.Item(i).Item("motor_name")) &
+                                           ", '" & Replace(Convert.ToString(dvMotorInfo.Item(i).Item("motor_name")), "'", "''") & "'" &
                                            ", 11.3, " &  ' Default to a good spot on the right side
                                            "'RIGHT', " & RhinoVersion & ")", DataDB)
                             End If
@@ -214,7 +214,7 @@ Partial Public Class frmRobotCalibration
                             ' Axis rows go under TOPBACK, so both feed directions share one value.
                             ExecuteSQL("INSERT RobotSlidePositions (Motor_Number, Motor_Name, Position, LoadType, MachineNumber) VALUES (" &
                                    NullCheckLong(dvMotorInfo.Item(i).Item("motor_number")) &
-                                   ", " & NullCheckLong(dvMotorInfo.Item(i).Item("motor_name")) &
+                                   ", '" & Replace(Convert.ToString(dvMotorInfo.Item(i).Item("motor_name")), "'", "''") & "'" &
                                    ", 0, " &  ' Default to 0 for all other slides for topside configs
                                    "'TOPBACK', " & RhinoVersion & ")", DataDB)
                         End If
