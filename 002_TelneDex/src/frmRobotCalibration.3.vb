@@ -75,11 +75,12 @@ Partial Public Class frmRobotCalibration
             If AllMotorValues = AllMotorValuesSaved Then
                 Me.Close()
             Else
-                ' Both answers close the form. Only Yes writes to the database first.
+                ' No closes the form. Yes writes to the database first and closes only if the save
+                ' rebuilt the snapshot.
                 If MsgBox("Would you like to save your changes?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     ' save
                     SaveOffsets()
-                    Me.Close()
+                    If AllMotorValues = AllMotorValuesSaved Then Me.Close()
                 Else
                     ' abort
                     Me.Close()
