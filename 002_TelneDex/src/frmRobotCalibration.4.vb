@@ -90,6 +90,8 @@ Partial Public Class frmRobotCalibration
 
                         Robot_position = Yas1.Read_robot_position
 
+                        If Stop_Button(0) Or SystemHalt Then Exit Sub
+
                         msg = "PULL CHUCK OFF CAROUSEL"
 
                         If OptYesNo(msg) Then
