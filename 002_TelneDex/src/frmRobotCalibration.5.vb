@@ -282,6 +282,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -295,6 +297,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -308,6 +312,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -321,6 +327,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -334,6 +342,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -347,6 +357,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -360,6 +372,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -373,6 +387,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -386,6 +402,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -399,6 +417,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -412,6 +432,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -425,6 +447,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -438,6 +462,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -451,6 +477,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -464,6 +492,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -477,6 +507,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -490,6 +522,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -503,6 +537,8 @@ Block_Err:
         Cursor = Cursors.Default
         Exit Sub
 Block_Err:
+        Enabled = True
+        Cursor = Cursors.Default
         SafelyDisplayError(Err.Description, "")
     End Sub
 
