@@ -41,9 +41,9 @@ Public Class frmSelectPrinter
         End If
 
 
-        ' Preselects the first installed printer, so Update saves that one unless the operator
-        ' picks another; the current printer appears only as text.
-        lbPrinters.SelectedIndex = 0
+        ' Preselects the current printer when it is installed, so Update keeps it unless the operator
+        ' picks another; the current printer also appears as text.
+        lbPrinters.SelectedIndex = lbPrinters.Items.IndexOf(PrinterName)
 
         txtCurrentPrinter.Text = PrinterName
 
@@ -51,7 +51,9 @@ Public Class frmSelectPrinter
     End Sub
 
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
-        PrinterName = lbPrinters.Text
+        If lbPrinters.SelectedIndex >= 0 Then
+            PrinterName = lbPrinters.Text
+        End If
         Print_Tags = tsPrintLabels.Checked
         DoubleLabels = tsDoubleLabels.Checked
         bPrintFabOnlyLabels = tsFabOnlyLabels.Checked
