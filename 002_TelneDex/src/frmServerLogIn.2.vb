@@ -36,7 +36,7 @@ Friend Class frmServerLogin
         Else
             MsgBox(sUserID & " was not found.  Contact an administrator to correct the problem.",  _
             MsgBoxStyle.Information + MsgBoxStyle.OKOnly, "")
-            DC.Dispose()
+            If Not DC Is Nothing Then DC.Dispose()
             DC = Nothing
             Exit Sub
         End If
@@ -193,7 +193,7 @@ GetPasswords:
 
             For i = 0 To ssqlTable.Rows.Count - 1
                 sServer = NullCheckStr(ssqlTable.Rows(i).Item(1))
-                If sServer = ServerName Then
+                If If(sServer <> "", NullCheckStr(ssqlTable.Rows(i).Item(0)) & "\" & sServer, NullCheckStr(ssqlTable.Rows(i).Item(0))) = ServerName Then
 
                 ElseIf sServer <> "" Then
                     cboSqlServers.Items.Add(ssqlTable.Rows(i).Item(0) & "\" & sServer)
