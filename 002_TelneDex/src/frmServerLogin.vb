@@ -40,7 +40,7 @@ Friend Class frmServerLogin
                 sCurPassword = NullCheckStr(oMyTBL.DT.Rows(0).Item("Password"))
             Else
                 MsgBox(sUser & " was not found.  Contact an administrator to correct the problem.", MsgBoxStyle.Information)
-                oMyTBL.Dispose()
+                If oMyTBL IsNot Nothing Then oMyTBL.Dispose()
                 oMyTBL = Nothing
                 Exit Sub
             End If
@@ -136,7 +136,7 @@ Friend Class frmServerLogin
         End If
         If cboSqlServers.Text = "" Then
             MsgBox("You must select a valid SQL Server Instance.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Invalid SQL Server")
-            cboUserList.Focus()
+            cboSqlServers.Focus()
             frmMain.Cursor = System.Windows.Forms.Cursors.Default
             Exit Sub
         End If
@@ -148,6 +148,7 @@ Friend Class frmServerLogin
             cboUserList.Sorted = True
         End If
 
+        bCancelled = False
         Close()
         Me.Visible = False
 
@@ -322,7 +323,7 @@ frmLogin_Load_Error:
                 ' server SHOP01 with instance SQLEXPRESS becomes "SHOP01\SQLEXPRESS", and a
                 ' default instance with no name shows as "SHOP01" alone.
                 sInstanceName = NullCheckStr(theTable.Rows(iIndex).Item(1))
-                If sInstanceName = ServerName Then
+                If If(sInstanceName <> "", NullCheckStr(theTable.Rows(iIndex).Item(0)) & "\" & sInstanceName, NullCheckStr(theTable.Rows(iIndex).Item(0))) = ServerName Then
                     'Added the Server name manually as the FIRST item in the list If it appears in the DataTable, don't display it twice
                 ElseIf sInstanceName <> "" Then
                     cboSqlServers.Items.Add(theTable.Rows(iIndex).Item(0) & "\" & sInstanceName)
