@@ -207,6 +207,7 @@ Partial Public Class frmTesting
 
     Private Sub btnFrontOiler_Click(sender As Object, e As EventArgs) Handles btnFrontOiler.Click
         For i As Integer = 1 To Val(txtFrontOilerQty.Text)
+            If bStopAll = True Then Exit Sub
             Yas1.TurnOnOutput(OIL_FNT)
             Wait(0.125)
             Yas1.TurnOffOutput(OIL_FNT)
