@@ -27,45 +27,45 @@ Partial Public Class frmTesting
 ' limit.
 Retry:
         Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
         Yas1.SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
         Yas1.SMMove(0.125, mFX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
         Yas1.SMMove(0.125, mBackX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
         Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
 
         ' This axis goes to its home position, while the axes around it move to 0.125 instead.
         Yas1.SMMoveAxisToHomePosition(mBX, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
 
         Yas1.SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
         Yas1.SMMove(0.125, mBackZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If SystemHalt Then
             SystemHalt = False : GoTo Retry
         End If
@@ -74,14 +74,14 @@ Retry:
         ' skipped.
         If mStroke <> -1 Then
             Yas1.SMMove(0.25, mStroke, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
             If SystemHalt Then
                 SystemHalt = False : GoTo Retry
             End If
         End If
         If mStroke2 <> -1 Then
             Yas1.SMMove(0.25, mStroke2, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then btnHomePusher.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
             If SystemHalt Then
                 SystemHalt = False : GoTo Retry
             End If
@@ -143,10 +143,10 @@ BTN_ERROR:
         If SystemHalt Then SystemHalt = False
 
         Yas1.SMHome(mStroke, False)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then Enabled = True : btnHomeSaw.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         If mStroke2 <> -1 Then
             Yas1.SMHome(mStroke2, False)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then Enabled = True : btnHomeSaw.Enabled = True : frmMain.Cursor = Cursors.Default : Exit Sub
         End If
         ' The miter axis is homed only if present, but the stop check below runs either way.
         If mMiter <> -1 Then Yas1.SMHome(mMiter, False)
@@ -391,66 +391,66 @@ BTN_ERROR:
         ' to 0.125 so they are clear before the pusher strokes.
         If bHasDrills Then
             Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mFX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mBackX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
 
             Yas1.SMMoveAxisToHomePosition(mBX, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
 
             Yas1.SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mBackZ, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mTY, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mBY, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mFY, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
             Yas1.SMMove(0.125, mBackY, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then RestorePusherTestButton() : Exit Sub
             If SystemHalt Then
-                SystemHalt = False : Exit Sub
+                SystemHalt = False : RestorePusherTestButton() : Exit Sub
             End If
         End If
         ' Val reads only the leading number in the text, so an empty or non-numeric quantity runs
@@ -470,6 +470,7 @@ BTN_ERROR:
             End If
             If SystemHalt Then
                 SystemHalt = False
+                RestorePusherTestButton()
                 Exit Sub
             End If
             Yas1.SMMove(MaxDim(mPusher) - 0.125, mPusher, False, False, 0, False, False, 0)
@@ -482,6 +483,7 @@ BTN_ERROR:
             End If
             If SystemHalt Then
                 SystemHalt = False
+                RestorePusherTestButton()
                 Exit Sub
             End If
             ' The count shows completed cycles only, and it is updated after both moves.
@@ -498,6 +500,7 @@ BTN_ERROR:
         End If
         If SystemHalt Then
             SystemHalt = False
+            RestorePusherTestButton()
             Exit Sub
         End If
         btnTestPusher.Text = "TEST PUSHER"
@@ -517,6 +520,13 @@ BTN_ERR:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
+    End Sub
+
+    Private Sub RestorePusherTestButton()
+        btnTestPusher.Text = "TEST PUSHER"
+        btnTestPusher.BackColor = Color.DimGray
+        Me.Enabled = True
+        frmMain.Cursor = Cursors.Default
     End Sub
 
 End Class
