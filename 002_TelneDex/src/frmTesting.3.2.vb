@@ -83,6 +83,7 @@ Partial Public Class frmTesting
     Private Sub btnStop_Click(sender As Object, e As EventArgs) Handles btnStop.Click
         ' Set first so the test loops leave at their next cycle check.
         bStopAll = True
+        bCancelTorque = True
         Yas1.EmergencyShutDown()
         Me.Dispose()
         Me.Close()
@@ -122,8 +123,8 @@ Partial Public Class frmTesting
         ' Cleared first so that an earlier cancel does not stop a new auto test before its first
         ' move.
         bCancelTorque = False
-        ' The cancel flag is read only here, so a cancel takes effect once the current cycle,
-        ' including its waits, has finished.
+        ' A cancel takes effect once the current cycle, including its waits, has finished; a STOP
+        ' (which also cancels) ends it before the reset and move that follow the waits.
         Do Until bCancelTorque = True
             Yas1.Y_TorqueLimitMove(Val(txtTMPosition.Text), iCurrentMotor, Val(txtTMTorqueVal.Text), 2)
             ' Waits until the motor's velocity reads 0.5 or less before it resets and starts the
@@ -133,6 +134,7 @@ Partial Public Class frmTesting
             Loop
 
             CALTENIX.Wait(1)
+            If bStopAll Then Exit Sub
             Yas1.ResetTorqueMove(iCurrentMotor)
             Yas1.SMMove(1, iCurrentMotor, False, False, 0, False, False, 0)
         Loop
