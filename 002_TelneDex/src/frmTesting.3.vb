@@ -38,14 +38,14 @@ Partial Public Class frmTesting
         ' The pusher is moved to Backup before the saw clamp closes.
         Yas1.SMMove(Backup, mPusher)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endStroke
         End If
 
         If SystemHalt = True Then
             ' The halt flag is cleared before leaving so that the next test does not stop at once
             ' on a stale halt.
             SystemHalt = False
-            Exit Sub
+            GoTo endStroke
         End If
 
         Yas1.ClampSawON()
@@ -56,12 +56,12 @@ Partial Public Class frmTesting
             btnTestStroke.Text = "TEST STROKE"
             btnTestStroke.BackColor = Color.DimGray
 
-            Exit Sub
+            GoTo stopStroke
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo stopStroke
         End If
 
         ' An axis index of -1 means there is no servo stroke axis, so the else branch drives the
@@ -72,7 +72,7 @@ Partial Public Class frmTesting
             ' raises an overflow, which is handled at errHandler.
             For C = 1 To Val(NullCheckNum(txtStrokeQty.Text))
                 If bStopAll = True Then
-                    Exit Sub
+                    GoTo stopStroke
                 End If
 
                 ' Each move stops 0.125 inside the axis travel. For example, MaxDim 100 and MinDim
@@ -84,19 +84,19 @@ Partial Public Class frmTesting
 
                     btnTestStroke.Text = "TEST STROKE"
                     btnTestStroke.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo stopStroke
                 End If
 
                 If SystemHalt = True Then
                     SystemHalt = False
-                    Exit Sub
+                    GoTo stopStroke
                 End If
 
                 ' A second stroke axis, when present (not -1), follows the first one to the same
                 ' end of its own range on every cycle.
                 If mStroke2 <> -1 Then
                     If bStopAll = True Then
-                        Exit Sub
+                        GoTo stopStroke
                     End If
 
                     Yas1.SMMove(MaxDim(mStroke2) - 0.125, mStroke2)
@@ -106,12 +106,12 @@ Partial Public Class frmTesting
 
                         btnTestStroke.Text = "TEST STROKE"
                         btnTestStroke.BackColor = Color.DimGray
-                        Exit Sub
+                        GoTo stopStroke
                     End If
 
                     If SystemHalt = True Then
                         SystemHalt = False
-                        Exit Sub
+                        GoTo stopStroke
                     End If
                 End If
 
@@ -122,12 +122,12 @@ Partial Public Class frmTesting
 
                     btnTestStroke.Text = "TEST STROKE"
                     btnTestStroke.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo stopStroke
                 End If
 
                 If SystemHalt = True Then
                     SystemHalt = False
-                    Exit Sub
+                    GoTo stopStroke
                 End If
                 ' This shows the number of completed cycles. It is written again below after
                 ' mStroke2 returns, with the same value.
@@ -141,12 +141,12 @@ Partial Public Class frmTesting
 
                         btnTestStroke.Text = "TEST STROKE"
                         btnTestStroke.BackColor = Color.DimGray
-                        Exit Sub
+                        GoTo stopStroke
                     End If
 
                     If SystemHalt = True Then
                         SystemHalt = False
-                        Exit Sub
+                        GoTo stopStroke
                     End If
                     lblStrokeCount.Text = C
                 End If
@@ -154,7 +154,7 @@ Partial Public Class frmTesting
         Else
             For I = 1 To Val(NullCheckNum(txtStrokeQty.Text))
                 If bStopAll = True Then
-                    Exit Sub
+                    GoTo stopStroke
                 End If
 
                 Yas1.TurnOnOutput(SAW_EXTEND)
@@ -167,12 +167,12 @@ Partial Public Class frmTesting
 
                         btnTestStroke.Text = "TEST STROKE"
                         btnTestStroke.BackColor = Color.DimGray
-                        Exit Sub
+                        GoTo stopStroke
                     End If
 
                     If SystemHalt = True Then
                         SystemHalt = False
-                        Exit Sub
+                        GoTo stopStroke
                     End If
                 Loop
 
@@ -187,12 +187,12 @@ Partial Public Class frmTesting
 
                         btnTestStroke.Text = "TEST STROKE"
                         btnTestStroke.BackColor = Color.DimGray
-                        Exit Sub
+                        GoTo stopStroke
                     End If
 
                     If SystemHalt = True Then
                         SystemHalt = False
-                        Exit Sub
+                        GoTo stopStroke
                     End If
                 Loop
 
@@ -201,8 +201,10 @@ Partial Public Class frmTesting
             Next
         End If
 
-        ' The saw is unclamped here, after the last cycle.
+        ' The saw is unclamped here, after the last cycle or when the test is stopped.
+stopStroke:
         Yas1.ClampSawOff()
+endStroke:
 
         btnTestStroke.Text = "TEST STROKE"
         btnTestStroke.BackColor = Color.DimGray
@@ -218,6 +220,7 @@ errHandler:
         btnTestStroke.BackColor = Color.DimGray
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
+        Yas1.ClampSawOff()
 
         SafelyDisplayError(Err.Description, "")
     End Sub
@@ -261,12 +264,12 @@ errHandler:
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endAngle
         End If
 
         For C = 1 To Val(NullCheckNum(txtAngleQty.Text))
             If bStopAll = True Then
-                Exit Sub
+                GoTo endAngle
             End If
 
             Yas1.SMMove(45, mMiter)
@@ -281,7 +284,7 @@ errHandler:
 
             If SystemHalt = True Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endAngle
             End If
 
             Yas1.SMMove(135, mMiter)
@@ -296,7 +299,7 @@ errHandler:
 
             If SystemHalt = True Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endAngle
             End If
             lblAngleCount.Text = C
         Next C
@@ -315,9 +318,10 @@ errHandler:
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endAngle
         End If
 
+endAngle:
         btnTestAngle.Text = "TEST ANGLE"
         btnTestAngle.BackColor = Color.DimGray
         Me.Enabled = True
@@ -376,29 +380,29 @@ errHandler:
 
             btnTestTop.Text = "TEST TOP"
             btnTestTop.BackColor = Color.DimGray
-            Exit Sub
+            GoTo endTop
         End If
 
         ' Each top axis is parked at 0.125 one at a time, in this order, before any cycling
         ' starts.
         Yas1.SMMove(0.125, mBZ)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mTZ)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         ' Both branches park mFX. Only the branch without a shared front drill also sends mBX to
@@ -406,117 +410,117 @@ errHandler:
         If bHasSharedFrontDrill = True Then
             Yas1.SMMove(0.125, mFX)
             If Stop_Button(0) = True Then
-                Exit Sub
+                GoTo endTop
             End If
             If SystemHalt = True Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endTop
             End If
         Else
             Yas1.SMMove(0.125, mFX)
             If Stop_Button(0) = True Then
-                Exit Sub
+                GoTo endTop
             End If
 
             If SystemHalt = True Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endTop
             End If
 
             Yas1.SMMoveAxisToHomePosition(mBX)
             If Stop_Button(0) = True Then
-                Exit Sub
+                GoTo endTop
             End If
 
             If SystemHalt = True Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endTop
             End If
         End If
 
         Yas1.SMMove(0.125, mBackX)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mTX)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mFZ)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mBackZ)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mTY)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mBY)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mFY)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         Yas1.SMMove(0.125, mBackY)
         If Stop_Button(0) = True Then
-            Exit Sub
+            GoTo endTop
         End If
 
         If SystemHalt = True Then
             SystemHalt = False
-            Exit Sub
+            GoTo endTop
         End If
 
         For C = 1 To Val(NullCheckNum(txtTopQty.Text))
             If bStopAll = True Then
-                Exit Sub
+                GoTo endTop
             End If
 
             Yas1.SMMove(MaxDim(mTX) - 0.125, mTX)
@@ -534,7 +538,7 @@ errHandler:
 
                 btnTestTop.Text = "TEST TOP"
                 btnTestTop.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endTop
             End If
 
             Yas1.SMMove(MinDim(mTX) + 0.125, mTX)
@@ -552,7 +556,7 @@ errHandler:
 
                 btnTestTop.Text = "TEST TOP"
                 btnTestTop.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endTop
             End If
 
             ' TY is exercised only when the machine has that axis (not -1).
@@ -572,7 +576,7 @@ errHandler:
 
                     btnTestTop.Text = "TEST TOP"
                     btnTestTop.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endTop
                 End If
 
                 Yas1.SMMove(MinDim(mTY) + 0.125, mTY)
@@ -590,7 +594,7 @@ errHandler:
 
                     btnTestTop.Text = "TEST TOP"
                     btnTestTop.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endTop
                 End If
             End If
 
@@ -609,7 +613,7 @@ errHandler:
                 SystemHalt = False
                 btnTestTop.Text = "TEST TOP"
                 btnTestTop.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endTop
             End If
 
             Yas1.SMMove(MaxDim(mTZ) - 0.125, mTZ)
@@ -625,7 +629,7 @@ errHandler:
                 SystemHalt = False
                 btnTestTop.Text = "TEST TOP"
                 btnTestTop.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endTop
             End If
 
             Yas1.SMMove(MinDim(mTZ) + 0.125, mTZ)
@@ -641,12 +645,13 @@ errHandler:
                 SystemHalt = False
                 btnTestTop.Text = "TEST TOP"
                 btnTestTop.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endTop
             End If
             ' The count is updated only after TZ returns, so it shows fully completed top cycles.
             lblTopCount.Text = C
         Next C
 
+endTop:
         btnTestTop.Text = "TEST TOP"
         btnTestTop.BackColor = Color.DimGray
         Me.Enabled = True
