@@ -34,8 +34,8 @@ Partial Public Class frmTesting
         SetTempSettings()
         btnTestAllDrills.Text = "TESTING..."
         btnTestAllDrills.BackColor = Color.Red
-        ' The pusher goes to Backup before any drill axis moves. This first check is the only
-        ' setup exit that also restores the button text and colour.
+        ' The pusher goes to Backup before any drill axis moves. This check and every setup
+        ' exit after it also restore the button text and colour.
         Yas1.SMMove(Backup, mPusher, False, False, 0, False, False, 0)
         ' Every move below is followed by the same check. The stop button is tested first, then
         ' SystemHalt. SystemHalt is cleared on the way out so a later run does not exit at its
@@ -48,6 +48,8 @@ Partial Public Class frmTesting
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            Enabled = True
+            frmMain.Cursor = Cursors.Default
             btnTestAllDrills.Text = "TEST ALL DRILLS"
             btnTestAllDrills.BackColor = Color.DimGray
             Exit Sub
@@ -57,45 +59,57 @@ Partial Public Class frmTesting
         ' FZ, BackZ, TY, BY, FY, BackY. Each SMMove here targets the absolute position 0.125.
         Yas1.SMMove(0.125F, mBZ, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mTZ, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         ' FX is parked through the homing call with 0.125. Inside the loop it returns through the
         ' same call with 0.
         Yas1.SMMoveAxisToHomePosition(mFX, 0.125)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mBackX, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mTX, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         ' With a shared front drill, BX is not homed here. It is still driven with TX in every
@@ -103,52 +117,66 @@ Partial Public Class frmTesting
         If Not bHasSharedFrontDrill Then
             Yas1.SMMoveAxisToHomePosition(mBX, 0)
             If Stop_Button(0) Then
+                ResetTestAllDrillsUI()
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                ResetTestAllDrillsUI()
                 Exit Sub
             End If
         End If
         Yas1.SMMove(0.125F, mFZ, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mBackZ, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mTY, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mBY, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mFY, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
         Yas1.SMMove(0.125F, mBackY, False, False, 0, False, False, 0)
         If Stop_Button(0) Then
+            ResetTestAllDrillsUI()
             Exit Sub
         ElseIf SystemHalt Then
             SystemHalt = False
+            ResetTestAllDrillsUI()
             Exit Sub
         End If
 
@@ -159,6 +187,7 @@ Partial Public Class frmTesting
             ' bStopAll is tested only at the start of each cycle, never between the moves inside
             ' one.
             If bStopAll Then
+                ResetTestAllDrillsUI()
                 Exit Sub
             End If
             ' TESTING IN TX, BX AXIS OF MOTION
@@ -171,6 +200,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -186,6 +217,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -203,6 +236,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -216,6 +251,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -232,6 +269,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -247,6 +286,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -260,6 +301,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -273,6 +316,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -288,6 +333,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -301,6 +348,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -314,6 +363,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -327,6 +378,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -344,6 +397,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -357,6 +412,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -373,6 +430,8 @@ Partial Public Class frmTesting
                         Exit Sub
                     ElseIf SystemHalt Then
                         SystemHalt = False
+                        Enabled = True
+                        frmMain.Cursor = Cursors.Default
                         btnTestAllDrills.Text = "TEST ALL DRILLS"
                         btnTestAllDrills.BackColor = Color.DimGray
                         Exit Sub
@@ -386,6 +445,8 @@ Partial Public Class frmTesting
                         Exit Sub
                     ElseIf SystemHalt Then
                         SystemHalt = False
+                        Enabled = True
+                        frmMain.Cursor = Cursors.Default
                         btnTestAllDrills.Text = "TEST ALL DRILLS"
                         btnTestAllDrills.BackColor = Color.DimGray
                         Exit Sub
@@ -401,6 +462,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -414,6 +477,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -428,6 +493,8 @@ Partial Public Class frmTesting
                         Exit Sub
                     ElseIf SystemHalt Then
                         SystemHalt = False
+                        Enabled = True
+                        frmMain.Cursor = Cursors.Default
                         btnTestAllDrills.Text = "TEST ALL DRILLS"
                         btnTestAllDrills.BackColor = Color.DimGray
                         Exit Sub
@@ -441,6 +508,8 @@ Partial Public Class frmTesting
                         Exit Sub
                     ElseIf SystemHalt Then
                         SystemHalt = False
+                        Enabled = True
+                        frmMain.Cursor = Cursors.Default
                         btnTestAllDrills.Text = "TEST ALL DRILLS"
                         btnTestAllDrills.BackColor = Color.DimGray
                         Exit Sub
@@ -459,6 +528,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -474,6 +545,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -489,6 +562,8 @@ Partial Public Class frmTesting
                 Exit Sub
             ElseIf SystemHalt Then
                 SystemHalt = False
+                Enabled = True
+                frmMain.Cursor = Cursors.Default
                 btnTestAllDrills.Text = "TEST ALL DRILLS"
                 btnTestAllDrills.BackColor = Color.DimGray
                 Exit Sub
@@ -507,6 +582,8 @@ Partial Public Class frmTesting
                         Exit Sub
                     ElseIf SystemHalt Then
                         SystemHalt = False
+                        Enabled = True
+                        frmMain.Cursor = Cursors.Default
                         btnTestAllDrills.Text = "TEST ALL DRILLS"
                         btnTestAllDrills.BackColor = Color.DimGray
                         Exit Sub
@@ -521,6 +598,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -534,6 +613,8 @@ Partial Public Class frmTesting
                     Exit Sub
                 ElseIf SystemHalt Then
                     SystemHalt = False
+                    Enabled = True
+                    frmMain.Cursor = Cursors.Default
                     btnTestAllDrills.Text = "TEST ALL DRILLS"
                     btnTestAllDrills.BackColor = Color.DimGray
                     Exit Sub
@@ -560,6 +641,13 @@ ExceptionHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
+    End Sub
+
+    Private Sub ResetTestAllDrillsUI()
+        btnTestAllDrills.Text = "TEST ALL DRILLS"
+        btnTestAllDrills.BackColor = Color.DimGray
+        Enabled = True
+        frmMain.Cursor = Cursors.Default
     End Sub
 
 End Class
