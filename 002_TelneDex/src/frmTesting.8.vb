@@ -267,12 +267,13 @@ Partial Public Class frmTesting
     Private Sub btnTMAutoTest_Click(sender As System.Object, e As System.EventArgs) Handles btnTMAutoTest.Click
         ' This is cleared at the start so that an earlier cancel does not end the new run at once.
         bCancelTorque = False
-        While Not bCancelTorque
+        While Not bCancelTorque AndAlso Not bStopAll
             Yas1.Y_TorqueLimitMove(Val(txtTMPosition.Text), iCurrentMotor, Val(txtTMTorqueVal.Text), 2)
             While Yas1.ReadVelocity(iCurrentMotor) > 0.5
                 Wait(0.125)
             End While
             Wait(1)
+            If bStopAll Then Exit Sub
             Yas1.ResetTorqueMove(iCurrentMotor)
             Yas1.SMMove(1, iCurrentMotor, False, False, 0, False, False, 0)
 
