@@ -49,8 +49,8 @@ Public Class frmTimeLog
             .Cols("TimeTaken").Move(6)
             .Cols("Quantity").Move(7)
 
-            .Cols("StartTime").Format = CStr(DateFormat.LongTime)
-            .Cols("EndTime").Format = CStr(DateFormat.LongTime)
+            .Cols("StartTime").Format = "T"
+            .Cols("EndTime").Format = "T"
         End With
 
         RefreshTotals()
@@ -211,7 +211,7 @@ Error_Renamed:
             thisMonth = Now.Month
             thisYear = Now().Year
 
-            dtFromDate.Text = thisMonth.ToString & "/" & thisDay.ToString & "/" & thisYear.ToString
+            dtFromDate.Text = New Date(thisYear, thisMonth, thisDay)
             bAnyDate = False
         ElseIf cboDates.Text = "Past Week" Then
             dtFromDate.Text = Now().AddDays(-7)
@@ -231,8 +231,8 @@ Error_Renamed:
             bAnyDate = False
         End If
 
-        ' Only Yesterday sets both ends of the range; every other choice ends the range at now.
-        If Not cboDates.Text = "Yesterday" Then
+        ' Yesterday sets both ends of the range and Custom keeps the chosen dates; every other choice ends the range at now.
+        If Not cboDates.Text = "Yesterday" AndAlso Not cboDates.Text = "Custom" Then
             dtToDate.Text = Now()
         End If
         bDatecboChanged = False
