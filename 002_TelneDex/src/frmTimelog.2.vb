@@ -56,7 +56,8 @@ Public Class frmTimeLog
             iDay = 1
             iMonth = Now.Month
             iYear = Now.Year
-            dtFromDate.Text = iMonth.ToString & "/" & iDay.ToString & "/" & iYear.ToString
+            dtFromDate.Text = New Date(iYear, iMonth, iDay)
+            bAnyDate = False
 
         ElseIf cboDates.Text = "Past Week" Then
             dtFromDate.Text = Now.AddDays(-7)
@@ -78,9 +79,9 @@ Public Class frmTimeLog
             bAnyDate = False
 
         End If
-        ' Every choice except Yesterday ends the range now. Yesterday sets both ends to the same
+        ' Every choice except Yesterday and Custom ends the range now. Yesterday sets both ends to the same
         ' day.
-        If cboDates.Text <> "Yesterday" Then
+        If cboDates.Text <> "Yesterday" AndAlso cboDates.Text <> "Custom" Then
             dtToDate.Text = Now
         End If
         ' Must be reset so later edits to the pickers mark the range as "Custom" again.
