@@ -45,7 +45,7 @@ Public Class frmUniqueFabsChangeLog
             '//////////////////////////////////////////////////////////////
             '// Load the change history for the specific unique fab
             '//////////////////////////////////////////////////////////////
-            dvChangeLog = GetDataView("SELECT * FROM UniqueFabsChangeLog WHERE UniqueFabID = '" & Replace(sUniqueFabID, "'", "''") & "'", DataDB, "", True)
+            dvChangeLog = GetDataView("SELECT DISTINCT ID, FabData.FabLocation, FabData.ActionDescriptor, ColumnName, OldValue, NewValue, DateModified, Cutlist.OrderName, Cutlist.Name, Cutlist.Finish FROM UniqueFabsChangeLog INNER JOIN FabData ON FabData.UniqueFabID = UniqueFabsChangeLog.UniqueFabID INNER JOIN Cutlist ON FabData.CutlistID = Cutlist.Pkey WHERE UniqueFabsChangeLog.UniqueFabID = '" & Replace(sUniqueFabID, "'", "''") & "'", DataDB, "", True)
             ' Single quotes are doubled so an id containing an apostrophe stays inside the SQL
             ' literal.
             dvFabData = GetDataView("SELECT * FROM FabData WHERE UniqueFabID = '" & Replace(sUniqueFabID, "'", "''") & "'", DataDB, "", True)
@@ -94,7 +94,7 @@ Public Class frmUniqueFabsChangeLog
         '//////////////////////////////////////////////////////////////
         '// Cutlist Name
         '//////////////////////////////////////////////////////////////
-        dvParts = GetDataView("SELECT DISTINCT Cutlist.Name, Cutlist.PKey FROM Cutlist INNER JOIN FabData ON FabData.CutlistID = Cutlist.PKey INNER JOIN UniqueFabsChangeLog ON UniqueFabsChangeLog.UniqueFabID = Fabdata.UniqueFabID", DataDB, "", True)
+        dvParts = GetDataView("SELECT DISTINCT Cutlist.Name FROM Cutlist INNER JOIN FabData ON FabData.CutlistID = Cutlist.PKey INNER JOIN UniqueFabsChangeLog ON UniqueFabsChangeLog.UniqueFabID = Fabdata.UniqueFabID", DataDB, "", True)
         cboPart.Items.Add("ANY")
         For i = 0 To dvParts.Count - 1
             cboPart.Items.Add(dvParts.Item(i)("Name"))
@@ -106,7 +106,7 @@ Public Class frmUniqueFabsChangeLog
         '//////////////////////////////////////////////////////////////
         '// Finish
         '//////////////////////////////////////////////////////////////
-        dvFinishes = GetDataView("SELECT DISTINCT Cutlist.Finish, Cutlist.PKey FROM Cutlist INNER JOIN FabData ON FabData.CutlistID = Cutlist.PKey INNER JOIN UniqueFabsChangeLog ON UniqueFabsChangeLog.UniqueFabID = Fabdata.UniqueFabID", DataDB, "", True)
+        dvFinishes = GetDataView("SELECT DISTINCT Cutlist.Finish FROM Cutlist INNER JOIN FabData ON FabData.CutlistID = Cutlist.PKey INNER JOIN UniqueFabsChangeLog ON UniqueFabsChangeLog.UniqueFabID = Fabdata.UniqueFabID", DataDB, "", True)
         cboFinish.Items.Add("ANY")
         For i = 0 To dvFinishes.Count - 1
             cboFinish.Items.Add(dvFinishes.Item(i)("Finish"))
