@@ -53,6 +53,10 @@ ErrHandler:
 
         Exit Sub
 ErrHandler:
+        If Not oData Is Nothing Then
+            oData.Dispose()
+            oData = Nothing
+        End If
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -87,6 +91,10 @@ ErrHandler:
 
         Exit Sub
 ErrHandler:
+        If Not oData Is Nothing Then
+            oData.Dispose()
+            oData = Nothing
+        End If
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
