@@ -305,7 +305,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
-        SafelyDisplayError(Err.Description, "")
+        Debug.WriteLine(Err.Description)
         Exit Sub
     End Sub
 
@@ -575,6 +575,7 @@ ErrHandler:
                     Debug.Write(DerivedValue(c).PadRight(ColumnWidth(c) + 2))
                 End If
             Next
+            Debug.WriteLine("")
         Next
 
         Exit Sub
@@ -648,6 +649,7 @@ ErrHandler:
                     Debug.Write(DerivedValue(c).PadRight(ColumnWidth(c) + 2))
                 End If
             Next
+            Debug.WriteLine("")
         Next
 
         Exit Sub
@@ -724,6 +726,7 @@ ErrHandler:
                     Debug.Write(DerivedValue(c).PadRight(ColumnWidth(c) + 2))
                 End If
             Next
+            Debug.WriteLine("")
         Next
 
         Exit Sub
@@ -804,6 +807,7 @@ ErrHandler:
                     Debug.Write(DerivedValue(c).PadRight(ColumnWidth(c) + 2))
                 End If
             Next
+            Debug.WriteLine("")
         Next
 
         Exit Sub
@@ -1020,7 +1024,7 @@ ExitProcedure:
 
 ErrHandler:
         If Err.Description.ToUpper = "Invalid column name 'VertListCount'.".ToUpper Then
-            Resume
+            Resume ExitProcedure
         End If
 
         ' A failure that mentions the fab rules library reopens RSMultiDataDB (network server or
@@ -1058,7 +1062,7 @@ ErrHandler:
         If TryCnt < 2 Then
             TryCnt += 1
             Wait(0.5)
-            GoTo RetryQuery
+            Resume RetryQuery
         End If
 
         If Err.Description.Contains("open DataReader associated") Then
@@ -1169,8 +1173,10 @@ ErrHandler:
         Dim minimal = Math.Abs((Diff1 * 0.0001))
         If Math.Abs(Diff1 - Diff2) <= minimal Then
             Console.WriteLine("double1 and double2 are equal.")
+            Return True
         Else
             Console.WriteLine("double1 and double2 are unequal.")
+            Return False
         End If
     End Function
 
@@ -1212,7 +1218,7 @@ ErrHandler:
     ''' Progress is stored as text in the module-level dl fields for other code to read.
     ''' </summary>
     Private Sub DownloadProgressCallback(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
-        dlUserState = e.UserState.ToString
+        dlUserState = NullCheckStr(e.UserState)
         dlBytesReceived = e.BytesReceived.ToString
         dlTotalBytes = e.TotalBytesToReceive.ToString
         dlProgress = e.ProgressPercentage.ToString
@@ -1310,8 +1316,8 @@ ErrHandler:
         ' The developer computer never opens the external database.
         If bIsDeveloperComputer Then Return False
 
-        ' An existing ExtDB object counts as open; its state is not checked.
-        If ExtDB IsNot Nothing Then Return True
+        ' An existing ExtDB that is already open is reused.
+        If ExtDB IsNot Nothing AndAlso ExtDB.State = ConnectionState.Open Then Return True
 
         ' All four external settings must be filled in; if any is blank, no connection is tried.
         If sExtServerName = "" Or sExtDatabaseName = "" Or sExtServerUserID = "" Or sExtServerPass = "" Then Return False
@@ -1335,6 +1341,8 @@ ErrHandler:
 
 
 ErrHandler:
+        If ExtDB IsNot Nothing Then ExtDB.Close()
+        ExtDB = Nothing
         Return False
     End Function
 
@@ -1471,6 +1479,7 @@ ErrHandler:
         Exit Sub
 ErrHandler:
         SafelyDisplayError(Err.Description, "")
+        If Not xlBook Is Nothing Then xlBook.Dispose() : xlBook = Nothing
     End Sub
 
 #End Region
