@@ -54,6 +54,7 @@ Err_Handler:
         ' Compare double1 and double2 within 0.01% of double1
         If (Math.Abs(dblval1 - dblval2) <= epsilon) Then
             Console.WriteLine("double1 and double2 are equal.")
+            Return True
         Else
             Console.WriteLine("double1 and double2 are unequal.")
         End If
@@ -117,8 +118,8 @@ Err_Handler:
         Dim pdvUpdate As DataView
 
         If My.Computer.Name.ToUpper = "DEV-WORKSTATION" Then Return False
-        ' An existing connection is reused as is, without being reopened or checked.
-        If ExtDB IsNot Nothing Then Return True
+        ' An existing connection that is already open is reused.
+        If ExtDB IsNot Nothing AndAlso ExtDB.State = ConnectionState.Open Then Return True
         If sExtServerName = "" Or sExtDatabaseName = "" Or sExtServerUserID = "" Or sExtServerPass = "" Then Return False
 
         If OpenDatabase(ExtDB, "Data Source=SQLOLEDB.1;Password=" & sExtServerPass & ";Persist Security Info=True;User ID=" & sExtServerUserID & ";Initial Catalog=" & sExtDatabaseName & ";Data Source=" & sExtServerName) Then
@@ -147,6 +148,8 @@ Err_Handler:
 
 ' Any failure, including a failed ALTER, reports False.
 Err_Handler:
+        If ExtDB IsNot Nothing Then ExtDB.Close()
+        ExtDB = Nothing
         Return False
 
     End Function
