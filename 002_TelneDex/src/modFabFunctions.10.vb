@@ -128,8 +128,8 @@ Partial Module modFabFunctions
                                     ' MinX of 9.9 give 10.0 + 0.125 - 9.9 = 0.225, which is kept
                                     ' in dExtraRetract(3) if it is the largest so far.
                                     Dim dExtraWidth As Double = CDbl(dvTopExtremePoints(I)!MaxX + 0.125 - dvFrontExtremePoints(J)!MinX)
-                                    For K = 0 To dvTopFabs.Count - 1
-                                        dvTopFabs(K)!ExtraRetract = dExtraWidth
+                                    For K = 0 To dvFrontFabs.Count - 1
+                                        dvFrontFabs(K)!ExtraRetract = dExtraWidth
                                     Next
                                     If dExtraRetract(3) < dExtraWidth Then dExtraRetract(3) = dExtraWidth
                                 End If
@@ -366,7 +366,7 @@ NextFrontFab1:
                            And (dvBottomExtremePoints(J)!MinX - 0.125 < dvBackExtremePoints(K)!MaxX) Then 'Then Zs overlap
                             If dvBottomExtremePoints(J)!MinY - 0.125 > dvBackExtremePoints(K)!MaxY Then Continue For
                             If dvBottomExtremePoints(J)!MaxY + 0.125 < dvBackExtremePoints(K)!MinY Then Continue For
-                            If dvBackExtremePoints(K)!MinZ - 0.125 > dvBottomExtremePoints(J)!MinZ Then
+                            If dvBackExtremePoints(K)!MinZ - 0.125 < dvBottomExtremePoints(J)!MinZ Then
                                 Dim dExtraDepth As Double = dvBottomExtremePoints(J)!MinZ - (dvBackExtremePoints(K)!MinZ - 0.125)
                                 For L As Integer = 0 To dvBottomFabs.Count - 1
                                     dvBottomFabs(L)!ExtraRetract = dExtraDepth
