@@ -175,8 +175,8 @@ Partial Module modFabFunctions
                                 arrZArr.Add(Val(ArrPatternData(j)))
                             End If
                         Next
-                        drvExtreme("MinZ") = drv("XPosition") - tool(3).DrillDia / 2
-                        drvExtreme("MaxZ") = drv("XPosition") + arrLabel.ToArray.Max + tool(3).DrillDia / 2
+                        drvExtreme("MinZ") = drv("ZPosition") - tool(3).DrillDia / 2
+                        drvExtreme("MaxZ") = drv("ZPosition") + arrLabel.ToArray.Max + tool(3).DrillDia / 2
                         drvExtreme("MinY") = drv("YPosition") - arrZArr.ToArray.Max - tool(3).DrillDia / 2
                         drvExtreme("MaxY") = drv("YPosition") + tool(3).DrillDia / 2
                 End Select
@@ -223,8 +223,8 @@ Partial Module modFabFunctions
                                 arrZArr.Add(Val(ArrPatternData(j)))
                             End If
                         Next
-                        drvExtreme("MinZ") = drv("XPosition") - tool(4).DrillDia / 2
-                        drvExtreme("MaxZ") = drv("XPosition") + arrLabel.ToArray.Max + tool(4).DrillDia / 2
+                        drvExtreme("MinZ") = drv("ZPosition") - tool(4).DrillDia / 2
+                        drvExtreme("MaxZ") = drv("ZPosition") + arrLabel.ToArray.Max + tool(4).DrillDia / 2
                         drvExtreme("MinY") = drv("YPosition") - arrZArr.ToArray.Max - tool(4).DrillDia / 2
                         drvExtreme("MaxY") = drv("YPosition") + tool(4).DrillDia / 2
                 End Select
