@@ -98,8 +98,8 @@ Partial Module modFabFunctions
         Dim rstItemRacks As DataView
         Dim FilteredRackList As List(Of Integer), rstDrop As DataView
         Dim RackID As Integer, DropIndex As Integer, aRackList As ArrayList
-        Dim AcceptItems() As DataRowView, AcceptItemsAll() As DataRowView
-        Dim AcceptFinishes() As DataRowView, AcceptFinishesAll() As DataRowView
+        Dim AcceptItems() As DataRowView = New DataRowView() {}, AcceptItemsAll() As DataRowView = New DataRowView() {}
+        Dim AcceptFinishes() As DataRowView = New DataRowView() {}, AcceptFinishesAll() As DataRowView = New DataRowView() {}
         Dim AcceptItemsList As ArrayList, AcceptItemsAllList As ArrayList, bReturn As Boolean = False
         Dim AcceptFinishesList As ArrayList, AcceptFinishesAllList As ArrayList, bFound As Boolean
         Dim RackList As New List(Of Integer)
@@ -113,7 +113,7 @@ Partial Module modFabFunctions
         aRackList = New ArrayList
         ' Only DROP racks whose MinSize to MaxSize range includes the drop length are candidates.
         ' Every later match must also appear in aRackList.
-        rstDrop = modDbsUtils.GetDataView("SELECT * FROM RackNames WHERE RackType = 'DROP' AND MinSize <= " & DropLength & " AND MaxSize >= " & DropLength, modDbsUtils.DataDB, "", True)
+        rstDrop = modDbsUtils.GetDataView("SELECT * FROM RackNames WHERE RackType = 'DROP' AND MinSize <= " & DropLength.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND MaxSize >= " & DropLength.ToString(System.Globalization.CultureInfo.InvariantCulture), modDbsUtils.DataDB, "", True)
         For i = 0 To rstDrop.Count - 1
             aRackList.Add(rstDrop.Item(i)("RackID"))
             If DropLength < rstDrop.Item(i)("MINSIZE") Then
