@@ -20,6 +20,7 @@ Partial Module modFabFunctions
         Dim iSteps As Integer
         Dim bTopParalCLear, bBottomParalCLear As Boolean
         Dim ibTopParalCLear As Boolean
+        Dim ibBottomParalCLear As Boolean
         Dim BottomDrillDepth As Single
         Dim topDrillStep As Single
         Dim bottomDrillStep As Single
@@ -189,10 +190,10 @@ Retry:  'if fab was stopped because of a probe stop
                             ' With a second pass, the first laps run FirstPassDeduction * 2 inside
                             ' the final outline. The full-size lap runs once after the step loop.
                             tPX1 = (dXPosition + (drvTopFab("Height") / 2) - (tool(1).DrillDia / 2)) - (FirstPassDeduction * 2)            'Xposiition
-                            tPY1 = (drvTopFab("Width") - tool(1).DrillDia - (FirstPassDeduction * 2)) + ToolIndex(mTY)               'Yposiition
+                            tPY1 = (drvTopFab("Width") - tool(1).DrillDia - (FirstPassDeduction * 2)) + dYShift               'Yposiition
                         Else
                             tPX1 = (dXPosition + (drvTopFab("Height") / 2) - (tool(1).DrillDia / 2))            'Xposiition
-                            tPY1 = (drvTopFab("Width") - tool(1).DrillDia) + ToolIndex(mTY)               'Yposiition
+                            tPY1 = (drvTopFab("Width") - tool(1).DrillDia) + dYShift               'Yposiition
                         End If
                     Else
                         If SecondPassRoutTOP1 Then
@@ -269,13 +270,13 @@ Retry:  'if fab was stopped because of a probe stop
         End Select
         'bottom parts locations
         Select Case True
-            Case (Math.Abs(drvBottomFab("Height") - tool(2).DrillDia) < 0.001 And Math.Abs(drvBottomFab("Width") - tool(2).DrillDia) < 0.001 And Math.Abs(drvBottomFab("C-Diameter") - tool(2).DrillDia) < 0.001)
+            Case (Math.Abs(drvBottomFab("Height") - tool(2).DrillDia) < 0.001 And Math.Abs(drvBottomFab("Width") - tool(2).DrillDia) < 0.001 And drvBottomFab("C-Diameter") - tool(2).DrillDia < 0.001)
                 tPX2 = dBottomXPosition           'Xposiition
                 tPY2 = dBottomYShift              'Yposiition
-            Case (Math.Abs(drvBottomFab("Height") - tool(2).DrillDia) < 0.001 And drvBottomFab("Width") - tool(2).DrillDia > 0.001 And Math.Abs(drvBottomFab("C-Diameter") - tool(2).DrillDia) < 0.001)
+            Case (Math.Abs(drvBottomFab("Height") - tool(2).DrillDia) < 0.001 And drvBottomFab("Width") - tool(2).DrillDia > 0.001 And drvBottomFab("C-Diameter") - tool(2).DrillDia < 0.001)
                 tPX2 = dBottomXPosition           'Xposiition
                 tPY2 = drvBottomFab("Width") + dBottomYShift - tool(2).DrillDia               'Yposiition
-            Case (drvBottomFab("Height") - tool(2).DrillDia > 0.001 And Math.Abs(drvBottomFab("Width") - tool(2).DrillDia) < 0.001 And Math.Abs(drvBottomFab("C-Diameter") - tool(2).DrillDia) < 0.001)
+            Case (drvBottomFab("Height") - tool(2).DrillDia > 0.001 And Math.Abs(drvBottomFab("Width") - tool(2).DrillDia) < 0.001 And drvBottomFab("C-Diameter") - tool(2).DrillDia < 0.001)
                 tPX2 = dBottomXPosition + (drvBottomFab("Height") / 2) - (tool(2).DrillDia / 2)    'Xposiition
                 tPY2 = dBottomYShift              'Yposiition
             Case (drvBottomFab("Height") - tool(2).DrillDia > 0.001 And drvBottomFab("Width") - tool(2).DrillDia > 0.001)
@@ -284,11 +285,11 @@ Retry:  'if fab was stopped because of a probe stop
                     If (FEED_LEFT_TO_RIGHT And ClockwiseBottom) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseBottom) Then
                         If SecondPassRoutBOTTOM1 Then
                             tPX2 = (dBottomXPosition + (drvBottomFab("Height") / 2) - (tool(2).DrillDia / 2)) - (Val(FirstPassDeduction) * 2)            'Xposiition
-                            tPY2 = (drvBottomFab("Width") - tool(2).DrillDia - (Val(FirstPassDeduction) * 2)) + ToolIndex(mBY)               'Yposition
+                            tPY2 = (drvBottomFab("Width") - tool(2).DrillDia - (Val(FirstPassDeduction) * 2)) + dBottomYShift               'Yposition
 
                         Else
                             tPX2 = (dBottomXPosition + (drvBottomFab("Height") / 2) - (tool(2).DrillDia / 2))            'Xposiition
-                            tPY2 = (drvBottomFab("Width") - tool(2).DrillDia) + ToolIndex(mBY)               'Yposition
+                            tPY2 = (drvBottomFab("Width") - tool(2).DrillDia) + dBottomYShift               'Yposition
 
                         End If
                     Else
@@ -308,9 +309,9 @@ Retry:  'if fab was stopped because of a probe stop
 
                     End If
 
-                    If drvBottomFab("Width") < tool(2).DrillDia * 2 Then ibTopParalCLear = True
+                    If drvBottomFab("Width") < tool(2).DrillDia * 2 Then ibBottomParalCLear = True
                     tPX2 = dBottomXPosition   'Xposiition
-                    If ibTopParalCLear = True Then
+                    If ibBottomParalCLear = True Then
                         tPY2 = dBottomYShift + (Val(drvBottomFab("Width")) - tool(2).DrillDia) / 2               'Yposition
                     Else
 
@@ -364,6 +365,8 @@ Retry:  'if fab was stopped because of a probe stop
             bPlunged = True
             dXPosition += PlungerAdjustment
             dBottomXPosition += PlungerAdjustment
+            tPX1 += PlungerAdjustment
+            tPX2 += PlungerAdjustment
         End If
         'test for spindles not getting up to speed here.
         If TestSettings.bTestRun = False Then
@@ -417,8 +420,12 @@ Retry:  'if fab was stopped because of a probe stop
             topZDrillPosition1 = Yas1.SMPosition(mTZ)
             If TestSettings.bTestRun = False Then Yas1.Drill_ON(1, tool(1).DrillRPM, True)
             ' Z grows deeper. The target is the probed surface plus the drill depth, e.g. surface
-            ' 10.0 and depth 0.75 give 10.75.
-            drillPos = tapPosT + DrillDepth
+            ' 10.0 and depth 0.75 give 10.75. With several steps the first target is one step deep.
+            If iSteps > 1 Then
+                drillPos = tapPosT + topDrillStep
+            Else
+                drillPos = tapPosT + DrillDepth
+            End If
         Else
             topZDrillPosition1 = ToolIndex(mTZ) - tool(1).DrillLen - PreDrillOffset - dZPosition - chuck(1).Dim2
             If iSteps > 1 Then
@@ -456,7 +463,11 @@ Retry:  'if fab was stopped because of a probe stop
             End If
             bottomZDrillPosition1 = Yas1.SMPosition(mBZ)
             If TestSettings.bTestRun = False Then Yas1.Drill_ON(2, tool(2).DrillRPM, True)
-            drillPos2 = tapPosB + sZDepth
+            If bBottomStep > 1 Then
+                drillPos2 = tapPosB + bottomDrillStep
+            Else
+                drillPos2 = tapPosB + sZDepth
+            End If
 
         Else
             bottomZDrillPosition1 = ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2 + dBottomZPosition
@@ -487,7 +498,7 @@ Retry:  'if fab was stopped because of a probe stop
         If SystemHalt = True Then GoTo Retry
         'If drill isn't completes short don't do step with ticker
         If drvTopFab("Type") = "STEP" And DrillDepth > tool(1).StepLen Then
-            Yas1.DualDrillMove(mTZ, topZDrillPosition1 + PreDrillOffset + tool(1).StepLen, tool(1).DrillFeed, tool(1).DrillRPM, DrillDepth, mBZ, bottomZDrillPosition1 + PreDrillOffset + tool(2).StepLen, tool(2).DrillFeed, tool(2).DrillRPM, DRILL_BTM)
+            Yas1.DualDrillMove(mTZ, topZDrillPosition1 + PreDrillOffset + tool(1).StepLen, tool(1).DrillFeed, tool(1).DrillRPM, DrillDepth, mBZ, bottomZDrillPosition1 + PreDrillOffset + tool(2).StepLen, tool(2).DrillFeed, tool(2).DrillRPM, sZDepth)
             '1 = top drill; 2 = bottom drill
             Yas1.DualDrillMove(mTZ, drillPos, tool(1).DrillFeed, tool(1).StepRPM, DrillDepth, mBZ, drillPos2, tool(2).DrillFeed, tool(2).StepRPM, sZDepth)
         Else
@@ -505,17 +516,18 @@ Retry:  'if fab was stopped because of a probe stop
                 Yas1.RoutSlot(mTY, dYShift, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBY, dBottomYShift, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                 If Stop_Button(0) = True Then Exit Sub
                 ' Passes alternate direction. Odd cycles rout back to the start line. Between
-                ' cycles the top steps down by topDrillStep and cuts back to the far end, so each
-                ' depth level is crossed once.
-                For cycleSlot = 1 To iSteps
+                ' cycles each spindle with steps left steps down by its own step and cuts back to the
+                ' far end, so each depth level is crossed once.
+                For cycleSlot = 1 To Math.Max(iSteps, bBottomStep)
                     If cycleSlot Mod 2 > 0 Then
                         Yas1.RoutSlot(mTY, dYShift, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBY, dBottomYShift, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                         If Stop_Button(0) = True Then Exit Sub
                         Yas1.RoutSlot(mTX, dXPosition, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBX, dBottomXPosition, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                         If Stop_Button(0) = True Then Exit Sub
                     End If
-                    If iSteps > 1 And cycleSlot < iSteps Then
-                        drillPos = drillPos + topDrillStep
+                    If (iSteps > 1 And cycleSlot < iSteps) Or (bBottomStep > 1 And cycleSlot < bBottomStep) Then
+                        If cycleSlot < iSteps Then drillPos = drillPos + topDrillStep
+                        If cycleSlot < bBottomStep Then drillPos2 = drillPos2 + bottomDrillStep
                         Yas1.DualDrillMove(mTZ, drillPos, tool(1).DrillFeed, tool(1).DrillRPM, DrillDepth, mBZ, drillPos2, tool(2).DrillFeed, tool(2).DrillRPM, sZDepth)
                         If Stop_Button(0) = True Then Exit Sub
                         Yas1.DualDrillMove(mTY, drvTopFab("Width") + dYShift - tool(1).DrillDia, tool(1).StepFeed, tool(1).StepRPM, DrillDepth, mBY, drvBottomFab("Width") + dBottomYShift - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, sZDepth)
@@ -526,13 +538,14 @@ Retry:  'if fab was stopped because of a probe stop
                 Yas1.RoutSlot(mTX, dXPosition - drvTopFab("Height") / 2 + tool(1).DrillDia / 2, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBX, dBottomXPosition - drvBottomFab("Height") / 2 + tool(2).DrillDia / 2, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                 If Stop_Button(0) = True Then Exit Sub
 
-                For islot = 1 To iSteps
+                For islot = 1 To Math.Max(iSteps, bBottomStep)
                     If islot Mod 2 > 0 Then
                         Yas1.RoutSlot(mTX, dXPosition - drvTopFab("Height") / 2 + tool(1).DrillDia / 2, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBX, dBottomXPosition - drvBottomFab("Height") / 2 + tool(2).DrillDia / 2, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                         If Stop_Button(0) = True Then Exit Sub
                     End If
-                    If iSteps > 1 And islot < iSteps Then
-                        drillPos = drillPos + topDrillStep
+                    If (iSteps > 1 And islot < iSteps) Or (bBottomStep > 1 And islot < bBottomStep) Then
+                        If islot < iSteps Then drillPos = drillPos + topDrillStep
+                        If islot < bBottomStep Then drillPos2 = drillPos2 + bottomDrillStep
                         Yas1.DualDrillMove(mTZ, drillPos, tool(1).DrillFeed, tool(1).DrillRPM, DrillDepth, mBZ, drillPos2, tool(2).DrillFeed, tool(2).DrillRPM, sZDepth)
                         If Stop_Button(0) = True Then Exit Sub
                         Yas1.DualDrillMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2, tool(1).StepFeed, tool(1).StepRPM, DrillDepth, mBX, dBottomXPosition + drvBottomFab("Height") / 2 - tool(2).DrillDia / 2, tool(2).StepFeed, tool(2).StepRPM, sZDepth)
@@ -603,7 +616,7 @@ Retry:  'if fab was stopped because of a probe stop
                                 If tpUseRaC = True Then
                                     bTopParalCLear = False
                                     If (FEED_LEFT_TO_RIGHT And ClockwiseTop) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseTop) Then
-                                        Yas1.SMDualMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2 - (FirstPassDeduction * 2), mTY, drvTopFab("Width") - tool(1).DrillDia - FirstPassDeduction * 2)
+                                        Yas1.SMDualMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2 - (FirstPassDeduction * 2), mTY, drvTopFab("Width") - tool(1).DrillDia - FirstPassDeduction * 2 + dYShift)
                                     Else
                                         Yas1.SMDualMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2, mTY, dYShift)
                                     End If
@@ -640,7 +653,7 @@ Retry:  'if fab was stopped because of a probe stop
                         If tpUseRaC = True Then
                             bTopParalCLear = False
                             If (FEED_LEFT_TO_RIGHT And ClockwiseTop) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseTop) Then
-                                Yas1.SMDualMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2, mTY, drvTopFab("Width") - tool(1).DrillDia)
+                                Yas1.SMDualMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2, mTY, drvTopFab("Width") - tool(1).DrillDia + dYShift)
 
                             Else
                                 Yas1.SMDualMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2, mTY, dYShift)
