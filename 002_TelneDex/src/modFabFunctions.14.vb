@@ -43,7 +43,7 @@ Partial Module modFabFunctions
 
         ' Up to 50000 FabLog rows are loaded once, and every timing average below filters this
         ' in-memory view rather than querying again.
-        cdvLoopThrough = modDbsUtils.GetDataView("SELECT TOP(50000) * FROM FabLog", modDbsUtils.DataDB, "", True)
+        cdvLoopThrough = modDbsUtils.GetDataView("SELECT TOP(50000) * FROM FabLog ORDER BY ID", modDbsUtils.DataDB, "", True)
 
         For line_index As Integer = 0 To cdvOrder.Count - 1
             dCurPercent = (line_index / cdvOrder.Count) * 100
@@ -210,7 +210,7 @@ Partial Module modFabFunctions
                                     iShift += 1
                                 End If
                             Next i
-                            dSecsPerInch = dTemp / dSumsPerInch
+                            If dSumsPerInch > 0 Then dSecsPerInch = dTemp / dSumsPerInch Else dSecsPerInch = 0
                             dOrderSecsPerInch = dSecsPerInch
                         End If
 
@@ -233,7 +233,7 @@ Partial Module modFabFunctions
                             If cdvLoopThrough.Count <= 3 Then
                                 cdvLoopThrough.RowFilter = "Type = '" & cdvPusherMoves(iRow).Item("Type") & "' AND IsComplete = 1"
                             End If
-                            For i As Integer = 0 To (cdvLoopThrough.Count - 1) * 0.5
+                            For i As Integer = 0 To cdvLoopThrough.Count - 1
                                 Dim a = TimeSpan.Parse(cdvLoopThrough(i).Item("TimeTaken").ToString)
                                 dTemp += a.TotalSeconds
                             Next i
@@ -369,10 +369,10 @@ Partial Module modFabFunctions
         Dim t As TimeSpan = TimeSpan.FromSeconds(OrderTime)
         Dim answer As String
         ' TimeSpan text carries a "." before fractional seconds, which is cut off. For example,
-        ' 3725.5 s gives "01:02:05.5000000", stored as "01:02:05". A total with no "." goes to the
-        ' failure path.
+        ' 3725.5 s gives "01:02:05.5000000", stored as "01:02:05". A total with no "." is stored
+        ' as it is.
         If t.ToString.LastIndexOf(".") = -1 Then
-            GoTo CError
+            answer = t.ToString
         Else
             answer = t.ToString.Substring(0, t.ToString.LastIndexOf("."))
         End If
@@ -387,6 +387,7 @@ Partial Module modFabFunctions
         FabRun.Quantity = 0
         FabRun.UseDrops = False
         FabRun.DepleteDrops = False
+        EstimateRunTime = True
 
 
         Exit Function
