@@ -52,7 +52,11 @@ Partial Module modFabFunctions
             If dvFabSeq(I)!FAB.ToString.StartsWith("FAB") Then
                 Yshift = Val(NullCheckSingle(dvFabSeq(I)!YShift, 0))
                 FabRow = dvFabData.Find(dvFabSeq(I)!FabDataID)
-                If FabRow = -1 Then Stop
+                If FabRow = -1 Then
+                    NewRow.CancelEdit()
+                    ID = ID - 1
+                    Continue For
+                End If
 
                 NewRow("Type") = dvFabData(FabRow)!ActionDescriptor
                 NewRow("Location") = dvFabData(FabRow)!FabLocation
@@ -159,6 +163,8 @@ Partial Module modFabFunctions
                 ' With FabOnly set, saw and trim steps that have no FabDataID are not added as
                 ' cuts.
                 If FabOnly And NullCheckSingle(dvFabSeq(I)!FabDataID, 0) = 0 Then
+                    NewRow.CancelEdit()
+                    ID = ID - 1
                     Continue For
                 End If
                 temp = dvFabSeq(I)!LENGTH & "," & dvFabSeq(I)!FAB & ",0," & dvFabSeq(I)!StickEnd & ","
