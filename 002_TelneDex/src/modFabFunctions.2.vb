@@ -623,16 +623,15 @@ GetUnloader:
                     'LABEL PRINT REQUESTED ON EACH PIECE IN JOB, EACH PECE IS DECREMENTED BY 1 UNTIL ONLY SINGLE
                     'NON-MULTIPLIED QUANTITY NEEDS PRINTED
 
+                    Dim iLabels As Integer = CInt(FabRun.LabelQuantity)
                     If DoubleLabels = True And FabRun.LabelQuantity = 1 Then
-                        FabRun.LabelQuantity = 2
-                    End If
-
-                    If FabRun.LabelQuantity > 0 And FabRun.LabelQuantity > 0 Then
-                        FabRun.LabelQuantity = 1
+                        iLabels = 2
+                    ElseIf FabRun.LabelQuantity > 0 Then
+                        iLabels = 1
                     End If
 
                     ' this is for label quantity of 2's
-                    For i As Integer = 1 To CInt(FabRun.LabelQuantity)
+                    For i As Integer = 1 To iLabels
                         ' Frame jobs label the main cut list entry, and other jobs label the
                         ' row's own entry.
                         If FabRun.IsFrameJob AndAlso intCutListMainID <> -1 Then
