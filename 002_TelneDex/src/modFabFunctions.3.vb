@@ -177,8 +177,7 @@ LoopBack:
         End If
 
         ' Each parking move checks Stop, which exits with False. It also checks halt, which clears
-        ' the flag and restarts from LoopBack. The BackX step is the exception: a halt there ends
-        ' the function.
+        ' the flag and restarts from LoopBack. The BackX step does the same.
         If bHasDrills Then
             ' --- Move Back and safely Inside Limits
             Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0) ' --- Lower Vertical Drills on Saw Fence
@@ -197,7 +196,7 @@ LoopBack:
             If Stop_Button(0) Then Exit Function
             If SystemHalt Then
                 SystemHalt = False
-                Exit Function
+                GoTo LoopBack
             End If
             Yas1.SMMoveAxisToHomePosition(mFX, 0.125) ' --- Pre-Position Front Drill so that that the Amada gap clears the packer fence
             If Stop_Button(0) Then Exit Function
