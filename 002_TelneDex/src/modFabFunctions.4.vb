@@ -220,7 +220,7 @@ SafeZoneWithDrills:
                                 Dim tD As Single
                                 d1 = Math.Abs((SawToHSawOut - SawToBlackSawOut) / Math.Tan(SawHClampAngle))
                                 tD = SawToBlackSawOut + (SawToHSawOut - SawToBlackSawOut) + Math.Tan(SawHClampAngle) * (d1 - FabRun.PartDepth)
-                                If Yas1.SMPosition(mPusher) - FabRun.CurrentPartLength > tD Then
+                                If Yas1.SMPosition(mPusher) - FabRun.CurrentPartLength < tD Then
                                     Yas1.TurnOnOutput(ROLL_S_OUT)
                                     Wait(0.5)
                                     Yas1.TurnOffOutput(ROLL_S_IN)
