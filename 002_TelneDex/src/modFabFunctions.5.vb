@@ -43,7 +43,7 @@ RepeatTarget:
                 Exit Sub
             Else
                 'pusher is ok
-                If Output_Array(ROLL_S_OUT) = False And FabRun.CurrentPartLength <> 0 And SawToHSawOut <> 0 Then
+                If ROLL_S_OUT <> -1 AndAlso Output_Array(ROLL_S_OUT) = False And FabRun.CurrentPartLength <> 0 And SawToHSawOut <> 0 Then
                     ' Zero and a right angle are excluded because tan(0) = 0 would divide by zero
                     ' in laz, and tan(π/2) has no finite value.
                     If SawToBlackSawOut <> 0 And SawHClampAngle <> Math.PI / 2 And SawHClampAngle <> 0 Then
@@ -58,7 +58,7 @@ RepeatTarget:
                         ' clamp target.
                         If TargetPosition - FabRun.CurrentPartLength < target - 1 Then
                             'dont forget saw offset drilling
-                            Yas1.SMVelMove(target - 1, mPusher, Home_Velocity(mPusher) / 3, , , -1)
+                            Yas1.SMVelMove(target + FabRun.CurrentPartLength - 1, mPusher, Home_Velocity(mPusher) / 3, , , -1)
                             If Stop_Button(0) = True Then Exit Sub
                             If SystemHalt = True Then GoTo RepeatTarget
                             ' The rollers switch only after the move has finished without a stop
@@ -84,7 +84,7 @@ RepeatTarget:
                 Yas1.SMVelMove(TargetPosition, mPusher, Home_Velocity(mPusher) / 3, , , -1)
                 If Stop_Button(0) = True Then Exit Sub
                 If SystemHalt = True Then GoTo RepeatTarget
-                If Output_Array(ROLL_S_OUT) = False And FabRun.CurrentPartLength <> 0 And SawToHSawOut <> 0 Then
+                If ROLL_S_OUT <> -1 AndAlso Output_Array(ROLL_S_OUT) = False And FabRun.CurrentPartLength <> 0 And SawToHSawOut <> 0 Then
                     ' If the part still ended inside SawToHSawOut with the roller not out, the
                     ' roller is switched and the operator is asked to confirm the part before
                     ' anything else moves.
@@ -96,7 +96,7 @@ RepeatTarget:
                     End If
                 End If
             End If
-        ElseIf (TargetPosition > SawToHSawIn And TargetPosition <= TENSION_ROLLER_IN) Then
+        ElseIf (TargetPosition > SawToHSawIn And TargetPosition <= SawToHFabOut) Then
             'check if safe with H saw drills and insert
             Yas1.ParkDrills()
             ' Each branch releases one roller stage and exits, so the pusher is not sent to
@@ -345,7 +345,7 @@ RepeatTarget:
             ElseIf Output_Array(ROLL_F_OUT) = True Then
                 Yas1.TurnOffRollerDoor(mRoller1, True, True)
                 'we are out or going out
-                If TargetPosition <= SawToHFabIn Then
+                If TargetPosition <= SawToTensionRollerIn Then
                     Yas1.TurnOffOutput(ROLL_F_IN)
                     If RhinoVersion = RV.vDoorMachine OrElse RhinoVersion = RV.vDoorMachineFS Then
                         'new trick, while we wait for the door to reset on its close requested, we must prep roller from in to out now
