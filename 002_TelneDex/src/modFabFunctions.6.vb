@@ -80,7 +80,7 @@ Partial Module modFabFunctions
                 ' test is skipped.
                 If modFenveTra.FabRun.CurrentPartLength <> 0 And modFenveTra.SawToHFabOut <> 0 Then
                     'we are cutting the door, so if we are clamped, I just want to wait for next part to get in and for us to extend the saw
-                    If iPosition - modFenveTra.FabRun.CurrentPartLength - modFenveTra.FabRun.CurrentPartLength < modFenveTra.SawToHFabOut Then
+                    If iPosition - modFenveTra.FabRun.CurrentPartLength < modFenveTra.SawToHFabOut Then
                         If OKToApplyHorizontalClamp(modFenveTra.ROLL_F_OUT, myPosition, 0.25) Then modFenveTra.Yas1.TurnOnOutput(modFenveTra.ROLL_F_OUT)
                         If OKToApplyHorizontalClamp(modFenveTra.ROLL_F_IN, myPosition, 0.25) Then modFenveTra.Yas1.TurnOnOutput(modFenveTra.ROLL_F_IN)
                         If OKToApplyHorizontalClamp(modFenveTra.TENSION_ROLLER_IN, myPosition, 0.25) Then modFenveTra.Yas1.TurnOnOutput(modFenveTra.TENSION_ROLLER_IN)
@@ -324,10 +324,10 @@ errHandler:
                 If PusherPosition <= modFenveTra.SawToHFabOut + BufferDistance Then
                     Return False 'not safe to change the clamp
                 End If
-            ' ROLL_S_IN is gated by the same SawToTensionRollerIn distance as the tension roller.
+            ' ROLL_S_IN is gated by the SawToHSawIn distance of the side-in clamp.
             Case Is = modFenveTra.ROLL_S_IN
-                If (modFenveTra.FabRun.LastPartTrailPosition) > 0 And modFenveTra.FabRun.LastPartTrailPosition <= modFenveTra.SawToTensionRollerIn + BufferDistance Then Return False
-                If PusherPosition <= modFenveTra.SawToTensionRollerIn + BufferDistance Then
+                If (modFenveTra.FabRun.LastPartTrailPosition) > 0 And modFenveTra.FabRun.LastPartTrailPosition <= modFenveTra.SawToHSawIn + BufferDistance Then Return False
+                If PusherPosition <= modFenveTra.SawToHSawIn + BufferDistance Then
                     Return False 'not safe to change the clamp
                 End If
             Case Is = modFenveTra.ROLL_S_OUT
