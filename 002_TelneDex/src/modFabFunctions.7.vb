@@ -47,16 +47,16 @@ Partial Module modFabFunctions
                 For k = 0 To dvFrontFabs.Count - 1
                     For l = 0 To FrontFabPoints(dvFrontFabs(k)("FabID")).Count - 1
                         Ydiff = Math.Sqrt((Math.Pow((TopFabPoints(dvTopFabs(i)("FabID"))(j).X - FrontFabPoints(dvFrontFabs(k)("FabID"))(l).X), 2)) + (Math.Pow((TopFabPoints(dvTopFabs(i)("FabID"))(j).Y - FrontFabPoints(dvFrontFabs(k)("FabID"))(l).Y), 2)) + (Math.Pow((TopFabPoints(dvTopFabs(i)("FabID"))(j).Z - FrontFabPoints(dvFrontFabs(k)("FabID"))(l).Z), 2)))
-                        ' A distance of exactly 0.25 counts as a collision here, while the other
-                        ' pairs need strictly less.
-                        If Ydiff <= 0.25 Then
+                        ' A distance of exactly 0.25 does not count as a collision, as in the
+                        ' other pairs.
+                        If Ydiff < 0.25 Then
                             dvFrontFabs(k)("HasCollision") = True
                             ' Row k is already flagged, so its remaining points need not be
                             ' measured against point j.
                             Exit For
                         End If
                     Next
-                    If dvFrontFabs(k)("HasCollision") = True Then Exit For
+                    If dvFrontFabs(k)("HasCollision") = True Then Continue For
                 Next
                 For k = 0 To dvBottomFabs.Count - 1
                     For l = 0 To (BottomFabPoints(dvBottomFabs(k)("FabID")).Count - 1)
@@ -66,7 +66,7 @@ Partial Module modFabFunctions
                             Exit For
                         End If
                     Next
-                    If dvBottomFabs(k)("HasCollision") = True Then Exit For
+                    If dvBottomFabs(k)("HasCollision") = True Then Continue For
                 Next
                 For k = 0 To dvBackFabs.Count - 1
                     For l = 0 To (BackFabPoints(dvBackFabs(k)("FabID")).Count - 1)
@@ -76,7 +76,7 @@ Partial Module modFabFunctions
                             Exit For
                         End If
                     Next
-                    If dvBackFabs(k)("HasCollision") = True Then Exit For
+                    If dvBackFabs(k)("HasCollision") = True Then Continue For
                 Next
             Next
         Next
@@ -90,7 +90,7 @@ Partial Module modFabFunctions
                             Exit For
                         End If
                     Next
-                    If dvBottomFabs(k)("HasCollision") = True Then Exit For
+                    If dvBottomFabs(k)("HasCollision") = True Then Continue For
                 Next
                 For k = 0 To dvBackFabs.Count - 1
                     For l = 0 To BackFabPoints(dvBackFabs(k)("FabID")).Count - 1
@@ -100,7 +100,7 @@ Partial Module modFabFunctions
                             Exit For
                         End If
                     Next
-                    If dvBackFabs(k)("HasCollision") = True Then Exit For
+                    If dvBackFabs(k)("HasCollision") = True Then Continue For
                 Next
             Next
         Next
@@ -114,7 +114,7 @@ Partial Module modFabFunctions
                             Exit For
                         End If
                     Next
-                    If dvBackFabs(k)("HasCollision") = True Then Exit For
+                    If dvBackFabs(k)("HasCollision") = True Then Continue For
                 Next
             Next
         Next
@@ -152,9 +152,8 @@ ErrHandler:         Call SafelyDisplayError(Err.Description, "")
             FrontZMax = ((Z1 + PreDrillOffset) * 20)
         End If
         If Location = "BOTTOM" Then
-            ' The bottom hole starts PreDrillOffset below zero whatever Z1 is, and ends at Z1 +
-            ' Depth.
-            FrontZMin = (-(PreDrillOffset * 20))
+            ' The bottom hole starts PreDrillOffset below Z1 and ends at Z1 + Depth.
+            FrontZMin = ((Z1 - PreDrillOffset) * 20)
             FrontZMax = ((Z1 + Depth) * 20)
         End If
         If Location = "FRONT" Then
