@@ -49,7 +49,7 @@ Partial Module modFabFunctions
 
             MinX = X1 - (Height / 2)
             MinY = Y1 - (Width / 2)
-            MinZ = -PreDrillOffset
+            MinZ = Z1 - PreDrillOffset
 
             MaxX = X1 + (Height / 2)
             MaxY = Y1 + (Width / 2)
