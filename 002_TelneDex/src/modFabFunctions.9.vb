@@ -113,7 +113,7 @@ Partial Module modFabFunctions
                                         Next
                                         If dExtraRetract(1) < c Then dExtraRetract(1) = c
                                     End If
-                                    If dvInnerTopFabs.Count - 1 >= iBackX Then
+                                    If dvInnerBackFabs.Count - 1 >= iBackX Then
                                         If (dvInnerTopFabs(iTop).Item("MinX") - 0.125 < dvInnerBackFabs(iBackX).Item("MinX")) Then
                                             ' For example, a back MinX of 10.0 and a top MinX of
                                             ' 9.5 give c = 10.0 - 9.375 = 0.625.
@@ -239,7 +239,7 @@ Partial Module modFabFunctions
                             If dvInnerBottomFabs(iBottom).Item("MinY") - 0.125 > dvInnerBackFabs(iBackX).Item("MaxY") Then
                             ElseIf dvInnerBottomFabs(iBottom).Item("MaxY") + 0.125 < dvInnerBackFabs(iBackX).Item("MinY") Then
                             Else
-                                If dvInnerBackFabs(iBackX).Item("MinZ") - 0.125 > dvInnerBottomFabs(iBottom).Item("MinZ") Then  'Fab overlaps to the next ring
+                                If dvInnerBackFabs(iBackX).Item("MinZ") - 0.125 < dvInnerBottomFabs(iBottom).Item("MinZ") Then  'Fab overlaps to the next ring
                                     ' The subtraction is written so that c comes out positive. For
                                     ' example, a bottom MinZ of 0.5 and a back MinZ of 0.8 give c
                                     ' = 0.5 - 0.675 = -0.175. That fails the test above, so
@@ -407,7 +407,7 @@ Partial Module modFabFunctions
                             If dvInnerBottomFabs(iBottom).Item("MinY") - 0.125 > dvInnerBackFabs(iBackX).Item("MaxY") Then
                             ElseIf dvInnerBottomFabs(iBottom).Item("MaxY") + 0.125 < dvInnerBackFabs(iBackX).Item("MinY") Then
                             Else
-                                If dvInnerBackFabs(iBackX).Item("MinZ") - 0.125 > dvInnerBottomFabs(iBottom).Item("MinZ") Then  'Fab overlaps to the next ring
+                                If dvInnerBackFabs(iBackX).Item("MinZ") - 0.125 < dvInnerBottomFabs(iBottom).Item("MinZ") Then  'Fab overlaps to the next ring
                                     c = CDbl(dvInnerBottomFabs(iBottom).Item("MinZ") - (dvInnerBackFabs(iBackX).Item("MinZ") - 0.125))
                                     For iBottom2 As Integer = 0 To dvBottomFabs.Count - 1
                                         dvBottomFabs.Item(iBottom2).Item("ExtraRetract") = c
