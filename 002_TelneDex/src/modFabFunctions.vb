@@ -144,6 +144,7 @@ BackToMeasure:
                         'Flag If we hit the Estop an resume from the Estop
                         'and the length was too short then measure stock fails on the return trip back to
                         'Request a new measurement of stock to start over
+                        SystemHalt = False
                         GoTo BackToMeasure
                     End If
 
@@ -358,6 +359,8 @@ TryAgain:
                         End If
 
                         GoTo TryAgain
+                    Else
+                        Return False
                     End If
                 End If
             End If
