@@ -88,9 +88,9 @@ Module modGoogle
         'to track what is consuming stock and how quickly we run out of stock
         Dim dvPreStockLog As DataView
 
-        ' This one FabLog row does two jobs. An empty log skips the report, and the row's
-        ' StartTime becomes the Since value on every StockLog row.
-        dvPreStockLog = GetDataView("SELECT TOP (1) * FROM FabLog", DataDB)
+        ' This one FabLog row, the first one logged, does two jobs. An empty log skips the report,
+        ' and the row's StartTime becomes the Since value on every StockLog row.
+        dvPreStockLog = GetDataView("SELECT TOP (1) * FROM FabLog ORDER BY ID", DataDB)
         If dvPreStockLog.Count = 0 Then
             'no changes to stock
         Else
