@@ -312,7 +312,7 @@ Module modMain
 
         ' Each End or Close call runs only if its matching Open or Start succeeded, so nothing is
         ' closed that was never opened.
-        If OpenPrinter(szPrinterName, hPrinter, pd) Then
+        If OpenPrinter(szPrinterName, hPrinter, 0L) Then
             If StartDocPrinter(hPrinter, 1, di) Then
                 ' Start a page.
                 If StartPagePrinter(hPrinter) Then
