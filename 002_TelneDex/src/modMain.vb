@@ -44,7 +44,7 @@ Module modMain
     Public Const PRINTER_ACCESS_ADMINISTER As Integer = &H4
     Public Const PRINTER_ACCESS_USER As Integer = &H8
     Public Declare Function ClosePrinter Lib "Winspool.drv" (ByVal hPrinter As Int32) As Int32
-    Public Declare Function StartDocPrinter Lib "winspool.drv" Alias "StartDocPrinterA" (ByVal hPrinter As Int32, ByVal Level As Int32, ByRef pDocInfo As DOCINFOW) As Int32
+    Public Declare Function StartDocPrinter Lib "winspool.drv" Alias "StartDocPrinterW" (ByVal hPrinter As Int32, ByVal Level As Int32, ByRef pDocInfo As DOCINFOW) As Int32
     Public Declare Function EndDocPrinter Lib "Winspool.drv" (ByVal hPrinter As Int32) As Int32
     Public Declare Function StartPagePrinter Lib "Winspool.drv" (ByVal hPrinter As Int32) As Int32
     Public Declare Function EndPagePrinter Lib "Winspool.drv" (ByVal hPrinter As Int32) As Int32
@@ -281,7 +281,9 @@ Module modMain
         Else
             lngJobId = StartDocPrinter(lngPrinterHandle, 1, objDocInfo1)
             lngRet = StartPagePrinter(lngPrinterHandle)
-            lngRet = WritePrinter(lngPrinterHandle, Prntstr, Len(Prntstr), lngWrote)
+            Dim pBuf As IntPtr = Marshal.StringToCoTaskMemAnsi(Prntstr)
+            lngRet = CInt(WritePrinter(New IntPtr(lngPrinterHandle), pBuf, Len(Prntstr), lngWrote))
+            Marshal.FreeCoTaskMem(pBuf)
             lngRet = EndPagePrinter(lngPrinterHandle)
             lngRet = EndDocPrinter(lngPrinterHandle)
             lngRet = ClosePrinter(lngPrinterHandle)
@@ -305,7 +307,9 @@ OpenErr:
         Dim pBytes As IntPtr = Marshal.StringToCoTaskMemAnsi(szString)
 
         ' Send the converted ANSI string to the printer.
-        SendBytesToPrinter(szPrinterName, pBytes, dwCount)
+        If Not SendBytesToPrinter(szPrinterName, pBytes, dwCount) Then
+            SafelyDisplayError("Cannot print to printer " & szPrinterName, "")
+        End If
         Marshal.FreeCoTaskMem(pBytes)
         Exit Sub
 
@@ -335,7 +339,7 @@ OpenErr:
         SendBytesToPrinter = False
 
         ' Open a handle to the printer.
-        If OpenPrinter(szPrinterName, hPrinter, pd) Then
+        If OpenPrinter(szPrinterName, hPrinter, 0L) Then
             ' Start a document.
             If StartDocPrinter(hPrinter, 1, di) Then
                 ' Start a page.
