@@ -109,10 +109,11 @@ Partial Module modMoxa
 
     ''' <summary>
     ''' Every routine in this module shares this field, and every library call overwrites it. Each
-    ''' routine tests it right after its own call. It is declared Long while the library returns
-    ''' Integer, so any return code fits.
+    ''' thread has its own copy, so a routine tests the result of its own call even while another
+    ''' thread does I/O. It is declared Long while the library returns Integer, so any return code
+    ''' fits.
     ''' </summary>
-    Private nRet As Long
+    <ThreadStatic> Private nRet As Long
 
     ''' <summary>
     ''' Module lists for digital input, digital output, analog output and analog input, in scan
@@ -927,7 +928,7 @@ Partial Module modMoxa
         AOCount = 0
         AICount = 0
 
-        ' If the slot count cannot be read, all four lists stay at 101 zero entries.
+        ' If the slot count cannot be read, all four lists are trimmed to a single 0 entry.
         nRet = Adp4K_ReadSlotAmount(iHConnection, SlotAmount)
         If nRet = 0 Then
             ' The range is inclusive, so SlotAmount + 1 slots are queried. With SlotAmount 3 the
@@ -935,9 +936,9 @@ Partial Module modMoxa
             For Slot = 0 To SlotAmount
                 nRet = MXIO_GetModuleType(iHConnection, Slot, ModuleType)
                 ' Any failed type query ends the scan at once. Modules found so far stay in the
-                ' lists, but the lists are not trimmed and keep their 101 entries.
+                ' lists, and the lists are trimmed below.
                 If nRet <> 0 Then
-                    Exit Sub
+                    Exit For
                 End If
                 ' Hex returns the type as uppercase hex digits without a prefix, and VB compares
                 ' that string with the number by converting it. Type &H1801 gives "1801", which
@@ -962,14 +963,14 @@ Partial Module modMoxa
                     AICount = AICount + 1
                 End If
             Next
-            ' ReDim Preserve to the count keeps count + 1 entries, so the last one is always an
-            ' unused 0. With two digital output modules, DOutModule has indices 0 to 2 and
-            ' MXWriteOutputs walks 0 to 1.
-            ReDim Preserve DInpModule(DICount)
-            ReDim Preserve DOutModule(DOCount)
-            ReDim Preserve AOutModule(AOCount)
-            ReDim Preserve AInpModule(AICount)
         End If
+        ' ReDim Preserve to the count keeps count + 1 entries, so the last one is always an
+        ' unused 0. With two digital output modules, DOutModule has indices 0 to 2 and
+        ' MXWriteOutputs walks 0 to 1.
+        ReDim Preserve DInpModule(DICount)
+        ReDim Preserve DOutModule(DOCount)
+        ReDim Preserve AOutModule(AOCount)
+        ReDim Preserve AInpModule(AICount)
     End Sub
 
     Public Sub MXResetAdapter()
@@ -1117,12 +1118,14 @@ Partial Module modMoxa
     End Sub
 
     ''' <summary>
-    ''' Writes the whole Output_Array to each digital output module as one bitmask. Each module gets
+    ''' Writes Output_Array to the digital output modules, eight channels per module, each as one
+    ''' bitmask. Each module gets
     ''' a second attempt only when RetryMXError returns True after its first failure. When
     ''' DOutModule holds only its trailing entry, no write is sent.
     ''' </summary>
     Public Sub MXWriteOutputs()
         Dim ModIndex, Bit, Slot, Adapter As Integer
+        Dim ModSize As Integer = 8
         Dim OutValue As Long
         Dim StartChannel As Integer
         Dim Retried As Boolean
@@ -1138,15 +1141,15 @@ Partial Module modMoxa
                 ' at that moment.
                 OutValue = 0
                 Retried = Not Retried
-                For Bit = 0 To modFenveTra.Max_Outputs - 1
-                    ' Bit n of the mask is Output_Array(n). With outputs 0 and 2 on and the rest
-                    ' off, the mask is 1 + 4 = 5.
-                    OutValue = OutValue + IIf(modFenveTra.Output_Array(Bit), 2 ^ Bit, 0)
+                For Bit = 0 To ModSize - 1
+                    ' Bit n of the mask is Output_Array(ModIndex * 8 + n). With outputs 0 and 2 of
+                    ' the module on and the rest off, the mask is 1 + 4 = 5.
+                    If ModIndex * ModSize + Bit < modFenveTra.Max_Outputs AndAlso modFenveTra.Output_Array(ModIndex * ModSize + Bit) Then
+                        OutValue = OutValue + 2 ^ Bit
+                    End If
                 Next
-                ' Every module receives the same mask starting at channel 0, with Max_Outputs as
-                ' the channel count. The mask is narrowed to UInteger, so Max_Outputs above 32 can
-                ' produce masks outside that range.
-                nRet = DO_Writes(iHConnection, Slot, StartChannel, modFenveTra.Max_Outputs, OutValue)
+                ' Each module receives the mask of its own eight channels, starting at channel 0.
+                nRet = DO_Writes(iHConnection, Slot, StartChannel, ModSize, OutValue)
                 If nRet = 0 Then
                     ' Read-back runs only after a successful write to this module.
                     MXReadOutputs()
