@@ -99,6 +99,7 @@ Partial Module modOptimize
                 ' The kerf field is Saw_Kerf plus this slot's Offset. A value of 0.125 is written
                 ' as ".125" because "##.###" prints no leading zero.
                 locStr2 = locStr2 & Format(dropLength, "##.###") & "\" & Format(nDropQty, "#0") & "\" & "0" & "\" & Format(Saw_Kerf + Offset(Index), "##.###") & "\"
+                index2 = index2 + 1
                 dTempDropList = dTempDropList + dropLength
                 sDropList = Str(i + 1) & "\" & locStr2
             End If
@@ -112,8 +113,8 @@ Partial Module modOptimize
             sDropList = "1" & "\" & locStr2
         Else
             ' Str pads a positive number with a leading space, so this count field starts with a
-            ' space. The count includes every fetched row, STOCK bin rows among them.
-            sDropList = Str(dvRows.Count) & "\" & Format(Stock_Size(Index) - STrim, "##.###") & "\" & Format(999, "#0") & "\" & 99 & "\" & Format(Saw_Kerf + Offset(Index), "##.###") & "\" & locStr2
+            ' space. The count is the stock entry plus one per drop row.
+            sDropList = Str(index2 + 1) & "\" & Format(Stock_Size(Index) - STrim, "##.###") & "\" & Format(999, "#0") & "\" & 99 & "\" & Format(Saw_Kerf + Offset(Index), "##.###") & "\" & locStr2
         End If
         Get_Available_Drops = sDropList
     End Function
@@ -292,21 +293,23 @@ Check_Unknown:
         FileClose()
         IN_FILE_NUM = FreeFile()
         FileOpen(IN_FILE_NUM, My.Application.Info.DirectoryPath & "\" & "winopt.cut", OpenMode.Input, OpenAccess.Default)
-        ' get first line (header information handled by TPS.TTR file here)
-        IN_STR(INDEX) = LineInput(IN_FILE_NUM)
-        ' The header must yield a nonzero value; otherwise the sub exits and the file is left as
-        ' copied.
-        ilen = NullCheckLong(IN_STR(INDEX))
-        If ilen = 0 Then Exit Sub
-
-        ' loop until END OF RUN is read
-        Do
-            INDEX = INDEX + 1
+        Try
+            ' get first line (header information handled by TPS.TTR file here)
             IN_STR(INDEX) = LineInput(IN_FILE_NUM)
-        Loop Until InStr(1, IN_STR(INDEX), "END OF RUN") <> 0 Or (InStr(1, IN_STR(INDEX), "OUT OF STOCK") <> 0)
+            ' The header must yield a nonzero value; otherwise the sub exits and the file is left as
+            ' copied.
+            ilen = NullCheckLong(IN_STR(INDEX))
+            If ilen = 0 Then Exit Sub
 
-        'close open file
-        FileClose(IN_FILE_NUM)
+            ' loop until END OF RUN is read
+            Do
+                INDEX = INDEX + 1
+                IN_STR(INDEX) = LineInput(IN_FILE_NUM)
+            Loop Until InStr(1, IN_STR(INDEX), "END OF RUN") <> 0 Or (InStr(1, IN_STR(INDEX), "OUT OF STOCK") <> 0)
+        Finally
+            'close open file
+            FileClose(IN_FILE_NUM)
+        End Try
         'sort contents of cut file order to inches of drop to select for next pattern
         If Not Drops_First Then
             ' Only entries 1 to INDEX-1 of IN_STR are reordered, so the header at 0 and the end
