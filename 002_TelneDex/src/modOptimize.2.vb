@@ -533,7 +533,7 @@ Partial Module modOptimize
                                     End If
 
                                     If CorrectedCutLength > PreviousTailAngle And dvPatternDetails(k - 1)("TrailAngleType") = "BEVEL" Then
-                                        System.Diagnostics.Debugger.Break()
+                                        If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
                                     End If
 
                                     ' Extra kerf is taken off only when the cut really moves away
@@ -985,7 +985,7 @@ LeadCutDone:
                     For j = 0 To tempCutList.Count - 1
 
                         If FabsToSkip.Contains(tempCutList(j)("PKey")) Then Continue For
-                        If tempCutList(j)("Skip") = True Then Continue For
+                        If NullCheckBool(tempCutList(j)("Skip")) = True Then Continue For
                         If NullCheckStr(tempCutList(j)("FabLocation")) = "TOP" Then DepartFab = 1 : If SkipTopFab1 = True Then Continue For
                         If NullCheckStr(tempCutList(j)("FabLocation")) = "BOTTOM" Then DepartFab = 2 : If SkipBottomFab1 = True Then Continue For
                         If NullCheckStr(tempCutList(j)("FabLocation")) = "FRONT" Then DepartFab = 3 : If SkipFrontFab1 = True Then Continue For
@@ -1112,7 +1112,8 @@ LeadCutDone:
 
             ' Second rerun rule. A BEVEL lead row followed by another LEAD row and then a MITER
             ' row marks that cutlist's trail as BEVEL, and the run is computed again with the
-            ' changed pattern.
+            ' changed pattern. A trail already BEVEL is not marked again and asks for no further
+            ' run.
             tint = -1
             Found = False
             If mBevel <> -1 Then
@@ -1127,8 +1128,10 @@ LeadCutDone:
                             ' CutlistID before Find. The sort is set to Length afterwards.
                             dvPatternDetails.Sort = "CutlistID"
                             tint = dvPatternDetails.Find(outputview(j)("CutlistID"))
-                            dvPatternDetails(tint)("TrailAngleType") = "BEVEL"
-                            Found = True
+                            If NullCheckStr(dvPatternDetails(tint)("TrailAngleType")) <> "BEVEL" Then
+                                dvPatternDetails(tint)("TrailAngleType") = "BEVEL"
+                                Found = True
+                            End If
                         End If
                     End If
                 Next
@@ -1145,17 +1148,18 @@ LeadCutDone:
         outputview.RowFilter = ""
 
 
-        ' A rerun lead trim is stored when one was used. Otherwise the normal FabRun.LeadTrim is
-        ' stored. A thread named PLD writes neither.
+        ' A rerun lead trim is stored on this bar's pattern when one was used. Otherwise the normal
+        ' FabRun.LeadTrim is stored. A thread named PLD, or details of no stored pattern, write
+        ' neither.
         If Not TempLeadTrim = 0 Then
             If Not Thread.CurrentThread.Name Is Nothing AndAlso Thread.CurrentThread.Name = "PLD" Then
-            Else
-                ExecuteSQL("UPDATE Patterns SET LeadTrim = " & TempLeadTrim, DataDB)
+            ElseIf dvPatternDetails.Count > 0 AndAlso dvPatternDetails.Table.Columns.Contains("PatternID") Then
+                ExecuteSQL("UPDATE Patterns SET LeadTrim = " & TempLeadTrim & " WHERE PKey = " & NullCheckLong(dvPatternDetails(dvPatternDetails.Count - 1)("PatternID")), DataDB)
             End If
         Else
             If Not Thread.CurrentThread.Name Is Nothing AndAlso Thread.CurrentThread.Name = "PLD" Then
-            Else
-                ExecuteSQL("UPDATE Patterns SET LeadTrim = " & FabRun.LeadTrim, DataDB)
+            ElseIf dvPatternDetails.Count > 0 AndAlso dvPatternDetails.Table.Columns.Contains("PatternID") Then
+                ExecuteSQL("UPDATE Patterns SET LeadTrim = " & FabRun.LeadTrim & " WHERE PKey = " & NullCheckLong(dvPatternDetails(dvPatternDetails.Count - 1)("PatternID")), DataDB)
             End If
 
         End If
