@@ -75,7 +75,7 @@ DoFake:
                 End If
             Next
         End If
-        If DeletedIndex > 0 Then dv.Delete(DeletedIndex)
+        If DeletedIndex >= 0 Then dv.Delete(DeletedIndex)
         ' Longest positions come first. Within equal lengths, the grouped fab with the biggest
         ' shift comes first.
         dvGroupFab = New DataView(dv.Table, "", "LENGTH DESC, YShift DESC", DataViewRowState.CurrentRows)
@@ -479,7 +479,7 @@ errHandler:
         ' With no rows, MaxLength stays 0 and the function returns 0.
         If Determine_Uniques = 0 Then Exit Function
         ' Rounds the longest length up to a whole unit, for example 120.3 becomes 121.
-        MaxLength = Math.Round(MaxLength + 0.5)
+        MaxLength = Math.Ceiling(MaxLength)
     End Function
     Public Sub RunOptimization()
 
