@@ -61,6 +61,7 @@ Partial Module modOptimize
         Dim DropNum As Integer
         Dim ParsedItem() As String
         Dim Pos As Integer
+        Dim bQtySaved As Boolean
         ' A real run clears the previous pattern tables and resets QtyUsed to QTY_CUT, so only
         ' pieces already cut count as used.
         If Not bTempOpt Then
@@ -145,9 +146,9 @@ SkipInventoryPull:
         If bUseSecondScreen AndAlso (Mfg.ToUpper.Contains("CUSTOM WINDOW") Or Mfg.ToUpper.Contains("ELVOVIO")) Then
             Dim dvCheckRS As DataView
             If bTempOpt Then
-                dvCheckRS = modDbsUtils.GetDataView("SELECT TOP 1 * FROM Cutlist WHERE OrderID = " & FabRun.OrderID & " AND Name = '" & TempPartName.Replace("'", "''") & "' AND Finish = '" & TempFinish.Replace("'", "''") & "' AND Batch = '" & TempBatch.Replace("'", "''") & "'", modDbsUtils.DataDB, "", True)
+                dvCheckRS = modDbsUtils.GetDataView("SELECT TOP 1 * FROM Cutlist WHERE OrderID = " & FabRun.OrderID & " AND Name = '" & PartName & "' AND Finish = '" & optFinish & "' AND Batch = '" & optBatch & "'", modDbsUtils.DataDB, "", True)
                 If dvCheckRS(0)("LeadAngle") <> 90 AndAlso dvCheckRS(0)("LENGTH") = dvCheckRS(0)("OPTLength") Then
-                    modDbsUtils.ExecuteSQL("UPDATE Cutlist SET OPTLength = OPTLength + 0.25 WHERE OrderID = " & FabRun.OrderID & " AND Name = '" & TempPartName.Replace("'", "''") & "' AND Finish = '" & TempFinish.Replace("'", "''") & "' AND Batch = '" & TempBatch.Replace("'", "''") & "'", modDbsUtils.DataDB)
+                    modDbsUtils.ExecuteSQL("UPDATE Cutlist SET OPTLength = OPTLength + 0.25 WHERE OrderID = " & FabRun.OrderID & " AND Name = '" & PartName & "' AND Finish = '" & optFinish & "' AND Batch = '" & optBatch & "'", modDbsUtils.DataDB)
                 End If
             Else
                 dvCheckRS = modDbsUtils.GetDataView("SELECT TOP 1 * FROM Cutlist WHERE OrderID = " & FabRun.OrderID & " AND Name = '" & FabRun.PartName.Replace("'", "''") & "' AND Finish = '" & FabRun.Finish.Replace("'", "''") & "' AND Batch = '" & FabRun.Batch.Replace("'", "''") & "'", modDbsUtils.DataDB, "", True)
@@ -196,20 +197,21 @@ SkipInventoryPull:
                 If FabRun.MatchPart <> "" Then
                     ParsedItem = FabRun.MatchPart.Split("|")
                     For Pos = 0 To ParsedItem.Count - 1
-                        rs = modDbsUtils.GetDataView("SELECT * FROM Extrusion WHERE PART_NAME = '" & ParsedItem(Pos).Replace("'", "''") & "'", modDbsUtils.DataDB, "", True)
-                        If rs.Count > 0 Then
-                            FabRun.MatchMultiplier &= NullCheckNum(rs(0)("Multiplier"), 0)
+                        Dim dvMatch As DataView = modDbsUtils.GetDataView("SELECT * FROM Extrusion WHERE PART_NAME = '" & ParsedItem(Pos).Replace("'", "''") & "'", modDbsUtils.DataDB, "", True)
+                        If dvMatch.Count > 0 Then
+                            FabRun.MatchMultiplier &= NullCheckNum(dvMatch(0)("Multiplier"), 0)
                         End If
                         If Pos <> ParsedItem.Count - 1 Then
                             FabRun.MatchMultiplier &= "|"
                         End If
                     Next
                 End If
-                ' TempQTY keeps the original QTY so it can be put back at label 333. With a
+                ' TempQTY keeps the original QTY so it is put back however the run ends. With a
                 ' multiplier of 2, QTY 6 becomes 3. Rows whose QTY is below the multiplier keep
                 ' their QTY.
                 If Mfg.ToUpper.Contains("TORROLIO") Or Mfg.ToUpper.Contains("ELVOVIO") Then
                     modDbsUtils.ExecuteSQL("UPDATE CUTLIST SET TempQTY = QTY WHERE OrderID = " & FabRun.OrderID.ToString & " AND NAME = '" & FabRun.PartName.Replace("'", "''") & "' AND FINISH = '" & FabRun.Finish.Replace("'", "''") & "' AND BATCH = '" & FabRun.Batch.Replace("'", "''") & "'", modDbsUtils.DataDB)
+                    bQtySaved = True
                     If NullCheckNum(rs(0)("Multiplier"), 0) > 1 Then
                         modDbsUtils.ExecuteSQL("UPDATE CUTLIST SET QTY = QTY/" & rs(0)("Multiplier") & " WHERE QTY >= " & rs(i)("Multiplier") & " AND OrderID = " & FabRun.OrderID.ToString & " AND NAME = '" & FabRun.PartName.Replace("'", "''") & "' AND FINISH = '" & FabRun.Finish.Replace("'", "''") & "' AND BATCH = '" & FabRun.Batch.Replace("'", "''") & "'", modDbsUtils.DataDB)
                     End If
@@ -302,6 +304,7 @@ SkipInventoryPull:
                 If rs.Count = 0 AndAlso TrickOptimizer.TrickFactor > 2 Then   'The second part of this check should only be for the trickOptimizer failure protocol
                     bOptimizationFailed = True
                     MessageBox.Show("THERE IS NO STOCK FOR THIS PART." & vbCrLf & "PLEASE ADD SOME STOCK INVENTORY AND TRY AGAIN.", "OPTIMIZATION FAILED", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    If bQtySaved Then RestoreOptimizeTempQty()
                     TrickOptimizer.RetryOptimization = False
                     Return False
                 End If
@@ -322,6 +325,7 @@ SkipInventoryPull:
                 ' drop, False is returned with UseOriginalOptimization set so the caller can
                 ' rerun. Otherwise the failure is reported.
                 If TempStockLen - TrickOptimizer.TrickFactor < 24 Then
+                    If bQtySaved Then RestoreOptimizeTempQty()
                     If TrickOptimizer.DropWillBindOnMiterSaws = True And TrickOptimizer.HasNegativeDrop = False Then
                         ResetTrickOptimizerValues()
                         TrickOptimizer.UseOriginalOptimization = True
@@ -504,6 +508,7 @@ NextDrop:
                     DropCombo = SortedBins & "END OF RUN\"
                     Dim ooj As Boolean = READ_OPTIMIZED_FILE(DropCombo, PartName, optFinish, optBatch, bTempOpt, dvTempPatterns, dvTempPatternDetails)
                     If ooj = False Then
+                        If bQtySaved Then RestoreOptimizeTempQty()
                         Return False
                     End If
                     GoTo 333
@@ -631,6 +636,7 @@ NextDrop:
                 ' optimization or reports the failure and ends retrying. Outside a retry, the
                 ' message shows only on a real run.
                 If WillOptimize Then
+                    If bQtySaved Then RestoreOptimizeTempQty()
                     If TrickOptimizer.RetryOptimization = True Then
                         If TrickOptimizer.DropWillBindOnMiterSaws = True And TrickOptimizer.HasNegativeDrop = False Then
                             ResetTrickOptimizerValues()
@@ -698,21 +704,21 @@ NextDrop:
             SortedBins = ""
             Dim ADJUSTTHIS As Boolean = READ_OPTIMIZED_FILE(BlahString, PartName, optFinish, optBatch, bTempOpt, dvTempPatterns, dvTempPatternDetails)
             If ADJUSTTHIS = False Then
+                If bQtySaved Then RestoreOptimizeTempQty()
                 Return False
             End If
         End If
 
 333:
-        ' Both success paths arrive here, and matching runs get QTY restored from TempQTY.
+        ' Both success paths arrive here, and runs that divided QTY get it restored from TempQTY.
         OPTIMIZE = True
-        If Mfg.ToUpper.Contains("TORROLIO") Then
-            If (RhinoVersion = RV.vRhinoStop_2 Or RhinoVersion = RV.vRhinoStop_1 Or RhinoVersion = RV.v145_Sigma7) Then
-                modDbsUtils.ExecuteSQL("UPDATE CUTLIST SET QTY = TempQTY WHERE OrderID = " & FabRun.OrderID.ToString & " AND NAME = '" & FabRun.PartName.Replace("'", "''") & "' AND FINISH = '" & FabRun.Finish.Replace("'", "''") & "' AND BATCH = '" & FabRun.Batch.Replace("'", "''") & "'", modDbsUtils.DataDB)
-            End If
+        If bQtySaved Then
+            RestoreOptimizeTempQty()
         End If
         GoTo L4
 L3:
         OPTIMIZE = False
+        If bQtySaved Then RestoreOptimizeTempQty()
 L4:
         ' Both the success path and L3 release OrigStockSizes. The error path at L5 does not.
         OrigStockSizes.Clear()
@@ -720,8 +726,13 @@ L4:
         Exit Function
 L5:
         SafelyDisplayError(Err.Description, "")
+        If bQtySaved Then RestoreOptimizeTempQty()
         Exit Function
         Resume
     End Function
+
+    Private Sub RestoreOptimizeTempQty()
+        modDbsUtils.ExecuteSQL("UPDATE CUTLIST SET QTY = TempQTY WHERE OrderID = " & FabRun.OrderID.ToString & " AND NAME = '" & FabRun.PartName.Replace("'", "''") & "' AND FINISH = '" & FabRun.Finish.Replace("'", "''") & "' AND BATCH = '" & FabRun.Batch.Replace("'", "''") & "'", modDbsUtils.DataDB)
+    End Sub
 
 End Module
