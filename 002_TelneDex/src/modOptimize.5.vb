@@ -29,6 +29,7 @@ Partial Module modOptimize
         Dim dcCutList As DataCls
         Dim dcPatterns As DataCls
         Dim dcPtrnDetails As DataCls
+        Dim dcPullList As DataCls
 
         Dim drPatterns As DataRow
         Dim drDetails As DataRow
@@ -40,6 +41,7 @@ Partial Module modOptimize
 
         Dim lLineID As Integer
         Dim lPatternID As Integer
+        Dim lSavedPatternIDs As New List(Of Integer)
 
         Dim sLengths() As String
         Dim lLength As Single
@@ -327,6 +329,7 @@ Partial Module modOptimize
                 ' The key is read straight after AddRow, so every detail of this pattern gets the
                 ' saved pattern's key.
                 lPatternID = NullCheckLong(drPatterns.Item("PKey"))
+                lSavedPatternIDs.Add(lPatternID)
 
 
                 sngPatternYield = STrim - Saw_Kerf
@@ -366,6 +369,15 @@ Partial Module modOptimize
                             dcPtrnDetails = Nothing
                         End If
 
+                        SyncLock SyncObjectExecuteSQL
+                            For Each lSavedID As Integer In lSavedPatternIDs
+                                Using DeleteCMD As New SqlClient.SqlCommand("DELETE FROM Patterns WHERE PKey = @PKey", DataDB)
+                                    DeleteCMD.Parameters.AddWithValue("@PKey", lSavedID)
+                                    DeleteCMD.ExecuteNonQuery()
+                                End Using
+                            Next
+                        End SyncLock
+
                         If dcPatterns IsNot Nothing Then
                             dcPatterns.DT.RejectChanges()
                             dcPatterns.Dispose()
@@ -385,7 +397,6 @@ Partial Module modOptimize
 
                     b = False
                     drvCutList = dcCutList.DT.DefaultView.FindRows(Length(j))
-                    If drvCutList.Count = 0 Then Stop
                     For m = 0 To drvCutList.Count - 1
                         If NullCheckLong(drvCutList(m).Item("QtyUsed")) < NullCheckLong(drvCutList(m).Item("QTY")) Then
                             drDetails.Item("CutListID") = NullCheckLong(drvCutList(m).Item("PKey"))
@@ -511,7 +522,7 @@ Partial Module modOptimize
             FabRun.Finish.Replace("'", "''") & "') AND (QTY > 0)", DataDB, "", True)
             dvDrop.Sort = "LENGTH"
 
-            Dim dcPullList As New DataCls("SELECT * FROM PullList", DataDB, False, True, False)
+            dcPullList = New DataCls("SELECT * FROM PullList", DataDB, False, True, False)
             Dim lNeeded As Integer
             Dim RasterStock As Integer
             Dim RasterDrop As Integer
@@ -584,7 +595,7 @@ Partial Module modOptimize
 
                             If dvUsableDrops IsNot Nothing Then
                                 If lPartIndex <> -1 Then
-                                    dvUsableDrops.Item(lPartIndex).Item("Qty") = lRasterPart
+                                    dvUsableDrops.Item(lPartIndex).Item("Qty") = NullCheckLong(dvDrop.Item(RasterDrop).Item("QTY")) - lAvailable
                                 End If
                             End If
 
@@ -651,6 +662,10 @@ Partial Module modOptimize
         Exit Function
 
 READ_ERROR:
+        If dcCutList IsNot Nothing Then dcCutList.Dispose()
+        If dcPatterns IsNot Nothing Then dcPatterns.Dispose()
+        If dcPtrnDetails IsNot Nothing Then dcPtrnDetails.Dispose()
+        If dcPullList IsNot Nothing Then dcPullList.Dispose()
         ' In temp mode an error returns False quietly and leaves the retry flags unchanged.
         If bTempOpt Then
             READ_OPTIMIZED_FILE = False
