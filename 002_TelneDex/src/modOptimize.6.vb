@@ -69,10 +69,12 @@ Partial Module modOptimize
             ExecuteSQL("UPDATE PatternDetails SET PatternNumber = " & kvp.Value & " WHERE PatternID = " & kvp.Key, DataDB)
         Next
 
+        PriorityDT.Dispose()
         Return True
 
 ErrorHandler:
         SafelyDisplayError(Err.Description, "")
+        If PriorityDT IsNot Nothing Then PriorityDT.Dispose()
         Return False
 
     End Function
@@ -134,9 +136,8 @@ ErrorHandler:
                 If PIECE_SIZE = -1 Then Continue For
 
                 NO_USEABLE_CUTS = False
-                PIECE_COUNT += 1
 
-                If PIECE_COUNT = 1 Then
+                If PIECE_COUNT = 0 Then
                     ' The first piece needs no kerf, so it may fill the drop exactly. Larger
                     ' pieces are skipped, not trimmed.
                     If PIECE_SIZE >= DROP_SIZE And Not (DROP_SIZE / PIECE_SIZE = 1) Then Continue For
@@ -148,6 +149,7 @@ ErrorHandler:
                     If PIECE_SIZE + SAW_BLADE + PIECE_TOT_LEN > DROP_SIZE Then Continue For
                 End If
 
+                PIECE_COUNT += 1
                 If PIECE_COUNT = 1 Then
                     PIECE_TOT_LEN += PIECE_SIZE
                 Else
@@ -376,6 +378,7 @@ ErrorHandler:
         Dim MSG_ASCII As String
         Dim CUT_SIZES As String
         Dim flag As Boolean
+        Dim iTries As Integer
 
         Dim UsedPieces As String
 
@@ -405,6 +408,7 @@ ErrorHandler:
 
                 ' Reopened in ascending order with updates enabled to record each used piece.
                 sSQL = "SELECT * FROM CUTLIST WHERE NAME ='" & Replace(sPartName, "'", "''") & "' AND FINISH = '" & Replace(SFINISH, "'", "''") & "' ORDER BY [length] asc, [bin_info] asc;"
+                CutListDT.Dispose()
                 CutListDT = New DataCls(sSQL, DataDB, True, False, False)
 
                 For X = 0 To CutListDT.DT.Rows.Count - 1
@@ -416,13 +420,16 @@ ErrorHandler:
 
                         sLength = TEXTRACT(UsedPieces, Y, "\")
                         flag = False
+                        iTries = 0
 
                         While flag = False
-                            If NullCheckLong(CutListDT.DT.Rows(X)("Used")) < NullCheckLong(CutListDT.DT.Rows(X)("Qty")) And Val(sLength) = NullCheckSingle(CutListDT.DT.Rows(X)("Length"), 0) Then
+                            If NullCheckLong(CutListDT.DT.Rows(X)("Used")) < NullCheckLong(CutListDT.DT.Rows(X)("Qty")) And CSng(Val(sLength)) = NullCheckSingle(CutListDT.DT.Rows(X)("Length"), 0) Then
                                 CutListDT.DT.Rows(X)("Used") = CDbl(CutListDT.DT.Rows(X)("Used")) + 1
                                 CutListDT.UpdateTable()
                                 flag = True
                             Else
+                                iTries += 1
+                                If iTries >= CutListDT.DT.Rows.Count Then Exit While
                                 X += 1
                                 If X > CutListDT.DT.Rows.Count - 1 Then
                                     X = 0
