@@ -38,6 +38,7 @@ Partial Module modOptimize
         Dim u As Integer
         Dim p As Integer
         Dim ctr As Integer
+        Dim runKeys As String = ""
 
         rowsNeeded = 0
         PatternNumber = 0
@@ -142,6 +143,7 @@ Partial Module modOptimize
                 ' The key is read right after AddRow so the detail rows below carry it as
                 ' PatternID. Detail rows are only buffered and saved together at the end.
                 p = NullCheckLong(rw("PKey"))
+                runKeys = runKeys & IIf(runKeys = "", "", ",") & CStr(p)
                 iCount = 0
             End If
             iCount = iCount + 1
@@ -190,8 +192,9 @@ Partial Module modOptimize
         PullList = New DataCls("SELECT * FROM PullList", DataDB, False, True, False)
 
         ' One pull-list row is written per distinct PatternLength, with QTY set to the number of
-        ' patterns of that length.
-        Dim stockInfos As Data.DataView = GetDataView("SELECT PatternLength, COUNT(PatternLength) AS TotalQty FROM Patterns GROUP BY PatternLength", DataDB, "", True)
+        ' this run's patterns of that length.
+        Dim keyFilter As String = IIf(runKeys = "", "1 = 0", "PKey IN (" & runKeys & ")")
+        Dim stockInfos As Data.DataView = GetDataView("SELECT PatternLength, COUNT(PatternLength) AS TotalQty FROM Patterns WHERE " & keyFilter & " GROUP BY PatternLength", DataDB, "", True)
         Dim totalQty As Integer
 
         For ctr = 0 To stockInfos.Count - 1
@@ -217,6 +220,12 @@ Partial Module modOptimize
 
 Err_Handler:
         SafelyDisplayError(Err.Description, "")
+        If Not Patterns Is Nothing Then Patterns.Dispose()
+        Patterns = Nothing
+        If Not PatternDetails Is Nothing Then PatternDetails.Dispose()
+        PatternDetails = Nothing
+        If Not PullList Is Nothing Then PullList.Dispose()
+        PullList = Nothing
         Exit Sub
         Resume
 
