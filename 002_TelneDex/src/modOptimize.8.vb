@@ -102,7 +102,7 @@ Partial Module modOptimize
     B = -1 * (2 * CenterX) 'start with B    ' this is only because we are starting with Y
 
     A = 1  'This assumes the coefficent of X in the equation = 1.
-    c = ((Y - CenterY) ^ 2)
+    c = (CenterX ^ 2) + ((Y - CenterY) ^ 2) - (Radius ^ 2)
 
     'Solving for X = -B + ((B*B) - 4AC) ^ (1/2) / 2A
 
@@ -266,9 +266,10 @@ ErrHandler:
               QtyAvailable = lngPatternCount
               lngPatternCount = 0
             End If
-            iRowIdx = dvUsableDrops.Find(dvDrops.Item(s).Item("PKey"))
+            iRowIdx = -1
+            If Not dvUsableDrops Is Nothing Then iRowIdx = dvUsableDrops.Find(dvDrops.Item(s).Item("PKey"))
             If iRowIdx <> -1 Then
-              dvUsableDrops.Item(iRowIdx).Item("Qty") = lngPatternCount
+              dvUsableDrops.Item(iRowIdx).Item("Qty") = NullCheckLong(dvDrops.Item(s).Item("QTY")) - QtyAvailable
             End If
             dr = obj.DT.NewRow
             dr("Name") = FabRun.PartName
@@ -301,6 +302,11 @@ ErrHandler:
 ' are dropped.
 ErrHandler:
     SafelyDisplayError(Err.Description, "")
+    If Not obj Is Nothing Then obj.Dispose()
+    If Not objPatternDetails Is Nothing Then objPatternDetails.Dispose()
+    If Not dvStock Is Nothing Then dvStock.Dispose()
+    If Not dvDrops Is Nothing Then dvDrops.Dispose()
+    If Not dvPatterns Is Nothing Then dvPatterns.Dispose()
     Exit Function
     Resume
 
