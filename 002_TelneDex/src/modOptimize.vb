@@ -40,7 +40,10 @@ TryAgain:
 
         OptNum = NullCheckLong(WinOPT(iNextLineNum))
 
-        If OptNum = 0 Then Exit Sub
+        If OptNum = 0 Then
+            FileClose(i)
+            Exit Sub
+        End If
 
         Do
             'read the lines up to the end marker
