@@ -477,7 +477,7 @@ BevelAdjusted:
                                     ' trail and the bevel kerf for this lead.
                                     aTempAdjust = (AngleKerf(LeadAngleTemp, Saw_Kerf) + (AngleKerf(LeadPt, BevelKerf) + (1 / 32)))
                                     If MaxCutLocation + aTempAdjust > MinMiterLocationTemp Then
-                                        MipAdjust = Abs(MinMiterLocationTemp + aTempAdjust - MaxCutLocation)
+                                        MipAdjust = Abs(MaxCutLocation + aTempAdjust - MinMiterLocationTemp)
                                     End If
                                 End If
 
@@ -935,7 +935,7 @@ BevelAdjusted:
 
                     If FabsToSkip.Contains(CInt(dvFabPattern(Loop3)("PKey"))) Then Continue For
 
-                    If dvFabPattern(Loop3)("Skip") = True Then Continue For
+                    If NullCheckBool(dvFabPattern(Loop3)("Skip")) = True Then Continue For
 
                     If NullCheckStr(dvFabPattern(Loop3)("FabLocation")) = "TOP" Then
                         FabLocation = 1
@@ -1084,15 +1084,18 @@ BevelAdjusted:
             For I As Integer = 0 To dvFabRun.Count - 3
                 If dvFabRun(I)("FAB").ToString.Contains("BEVEL") And dvFabRun(I)("StickEnd") = "LEAD" Then
                     ' A bevel lead followed by another lead and then a miter marks that part's
-                    ' trail as BEVEL, and the whole stick is worked out again.
+                    ' trail as BEVEL, and the whole stick is worked out again. A trail already
+                    ' BEVEL is not marked again and asks for no further pass.
                     If dvFabRun(I + 1)("StickEnd") = "LEAD" And dvFabRun(I + 2)("FAB").ToString.Contains("MITER") Then
                         'fabs have shifted so you can't return back to this spot.
                         dvPatternDetails.Sort = "CutlistID"
                         BevRecord = dvPatternDetails.Find(dvFabRun(I)("CutlistID"))
 
-                        dvPatternDetails(BevRecord)("TrailAngleType") = "BEVEL"
+                        If NullCheckStr(dvPatternDetails(BevRecord)("TrailAngleType")) <> "BEVEL" Then
+                            dvPatternDetails(BevRecord)("TrailAngleType") = "BEVEL"
 
-                        bevwasused = True
+                            bevwasused = True
+                        End If
 
                     End If
                 End If
@@ -1106,18 +1109,18 @@ BevelAdjusted:
         End If
 
         dvFabRun.RowFilter = ""
-        ' The retried lead trim is saved when one was used, otherwise the run's own lead trim. The
-        ' "PLD" thread does not save it.
+        ' The retried lead trim is saved on this bar's pattern when one was used, otherwise the
+        ' run's own lead trim. The "PLD" thread, or details of no stored pattern, do not save it.
         If Not TempLeadTrim = 0 Then
             If Not Thread.CurrentThread.Name Is Nothing AndAlso System.Threading.Thread.CurrentThread.Name = "PLD" Then
             Else
                 ' The "PLD" thread skips this write, as it does the drop.
-                ExecuteSQL("UPDATE Patterns SET LeadTrim = " & TempLeadTrim, DataDB)
+                If dvPatternDetails.Count > 0 AndAlso dvPatternDetails.Table.Columns.Contains("PatternID") Then ExecuteSQL("UPDATE Patterns SET LeadTrim = " & TempLeadTrim & " WHERE PKey = " & NullCheckLong(dvPatternDetails(dvPatternDetails.Count - 1)("PatternID")), DataDB)
             End If
         Else
             If Not Thread.CurrentThread.Name Is Nothing AndAlso System.Threading.Thread.CurrentThread.Name = "PLD" Then
             Else
-                ExecuteSQL("UPDATE Patterns SET LeadTrim = " & FabRun.LeadTrim, DataDB)
+                If dvPatternDetails.Count > 0 AndAlso dvPatternDetails.Table.Columns.Contains("PatternID") Then ExecuteSQL("UPDATE Patterns SET LeadTrim = " & FabRun.LeadTrim & " WHERE PKey = " & NullCheckLong(dvPatternDetails(dvPatternDetails.Count - 1)("PatternID")), DataDB)
             End If
         End If
 
