@@ -17,6 +17,7 @@ Partial Module modOptimize
     Dim DR As DataRow, dv As DataView, cv As DataView
     Dim HDT As DataCls, CDT As DataCls, lDT As DataCls, HDR As DataRow
     Dim DTLength As Single, LengthAdd As Single
+    Dim runKeys As String = ""
 
     PaternHeaderCount = 0
     PatternDetailCount = 0
@@ -125,6 +126,7 @@ Partial Module modOptimize
         HDT.AddRow(HDR)
 
         pKey = NullCheckLong(HDR("PKey"))
+        runKeys = runKeys & IIf(runKeys = "", "", ",") & CStr(pKey)
         ' iCount restarts for each pattern and counts its detail rows.
         iCount = 0
       End If
@@ -159,7 +161,7 @@ Partial Module modOptimize
       End If
       DR("Barcode") = NullCheckSingle(dv(i)("Barcode"), 0)
       DR("Orientation") = NullCheckStr(dv(i)("Orientation"))
-      DR("CutlistName") = NullCheckStr(dv(i)("Orientation"))
+      DR("CutlistName") = NullCheckStr(dv(i)("OrderLineWindow"))
       DR("Batch") = NullCheckStr(dv(i)("Batch"))
       DR("LeadAngleType") = NullCheckStr(dv(i)("LeadAngleType"))
       DR("TrailAngleType") = NullCheckStr(dv(i)("TrailAngleType"))
@@ -177,9 +179,9 @@ Partial Module modOptimize
 
     'Create Extrusion Pulllist Report
     lDT = New DataCls("SELECT * FROM PullList", DataDB, False, True, False)
-    ' One stock bar per pattern header, so QTY is the number of headers sharing part, finish and
-    ' pattern length; three headers of 240 give QTY 3.
-    cv = GetDataView("SELECT PartName, Finish, PatternLength, COUNT(PatternLength) AS TotalQty FROM Patterns GROUP BY PartName, Finish, PatternLength", DataDB, "", True)
+    ' One stock bar per pattern header of this run, so QTY is the number of its headers sharing
+    ' part, finish and pattern length; three headers of 240 give QTY 3.
+    cv = GetDataView("SELECT PartName, Finish, PatternLength, COUNT(PatternLength) AS TotalQty FROM Patterns WHERE PKey IN (" & IIf(runKeys = "", "0", runKeys) & ") GROUP BY PartName, Finish, PatternLength", DataDB, "", True)
     For k As Integer = 0 To cv.Count - 1
       Dim TotalQty As Integer = NullCheckLong(cv(k)("TotalQty"))
       HDR = lDT.DT.NewRow
@@ -202,6 +204,9 @@ Partial Module modOptimize
 pErr:
     ' Rows already written by UpdateTable stay in the database when an error ends the run.
     SafelyDisplayError(Err.Description, "")
+    If HDT IsNot Nothing Then HDT.Dispose()
+    If CDT IsNot Nothing Then CDT.Dispose()
+    If lDT IsNot Nothing Then lDT.Dispose()
   End Sub
 
 #End Region
