@@ -67,6 +67,7 @@ Partial Module modPrideLixFunctions
             ' These are re-read so the packaged tables carry the new GUID. FabData is not re-read
             ' because it is relinked through TempCutListID instead.
             dcOrder = New DataCls("SELECT * FROM Orders WHERE PKey = " & OrderID, DataDB, False, False, False)
+            dcCutlist.Dispose()
             dcCutlist = New DataCls("SELECT * FROM Cutlist WHERE OrderID = " & OrderID, DataDB, False, False, False)
         End If
         ' Table order matters: CheckForSentOrders reads index 0 as Orders, 1 as Cutlist and 2 as
@@ -162,12 +163,20 @@ Partial Module modPrideLixFunctions
                 ExecuteSQL("UPDATE Cutlist SET Cutlist.OrderID = Orders.PKey FROM Cutlist INNER JOIN Orders ON Cutlist.OrderGUID = Orders.GUID WHERE (Cutlist.OrderID = '" & oldOrderID.ToString & "')", DataDB)
                 ' FabData rows are relinked to the new CutList rows through TempCutListID = TempID
                 ' and receive the new OrderID.
-                ExecuteSQL("UPDATE FabData SET FabData.CutListID = CutList.PKey, FabData.OrderID = " & newOrderID & " FROM FabData INNER JOIN CutList ON FabData.TempCutListID = CutList.TempID WHERE (FabData.OrderID = '" & oldOrderID.ToString & "')", DataDB)
+                ExecuteSQL("UPDATE FabData SET FabData.CutListID = CutList.PKey, FabData.OrderID = " & newOrderID & " FROM FabData INNER JOIN CutList ON FabData.TempCutListID = CutList.TempID WHERE (FabData.OrderID = '" & oldOrderID.ToString & "') AND (CutList.OrderID = " & newOrderID & ")", DataDB)
             End If
+            ' The imported entry leaves the queue, so the next check does not import it again.
+            Using cmdDelete As New SqlCommand("DELETE FROM RhinoOrderQueue WHERE ID = @ID", RSMultiDataDB)
+                cmdDelete.Parameters.AddWithValue("@ID", dvQueue(i)("ID"))
+                cmdDelete.ExecuteNonQuery()
+            End Using
         Next
         If dsOrder IsNot Nothing Then
             dsOrder.Dispose()
             dsOrder = Nothing
         End If
+        RemoveHandler dcOrders.DA.RowUpdated, AddressOf OnRowUpdated_PKey
+        dcOrders.Dispose()
+        dcOrders = Nothing
     End Sub
 End Module
