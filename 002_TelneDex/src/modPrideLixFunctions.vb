@@ -191,6 +191,7 @@ AddMachineInfoError:
             OrdersRS = Nothing
             OrdersRS = New DataCls("SELECT * FROM Orders WHERE PKey = " & OrderID, DataDB, False, False, False)
 
+            CutlistRS.Dispose()
             CutlistRS = New DataCls("SELECT * FROM Cutlist WHERE OrderID = " & OrderID, DataDB, False, False, False)
         End If
 
@@ -279,7 +280,7 @@ AddMachineInfoError:
                 NewRow("Name") = DS.Tables(0).Rows(0)("Name")
                 NewRow("LoadDate") = DS.Tables(0).Rows(0)("LoadDate")
                 NewRow("Machine") = NullCheckNum(DS.Tables(0).Rows(0)("Machine"), 0)
-                NewRow("Remarks") = NullCheckStr(DS.Tables(0).Rows(0)("Name"))
+                NewRow("Remarks") = NullCheckStr(DS.Tables(0).Rows(0)("Remarks"))
                 NewRow("IsCustom") = NullCheckBool(DS.Tables(0).Rows(0)("IsCustom"))
                 NewRow("IsComplete") = NullCheckBool(DS.Tables(0).Rows(0)("IsComplete"))
                 NewRow("EstimatedRunTime") = NullCheckStr(DS.Tables(0).Rows(0)("EstimatedRunTime"))
@@ -308,14 +309,22 @@ AddMachineInfoError:
                 ' FabData rows are relinked by matching TempCutListID to CutList.TempID.
                 ' NewCutlistID holds the PKey of the Orders row inserted above and becomes
                 ' FabData.OrderID.
-                ExecuteSQL("UPDATE FabData SET FabData.CutListID = CutList.PKey, FabData.OrderID = " & NewCutlistID & " FROM FabData INNER JOIN CutList ON FabData.TempCutListID = CutList.TempID WHERE (FabData.OrderID = '" & NewOrderID.ToString & "')", DataDB)
+                ExecuteSQL("UPDATE FabData SET FabData.CutListID = CutList.PKey, FabData.OrderID = " & NewCutlistID & " FROM FabData INNER JOIN CutList ON FabData.TempCutListID = CutList.TempID WHERE (FabData.OrderID = '" & NewOrderID.ToString & "') AND (CutList.OrderID = " & NewCutlistID & ")", DataDB)
             End If
+            ' The imported entry leaves the queue, so the next check does not import it again.
+            Using DeleteCMD As New SqlClient.SqlCommand("DELETE FROM RhinoOrderQueue WHERE ID = @ID", RSMultiDataDB)
+                DeleteCMD.Parameters.AddWithValue("@ID", DV(I)("ID"))
+                DeleteCMD.ExecuteNonQuery()
+            End Using
 
         Next
         If Not DS Is Nothing Then
             DS.Dispose()
             DS = Nothing
         End If
+        RemoveHandler RS.DA.RowUpdated, AddressOf OnRowUpdated_PKey
+        RS.Dispose()
+        RS = Nothing
         Exit Sub
     End Sub
     ''' <summary>
