@@ -202,7 +202,7 @@ ERROR_HANDLER:
                     mDataCls.DT.DefaultView(mIndex)("ToolName") = "EMPTY"
                     mDataCls.DT.DefaultView(mIndex)("ToolID") = 0
                 End If
-                mDataCls.DT.DefaultView(mIndex)("Crossed") = GripperRed1Crossed
+                mDataCls.DT.DefaultView(mIndex)("Crossed") = GripperRed1Crossed AndAlso mLCount > -1
             End If
         End If
         mIndex = mDataCls.DT.DefaultView.Find("GRIPPERC2")
@@ -220,7 +220,7 @@ ERROR_HANDLER:
                     mDataCls.DT.DefaultView(mIndex)("ToolName") = "EMPTY"
                     mDataCls.DT.DefaultView(mIndex)("ToolID") = 0
                 End If
-                mDataCls.DT.DefaultView(mIndex)("Crossed") = GripperBlue2Crossed
+                mDataCls.DT.DefaultView(mIndex)("Crossed") = GripperBlue2Crossed AndAlso mLCount > -1
             End If
         End If
 
@@ -532,6 +532,7 @@ ERROR_HANDLER:
             For z = 0 To mDrillsDV.Count - 1
                 mDrillsDV(z)("ToolName") = NullCheckStr(mDrillsDV(z)("ToolName")).Trim
             Next
+            mQtyDV.Sort = ""
             For z = 0 To mQtyDV.Count - 1
                 mQtyDV(z)("ToolName") = NullCheckStr(mQtyDV(z)("ToolName")).Trim
             Next
