@@ -16,6 +16,7 @@ Partial Public Class YASKAWA
         Dim FirstPass As Boolean
         If Demo Then Exit Sub
         If RPM > 18000 Then RPM = 18000
+        If RPM2 > 18000 Then RPM2 = 18000
         Do
             ' Reset on each outer pass, so the first stall in each wait loop gets a full servo
             ' off-on cycle and later stalls only retrigger the jog.
@@ -113,7 +114,7 @@ Partial Public Class YASKAWA
                     CALTENIX.Wait(0.25)
                 End If
                 completed = YasSetAccelerationJog(DRILL_BTM, 8000)
-                completed = YasSetVelocityJog(DRILL_BTM, RPM)
+                completed = YasSetVelocityJog(DRILL_BTM, RPM2)
                 completed = YasTriggerJog(DRILL_BTM, True)
                 CALTENIX.Wait((0.125))
                 While Abs(YasReadVelocity(DRILL_BTM)) < 0.015
@@ -125,7 +126,7 @@ Partial Public Class YASKAWA
                         completed = YasServoON(DRILL_BTM, True)
                         CALTENIX.Wait(0.25)
                         completed = YasSetAccelerationJog(DRILL_BTM, 8000)
-                        completed = YasSetVelocityJog(DRILL_BTM, RPM)
+                        completed = YasSetVelocityJog(DRILL_BTM, RPM2)
                         completed = YasTriggerJog(DRILL_BTM, True)
                         CALTENIX.Wait(0.25)
                         FirstPass = False
@@ -136,7 +137,7 @@ Partial Public Class YASKAWA
                         completed = YasTriggerJog(DRILL_BTM, True)
                         CALTENIX.Wait(0.25)
                         completed = YasSetAccelerationJog(DRILL_BTM, 8000)
-                        completed = YasSetVelocityJog(DRILL_BTM, RPM)
+                        completed = YasSetVelocityJog(DRILL_BTM, RPM2)
                         completed = YasTriggerJog(DRILL_BTM, True)
                         CALTENIX.Wait(0.25)
                     End If
