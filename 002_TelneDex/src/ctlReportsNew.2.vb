@@ -69,7 +69,8 @@ Public Class ctlReportsNew
             Dim month As Integer = Now.Month
             Dim myyear As Integer = Now.Year
 
-            dtFromDate.Text = month.ToString & "/" & day.ToString & "/" & myyear.ToString
+            dtFromDate.Text = New Date(myyear, month, day)
+            bAnyDate = False
         ElseIf cboDates.Text = "Past Week" Then
             dtFromDate.Text = Now.AddDays(-7)
             bAnyDate = False
@@ -88,9 +89,9 @@ Public Class ctlReportsNew
             bAnyDate = False
         End If
 
-        ' Every choice except Yesterday moves the end date to now. Yesterday pins both ends to the
-        ' same day.
-        If cboDates.Text <> "Yesterday" Then
+        ' Every choice except Yesterday and Custom moves the end date to now. Yesterday pins both
+        ' ends to the same day.
+        If cboDates.Text <> "Yesterday" AndAlso cboDates.Text <> "Custom" Then
             dtToDate.Text = Now
         End If
         bSettingDates = False

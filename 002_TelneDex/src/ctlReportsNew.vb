@@ -570,7 +570,8 @@ L0:
             Dim iDay As Integer = 1
             iCurrentMonth = Now.Month
             iCurrentYear = Now.Year
-            dtFromDate.Value = iCurrentMonth.ToString & "/" & iDay.ToString & "/" & iCurrentYear.ToString
+            dtFromDate.Value = New Date(iCurrentYear, iCurrentMonth, iDay)
+            bAnyDate = False
         ElseIf cboDates.Text = "Past Week" Then
             dtFromDate.Value = Now.AddDays(-7)
             bAnyDate = False
@@ -589,8 +590,8 @@ L0:
             bAnyDate = False
         End If
 
-        ' Every choice except "Yesterday" moves the end of the range to now.
-        If cboDates.Text <> "Yesterday" Then
+        ' Every choice except "Yesterday" and "Custom" moves the end of the range to now.
+        If cboDates.Text <> "Yesterday" AndAlso cboDates.Text <> "Custom" Then
             dtToDate.Value = Now
         End If
         bSettingDates = False

@@ -79,9 +79,9 @@ Public Class frmFabLog
         ElseIf cboDates.Text = "Custom" Then
             bAnyDate = False
         End If
-        ' Every preset except Yesterday ends the span now; Yesterday keeps both ends on the
-        ' previous day.
-        If cboDates.Text <> "Yesterday" Then
+        ' Every preset except Yesterday and Custom ends the span now; Yesterday keeps both ends on
+        ' the previous day.
+        If cboDates.Text <> "Yesterday" AndAlso cboDates.Text <> "Custom" Then
             dtToDate.Text = Now
         End If
         bSettingDates = False

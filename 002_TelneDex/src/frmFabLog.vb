@@ -316,8 +316,8 @@ Err_Handler:
         ElseIf cboDates.Text = "Custom" Then
             bAnyDate = False
         End If
-        ' Every span except Yesterday ends today.
-        If cboDates.Text <> "Yesterday" Then
+        ' Every span except Yesterday and Custom ends today.
+        If cboDates.Text <> "Yesterday" AndAlso cboDates.Text <> "Custom" Then
             dtToDate.Text = Now
         End If
         bSettingDates = False

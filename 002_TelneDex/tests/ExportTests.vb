@@ -118,4 +118,37 @@ Public Class ExportTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ReportsKeepTheEndDatePickedInTheCalendarAndLeaveOutLaterFabs()
+        Dim job As String = "SPAN " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
+        AddFabLog("CUT", "LEAD", "EXT-300", job, Now.AddDays(-10), TimeSpan.FromSeconds(4))
+        AddFabLog("CUT", "TRAIL", "EXT-300", job, Now, TimeSpan.FromSeconds(4))
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnReports)
+        Dim scr As ctlReportsNew = TestHost.Current()
+        scr.cboDates.Text = "Past Month"
+        ' An end date picked in the calendar, and the span Custom: the span ends on the picked day.
+        scr.dtToDate.Value = Today.AddDays(-5)
+        scr.cboDates.Text = "Custom"
+        Assert.Equal(Today.AddDays(-5), scr.dtToDate.Value.Date)
+        TestHost.Click(scr.btnApply)
+        Dim shown As DataView = GetType(ctlReportsNew).GetField("dvFabLog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scr)
+        Assert.Equal(1, shown.Cast(Of DataRowView).Count(Function(r) r("JobName").ToString = job))
+        TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
+    End Sub
+
+    <Fact>
+    Public Sub ReportsOfThisMonthPickedAfterAnyDateLeaveOutOlderFabs()
+        Dim job As String = "MONTH " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
+        AddFabLog("CUT", "LEAD", "EXT-400", job, Now.AddDays(-40), TimeSpan.FromSeconds(4))
+        AddFabLog("CUT", "TRAIL", "EXT-400", job, Now, TimeSpan.FromSeconds(4))
+        TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnReports)
+        Dim scr As ctlReportsNew = TestHost.Current()
+        scr.cboDates.Text = "Any Date"
+        scr.cboDates.Text = "This Month"
+        TestHost.Click(scr.btnApply)
+        Dim shown As DataView = GetType(ctlReportsNew).GetField("dvFabLog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scr)
+        Assert.Equal(1, shown.Cast(Of DataRowView).Count(Function(r) r("JobName").ToString = job))
+        TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
+    End Sub
 End Class
