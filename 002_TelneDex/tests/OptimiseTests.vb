@@ -337,4 +337,43 @@ Public Class OptimiseTests
         Assert.Equal(12.5, CDbl(pusher("AutoCalibrationPosition")))
         Assert.Equal(0.0, CDbl(pusher("UnloaderOutsidePos")))
     End Sub
+
+    <Fact>
+    Public Sub AFailedRunOfAPartCutInMultiplesLeavesItsCutQuantitiesAsTheyWere()
+        ' A TorroLio 145 on Sigma 7 halves the quantities of a part cut two at a time while it
+        ' optimises: ten 100s are five pieces, three bars' worth, and one bar is in stock.
+        Dim oldMfg As String = Mfg
+        Try
+            TestHost.UseModel(RV.v145_Sigma7)
+            Mfg = "TORROLIO"
+            Dim OrderID As Integer = NewJob("OPT-M", {100, 10})
+            AddStock("Stock", "OPT-M", 288, 1, "R1")
+            Sql("INSERT INTO Extrusion (PART_NAME, Multiplier) VALUES (@p0, 2)", "OPT-M")
+
+            modOptimize.RunOptimization()
+
+            Assert.True(modOptimize.bOptimizationFailed)
+            Assert.Equal(10, CInt(Rows("SELECT QTY FROM Cutlist WHERE OrderID = @p0", OrderID)(0)(0)))
+        Finally
+            Mfg = oldMfg
+            TestHost.UseSeedModel()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheFabRunOfOneBarStoresItsLeadTrimOnThatBarsPatternOnly()
+        ' Three 200s make three bars; the first bar's fab run is worked out with a lead trim of 1.
+        Dim OrderID As Integer = NewJob("OPT-L", {200, 3})
+        AddStock("Stock", "OPT-L", 288, 5, "R1")
+        modOptimize.RunOptimization()
+        Dim dvDetails As DataView = Rows("SELECT * FROM PatternDetails WHERE OrderID = @p0 AND PatternNumber = 1", OrderID)
+        Dim trims = Function() Rows("SELECT LeadTrim FROM Patterns WHERE OrderID = @p0 ORDER BY PatternNumber", OrderID).Cast(Of DataRowView).Select(Function(r) NullCheckSingle(r(0), 0)).ToArray()
+        Dim before() As Single = trims()
+        FabRun.LeadTrim = 1
+
+        Assert.NotNull(modOptimize.CalculateFabRun(dvDetails, 288, "OPT-L"))
+
+        ' The other bars keep the lead trim they were stored with.
+        Assert.Equal({1.0F, before(1), before(2)}, trims())
+    End Sub
 End Class
