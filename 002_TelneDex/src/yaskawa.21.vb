@@ -22,11 +22,11 @@ Partial Public Class YASKAWA
     ''' </summary>
     Public Sub RunBackFabs(ByVal dvBackFabs As DataView)
 
-        ' Any runtime error jumps to errhandler, which reports it and returns. Nothing after L4
-        ' runs on that path, so AIR_KNIFE_2 and bBackRunning keep their current values.
+        ' Any runtime error jumps to errhandler, which reports it, switches AIR_KNIFE_2 off,
+        ' clears bBackRunning and returns. Nothing after L4 runs on that path.
         On Error GoTo errhandler
 
-        ' Cleared only at the end, and only on the Fab6FabJob and FabTestNew screens.
+        ' Cleared at the end only on the Fab6FabJob and FabTestNew screens, and by errhandler.
         bBackRunning = True
         BackFabStatus = "BACK FAB STARTED"
         Dim BackY_Pos As Single = 0.0
@@ -271,7 +271,7 @@ DrillStep1:
                                         ' deduction 0.02 give a start 1.71 past BackY_Pos.
                                         RoutY0 = Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2) + BackY_Pos
                                         RoutZ0 = Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2 -
-                                        FirstPassDeduction * 2 + ToolIndex(mBackY)
+                                        FirstPassDeduction * 2
                                     Else
                                         RoutY0 = Back_Width - tool(4).DrillDia + BackY_Pos
                                         RoutZ0 = Back_ZPos + Back_Height / 2 - tool(4).DrillDia / 2
@@ -333,7 +333,6 @@ DrillStep1:
 
                         Case Else
                             OPTMSG("INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A BACK " & NCStr(dvBackFabs(iFubBack).Item("Type")).ToUpper.Trim, False)
-                            Stop
                             bDrillNotCompleted(iFubBack) = 1
                             Continue For
                     End Select
@@ -555,11 +554,10 @@ DrillStep1:
                             tool(4).StepRPM, DRILL_BACK, 0, 0, 0, 0, 0, False) Then
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo DrillStep1
+                            ParkDrills("BACK")
                             bDrillNotCompleted(iFubBack) = 1
-                            ' This Exit For is outside any step loop, so it leaves the row loop
-                            ' itself. The remaining rows, the end-time log and the retract are
-                            ' skipped, and execution goes to L4.
-                            Exit For
+                            ' The drill is parked and the row is skipped, so the next row starts.
+                            Continue For
                         End If
 
                         If Stop_Button(0) Then Exit Sub
@@ -586,9 +584,8 @@ DrillStep1:
                                     If SystemHalt Then GoTo DrillStep1
                                     ParkDrills("BACK")
                                     bDrillNotCompleted(iFubBack) = 1
-                                    ' Continue For here advances the step loop, not the row loop,
-                                    ' so the next step still runs after the Z slot fails.
-                                    Continue For
+                                    ' Exit For ends the step loop once the Z slot fails.
+                                    Exit For
                                 End If
 
                                 If Stop_Button(0) Then Exit Sub
@@ -1215,14 +1212,14 @@ DrillStep1:
                                     If SystemHalt Then GoTo DrillStep1
                                 End If
                             Next
-                            ' This Exit For follows the step loop, so a failed return move leaves
-                            ' the row loop and goes straight to L4.
+                            ' A failed return move after the step loop parks the drill and skips
+                            ' to the next row.
                             If Not SMDualMove(mBackZ, Back_ZPos, mBackY, Back_Y + BackY_Pos - tool(4).DrillDia, False, 0, 0, False, False) Then
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo DrillStep1
                                 ParkDrills("BACK")
                                 bDrillNotCompleted(iFubBack) = 1
-                                Exit For
+                                Continue For
                             End If
 
                             If Stop_Button(0) Then Exit Sub
@@ -1362,15 +1359,16 @@ L2:
         Next
 
 L4:
-        ' Reached when the row loop ends or an Exit For leaves it.
+        ' Reached when the row loop ends.
         TurnOffOutput(AIR_KNIFE_2)
 
-        ' While any row on these screens still reads not complete, the whole pass repeats. This
-        ' method never writes IsComplete directly, so the repeat ends only when the rows are
-        ' marked elsewhere. On other screens bBackRunning is left True.
+        ' While any row on these screens still reads not complete and is not flagged in
+        ' bDrillNotCompleted, the whole pass repeats. This method never writes IsComplete
+        ' directly, so the repeat ends only when the rows are marked elsewhere or flagged.
+        ' On other screens bBackRunning is left True.
         If CurScreen = ShowScreenTypes.Fab6FabJob Or CurScreen = ShowScreenTypes.FabTestNew Then
             For j As Integer = 0 To dvBackFabs.Count - 1
-                If NCBool(dvBackFabs(j).Item("IsComplete")) = False Then
+                If NCBool(dvBackFabs(j).Item("IsComplete")) = False AndAlso Not bDrillNotCompleted(j) Then
                     GoTo DrillPass1
                 End If
             Next
@@ -1388,6 +1386,8 @@ L4:
 
 errhandler:
         SafelyDisplayYasError(Err.Description, -1)
+        bBackRunning = False
+        TurnOffOutput(AIR_KNIFE_2)
         Exit Sub
         Resume
         Resume Next
