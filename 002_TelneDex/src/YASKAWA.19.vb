@@ -251,7 +251,6 @@ findheight:
 						Case Else
 							errmsg = "INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A TOP " & dvTopFabs.Item(j).Item("Type")
 							OPTMSG(errmsg)
-							Stop
 							f_flag(j) = True
 							GoTo part_skip
 
@@ -1139,11 +1138,12 @@ part_skip:
 top_loop:
 		End While
 
-		' Only this path clears bTopRunning.
+		' This path and errorhandler clear bTopRunning.
 		bTopRunning = False
 		Exit Sub
 errorhandler:
 		SafelyDisplayYasError(Err.Description)
+		bTopRunning = False
 		Exit Sub
 		Resume
 		Resume Next

@@ -56,8 +56,8 @@ Partial Public Class YASKAWA
 
         If Demo = True Then Exit Sub
 
-        ' Only RPM is clamped, so RPM2 reaches the bottom drive as passed.
         If RPM > 18000 Then RPM = 18000  ' max value that can be sent through one word in Yaskawa
+        If RPM2 > 18000 Then RPM2 = 18000
 
         Do
             framecheck = True

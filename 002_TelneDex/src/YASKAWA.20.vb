@@ -241,11 +241,10 @@ RunBottomFabs2:
                         GotoheightY = i + Y_Move1 - tool(2).DrillDia
 
                     Case Else
-                        ' Dimensions that match none of the shapes show this message, and then
-                        ' Stop executes.
+                        ' Dimensions that match none of the shapes show this message, and the
+                        ' row is flagged and skipped.
                         Dim StrErrMsg As String = "INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A BOTTOM " & NCStr(dvBottomFabs(l1).Item("Type"))
                         Call OPTMSG(StrErrMsg, False)
-                        Stop
                         dt(l1) = True
                         Continue For
 
@@ -1104,8 +1103,8 @@ RunBottomFabs3:
             swDustFab.Restart() '1.8H need this incase the two fabs run back to back and we don't know when dust on was last done.
 
         Next
-        ' The restart check runs only on these two screens, and bBottomRunning is cleared only
-        ' here.
+        ' The restart check runs only on these two screens, and bBottomRunning is cleared here
+        ' and in ErrHandler.
         If CurScreen = ShowScreenTypes.Fab6FabJob Or CurScreen = ShowScreenTypes.FabTestNew Then
             For Z1 As Integer = 0 To dvBottomFabs.Count - 1
                 If NCBool(dvBottomFabs(Z1).Item("IsComplete")) <> True Then
@@ -1124,9 +1123,10 @@ RunBottomFabs3:
         Exit Sub
 
 ErrHandler:
-        ' Any runtime error in the run lands here. The message is shown and the whole method
-        ' exits.
+        ' Any runtime error in the run lands here. The message is shown, bBottomRunning is
+        ' cleared and the whole method exits.
         SafelyDisplayYasError(Err.Description)
+        bBottomRunning = False
         Exit Sub
         Resume
         Resume Next

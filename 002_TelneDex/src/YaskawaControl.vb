@@ -285,7 +285,6 @@ Tooooop:
 
                     Case Else
                         CALTENIX.OPTMSG("INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A FRONT " + NCStr(dvFrontFabs(x)("Type")).Trim())
-                        Stop
                         bStoppedDrills(x) = True
                         Continue For
                 End Select
@@ -1525,7 +1524,7 @@ FinishFab:
 
         ' The pass is repeated only on these two screens. Control returns to Spin while any row is
         ' neither IsComplete nor flagged in bStoppedDrills. This method never writes IsComplete
-        ' itself. bFrontRunning is cleared only here.
+        ' itself. bFrontRunning is cleared here and in ErrorHandler.
         If CurScreen = ShowScreenTypes.Fab6FabJob OrElse CurScreen = ShowScreenTypes.FabTestNew Then
             For i = 0 To dvFrontFabs.Count - 1
                 If Not NCBool(dvFrontFabs(i)("IsComplete")) And Not bStoppedDrills(i) Then
@@ -1544,11 +1543,13 @@ FinishFab:
         End If
         If bTurnOffDrillsBetweenSets Then Drill_OFF(3)
         Exit Sub
-' Any runtime error in the method lands here. The message is shown and the method returns, leaving
-' axes, spindle and outputs as they were.
+' Any runtime error in the method lands here. The message is shown, AIR_KNIFE_2 is switched off,
+' bFrontRunning is cleared and the method returns, leaving axes and spindle as they were.
 ErrorHandler:
 
         SafelyDisplayYasError(Err.Description)
+        bFrontRunning = False
+        TurnOffOutput(AIR_KNIFE_2)
         Exit Sub
         Resume
         Resume Next
