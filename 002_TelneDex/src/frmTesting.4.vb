@@ -44,60 +44,60 @@ Partial Public Class frmTesting
             SystemHalt = False
             btnTestFront.Text = "TEST FRONT"
             btnTestFront.BackColor = Color.DimGray
-            Exit Sub
+            GoTo endFront
         End If
         ' Both Z axes are parked 0.125 from zero before any X or Y axis moves.
         Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
 
         ' With a shared front drill, FX parks at 12.0 instead of 0.125 and BX is not homed here.
         If bHasSharedFrontDrill Then
             Yas1.SMMove(12.0, mFX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then SystemHalt = False : Exit Sub
+            If Stop_Button(0) Then GoTo endFront
+            If SystemHalt Then SystemHalt = False : GoTo endFront
         Else
             Yas1.SMMove(0.125, mFX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then SystemHalt = False : Exit Sub
+            If Stop_Button(0) Then GoTo endFront
+            If SystemHalt Then SystemHalt = False : GoTo endFront
             Yas1.SMMoveAxisToHomePosition(mBX, 0)
-            If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then SystemHalt = False : Exit Sub
+            If Stop_Button(0) Then GoTo endFront
+            If SystemHalt Then SystemHalt = False : GoTo endFront
         End If
 
         Yas1.SMMove(0.125, mBackX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mBackZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mTY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mBY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mFY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
         Yas1.SMMove(0.125, mBackY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endFront
+        If SystemHalt Then SystemHalt = False : GoTo endFront
 
         ' Val turns non-numeric text into 0, and a count below 1 skips the loop. The Double limit
         ' is rounded to the Integer counter, so "2.6" gives 3 cycles.
         For n = 1 To Val(NullCheckNum(txtFrontQty.Text, 0))
 
-            If bStopAll Then Exit Sub
+            If bStopAll Then GoTo endFront
 
             ' An FY index of -1 skips every front Y move in the cycle.
             If mFY <> -1 Then
@@ -114,7 +114,7 @@ Partial Public Class frmTesting
                     SystemHalt = False
                     btnTestFront.Text = "TEST FRONT"
                     btnTestFront.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endFront
                 End If
             End If
             ' X runs to 0.125 short of its maximum, e.g. MaxDim 60 goes to 59.875.
@@ -130,7 +130,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestFront.Text = "TEST FRONT"
                 btnTestFront.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endFront
             End If
             ' X comes back by a home move rather than to MinDim plus 0.125.
             Yas1.SMMoveAxisToHomePosition(mFX, 0)
@@ -145,7 +145,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestFront.Text = "TEST FRONT"
                 btnTestFront.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endFront
             End If
 
             If mFY <> -1 Then
@@ -163,7 +163,7 @@ Partial Public Class frmTesting
                     SystemHalt = False
                     btnTestFront.Text = "TEST FRONT"
                     btnTestFront.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endFront
                 End If
                 Yas1.SMMove(MinDim(mFY) + 0.125, mFY, False, False, 0, False, False, 0)
                 If Stop_Button(0) Then
@@ -177,7 +177,7 @@ Partial Public Class frmTesting
                     SystemHalt = False
                     btnTestFront.Text = "TEST FRONT"
                     btnTestFront.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endFront
                 End If
             End If
 
@@ -195,7 +195,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestFront.Text = "TEST FRONT"
                 btnTestFront.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endFront
             End If
             Yas1.SMMove(MinDim(mFZ) + 0.125, mFZ, False, False, 0, False, False, 0)
             If Stop_Button(0) Then
@@ -209,13 +209,14 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestFront.Text = "TEST FRONT"
                 btnTestFront.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endFront
             End If
             ' Updated only after the last move of a cycle, so a stop part way shows the last
             ' finished cycle.
             lblFrontCount.Text = n
         Next
 
+endFront:
         btnTestFront.Text = "TEST FRONT"
         btnTestFront.BackColor = Color.DimGray
         Me.Enabled = True
@@ -273,54 +274,54 @@ Err_Exit:
             SystemHalt = False
             btnTestBottom.Text = "TEST BOTTOM"
             btnTestBottom.BackColor = Color.DimGray
-            Exit Sub
+            GoTo endBottom
         End If
         ' Both Z axes are parked 0.125 from zero before any X or Y axis moves.
         Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
 
         ' With a shared front drill, FX parks at 12.0 instead of 0.125 and BX is not homed here.
         If bHasSharedFrontDrill Then
             Yas1.SMMove(12.0, mFX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then SystemHalt = False : Exit Sub
+            If Stop_Button(0) Then GoTo endBottom
+            If SystemHalt Then SystemHalt = False : GoTo endBottom
         Else
             Yas1.SMMove(0.125, mFX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then SystemHalt = False : Exit Sub
+            If Stop_Button(0) Then GoTo endBottom
+            If SystemHalt Then SystemHalt = False : GoTo endBottom
             Yas1.SMMoveAxisToHomePosition(mBX, 0)
-            If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then SystemHalt = False : Exit Sub
+            If Stop_Button(0) Then GoTo endBottom
+            If SystemHalt Then SystemHalt = False : GoTo endBottom
         End If
 
         Yas1.SMMove(0.125, mBackX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mBackZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mTY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mBY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mFY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
         Yas1.SMMove(0.125, mBackY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
-        If SystemHalt Then SystemHalt = False : Exit Sub
+        If Stop_Button(0) Then GoTo endBottom
+        If SystemHalt Then SystemHalt = False : GoTo endBottom
 
         ' Val turns non-numeric text into 0, and a count below 1 skips the loop. The Double limit
         ' is rounded to the Integer counter.
@@ -328,7 +329,7 @@ Err_Exit:
 
             ' Read only at the top of each cycle, so a cycle already under way finishes before
             ' this flag is seen.
-            If bStopAll Then Exit Sub
+            If bStopAll Then GoTo endBottom
 
             'X-Axis
             Yas1.SMMove(MaxDim(mBX) - 0.125, mBX, False, False, 0, False, False, 0)
@@ -343,7 +344,7 @@ Err_Exit:
                 SystemHalt = False
                 btnTestBottom.Text = "TEST BOTTOM"
                 btnTestBottom.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBottom
             End If
             ' Unlike the front X axis, BX returns to MinDim plus 0.125 rather than by a home move.
             Yas1.SMMove(MinDim(mBX) + 0.125, mBX, False, False, 0, False, False, 0)
@@ -358,7 +359,7 @@ Err_Exit:
                 SystemHalt = False
                 btnTestBottom.Text = "TEST BOTTOM"
                 btnTestBottom.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBottom
             End If
 
             ' A BY index of -1 skips the Y sweep but not the X centring that follows.
@@ -375,7 +376,7 @@ Err_Exit:
                     SystemHalt = False
                     btnTestBottom.Text = "TEST BOTTOM"
                     btnTestBottom.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endBottom
                 End If
                 Yas1.SMMove(MinDim(mBY) + 0.125, mBY, False, False, 0, False, False, 0)
                 If Stop_Button(0) Then
@@ -389,7 +390,7 @@ Err_Exit:
                     SystemHalt = False
                     btnTestBottom.Text = "TEST BOTTOM"
                     btnTestBottom.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endBottom
                 End If
             End If
             ' BX is centred after the X and Y sweeps and before the Z sweep, e.g. a MaxDim of 48
@@ -406,7 +407,7 @@ Err_Exit:
                 SystemHalt = False
                 btnTestBottom.Text = "TEST BOTTOM"
                 btnTestBottom.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBottom
             End If
 
             'Z-Axis
@@ -423,7 +424,7 @@ Err_Exit:
                 SystemHalt = False
                 btnTestBottom.Text = "TEST BOTTOM"
                 btnTestBottom.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBottom
             End If
             ' Z ends each cycle 0.125 above MinDim, which is where the next cycle starts from.
             Yas1.SMMove(MinDim(mBZ) + 0.125, mBZ, False, False, 0, False, False, 0)
@@ -438,13 +439,14 @@ Err_Exit:
                 SystemHalt = False
                 btnTestBottom.Text = "TEST BOTTOM"
                 btnTestBottom.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBottom
             End If
             ' Updated only after the last move of a cycle, so a stop part way shows the last
             ' finished cycle.
             lblBottomCount.Text = n
         Next
 
+endBottom:
         btnTestBottom.Text = "TEST BOTTOM"
         btnTestBottom.BackColor = Color.DimGray
         Me.Enabled = True

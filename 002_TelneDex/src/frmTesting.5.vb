@@ -47,106 +47,106 @@ Partial Public Class frmTesting
             SystemHalt = False
             btnTestBack.Text = "TEST BACK"
             btnTestBack.BackColor = Color.DimGray
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mBZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mTZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         ' The front X axis is homed here only when the front drill is not shared.
         If Not bHasSharedFrontDrill Then
             Yas1.SMMoveAxisToHomePosition(mFX, 0.125)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo endBack
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endBack
             End If
         End If
 
         Yas1.SMMove(0.125, mBackX, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         If bHasDoorMachineCabinet Then
             '-- JUST MOVE THE TUNNELS OUT OF THE WAY, DO NOT HOME THEM
             Yas1.SMMove(10, mTX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo endBack
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endBack
             End If
             Yas1.SMMove(10, mBX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo endBack
         Else
             Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo endBack
             If SystemHalt Then
                 SystemHalt = False
-                Exit Sub
+                GoTo endBack
             End If
             Yas1.SMMoveAxisToHomePosition(mBX, 0)
-            If Stop_Button(0) Then Exit Sub
+            If Stop_Button(0) Then GoTo endBack
         End If
 
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mFZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mBackZ, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mTY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mBY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mFY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
         Yas1.SMMove(0.125, mBackY, False, False, 0, False, False, 0)
-        If Stop_Button(0) Then Exit Sub
+        If Stop_Button(0) Then GoTo endBack
         If SystemHalt Then
             SystemHalt = False
-            Exit Sub
+            GoTo endBack
         End If
 
 
@@ -154,7 +154,7 @@ Partial Public Class frmTesting
         ' number, so the loop then runs no cycles.
         For i = 1 To Val(NullCheckNum(txtBackQty.Text, 0))
             'CANCEL BUTTON
-            If bStopAll Then Exit Sub
+            If bStopAll Then GoTo endBack
 
             ' Each sweep stops 0.125 inside the axis limits; with MaxDim 48 the target is 47.875.
             Yas1.SMMove(MaxDim(mBackX) - 0.125, mBackX, False, False, 0, False, False, 0)
@@ -169,7 +169,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestBack.Text = "TEST BACK"
                 btnTestBack.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBack
             End If
 
             Yas1.SMMove(MinDim(mBackX) + 0.125, mBackX, False, False, 0, False, False, 0)
@@ -184,7 +184,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestBack.Text = "TEST BACK"
                 btnTestBack.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBack
             End If
 
             ' A back Y index of -1 means there is no back Y axis, so Y is not swept in that case.
@@ -201,7 +201,7 @@ Partial Public Class frmTesting
                     SystemHalt = False
                     btnTestBack.Text = "TEST BACK"
                     btnTestBack.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endBack
                 End If
                 Yas1.SMMove(MinDim(mBackY) + 0.125, mBackY, False, False, 0, False, False, 0)
                 If Stop_Button(0) Then
@@ -215,7 +215,7 @@ Partial Public Class frmTesting
                     SystemHalt = False
                     btnTestBack.Text = "TEST BACK"
                     btnTestBack.BackColor = Color.DimGray
-                    Exit Sub
+                    GoTo endBack
                 End If
             End If
 
@@ -231,7 +231,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestBack.Text = "TEST BACK"
                 btnTestBack.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBack
             End If
 
             Yas1.SMMove(MinDim(mBackZ) + 0.125, mBackZ, False, False, 0, False, False, 0)
@@ -246,7 +246,7 @@ Partial Public Class frmTesting
                 SystemHalt = False
                 btnTestBack.Text = "TEST BACK"
                 btnTestBack.BackColor = Color.DimGray
-                Exit Sub
+                GoTo endBack
             End If
 
             ' The count shows only fully completed cycles, because it is set after the last Z
@@ -271,6 +271,7 @@ Partial Public Class frmTesting
             End If
         End If
 
+endBack:
         btnTestBack.Text = "TEST BACK"
         btnTestBack.BackColor = Color.DimGray
         Me.Enabled = True
