@@ -127,13 +127,13 @@ Public Class frmPullListDisplay
 
         ' Find searches the Sort key, so the view must be filtered to this order, part and batch
         ' and sorted by PatternNumber before the lookup.
-        dvGlobalPatterns.RowFilter = "OrderID = " & Me.OrderID & "AND PartName = '" & Me.PartName & "' AND BATCH = '" & Me.Batch & "'"
+        dvGlobalPatterns.RowFilter = "OrderID = " & Me.OrderID & "AND PartName = '" & Replace(Me.PartName, "'", "''") & "' AND BATCH = '" & Replace(Me.Batch, "'", "''") & "'"
         dvGlobalPatterns.Sort = "PatternNumber"
 
         iPatternIndex = dvGlobalPatterns.Find(iCurPatternNumber)
 
         ' On a miss the cache is refilled only when the filtered view is empty. If the retry still
-        ' misses, Item(-1) raises and the handler exits with the screen already cleared.
+        ' misses, Item(-1) raises and the handler shows the error with the screen already cleared.
         If iPatternIndex = -1 Then
             'this handles some refresh problems
             dvCurPatterns = GetDataViewLocal("SELECT * FROM Patterns", PLD_DB)
@@ -290,7 +290,7 @@ Public Class frmPullListDisplay
                     ' If the found row is the last one, no part remains, and the remaining cleats
                     ' stay empty.
                     If dvOptimizationCutlist.Count = iOrderRow + 1 Then GoTo CleanExit
-                    dvGlobalPatterns.RowFilter = "OrderID = " & FabRun.OrderID & "AND PartName = '" & dvOptimizationCutlist.Item(iOrderRow + 1).Item("NAME") & "' AND BATCH = '" & dvOptimizationCutlist.Item(iOrderRow + 1).Item("BATCH") & "'"
+                    dvGlobalPatterns.RowFilter = "OrderID = " & FabRun.OrderID & "AND PartName = '" & Replace(NullCheckStr(dvOptimizationCutlist.Item(iOrderRow + 1).Item("NAME")), "'", "''") & "' AND BATCH = '" & Replace(NullCheckStr(dvOptimizationCutlist.Item(iOrderRow + 1).Item("BATCH")), "'", "''") & "'"
                     iCutlistSortOrderNumber += 1
                     If iOrderRow <> -1 Then
                         If dvGlobalPatterns.Count = 0 Then
@@ -490,6 +490,7 @@ CleanExit:
         Exit Sub
 Handler:
         bUpdatingControls = False
+        SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
 
@@ -503,6 +504,8 @@ Handler:
 
         ' Clear Current Pattern from Top Screen
         'Clear the Bottom Screen
+        DisposeControls(gbRunning)
+        DisposeControls(gbAutoLoad)
         gbRunning.Controls.Clear()
         gbAutoLoad.Controls.Clear()
         My.Application.DoEvents()
@@ -510,6 +513,20 @@ Handler:
         Exit Sub
 Handler:
 
+    End Sub
+
+    Private Sub DisposeControls(ByVal parent As Control)
+        While parent.Controls.Count > 0
+            Dim ctrl As Control = parent.Controls(0)
+            DisposeControls(ctrl)
+            If TypeOf ctrl Is PictureBox Then
+                Dim img As Image = CType(ctrl, PictureBox).Image
+                CType(ctrl, PictureBox).Image = Nothing
+                If img IsNot Nothing Then img.Dispose()
+            End If
+            If TypeOf ctrl Is Label AndAlso ctrl.Font IsNot parent.Font Then ctrl.Font.Dispose()
+            ctrl.Dispose()
+        End While
     End Sub
 #End Region
 
@@ -664,7 +681,8 @@ Handler:
 
         If PLD_DB Is Nothing Then OpenDatabaseLocal(PLD_DB, "")
         If PLD_DB.State = ConnectionState.Closed Then PLD_DB.Open()
-        GetPLDControls()
+        ' Shown before the first UpdatePattern has no pattern to build yet.
+        If OrderID <> 0 Then GetPLDControls()
 
     End Sub
 
@@ -714,7 +732,7 @@ HandlerExit:
 ' shown, and the function may then return Nothing.
 Handler:
 
-        If Err.Description.ToUpper = "Invalid column name 'VertListCount'.".ToUpper Then Resume
+        If Err.Description.ToUpper = "Invalid column name 'VertListCount'.".ToUpper Then Resume HandlerExit
         'This is necessary for the group by to work
         If Err.Description = "Invalid column name 'G1'." Then Resume HandlerExit
         If Err.Description.Contains("open DataReader associated") Then Resume
