@@ -732,6 +732,131 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' A halt raised during the second cycle of the test panel's TEST STROKE ends the test with the
+    ''' panel usable again: enabled, the cursor back and the button grey, the count at the cycle done.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelStrokeTestEndedByAHaltFreesThePanel()
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        Dim halt As New Timer With {.Interval = 10}
+        AddHandler halt.Tick, Sub()
+                                  If tp.lblStrokeCount.Text = "1" Then SystemHalt = True : halt.Stop()
+                              End Sub
+        Try
+            tp.txtStrokeQty.Text = "3"
+            halt.Start()
+            TestHost.Click(tp.btnTestStroke)
+            Assert.Equal("1", tp.lblStrokeCount.Text)
+            Assert.True(tp.Enabled, "panel still disabled")
+            Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
+            Assert.Equal("TEST STROKE", tp.btnTestStroke.Text)
+        Finally
+            halt.Stop()
+            SystemHalt = False
+            tp.Enabled = True
+            TestHost.MainForm().Cursor = Cursors.Default
+            tp.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' STOP on the test panel while the torque auto test drives the pusher ends the auto test
+    ''' with the cycle under way: it commands no more torque moves after the stop.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelStopEndsTheTorqueAutoTest()
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        Dim stopped As Date = Date.MaxValue
+        Dim goesOn As Boolean
+        Dim press As New Timer With {.Interval = 10}
+        AddHandler press.Tick, Sub()
+                                   If stopped = Date.MaxValue Then
+                                       If Yas1.YasReadPosition(mPusher) > 20 Then stopped = Now : tp.btnStop.PerformClick()
+                                   ElseIf (Now - stopped).TotalSeconds > 10 Then
+                                       ' Still cycling long after the stop: end it with its own cancel flag so the run goes on.
+                                       goesOn = True : press.Stop()
+                                       GetType(frmTesting).GetField("bCancelTorque", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(tp, True)
+                                   End If
+                               End Sub
+        Try
+            tp.cbMotors.SelectedIndex = 0
+            Assert.Equal("pusher", tp.cbMotors.Text)
+            tp.txtTMPosition.Text = "30"
+            tp.txtTMTorqueVal.Text = "100"
+            press.Start()
+            TestHost.Click(tp.btnTMAutoTest)
+            Assert.NotEqual(Date.MaxValue, stopped)
+            Assert.False(goesOn, "the torque auto test went on after STOP")
+        Finally
+            press.Stop()
+            SystemHalt = False
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A halt pending when the test panel's TEST ALL DRILLS has moved the pusher back ends the test
+    ''' with the panel usable again: enabled, the cursor back and the button grey.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelDrillTestEndedByAHaltFreesThePanel()
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        Try
+            ' A run of no cycles homes the drills and parks them.
+            tp.txtDrillsQty.Text = "0"
+            TestHost.Click(tp.btnTestAllDrills)
+            Assert.True(tp.Enabled)
+            SystemHalt = True
+            TestHost.Click(tp.btnTestAllDrills)
+            Assert.False(SystemHalt)
+            Assert.True(tp.Enabled, "panel still disabled")
+            Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
+            Assert.Equal("TEST ALL DRILLS", tp.btnTestAllDrills.Text)
+        Finally
+            SystemHalt = False
+            tp.Enabled = True
+            TestHost.MainForm().Cursor = Cursors.Default
+            tp.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A halt raised while TEST PUSHER clears the drills ends the test before any stroke and out
+    ''' of its testing look: the button grey with its own text, the cursor back.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelPusherTestEndedByAHaltFreesThePanel()
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        Dim halt As New Timer With {.Interval = 10}
+        AddHandler halt.Tick, Sub()
+                                  If tp.btnTestPusher.Text = "TESTING..." Then SystemHalt = True : halt.Stop()
+                              End Sub
+        Try
+            tp.txtPusherQty.Text = "3"
+            ' Bottom Z away from where the test clears it to, so the clearing moves run.
+            Yas1.SMMove(1, mBZ)
+            halt.Start()
+            TestHost.Click(tp.btnTestPusher)
+            Assert.Equal("PUSHER COUNT", tp.lblPusherCount.Text)
+            Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
+            Assert.Equal("TEST PUSHER", tp.btnTestPusher.Text)
+            Assert.Equal(Drawing.Color.DimGray, tp.btnTestPusher.BackColor)
+        Finally
+            halt.Stop()
+            SystemHalt = False
+            TestHost.MainForm().Cursor = Cursors.Default
+            tp.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' On a two-saw machine (214) CUT TEST opens the dual cut test, and START with SAW 1 chosen
     ''' strokes saw 1 through to its maximum and back; releasing the clamps then moves the saw
     ''' strokes up to 0.125.
@@ -862,5 +987,40 @@ Public Class MachineTests
         Assert.False(home.tsRollerOn.Enabled)
         WaitFor(Function() TestHost.Messages.Count > before, 2)
         Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+    End Sub
+
+    ''' <summary>
+    ''' FAB TEST on a machine with a back head (1350 with back X, Y, Z and drill): a back row whose Y
+    ''' start is beyond the back Y axis is refused, parked and skipped, and the run of the back fabs
+    ''' ends with the back head no longer running, rather than going over the row again and again.
+    ''' </summary>
+    <Fact>
+    Public Sub FabTestBackRowOutOfReachIsSkippedAndTheBackRunEnds()
+        UseModel(RV.v1350, Motors:="backx 18, backy 19, backz 20, drill_back 25")
+        ShowScreen(ShowScreenTypes.MachineSetupMenu, True, False, True)
+        TestHost.Click(Shown(Of ctlMachineSetupMenu)().Controls.Find("btnFABTest", True).OfType(Of Button).First())
+        Shown(Of ctlFabTestNew)()
+        Dim dt As New DataTable
+        For Each c In {"FabID", "Width", "Height", "C-Diameter", "XPosition", "YShift", "ZPosition", "DrillDepth", "ExtraRetract"}
+            dt.Columns.Add(c, GetType(Single))
+        Next
+        dt.Columns.Add("Type")
+        dt.Columns.Add("FabCode")
+        dt.Columns.Add("IsComplete", GetType(Boolean))
+        dt.Rows.Add(1, 0, 0, 0, 1, MaxDim(mBackY) + 10, 1, 0.5, 0, "DRILL", "DR", False)
+        ' The part of the job last chosen, which the run reads.
+        Dim sPart As String = FabRun.PartName
+        FabRun.PartName = "PARTA"
+        Dim stopper As New Threading.Timer(Sub(o) Stop_Button(0) = True, Nothing, 20000, Threading.Timeout.Infinite)
+        Try
+            Yas1.RunBackFabs(dt.DefaultView)
+            Assert.False(Stop_Button(0), "the back run was still going after 20 s: " & Said())
+            Assert.False(bBackRunning)
+            Assert.Contains(TestHost.Messages, Function(m) m.Contains("Move is too Large"))
+        Finally
+            stopper.Dispose()
+            Stop_Button(0) = False
+            FabRun.PartName = sPart
+        End Try
     End Sub
 End Class
