@@ -195,6 +195,7 @@ Module modScreens
             ' 96 DPI give 96 pixels, and 720 twips at 120 DPI give 60. The Double result is
             ' rounded when stored in the Long. The DPI is taken from frmMain.
             ConvertTwipsToPixelsX = lngTwips / 1440 * g.DpiX
+            g.Dispose()
 
     End Function
 
@@ -204,6 +205,7 @@ Module modScreens
         Dim g As Drawing.Graphics = frmMain.CreateGraphics
 
             ConvertTwipsToPixelsY = lngTwips / 1440 * g.DpiY
+            g.Dispose()
 
 
     End Function
@@ -217,6 +219,7 @@ Module modScreens
         ' directions round, so a round trip can drift, for example 10 twips to 1 pixel and back to
         ' 15 twips.
         ConvertPixelsToTwipsX = lPixels * (1440 / g.DpiX)
+        g.Dispose()
 
 
     End Function
@@ -227,6 +230,7 @@ Module modScreens
         Dim g As Drawing.Graphics = frmMain.CreateGraphics
 
         ConvertPixelsToTwipsY = lPixels * (1440 / g.DpiY)
+        g.Dispose()
 
     End Function
 
