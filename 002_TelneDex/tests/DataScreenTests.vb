@@ -286,6 +286,33 @@ Public Class DataScreenTests
         Assert.Equal(1, Rows("SELECT * FROM Options WHERE MergeHead = 1 AND MergeLJamb = 0 AND AutoloadCleats = 3").Count)
     End Sub
 
+    ''' <summary>
+    ''' The printer dialog of the system settings: UPDATE with only PRINT LABELS switched on saves
+    ''' the switch and keeps the saved printer.
+    ''' </summary>
+    <Fact>
+    Public Sub PrinterDialogKeepsTheSavedPrinterWhenOnlyASwitchChanges()
+        Dim machine As Integer = CInt(RhinoVersion)
+        Dim old As DataRowView = Rows("SELECT PrinterName, Print_Tags FROM SystemSettings WHERE MachineNumber = @p0", machine)(0)
+        Restore = Sub()
+                      Sql("UPDATE SystemSettings SET PrinterName = @p0, Print_Tags = @p1 WHERE MachineNumber = @p2", old("PrinterName"), old("Print_Tags"), machine)
+                      PID_TPS.Load_Defaults()
+                  End Sub
+        Sql("UPDATE SystemSettings SET PrinterName = @p0, Print_Tags = 0 WHERE MachineNumber = @p1", "LABELS 2", machine)
+        PID_TPS.Load_Defaults()
+        ShowScreen(ShowScreenTypes.SystemSettings, True, False, True)
+        Dim scr As ctlSystemSettings = ScreenList(CurScreen)
+        TestHost.AnswerDialog(Of frmSelectPrinter)(Sub(f)
+                                                       f.tsPrintLabels.Checked = True
+                                                       f.btnUpdate.PerformClick()
+                                                   End Sub)
+        TestHost.ClickAndAnswer(scr.btnChangePrinter)
+        PrinterName = "" : Print_Tags = False
+        PID_TPS.Load_Defaults()
+        Assert.True(Print_Tags)
+        Assert.Equal("LABELS 2", PrinterName)
+    End Sub
+
     <Fact>
     Public Sub TotalsShowTheLoggedTotals()
         Sql("INSERT INTO TotalsLog (PatternsCompleted, TotalYield, CutsCompleted, PartsCreated, ManualCuts) VALUES (7, 91.5, 40, 35, 2)")
@@ -698,5 +725,32 @@ Public Class DataScreenTests
                              End Function)
         TestHost.ClickAndAnswer(scr.btnLabelSetup)
         Assert.Equal(1, Rows("SELECT * FROM EXTRUSION WHERE PART_NAME = @p0 AND CustomLabel = @p1", "LABEL PART", "NEW LABEL").Count)
+    End Sub
+
+    ''' <summary>A query that fails on every try is reported and gives no view; it does not throw to the caller.</summary>
+    <Fact>
+    Public Sub AQueryThatFailsOnEveryTryIsReportedAndNotThrown()
+        TestHost.Messages.Clear()
+        Dim dv As DataView = modDbsUtils.GetDataView("SELECT * FROM NoSuchTable", modDbsUtils.DataDB, "", True)
+        Assert.Null(dv)
+        Assert.Contains(TestHost.Messages, Function(m) m.Contains("NoSuchTable"))
+    End Sub
+
+    ''' <summary>
+    ''' An external database that did not answer is not taken as open by the next caller (a cut or a
+    ''' stick logged to it): each call connects again and reports False.
+    ''' </summary>
+    <Fact>
+    Public Sub AnExternalDatabaseThatDidNotAnswerIsNotTakenAsOpenLater()
+        Dim was() As String = {sExtServerName, sExtDatabaseName, sExtServerUserID, sExtServerPass}
+        Restore = Sub()
+                      sExtServerName = was(0) : sExtDatabaseName = was(1) : sExtServerUserID = was(2) : sExtServerPass = was(3)
+                      modDbsUtils.ExtDB = Nothing
+                  End Sub
+        ' A server on this machine at a port nothing listens on.
+        sExtServerName = "127.0.0.1,1" : sExtDatabaseName = "EXTDB" : sExtServerUserID = "user" : sExtServerPass = "pass"
+        modDbsUtils.ExtDB = Nothing
+        Assert.False(modDbsUtils.OpenExternalDB())
+        Assert.False(modDbsUtils.OpenExternalDB(), "the connection that did not open was taken as open")
     End Sub
 End Class
