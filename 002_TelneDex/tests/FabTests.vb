@@ -404,4 +404,70 @@ Public Class FabTests
         ' Square ends: the blade allowance is taken once.
         Assert.Equal(48.125, Val(mc.txtCutLength.Text), 3)
     End Sub
+
+    <Fact>
+    Public Sub RunTimeOfAJobWithNothingLeftToCutIsStoredAsNoTime()
+        ' Every line of the job is cut: RUN TIME finds nothing to add, and no time is a valid estimate.
+        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", "JOBE", Now.ToString)
+        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = @p0", "JOBE")(0)("PKey")
+        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (@p0, 'JOBE', 'PARTE', 'WHITE', 2, 2, 30, 'A')", lOrder)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow("JOBE", 1, jobs.Cols.IndexOf("NAME"), False)
+        TestHost.Click(js.btnRunTime)
+        Dim sw = Stopwatch.StartNew()
+        Do While js.tmrEstimate.Enabled AndAlso sw.ElapsedMilliseconds < 20000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.Equal("00:00:00", TestHost.Rows("SELECT EstimatedRunTime FROM ORDERS WHERE PKey = @p0", lOrder)(0)(0).ToString)
+    End Sub
+
+    ''' <summary>
+    ''' A slot on top and one below it, drilled together at one position (RunTopAndBottomFabs)
+    ''' in Steps steps: the deepest top and bottom Z reached.
+    ''' </summary>
+    Private Shared Function DeepestSlotsInSteps(Steps As Integer) As Single()
+        ' As the fab job does: the tools loaded and both spindles running before the pair is drilled.
+        PID_TPS.GetFabData("SLOT DRILL", 1)
+        PID_TPS.GetFabData("SLOT DRILL", 2)
+        Yas1.Drill_ON(1, tool(1).DrillRPM)
+        Yas1.Drill_ON(2, tool(2).DrillRPM)
+        Dim dv As DataView = modDbsUtils.CreateDataView("FabID,Type,Location,XPosition,YShift,ZPosition,Height,Width,C-Diameter,DrillDepth,FabCode,Steps,Pocket,Tap,2ndPass,Clockwise,SRaC", "I,S,S,SINGLE,SINGLE,SINGLE,SINGLE,SINGLE,SINGLE,SINGLE,S,I,S,B,B,B,B")
+        For Each face In {("TOP", 2), ("BOTTOM", 0)}
+            Dim row As DataRowView = dv.AddNew
+            For Each kv In New Dictionary(Of String, Object) From {{"FabID", dv.Count}, {"Type", "SLOT"}, {"Location", face.Item1}, {"XPosition", 1}, {"YShift", 0}, {"ZPosition", face.Item2},
+                    {"Height", 0.25}, {"Width", 1}, {"C-Diameter", 0.25}, {"DrillDepth", 1}, {"FabCode", ""}, {"Steps", Steps}, {"Pocket", ""}, {"Tap", False},
+                    {"2ndPass", False}, {"Clockwise", False}, {"SRaC", False}}
+                row(kv.Key) = kv.Value
+            Next
+            row.EndEdit()
+        Next
+        Dim deepest() As Single = {Single.MinValue, Single.MinValue}
+        Dim t As New Timer With {.Interval = 10}
+        AddHandler t.Tick, Sub()
+                               deepest(0) = Math.Max(deepest(0), Yas1.SMPosition(mTZ))
+                               deepest(1) = Math.Max(deepest(1), Yas1.SMPosition(mBZ))
+                           End Sub
+        t.Start()
+        modFabFunctions.RunTopAndBottomFabs(dv(0), dv(1))
+        t.Stop()
+        Yas1.AllDrillsOff()
+        Return deepest
+    End Function
+
+    <Fact>
+    Public Sub SlotsDrilledTopAndBottomInTwoStepsReachTheDepthOfOneStep()
+        modDbsUtils.ExecuteSQL("INSERT INTO DrillLib (DRILLNAME, DRILLTYPE, DRILLDIA, DRILLLEN, DRILLFEED, DRILLRPM, STEPFEED, STEPRPM, COLLET) VALUES ('SLOT DRILL', 'DRILL', 0.25, 4, 10, 8000, 10, 8000, 'ER16')", modDbsUtils.DataDB)
+        Try
+            Dim one() As Single = DeepestSlotsInSteps(1)
+            Dim two() As Single = DeepestSlotsInSteps(2)
+            Assert.Empty(TestHost.Messages)
+            Assert.Equal(one(0), two(0), 2)
+            Assert.Equal(one(1), two(1), 2)
+        Finally
+            modDbsUtils.ExecuteSQL("DELETE FROM DrillLib WHERE DRILLNAME = 'SLOT DRILL'", modDbsUtils.DataDB)
+        End Try
+    End Sub
 End Class
