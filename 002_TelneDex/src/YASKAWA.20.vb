@@ -291,7 +291,7 @@ RunBottomFabs2:
             ' Bottom retract height: dBottomRetract short of the clearance height. If that falls
             ' below the axis minimum, 0.125 is used instead. The value is declared outside the
             ' loop and is kept for later rows.
-            If FabRun.dBottomRetract > 0 Then '3.0.0Case001765
+            If FabRun.dBottomRetract > 0 Then
                 DOUBLEYRETRACT = (ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2 - FabRun.dBottomRetract)
                 If (DOUBLEYRETRACT < MinDim(mBZ)) Then DOUBLEYRETRACT = 0.125
             End If
@@ -1039,11 +1039,11 @@ RunBottomFabs3:
             If SystemHalt Then GoTo RunBottomFabs2
             ' Dust extraction runs while the tool retracts.
             TurnOnOutput(DUST)
-            If dDustFabTime > 0.0 Then TurnOnOutput(DUST_FAB) '3.0.6 c005976
+            If dDustFabTime > 0.0 Then TurnOnOutput(DUST_FAB)
             If DUST_FAB <> -1 Then TurnOnOutput(DUST_FAB)
             ' Retracts to the bottom retract height when one is set, otherwise to the clearance
             ' height.
-            If DOUBLEYRETRACT > 0 Then '3.0.0Case001765
+            If DOUBLEYRETRACT > 0 Then
                 SMMove(DOUBLEYRETRACT, mBZ)
                 If Stop_Button(0) Then Exit Sub
                 If SystemHalt Then GoTo RunBottomFabs3
@@ -1075,7 +1075,7 @@ RunBottomFabs3:
             ' resume handling.
             If SystemHalt Then
                 SystemHalt = False
-                If DOUBLEYRETRACT > 0 Then '3.0.0Case001765
+                If DOUBLEYRETRACT > 0 Then
                     SMMove(DOUBLEYRETRACT, mBZ)
                 Else
                     SMMove(ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2, mBZ)
@@ -1098,7 +1098,7 @@ RunBottomFabs3:
             ' DUST is always switched off. DUST_FAB stays on only when dDustFabTime is above zero,
             ' and swDustFab times it from here.
             TurnOffOutput(DUST)
-            If DUST_FAB <> -1 And dDustFabTime = 0.0 Then TurnOffOutput(DUST_FAB) '3.0.6 c005976
+            If DUST_FAB <> -1 And dDustFabTime = 0.0 Then TurnOffOutput(DUST_FAB)
 
             swDustFab.Restart() '1.8H need this incase the two fabs run back to back and we don't know when dust on was last done.
 

@@ -216,10 +216,8 @@ Partial Public Class ctlFab2Cutlist
             fgCutList.AllowDelete = True
         End If
 
-        'issue 845
         btnAdd.Visible = False
         btnCopy.Visible = False
-        'end 845's
 
         'Hide image if no drills
         If bHasDrills = False Or FabRun.IsCustom Then
