@@ -15,7 +15,7 @@ Partial Module modFabFunctions
         Dim tpUseRaC As Boolean
         Dim mYZmove As Single
         Dim dPkt, dPocketDepth As String
-        Dim bBottomStep As Integer
+        Dim iBottomSteps As Integer
         Dim bUseRackAndPinion As Boolean
         Dim iSteps As Integer
         Dim bTopParalCLear, bBottomParalCLear As Boolean
@@ -55,7 +55,7 @@ Partial Module modFabFunctions
         SkipBottomTap1 = Not (NullCheckBool(drvBottomFab("Tap")))
         SecondPassRoutBOTTOM1 = NullCheckBool(drvBottomFab("2ndPass"))
         dPocketDepth = NullCheckStr(drvBottomFab("Pocket"))
-        bBottomStep = CType((drvBottomFab("Steps")), Integer)
+        iBottomSteps = CType((drvBottomFab("Steps")), Integer)
         If (dPocketDepth <> "") And (dPocketDepth <> "N/A") Then bUseRackAndPinion = True
         ibTopParalCLear = False
         ' Start times are logged only while the fab job screen is current, and both FabIDs get the
@@ -111,10 +111,10 @@ Partial Module modFabFunctions
         Else
             sZDepth = Val(drvBottomFab("DrillDepth"))
         End If
-        If bBottomStep = 0 Then
-            bBottomStep = 1
+        If iBottomSteps = 0 Then
+            iBottomSteps = 1
         End If
-        bottomDrillStep = sZDepth / bBottomStep
+        bottomDrillStep = sZDepth / iBottomSteps
 ' GoTo Retry does not reset locals. After a halt, topZDrillPosition1, drillPos, the flags and both
 ' tap dictionaries keep their values from the interrupted pass. The whole cycle then restarts from
 ' the XY approach.
@@ -463,7 +463,7 @@ Retry:  'if fab was stopped because of a probe stop
             End If
             bottomZDrillPosition1 = Yas1.SMPosition(mBZ)
             If TestSettings.bTestRun = False Then Yas1.Drill_ON(2, tool(2).DrillRPM, True)
-            If bBottomStep > 1 Then
+            If iBottomSteps > 1 Then
                 drillPos2 = tapPosB + bottomDrillStep
             Else
                 drillPos2 = tapPosB + sZDepth
@@ -471,7 +471,7 @@ Retry:  'if fab was stopped because of a probe stop
 
         Else
             bottomZDrillPosition1 = ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2 + dBottomZPosition
-            If bBottomStep > 1 Then
+            If iBottomSteps > 1 Then
                 drillPos2 = bottomZDrillPosition1 + bottomDrillStep + PreDrillOffset
             Else
                 drillPos2 = bottomZDrillPosition1 + sZDepth + PreDrillOffset
@@ -518,16 +518,16 @@ Retry:  'if fab was stopped because of a probe stop
                 ' Passes alternate direction. Odd cycles rout back to the start line. Between
                 ' cycles each spindle with steps left steps down by its own step and cuts back to the
                 ' far end, so each depth level is crossed once.
-                For cycleSlot = 1 To Math.Max(iSteps, bBottomStep)
+                For cycleSlot = 1 To Math.Max(iSteps, iBottomSteps)
                     If cycleSlot Mod 2 > 0 Then
                         Yas1.RoutSlot(mTY, dYShift, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBY, dBottomYShift, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                         If Stop_Button(0) = True Then Exit Sub
                         Yas1.RoutSlot(mTX, dXPosition, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBX, dBottomXPosition, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                         If Stop_Button(0) = True Then Exit Sub
                     End If
-                    If (iSteps > 1 And cycleSlot < iSteps) Or (bBottomStep > 1 And cycleSlot < bBottomStep) Then
+                    If (iSteps > 1 And cycleSlot < iSteps) Or (iBottomSteps > 1 And cycleSlot < iBottomSteps) Then
                         If cycleSlot < iSteps Then drillPos = drillPos + topDrillStep
-                        If cycleSlot < bBottomStep Then drillPos2 = drillPos2 + bottomDrillStep
+                        If cycleSlot < iBottomSteps Then drillPos2 = drillPos2 + bottomDrillStep
                         Yas1.DualDrillMove(mTZ, drillPos, tool(1).DrillFeed, tool(1).DrillRPM, DrillDepth, mBZ, drillPos2, tool(2).DrillFeed, tool(2).DrillRPM, sZDepth)
                         If Stop_Button(0) = True Then Exit Sub
                         Yas1.DualDrillMove(mTY, drvTopFab("Width") + dYShift - tool(1).DrillDia, tool(1).StepFeed, tool(1).StepRPM, DrillDepth, mBY, drvBottomFab("Width") + dBottomYShift - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, sZDepth)
@@ -538,14 +538,14 @@ Retry:  'if fab was stopped because of a probe stop
                 Yas1.RoutSlot(mTX, dXPosition - drvTopFab("Height") / 2 + tool(1).DrillDia / 2, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBX, dBottomXPosition - drvBottomFab("Height") / 2 + tool(2).DrillDia / 2, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                 If Stop_Button(0) = True Then Exit Sub
 
-                For islot = 1 To Math.Max(iSteps, bBottomStep)
+                For islot = 1 To Math.Max(iSteps, iBottomSteps)
                     If islot Mod 2 > 0 Then
                         Yas1.RoutSlot(mTX, dXPosition - drvTopFab("Height") / 2 + tool(1).DrillDia / 2, tool(1).StepFeed, tool(1).StepRPM, DRILL_TOP, mBX, dBottomXPosition - drvBottomFab("Height") / 2 + tool(2).DrillDia / 2, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM)
                         If Stop_Button(0) = True Then Exit Sub
                     End If
-                    If (iSteps > 1 And islot < iSteps) Or (bBottomStep > 1 And islot < bBottomStep) Then
+                    If (iSteps > 1 And islot < iSteps) Or (iBottomSteps > 1 And islot < iBottomSteps) Then
                         If islot < iSteps Then drillPos = drillPos + topDrillStep
-                        If islot < bBottomStep Then drillPos2 = drillPos2 + bottomDrillStep
+                        If islot < iBottomSteps Then drillPos2 = drillPos2 + bottomDrillStep
                         Yas1.DualDrillMove(mTZ, drillPos, tool(1).DrillFeed, tool(1).DrillRPM, DrillDepth, mBZ, drillPos2, tool(2).DrillFeed, tool(2).DrillRPM, sZDepth)
                         If Stop_Button(0) = True Then Exit Sub
                         Yas1.DualDrillMove(mTX, dXPosition + drvTopFab("Height") / 2 - tool(1).DrillDia / 2, tool(1).StepFeed, tool(1).StepRPM, DrillDepth, mBX, dBottomXPosition + drvBottomFab("Height") / 2 - tool(2).DrillDia / 2, tool(2).StepFeed, tool(2).StepRPM, sZDepth)
@@ -799,14 +799,14 @@ Retry:  'if fab was stopped because of a probe stop
                 End If
 
                 ' The bottom circle runs after the top circle has finished, on its own step count
-                ' bBottomStep and its own depth drillPos2.
+                ' iBottomSteps and its own depth drillPos2.
                 If SecondPassRoutBOTTOM1 Then
-                    For icycleslot = 1 To bBottomStep
+                    For icycleslot = 1 To iBottomSteps
 
                         Yas1.RoutCircle(mBX, ((drvBottomFab("C-Diameter") - Val(FirstPassDeduction)) / 2 - (tool(2).DrillDia / 2)), tool(2).StepFeed, -360)
                         If Stop_Button(0) = True Then Exit Sub
                         If SystemHalt = True Then GoTo Retry
-                        If bBottomStep > 1 And icycleslot < bBottomStep Then
+                        If iBottomSteps > 1 And icycleslot < iBottomSteps Then
                             drillPos2 = drillPos2 + bottomDrillStep
 
                             Yas1.SMDrillMove(mBZ, drillPos2, tool(2).DrillFeed, tool(2).DrillRPM, DRILL_BTM)
@@ -825,11 +825,11 @@ Retry:  'if fab was stopped because of a probe stop
                     If SystemHalt = True Then GoTo Retry
 
                 Else
-                    For icycleslot = 1 To bBottomStep
+                    For icycleslot = 1 To iBottomSteps
 
                         Yas1.RoutCircle(mBX, ((drvBottomFab("C-Diameter")) / 2 - (tool(2).DrillDia / 2)), tool(2).StepFeed, -360)
                         If Stop_Button(0) = True Then Exit Sub
-                        If bBottomStep > 1 And icycleslot < bBottomStep Then
+                        If iBottomSteps > 1 And icycleslot < iBottomSteps Then
                             drillPos2 = drillPos2 + bottomDrillStep
                             Yas1.SMDrillMove(mBZ, drillPos2, tool(2).DrillFeed, tool(2).DrillRPM, DRILL_BTM)
                             If Stop_Button(0) = True Then Exit Sub

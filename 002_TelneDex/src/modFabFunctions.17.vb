@@ -81,8 +81,8 @@ EZError:
         On Error GoTo EZError
         Yas1.pull_drills_out()
         Yas1.StopAllOilers()
-        Dim bSafeToRun As Boolean
-        bSafeToRun = Stop_Button(0)
+        Dim bStopPressed As Boolean
+        bStopPressed = Stop_Button(0)
         'pull cutter all the way out so there is room to rotate the part.
         If mStroke <> -1 Then
             Yas1.SMMove(0.25, mStroke, False)
@@ -105,7 +105,7 @@ EZError:
 
         ' Put back the stop state read before the retract moves, so the final e-stop decision uses
         ' that value, not one left behind by the moves.
-        Stop_Button(0) = bSafeToRun
+        Stop_Button(0) = bStopPressed
         If Stop_Button(0) Then
             If CurScreen = ShowScreenTypes.Fab6FabJob Then CurctlFab6FabJob.GoToEstop()
             Exit Sub
