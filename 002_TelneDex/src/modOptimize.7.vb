@@ -143,7 +143,7 @@ Partial Module modOptimize
                 ' The key is read right after AddRow so the detail rows below carry it as
                 ' PatternID. Detail rows are only buffered and saved together at the end.
                 p = NullCheckLong(rw("PKey"))
-                runKeys = runKeys & IIf(runKeys = "", "", ",") & CStr(p)
+                runKeys = runKeys & IIf(runKeys = "", "", ",") & p
                 iCount = 0
             End If
             iCount = iCount + 1
