@@ -12,7 +12,7 @@ Partial Public Class YASKAWA
     Private Const NONE As Integer = -1
     Private Const ZERO As Integer = 0
 
-    Public Function MoveBevelGateDown(Optional ByVal motor As Integer = -1, Optional ByVal ForceCheck As Boolean = False) As Boolean
+    Public Function MoveBevelGateDown(Optional ByVal motor As Integer = NONE, Optional ByVal ForceCheck As Boolean = False) As Boolean
 
         Dim STC As Integer
 

@@ -840,10 +840,10 @@ ErrHandler:
         Dim bNewToolInBlue As Boolean
         Dim bCross As Boolean
         Select Case Location.ToUpper
-            Case "TOP" : Station = 1
-            Case "BOTTOM" : Station = 2
-            Case "FRONT" : Station = 3
-            Case "BACK" : Station = 4
+            Case "TOP" : Station = Spindles.Top
+            Case "BOTTOM" : Station = Spindles.Bottom
+            Case "FRONT" : Station = Spindles.Front
+            Case "BACK" : Station = Spindles.Back
             Case Else : Return False
         End Select
         If ToolPosition < 1 Then FIND_TOOL_IN_CAROUSEL(ToolName, ToolPosition, Location)
@@ -864,7 +864,7 @@ ErrHandler:
         Else
             ' The carousel turns the tool's seat to the robot, which takes it with the chosen gripper.
             bNewToolInBlue = (Gripper = 2)
-            bCross = (Station = 1) OrElse (Station = If(bHasDoorMachineCabinet, 4, 3))
+            bCross = (Station = Spindles.Top) OrElse (Station = If(bHasDoorMachineCabinet, Spindles.Back, Spindles.Front))
             SMMove(ToolPosition, mCarousel)
             If Stop_Button(0) Or SystemHalt Then Return False
             If Not RobotPick(bNewToolInBlue, bCross, 0, CARLOC(ToolPosition), GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed, ToolPosition) Then Return False
@@ -872,10 +872,10 @@ ErrHandler:
 
         ' The other gripper takes the spindle's tool and the new tool goes in.
         Select Case Station
-            Case 1 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, TopSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
-            Case 2 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, BottomSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
-            Case 3 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, FrontSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
-            Case 4 : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, BackSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case Spindles.Top : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, TopSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case Spindles.Bottom : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, BottomSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case Spindles.Front : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, FrontSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
+            Case Spindles.Back : If Not RobotPickAndPlace(Not bNewToolInBlue, bCross, Station, BackSpindle, GripperRed1, GripperRed1Crossed, GripperBlue2, GripperBlue2Crossed) Then Return False
         End Select
 
         If ParkRobotAfter Then ParkRobot()

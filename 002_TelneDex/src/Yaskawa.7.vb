@@ -629,19 +629,19 @@ Err_Handler:
         On Error GoTo Err_Handler
         If Demo Then Exit Sub
         Select Case FabAxis
-            Case 1
+            Case Spindles.Top
                 If mTZ = -1 Then Exit Sub
                 completed = YasTriggerJog(DRILL_TOP, False)
                 TurnOffOutput(COOL_TOP)
-            Case 2
+            Case Spindles.Bottom
                 If mBZ = -1 Then Exit Sub
                 completed = YasTriggerJog(DRILL_BTM, False)
                 TurnOffOutput(COOL_BOTTOM)
-            Case 3
+            Case Spindles.Front
                 If mFZ = -1 Then Exit Sub
                 completed = YasTriggerJog(DRILL_FNT, False)
                 TurnOffOutput(COOL_FRONT)
-            Case 4
+            Case Spindles.Back
                 If mBackX = -1 Then Exit Sub
                 completed = YasTriggerJog(DRILL_BACK, False)
                 TurnOffOutput(COOL_BACK)
@@ -658,10 +658,10 @@ Err_Handler:
         For Each kvDrill As KeyValuePair(Of Integer, Integer) In Drills
             If Stop_Button(0) Or SystemHalt Then Exit Sub
             Select Case kvDrill.Key
-                Case DRILL_TOP : Drill_ON(1, kvDrill.Value, True, False)
-                Case DRILL_BTM : Drill_ON(2, kvDrill.Value, True, False)
-                Case DRILL_FNT : Drill_ON(3, kvDrill.Value, True, False)
-                Case DRILL_BACK : Drill_ON(4, kvDrill.Value, True, False)
+                Case DRILL_TOP : Drill_ON(Spindles.Top, kvDrill.Value, True, False)
+                Case DRILL_BTM : Drill_ON(Spindles.Bottom, kvDrill.Value, True, False)
+                Case DRILL_FNT : Drill_ON(Spindles.Front, kvDrill.Value, True, False)
+                Case DRILL_BACK : Drill_ON(Spindles.Back, kvDrill.Value, True, False)
             End Select
         Next
     End Sub
@@ -677,10 +677,10 @@ Err_Handler:
         Dim Velocity As Single
         If Demo Or TestSettings.bTestRun Then Return True
         Select Case FabAxis
-            Case 1 : Drill_Motor = DRILL_TOP
-            Case 2 : Drill_Motor = DRILL_BTM
-            Case 3 : Drill_Motor = DRILL_FNT
-            Case 4 : Drill_Motor = DRILL_BACK
+            Case Spindles.Top : Drill_Motor = DRILL_TOP
+            Case Spindles.Bottom : Drill_Motor = DRILL_BTM
+            Case Spindles.Front : Drill_Motor = DRILL_FNT
+            Case Spindles.Back : Drill_Motor = DRILL_BACK
             Case Else : Return True
         End Select
         If Drill_Motor = -1 Then Return True
@@ -727,10 +727,10 @@ Err_Handler:
     ''' </summary>
     Private Function GetDrillNumber(ByVal Motor As Integer) As Integer
         Select Case GetDrillLocation(Motor)
-            Case "TOP" : Return 1
-            Case "BOTTOM" : Return 2
-            Case "FRONT" : Return 3
-            Case "BACK" : Return 4
+            Case "TOP" : Return Spindles.Top
+            Case "BOTTOM" : Return Spindles.Bottom
+            Case "FRONT" : Return Spindles.Front
+            Case "BACK" : Return Spindles.Back
         End Select
         Return 0
     End Function
