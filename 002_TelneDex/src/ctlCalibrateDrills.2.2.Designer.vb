@@ -1,5 +1,0 @@
-Partial Class ctlCalibrateDrills
-    Inherits BaseUC
-
-
-End Class

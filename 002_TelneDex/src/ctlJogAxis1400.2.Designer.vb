@@ -1,4 +1,0 @@
-Partial Class ctlJogAxis1400
-    Inherits BaseUC
-
-End Class

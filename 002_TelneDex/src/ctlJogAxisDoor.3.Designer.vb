@@ -1,4 +1,0 @@
-Partial Class ctlJogAxisDoor
-    Inherits TelneDex.BaseUC
-
-End Class

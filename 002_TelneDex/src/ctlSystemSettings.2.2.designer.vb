@@ -1,4 +1,0 @@
-Partial Class ctlSystemSettings
-    Inherits TelneDex.BaseUC
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmTesting
-    Inherits System.Windows.Forms.Form
-
-End Class
