@@ -1,5 +1,5 @@
 // Stands in for System.Windows.Media.Media3D.Point3D (WPF's PresentationCore, not under Mono):
-// a plain structure with the members modFabFunctions.7/.8 use.
+// a plain structure with the members modFabFunctions.Collisions3D/.CollisionsBasic use.
 namespace System.Windows.Media.Media3D
 {
     [Serializable]
