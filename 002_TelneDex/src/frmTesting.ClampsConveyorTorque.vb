@@ -93,7 +93,7 @@ Partial Public Class frmTesting
         Yas1.ConveyorProgramRUN(mConveyor, Val(txtConveyorDisance.Text), True)
     End Sub
 
-    Private Sub tsTestRun_CheckedChanged_1(sender As Object, e As EventArgs) Handles tsTestRun.CheckedChanged
+    Private Sub tsTestRun_CheckedChanged(sender As Object, e As EventArgs) Handles tsTestRun.CheckedChanged
         If tsTestRun.Checked = True Then
             gbTestSettings.Visible = True
         Else

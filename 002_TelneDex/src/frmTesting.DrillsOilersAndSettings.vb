@@ -42,7 +42,7 @@ Partial Public Class frmTesting
         Next i
     End Sub
 
-    Private Sub btnOilers_Click(sender As Object, e As EventArgs) Handles btnFabOilers.Click
+    Private Sub btnFabOilers_Click(sender As Object, e As EventArgs) Handles btnFabOilers.Click
         For i As Integer = 1 To Val(txtFabOilerQty.Text)
             If bStopAll = True Then Exit Sub
             Yas1.TurnOnOutput(OIL_TOP)

@@ -285,10 +285,9 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnPlungeVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXYVel.Click
+	Private Sub btnXYVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXYVel.Click
 		On Error GoTo ErrorHandler
 		
-		' btnPlungeVel edits the XY velocity box.
 		frmKeypad.sValue = txtXYVel.Text
 		frmKeypad.bPassCode = False
 		frmKeypad.ShowDialog()
@@ -301,10 +300,9 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnPlungeAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXYAcc.Click
+	Private Sub btnXYAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXYAcc.Click
 		On Error GoTo ErrorHandler
 		
-		' btnPlungeAcc edits the XY acceleration box.
 		frmKeypad.sValue = txtXYAcc.Text
 		frmKeypad.bPassCode = False
 		frmKeypad.ShowDialog()
@@ -317,10 +315,9 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnIntVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZVel.Click
+	Private Sub btnZVel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZVel.Click
 		On Error GoTo ErrorHandler
 		
-		' btnIntVel edits the Z velocity box.
 		frmKeypad.sValue = txtZVel.Text
 		frmKeypad.bPassCode = False
 		frmKeypad.ShowDialog()
@@ -333,10 +330,9 @@ ErrorHandler:
 		Resume
 	End Sub
 	
-	Private Sub btnIntAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZAcc.Click
+	Private Sub btnZAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZAcc.Click
 		On Error GoTo ErrorHandler
 		
-		' btnIntAcc edits the Z acceleration box.
 		frmKeypad.sValue = txtZAcc.Text
 		frmKeypad.bPassCode = False
 		frmKeypad.ShowDialog()
