@@ -385,7 +385,7 @@ Partial Public Class frmTesting
                 Exit Sub
             End If
             ' mBackX of 99 or -1 selects front-only motion: FZ and FY stroke alone. Any other
-            ' value pairs FZ with BackZ and FY with BackY in dual moves. The test at 457 is the
+            ' value pairs FZ with BackZ and FY with BackY in dual moves. The later mBackX test is the
             ' exact inverse, so the BackX stroke runs only in the paired case.
             If mBackX = 99 Or mBackX = -1 Then
                 Yas1.SMMove(MaxDim(mFZ) - 0.125, mFZ, False, False, 0, False, False, 0)
