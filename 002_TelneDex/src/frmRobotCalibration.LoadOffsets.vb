@@ -19,7 +19,7 @@ Partial Public Class frmRobotCalibration
     ''' Any axis or carousel motor without a row is inserted first, so every field has a stored
     ''' value behind it.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmRobotCalibration_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Any failure jumps to ExceptionError, which re-enables the form and restores the cursor.
         ' Rows already inserted before the failure stay in the table.
