@@ -8,7 +8,7 @@ Partial Public Class ctlRobotCalibration
     ''' keeps its state so the running move stays reachable.
     ''' </summary>
     Private Sub DisableControls(ByVal CurControl As Control, ByVal bEnabled As Boolean)
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Dim ctl As Control
 
         For Each ctl In Me.Panel1.Controls
@@ -68,7 +68,7 @@ Partial Public Class ctlRobotCalibration
 
         Exit Sub
 
-L0:
+ErrorHandler:
         ' Controls toggled before the error keep their new state; only the whole panel and the
         ' cursor are reset.
         modDbsUtils.SafelyDisplayError(Err.Description, "")

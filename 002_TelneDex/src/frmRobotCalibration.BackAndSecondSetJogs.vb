@@ -7,9 +7,9 @@ Partial Public Class frmRobotCalibration
     ''' and text box differ.
     ''' </summary>
     Private Sub BackX_Minus_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackX_Minus_32.Click
-        ' Any error in the move or the read-back jumps to L0, which re-enables the form and
+        ' Any error in the move or the read-back jumps to ErrorHandler, which re-enables the form and
         ' restores the cursor, so a failed jog never leaves the screen locked.
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         ' Disabling the whole form blocks further clicks until this step returns, so jogs cannot
         ' overlap or queue up while the slide moves.
@@ -25,7 +25,7 @@ Partial Public Class frmRobotCalibration
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         ' The error text is shown with an empty caption. If the error came from the move, the box
         ' keeps its previous value.
         Call SafelyDisplayError(Err.Description, "")
@@ -39,7 +39,7 @@ L0:
     ''' Same as the minus jog on this axis, in the plus direction.
     ''' </summary>
     Private Sub BackX_Plus_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackX_Plus_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -48,7 +48,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -60,7 +60,7 @@ L0:
     ''' Back Y jogs pair the "BACKY" axis name with mBackY and txtBackY.
     ''' </summary>
     Private Sub BackY_Minus_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackY_Minus_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -69,7 +69,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -78,7 +78,7 @@ L0:
     End Sub
 
     Private Sub BackY_Plus_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackY_Plus_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -87,7 +87,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -99,7 +99,7 @@ L0:
     ''' Back Z jogs pair the "BACKZ" axis name with mBackZ and txtBackZ.
     ''' </summary>
     Private Sub BackZ_Minus_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackZ_Minus_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -108,7 +108,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -117,7 +117,7 @@ L0:
     End Sub
 
     Private Sub BackZ_Plus_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackZ_Plus_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -126,7 +126,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -138,7 +138,7 @@ L0:
     ''' Top slide jogs pair the "TOP" axis names with the mT motors and write to the txt2Top boxes.
     ''' </summary>
     Private Sub TOP2X_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TOP2X_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -147,7 +147,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -156,7 +156,7 @@ L0:
     End Sub
 
     Private Sub TOP2X_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TOP2X_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -165,7 +165,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -174,7 +174,7 @@ L0:
     End Sub
 
     Private Sub TOP2Y_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TOP2Y_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -183,7 +183,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -192,7 +192,7 @@ L0:
     End Sub
 
     Private Sub TOP2Y_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TOP2Y_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -201,7 +201,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -210,7 +210,7 @@ L0:
     End Sub
 
     Private Sub TOP2Z_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TOP2Z_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -219,7 +219,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -228,7 +228,7 @@ L0:
     End Sub
 
     Private Sub TOP2Z_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TOP2Z_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -237,7 +237,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -250,7 +250,7 @@ L0:
     ''' txt2Bottom boxes. mBX is a bottom motor here, not the back one, which is mBackX.
     ''' </summary>
     Private Sub BOTTOM2X_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTTOM2X_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -259,7 +259,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -268,7 +268,7 @@ L0:
     End Sub
 
     Private Sub BOTTOM2X_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTTOM2X_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -277,7 +277,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -286,7 +286,7 @@ L0:
     End Sub
 
     Private Sub BOTTOM2Y_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTTOM2Y_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -295,7 +295,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -304,7 +304,7 @@ L0:
     End Sub
 
     Private Sub BOTTOM2Y_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTTOM2Y_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -313,7 +313,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -322,7 +322,7 @@ L0:
     End Sub
 
     Private Sub BOTTOM2Z_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTTOM2Z_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -331,7 +331,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -340,7 +340,7 @@ L0:
     End Sub
 
     Private Sub BOTTOM2Z_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTTOM2Z_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -349,7 +349,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -362,7 +362,7 @@ L0:
     ''' boxes.
     ''' </summary>
     Private Sub FRONT2X_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FRONT2X_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -371,7 +371,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -380,7 +380,7 @@ L0:
     End Sub
 
     Private Sub FRONT2X_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FRONT2X_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -389,7 +389,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -398,7 +398,7 @@ L0:
     End Sub
 
     Private Sub FRONT2Y_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FRONT2Y_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -407,7 +407,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -416,7 +416,7 @@ L0:
     End Sub
 
     Private Sub FRONT2Y_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FRONT2Y_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -425,7 +425,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -434,7 +434,7 @@ L0:
     End Sub
 
     Private Sub FRONT2Z_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FRONT2Z_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -443,7 +443,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -452,7 +452,7 @@ L0:
     End Sub
 
     Private Sub FRONT2Z_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FRONT2Z_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -461,7 +461,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -475,7 +475,7 @@ L0:
     ''' reverse holds as well.
     ''' </summary>
     Private Sub BACK2X_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BACK2X_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -484,7 +484,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -493,7 +493,7 @@ L0:
     End Sub
 
     Private Sub BACK2X_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BACK2X_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -502,7 +502,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -514,7 +514,7 @@ L0:
     ''' Same slide as BackY_Minus_32; only txt2BackY is refreshed.
     ''' </summary>
     Private Sub BACK2Y_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BACK2Y_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -523,7 +523,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -532,7 +532,7 @@ L0:
     End Sub
 
     Private Sub BACK2Y_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BACK2Y_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -541,7 +541,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -553,7 +553,7 @@ L0:
     ''' Same slide as BackZ_Minus_32; only txt2BackZ is refreshed.
     ''' </summary>
     Private Sub BACK2Z_MINUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BACK2Z_MINUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -562,7 +562,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -571,7 +571,7 @@ L0:
     End Sub
 
     Private Sub BACK2Z_PLUS_32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BACK2Z_PLUS_32.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
 
@@ -580,7 +580,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default
@@ -593,7 +593,7 @@ L0:
     ''' position the robot reports afterwards.
     ''' </summary>
     Private Sub BtnStepRobot_Click(sender As Object, e As EventArgs) Handles BtnStepRobot.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
         ' The live position is read before comparing, so the check does not rely on the value last
@@ -639,7 +639,7 @@ L0:
         Me.Enabled = True
         Me.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         ' On error the box keeps the typed value, not the robot's position, because the read-back
         ' above is skipped.
         Call SafelyDisplayError(Err.Description, "")

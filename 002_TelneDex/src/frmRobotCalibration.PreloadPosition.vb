@@ -17,7 +17,7 @@ Partial Public Class frmRobotCalibration
         Dim s As Object, msg As String
         ' Any error shows its description and leaves at once. The retract block at last_part is
         ' not run in that case.
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorHandler
         ' Demo mode returns before any robot read, so the location box keeps its old text.
         If Demo Then
             Exit Sub
@@ -690,7 +690,7 @@ last_part:
         txtRobotLocation.Text = Robot_position
 
         Exit Sub
-err_Renamed:
+ErrorHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
