@@ -122,7 +122,7 @@ ErrorHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
-    Private Sub btnBOttom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom.Click
+    Private Sub btnBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom.Click
         On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False

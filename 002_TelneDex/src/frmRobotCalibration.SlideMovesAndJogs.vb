@@ -92,7 +92,7 @@ Block_Err:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
-    Private Sub btnBOttom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom.Click
+    Private Sub btnBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom.Click
         On Error GoTo Block_Err
         Cursor = Cursors.WaitCursor
         Enabled = False
