@@ -1,7 +1,7 @@
 Partial Public Class ctlCalibrateUnloader
     Inherits TelneDex.BaseUC
 
-    Private Sub txtMinimumUnloaderPart_TextChanged(sender As Object, e As EventArgs) Handles txtMinUnloaderPart.TextChanged
+    Private Sub txtMinUnloaderPart_TextChanged(sender As Object, e As EventArgs) Handles txtMinUnloaderPart.TextChanged
         On Error GoTo ErrHandler
         ' Any edit marks the screen as changed, even one that fails validation.
         bChanged = True

@@ -81,7 +81,7 @@ Err_Handler:
         SafelyDisplayError(Err.Description)
     End Sub
 
-    Private Sub ctlCalibrationUnloader_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctlCalibrateUnloader_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         On Error GoTo Err_Handler
 
         ' Start the 250 ms timer, four ticks a second, before the slower database loads.
