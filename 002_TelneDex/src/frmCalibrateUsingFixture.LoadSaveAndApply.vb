@@ -7,7 +7,7 @@ Partial Public Class frmCalibrateUsingFixture
     Private Sub frmCalibrateUsingFixture_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo errHandler
 
-        Dim DV_Motors3 As DataView
+        Dim dvMotorTorque As DataView
         Dim MTQ As Integer
 
         ' Save copies NewCalibrationPositions back into AutoCalibrationPosition. Seeding it here
@@ -19,35 +19,35 @@ Partial Public Class frmCalibrateUsingFixture
 
         ' Only motors for the current machine number are loaded. The view is disposed once the
         ' torques are read.
-        DV_Motors3 = GetDataView("SELECT PKey, Motor_Number, CalibrationTorque FROM MotorSettings WHERE MachineNumber = " & CStr(RhinoVersion), DataDB, "", True)
+        dvMotorTorque = GetDataView("SELECT PKey, Motor_Number, CalibrationTorque FROM MotorSettings WHERE MachineNumber = " & CStr(RhinoVersion), DataDB, "", True)
         ' Find searches the sort key, so this sort must be set before the lookups below. A motor
         ' number with no MotorSettings row makes Find return -1. The indexer then raises, jumping
         ' to errHandler and leaving every text box unfilled.
-        DV_Motors3.Sort = "Motor_Number"
+        dvMotorTorque.Sort = "Motor_Number"
         ' A motor value of -1 marks an axis that is not fitted. Only these four motors take a
         ' calibration torque.
         If mTZ <> -1 Then
-            MTQ = DV_Motors3.Find(mTZ)
-            TopTorque = NullCheckNum(DV_Motors3(MTQ)("CalibrationTorque"), 0)
+            MTQ = dvMotorTorque.Find(mTZ)
+            TopTorque = NullCheckNum(dvMotorTorque(MTQ)("CalibrationTorque"), 0)
         End If
 
         If mFX <> -1 Then
-            MTQ = DV_Motors3.Find(mFX)
-            FrontTorque = NullCheckNum(DV_Motors3(MTQ)("CalibrationTorque"), 0)
+            MTQ = dvMotorTorque.Find(mFX)
+            FrontTorque = NullCheckNum(dvMotorTorque(MTQ)("CalibrationTorque"), 0)
         End If
 
         If mBZ <> -1 Then
-            MTQ = DV_Motors3.Find(mBZ)
-            BottomTorque = NullCheckNum(DV_Motors3(MTQ)("CalibrationTorque"), 0)
+            MTQ = dvMotorTorque.Find(mBZ)
+            BottomTorque = NullCheckNum(dvMotorTorque(MTQ)("CalibrationTorque"), 0)
         End If
 
         If mBackX <> -1 Then
-            MTQ = DV_Motors3.Find(mBackX)
-            BackTorque = NullCheckNum(DV_Motors3(MTQ)("CalibrationTorque"), 0)
+            MTQ = dvMotorTorque.Find(mBackX)
+            BackTorque = NullCheckNum(dvMotorTorque(MTQ)("CalibrationTorque"), 0)
         End If
 
-        DV_Motors3.Dispose()
-        DV_Motors3 = Nothing
+        dvMotorTorque.Dispose()
+        dvMotorTorque = Nothing
 
         PID_TPS.Load_Defaults(False)
 
@@ -115,7 +115,7 @@ Partial Public Class frmCalibrateUsingFixture
         Exit Sub
 errHandler:
         SafelyDisplayError(Err.Description, "")
-        If DV_Motors3 IsNot Nothing Then DV_Motors3.Dispose()
+        If dvMotorTorque IsNot Nothing Then dvMotorTorque.Dispose()
         frmMain.Cursor = Cursors.Default
     End Sub
 
