@@ -361,10 +361,10 @@ PROC_ERR:
     Private Function StartCalibration() As Boolean
         Yas1.HorizontalClampsOn()
         Yas1.VerticalClampsOn()
-        If tsTopON.Checked AndAlso Not DrillDimple(1, cboToolNameTOP.Text, mTX, Val(txtTopX.Text), mTY, Val(txtTopY.Text), mTZ, Val(txtTopZ.Text)) Then Return False
-        If tsFrontON.Checked AndAlso Not DrillDimple(3, cboToolNameFront.Text, mFY, Val(txtFrontY.Text), mFZ, Val(txtFrontZ.Text), mFX, Val(txtFrontX.Text)) Then Return False
-        If tsBottomON.Checked AndAlso Not DrillDimple(2, cboToolNameBottom.Text, mBX, Val(txtBottomX.Text), mBY, Val(txtBottomY.Text), mBZ, Val(txtBottomZ.Text)) Then Return False
-        If tsBackON.Checked AndAlso Not DrillDimple(4, cboToolNameBack.Text, mBackY, Val(txtBackY.Text), mBackZ, Val(txtBackZ.Text), mBackX, Val(txtBackX.Text)) Then Return False
+        If tsTopON.Checked AndAlso Not DrillDimple(Spindles.Top, cboToolNameTOP.Text, mTX, Val(txtTopX.Text), mTY, Val(txtTopY.Text), mTZ, Val(txtTopZ.Text)) Then Return False
+        If tsFrontON.Checked AndAlso Not DrillDimple(Spindles.Front, cboToolNameFront.Text, mFY, Val(txtFrontY.Text), mFZ, Val(txtFrontZ.Text), mFX, Val(txtFrontX.Text)) Then Return False
+        If tsBottomON.Checked AndAlso Not DrillDimple(Spindles.Bottom, cboToolNameBottom.Text, mBX, Val(txtBottomX.Text), mBY, Val(txtBottomY.Text), mBZ, Val(txtBottomZ.Text)) Then Return False
+        If tsBackON.Checked AndAlso Not DrillDimple(Spindles.Back, cboToolNameBack.Text, mBackY, Val(txtBackY.Text), mBackZ, Val(txtBackZ.Text), mBackX, Val(txtBackX.Text)) Then Return False
         Return True
     End Function
 
