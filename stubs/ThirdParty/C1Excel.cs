@@ -74,8 +74,7 @@ namespace C1.C1Excel
 
         public void Save(string fileName)
         {
-            string path = fileName;
-            bool xls = string.Equals(Path.GetExtension(path), ".xls", StringComparison.OrdinalIgnoreCase);
+            bool xls = string.Equals(Path.GetExtension(fileName), ".xls", StringComparison.OrdinalIgnoreCase);
             IWorkbook wb = xls ? (IWorkbook)new NPOI.HSSF.UserModel.HSSFWorkbook() : new NPOI.XSSF.UserModel.XSSFWorkbook();
             var styles = new Dictionary<XLStyle, ICellStyle>();
             ICellStyle dateStyle = null;
@@ -134,7 +133,7 @@ namespace C1.C1Excel
                     if (col.Value.Width > 0)
                         xs.SetColumnWidth(col.Key, (int)Math.Min(255 * 256, col.Value.Width / 15L * 256 / 7));
             }
-            using (var fs = new FileStream(path, FileMode.Create, FileAccess.Write)) wb.Write(fs);
+            using (var fs = new FileStream(fileName, FileMode.Create, FileAccess.Write)) wb.Write(fs);
         }
 
         public void Dispose() { Sheets.Clear(); }

@@ -705,8 +705,7 @@ namespace C1.Win.C1FlexGrid
                         int k = _shown.IndexOf(_row) + d;
                         if (k >= 0 && k < _shown.Count)
                         {
-                            int nc = back ? LastVisibleCol() : FirstDataCol();
-                            Select(_shown[k], nc, true);
+                            Select(_shown[k], back ? LastVisibleCol() : FirstDataCol(), true);
                         }
                     }
                     break;
@@ -778,8 +777,7 @@ namespace C1.Win.C1FlexGrid
             }
             else
             {
-                var tb = new EditorTextBox { BorderStyle = BorderStyle.None, Font = CellFont(row, col), Text = first.HasValue ? first.Value.ToString() : text, Multiline = false };
-                ed = tb;
+                ed = new EditorTextBox { BorderStyle = BorderStyle.None, Font = CellFont(row, col), Text = first.HasValue ? first.Value.ToString() : text, Multiline = false };
             }
             _editRow = row; _editCol = col;
             _editor = ed;

@@ -73,7 +73,7 @@ namespace C1.Win.C1FlexGrid
             {
                 if (_allowAddNew == value) return;
                 _allowAddNew = value;
-                if (value) { var r = new Row(this) { _isNewTemplate = true }; _rows.Add(r); }
+                if (value) _rows.Add(new Row(this) { _isNewTemplate = true });
                 else if (_rows.Count > 0 && _rows[_rows.Count - 1]._isNewTemplate) _rows.RemoveAt(_rows.Count - 1);
                 StructureChanged();
             }

@@ -32,8 +32,7 @@ namespace C1.Win.C1Input
         {
             OwnerControl = owner;
             Open?.Invoke(this, EventArgs.Empty);
-            var p = owner.PointToScreen(new Point(0, owner.Height));
-            Location = p;
+            Location = owner.PointToScreen(new Point(0, owner.Height));
             if ((Options & DropDownFormOptionsFlags.AutoResize) != 0 && Width < owner.Width) Width = owner.Width;
             Show(owner.FindForm());
             (FocusControl ?? this).Focus();

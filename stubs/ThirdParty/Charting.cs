@@ -142,8 +142,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
                 float y = area.Top + 4;
                 foreach (var s in legendSeries)
                 {
-                    var c = SeriesColor(s);
-                    using (var b = new SolidBrush(c)) g.FillRectangle(b, area.Right - lw, y + 3, 10, 10);
+                    using (var b = new SolidBrush(SeriesColor(s))) g.FillRectangle(b, area.Right - lw, y + 3, 10, 10);
                     g.DrawString(s.Name, Font, Brushes.Black, area.Right - lw + 14, y);
                     y += Font.Height + 2;
                 }
