@@ -273,8 +273,7 @@ namespace SqlServerStandIn
                     if (pkCol != null)
                     {
                         Ins("_sys_indexes", kv.Value, "PK_" + kv.Key, 1, 1, "CLUSTERED", 1, 1);
-                        string pkn = "PK_" + kv.Key;
-                        Ins("_sys_objects", pkn, kv.Value + 1, 1, "PK", "PRIMARY_KEY_CONSTRAINT");
+                        Ins("_sys_objects", "PK_" + kv.Key, kv.Value + 1, 1, "PK", "PRIMARY_KEY_CONSTRAINT");
                     }
                     else Ins("_sys_indexes", kv.Value, DBNull.Value, 0, 0, "HEAP", 0, 0);
                     int ii = 2;
@@ -511,8 +510,7 @@ namespace SqlServerStandIn
                 {
                     n++;
                     bool txt = cd.IsText;
-                    object coll = txt ? (object)Tds.Collation : null;
-                    rs.Rows.Add(new object[] { (long)n, cd.Name, coll, txt ? "SQL_Latin1_General_CP1_CI_AS" : null });
+                    rs.Rows.Add(new object[] { (long)n, cd.Name, txt ? Tds.Collation : null, txt ? "SQL_Latin1_General_CP1_CI_AS" : null });
                 }
                 return new StmtResult { Rs = rs, Count = n, CurCmd = 0xC1 };
             }

@@ -371,9 +371,8 @@ namespace SqlServerStandIn
                 case "int": case "smallint": case "bigint": case "tinyint":
                     {
                         if (s == "") return new Tok(K.Num, "0");
-                        long v; double dv;
+                        long v;
                         if (long.TryParse(s, NumberStyles.Integer, CultureInfo.InvariantCulture, out v)) return new Tok(K.Num, v.ToString(CultureInfo.InvariantCulture));
-                        if (double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, out dv)) throw new SqlError(245, "Conversion failed when converting the varchar value '" + lit.T + "' to data type int.");
                         throw new SqlError(245, "Conversion failed when converting the varchar value '" + lit.T + "' to data type int.");
                     }
                 case "real": case "float":
@@ -779,8 +778,7 @@ namespace SqlServerStandIn
                 for (int k = o + 1; k < e; k++)
                 {
                     if (!t[k].IsName || t[k].Is("ASC") || t[k].Is("DESC")) continue;
-                    var cols0 = eng.Columns(table);
-                    if (!cols0.Any(c => c.Name.Equals(t[k].T, StringComparison.OrdinalIgnoreCase))) throw new SqlError(1911, "Column name '" + t[k].T + "' does not exist in the target table or view.");
+                    if (!eng.Columns(table).Any(c => c.Name.Equals(t[k].T, StringComparison.OrdinalIgnoreCase))) throw new SqlError(1911, "Column name '" + t[k].T + "' does not exist in the target table or view.");
                     cols.Add("\"" + t[k].T + "\"" + (k + 1 < e && t[k + 1].Is("DESC") ? " DESC" : ""));
                 }
                 if (eng.IndexExists(name, table)) throw new SqlError(1913, "The operation failed because an index or statistics with name '" + name + "' already exists on table '" + table + "'.");
