@@ -3,8 +3,8 @@ Imports TelneDex.modScreens
 Imports TelneDex.modFenveTra
 
 ''' <summary>
-''' Events whose handlers were joined on screens no other test class drives: each fired the
-''' way a user fires it on the started program, and what its handler does checked.
+''' Events on screens no other test class drives: each fired the way a user fires it on the
+''' started program, and what its handler does checked.
 ''' </summary>
 Public Class HandlerTests
     Implements IDisposable
