@@ -65,8 +65,8 @@ Partial Public Class ctlFab1JobSelect
         Dim data2 As New DataCls("SELECT * FROM FabData WHERE PKey = -1", DataDB, True, True, False)
 
         Dim data4 As New DataCls("SELECT * FROM ScanList WHERE PKey = -1", DataDB, True, True, False)
-        Dim dvExturs As DataView = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
-        dvExturs.Sort = "PART_NAME"
+        Dim dvExtrusions As DataView = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
+        dvExtrusions.Sort = "PART_NAME"
 
         ' Lines are split on CR+LF only.
         Dim sLines() As String = Split(sFileContents, vbCrLf)
@@ -246,16 +246,16 @@ Partial Public Class ctlFab1JobSelect
 
             End If
 
-            ' Find depends on dvExturs being sorted by PART_NAME. A part that is not found gets 0
+            ' Find depends on dvExtrusions being sorted by PART_NAME. A part that is not found gets 0
             ' for depth and height.
-            didx = dvExturs.Find(PartName)
+            didx = dvExtrusions.Find(PartName)
 
             If didx = -1 Then
                 Depth2 = 0
                 Height2 = 0
             Else
-                Depth2 = NullCheckSingle(dvExturs.Item(didx).Item("Depth"), 0)
-                Height2 = NullCheckSingle(dvExturs.Item(didx).Item("Height"), 0)
+                Depth2 = NullCheckSingle(dvExtrusions.Item(didx).Item("Depth"), 0)
+                Height2 = NullCheckSingle(dvExtrusions.Item(didx).Item("Height"), 0)
             End If
 
             ex = 0
@@ -342,8 +342,8 @@ Partial Public Class ctlFab1JobSelect
         data2 = Nothing
         data4.Dispose()
         data4 = Nothing
-        dvExturs.Dispose()
-        dvExturs = Nothing
+        dvExtrusions.Dispose()
+        dvExtrusions = Nothing
         frmProgress1.Close()
         frmMain.Cursor = Cursors.Default
         LoadOrders(False)
@@ -367,7 +367,7 @@ err_proc:
         If data3 IsNot Nothing Then data3.Dispose()
         If data2 IsNot Nothing Then data2.Dispose()
         If data4 IsNot Nothing Then data4.Dispose()
-        If dvExturs IsNot Nothing Then dvExturs.Dispose()
+        If dvExtrusions IsNot Nothing Then dvExtrusions.Dispose()
         Call SafelyDisplayError(Err.Description, "")
         Return False
         Resume

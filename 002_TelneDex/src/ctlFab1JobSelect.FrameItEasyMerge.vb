@@ -178,7 +178,7 @@ bye:
         Dim csvreader As Microsoft.VisualBasic.FileIO.TextFieldParser
         Dim mergeCutL As DataView
         Dim mergefabdata As DataView
-        Dim mastergrid As DataView
+        Dim dvExtrusions As DataView
 
         line = ""
         testval = False
@@ -223,8 +223,8 @@ bye:
             mergeCutL = GetDataView("SELECT * FROM CUTLIST WHERE PKey = -1", DataDB, "", True)
             AddDataViewColumns(mergeCutL, "TempStickID", "GUID", "", "")
             mergefabdata = GetDataView("SELECT * FROM FabData WHERE PKey = -1", DataDB, "", True)
-            mastergrid = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
-            mastergrid.Sort = "PART_NAME"
+            dvExtrusions = GetDataView("SELECT * FROM EXTRUSION", DataDB, "", True)
+            dvExtrusions.Sort = "PART_NAME"
 
             groupno = 0
             entryline = 0
@@ -473,8 +473,8 @@ bye:
             ExecuteSQL("UPDATE Orders Set GUID = '" & mainGuid.ToString & "' WHERE PKey = " & groupno, DataDB)
             ExecuteSQL("UPDATE Cutlist Set OrderGUID = '" & mainGuid.ToString & "' WHERE OrderID = " & groupno, DataDB)
 
-            mastergrid.Dispose()
-            mastergrid = Nothing
+            dvExtrusions.Dispose()
+            dvExtrusions = Nothing
 
         End If 'Dialog
 
@@ -491,7 +491,7 @@ bye:
         If Not fabEDS Is Nothing Then fabEDS.Dispose()
         If Not mergeCutL Is Nothing Then mergeCutL.Dispose()
         If Not mergefabdata Is Nothing Then mergefabdata.Dispose()
-        If Not mastergrid Is Nothing Then mastergrid.Dispose()
+        If Not dvExtrusions Is Nothing Then dvExtrusions.Dispose()
 
         Return False
         Resume

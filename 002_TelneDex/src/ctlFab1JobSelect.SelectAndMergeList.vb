@@ -5,7 +5,7 @@ Partial Public Class ctlFab1JobSelect
         Dim dv As DataView
         Dim i As Integer
         Dim iOK As Integer
-        Dim XX As String
+        Dim sText As String
         On Error GoTo ErrHandler
         btnSelectList.Enabled = False
         ' iOK is 1 only on a robot machine whose selected job is marked UseRobot while the robot
@@ -17,9 +17,9 @@ Partial Public Class ctlFab1JobSelect
         End If
 
         If iOK Then
-            XX = "THIS JOB WAS MERGED UNBATCHED." & vbNewLine &
+            sText = "THIS JOB WAS MERGED UNBATCHED." & vbNewLine &
                     "THE ROBOT OPTION IS CURRENTLY TURNED OFF SO THE TOOLS WILL NEED TO BE CHANGED MANUALLY."
-            OptOK(XX, False, 12)
+            OptOK(sText, False, 12)
         End If
 
         FabRun.bBevelOPTExtraLength = tsBevelOpt.Checked
@@ -84,12 +84,12 @@ Partial Public Class ctlFab1JobSelect
             ' PriorityFrame such as "(12),(15)" loses its brackets and splits on commas into
             ' {"12","15"}. Spaces are kept, so "(12), (15)" yields " 15". An empty value gives a
             ' list holding one empty string.
-            XX = NullCheckStr(fg1.Item(fg1.Row, "PriorityFrame"))
-            XX = XX.Replace("(", "")
-            XX = XX.Replace(")", "")
+            sText = NullCheckStr(fg1.Item(fg1.Row, "PriorityFrame"))
+            sText = sText.Replace("(", "")
+            sText = sText.Replace(")", "")
             FabRun.lPriorityFrames = New List(Of String)()
 
-            FabRun.lPriorityFrames.AddRange(XX.Split(",").ToList)
+            FabRun.lPriorityFrames.AddRange(sText.Split(",").ToList)
 
             DisposeGlobalPatterns()
 
