@@ -320,8 +320,7 @@ ErrHand:
     ''' </summary>
     Private Function SetMachineMode(ByVal NewMode As DoorMode, ByVal bAsk As Boolean) As Boolean
         If bAsk AndAlso FabRun.DoorMachineMode <> NewMode Then
-            Dim sMsg As String = "SWITCH THE MACHINE TO " & If(NewMode = DoorMode.Door, "DOOR", "STICK") & " MODE?"
-            If Not OptYesNo(sMsg, False, 0) Then Return False
+            If Not OptYesNo("SWITCH THE MACHINE TO " & If(NewMode = DoorMode.Door, "DOOR", "STICK") & " MODE?", False, 0) Then Return False
         End If
         FabRun.DoorMachineMode = NewMode
         SetDoorModeButtonColor()
@@ -382,8 +381,7 @@ ErrHand:
     Private Sub btnMarkComplete_Click(sender As Object, e As EventArgs) Handles btnMarkComplete.Click
         On Error GoTo ErrHand
         If fg1.Row < 1 Then Exit Sub
-        Dim sMsg As String = "MARK THE ORDER " & NullCheckStr(fg1.Item(fg1.Row, "NAME")) & " AS COMPLETE?"
-        If Not OptYesNo(sMsg, False, 0) Then Exit Sub
+        If Not OptYesNo("MARK THE ORDER " & NullCheckStr(fg1.Item(fg1.Row, "NAME")) & " AS COMPLETE?", False, 0) Then Exit Sub
         Dim cmd As New SqlCommand("UPDATE ORDERS SET IsComplete = 1 WHERE PKey = @PKey", DataDB)
         cmd.Parameters.AddWithValue("@PKey", NullCheckLong(fg1.Item(fg1.Row, "PKey")))
         cmd.ExecuteNonQuery()
@@ -402,8 +400,7 @@ ErrHand:
         On Error GoTo ErrHand
         If fg1.Row < 1 Then Exit Sub
         Dim sOrder As String = NullCheckStr(fg1.Item(fg1.Row, "NAME"))
-        Dim sMsg As String = "CANCEL THE ORDER " & sOrder & " ON ALL MACHINES?"
-        If Not OptYesNo(sMsg, False, 0) Then Exit Sub
+        If Not OptYesNo("CANCEL THE ORDER " & sOrder & " ON ALL MACHINES?", False, 0) Then Exit Sub
         If RSMultiDataDB Is Nothing Then ConnectToPrideLix()
         If RSMultiDataDB Is Nothing Then Exit Sub
         Dim cmd As New SqlCommand("INSERT INTO RhinoCancelledOrders (OrderName, RecordsDeleted) VALUES (@OrderName, 0)", RSMultiDataDB)
