@@ -125,7 +125,7 @@ Partial Public Class ctlFab1JobSelect
 ' The error handler resumes here after reopening the rules database, so everything below runs
 ' again. The file read and archive steps above are not repeated, because the text is already in
 ' sFileRead.
-L0:
+ImportStart:
 
         ' The PKey = -1 queries return no rows and serve only to load each table's schema. The
         ' RowUpdated handler must be attached before UpdateTable, because nOrderID is read back
@@ -601,20 +601,20 @@ VBErr_Handler1:
 
 VBErr_Handler:
         ' A failure that names the rules library triggers a reconnect, then the import restarts at
-        ' L0. If the reconnect fails, a message is shown and the generic error path follows.
+        ' ImportStart. If the reconnect fails, a message is shown and the generic error path follows.
         If Err.Description.ToUpper.Contains("FAB RULES LIBRARY") Then
             If bRSNetwork = True Then
                 If OpenDatabase(RSMultiDataDB, "Data Source=SQLOLEDB.1;Password=<PASSWORD>;Persist Security Info=True;User ID=appuser;Initial Catalog=Multi\Multi_Data;Data Source=" & sPrideLixServer) = False Then
                     OPTMSG("UNABLE TO CONNECT TO PRIDELIX DB", False)
                 Else
-                    Resume L0
+                    Resume ImportStart
                 End If
             Else
                 If OpenDatabase(RSMultiDataDB, "Data Source=.\SQLEXPRESS2014;AttachDbFilename=" & RSMultiDBLocation & ";Integrated Security=True;Connect Timeout=30;User Instance=True") = False Then
 
                     OPTMSG("UNABLE TO CONNECT TO PRIDELIX DB", False)
                 Else
-                    Resume L0
+                    Resume ImportStart
                 End If
             End If
 
