@@ -11,7 +11,7 @@ Partial Public Class ctlFab2Cutlist
     'JUST TO CREATE AN EXCEL FILE FOR A REPORTING RUN
 
     Private Sub btnExportCutlist_Click(sender As Object, e As EventArgs) Handles btnExportCutlist.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         Dim filename As String
         Dim saveFileDialog1 As New SaveFileDialog
@@ -46,14 +46,14 @@ Partial Public Class ctlFab2Cutlist
         fgCutList.SaveExcel(filename, FileFlags.IncludeFixedCells)
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Private Sub btnMarkBatchComplete_Click(sender As Object, e As EventArgs)
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         ' Prefills the keypad with the current row's batch.
         Dim iBat As String = fgCutList.Item(fgCutList.Row, "Batch").ToString
         With frmKeypad
@@ -78,14 +78,14 @@ L0:
         ' Lets the grid repaint the new quantities before the handler returns.
         My.Application.DoEvents()
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Private Sub btnExportFabData_Click(sender As Object, e As EventArgs) Handles btnExportFabData.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim filename As String
         Dim saveFileDialog1 As New SaveFileDialog
         filename = ""
@@ -119,7 +119,7 @@ L0:
         fgFabs.SaveExcel(filename, FileFlags.IncludeFixedCells)
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -192,7 +192,7 @@ L0:
 
     Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
         Dim NewTempID As Guid
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         If fgCutList.Row < 1 Then Exit Sub
 
         ' Blocks a second copy while this one runs. The error path re-enables the button too.
@@ -228,7 +228,7 @@ L0:
         ' Searches from row 1, below the header, with a case-sensitive match, to select the copy.
         fgCutList.Row = fgCutList.FindRow(NewTempID, 1, fgCutList.Cols.IndexOf("TempID"), True)
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         btnCopy.Enabled = True
         Exit Sub
@@ -236,7 +236,7 @@ L0:
     End Sub
 
     Private Sub chkShowMore_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowMore.CheckedChanged
-        On Error GoTo L10
+        On Error GoTo ErrHandler
         If chkShowMore.Checked Then
             For i As Integer = 0 To fgCutList.Cols.Count - 1
                 fgCutList.Cols(i).Visible = False
@@ -291,7 +291,7 @@ L0:
 
         End If
         Exit Sub
-L10:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         btnCopy.Enabled = True
         Exit Sub
@@ -302,7 +302,7 @@ L10:
     Private Sub fgFabs_SelChange(sender As Object, e As EventArgs) Handles fgFabs.SelChange
         Dim YMaxBoundry As Double
         Dim YMinBoundry As Double
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         If bHasDrills = False Then btnRunInFabTest.Visible = False : Exit Sub
         If fgFabs.Cols.Contains("Tool") = False Then btnRunInFabTest.Visible = False : Exit Sub
         ' The drill library loads on first use, before Find relies on it.
@@ -365,7 +365,7 @@ L10:
         End With
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
