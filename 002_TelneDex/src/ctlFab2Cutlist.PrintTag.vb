@@ -95,12 +95,12 @@ Partial Public Class ctlFab2Cutlist
                         ' This builds the reinforcement and description text. For example, R1 and
                         ' Frame give "R1,Frame", and "R1,Frame     NO SPREAD" when the CUTLIST
                         ' product line contains the lowercase text "nospread".
-                        Dim dummvar As String = ""
-                        dummvar = dvcl(0)("ReinforcementCode").ToString & "," & dvcl(0)("PartDescription").ToString
+                        Dim sReinfDescription As String = ""
+                        sReinfDescription = dvcl(0)("ReinforcementCode").ToString & "," & dvcl(0)("PartDescription").ToString
                         If dvcl(0)("ProductLine").ToString.Contains("nospread") Then
-                            dummvar = dummvar & "     NO SPREAD"
+                            sReinfDescription = sReinfDescription & "     NO SPREAD"
                         End If
-                        PrintTorroLioPartLabel645(NullCheckStr(fgCutList(fgCutList.Row, "NAME")), FabRun.OrderName, Val(fgCutList(row, "Length")).ToString, NullCheckStr(fgCutList(row, "BIN_INFO")), PRemark, NullCheckStr(fgCutList(row, "FINISH")), NullCheckStr(fgCutList(row, "ProductLine")), NullCheckLong(fgCutList(row, "QTY")), dvcl(0)("PartFunction").ToString, -1, dvcl(0)("ToolingCode").ToString, dvcl(0)("QASetting1").ToString, dummvar, dvcl(0)("QASetting2").ToString)
+                        PrintTorroLioPartLabel645(NullCheckStr(fgCutList(fgCutList.Row, "NAME")), FabRun.OrderName, Val(fgCutList(row, "Length")).ToString, NullCheckStr(fgCutList(row, "BIN_INFO")), PRemark, NullCheckStr(fgCutList(row, "FINISH")), NullCheckStr(fgCutList(row, "ProductLine")), NullCheckLong(fgCutList(row, "QTY")), dvcl(0)("PartFunction").ToString, -1, dvcl(0)("ToolingCode").ToString, dvcl(0)("QASetting1").ToString, sReinfDescription, dvcl(0)("QASetting2").ToString)
                     ElseIf RhinoVersion = RV.v145_Sigma7 Then
                         PrintTorroLioRhino145(NullCheckStr(fgCutList(fgCutList.Row, "NAME")), Val(fgCutList(row, "Length")).ToString, NullCheckStr(fgCutList(row, "BIN_INFO")), NullCheckStr(fgCutList(row, "ToolingCode")), NullCheckStr(fgCutList(row, "ProductLine")), NullCheckStr(fgCutList(row, "ReinforcementCode")), NullCheckStr(fgCutList(row, "PartDescription")), NullCheckStr(fgCutList(row, "PartRouting")), NullCheckStr(fgCutList(row, "OrderLineWindow")))
                         ' Screen-only parts get this second label in addition to the one printed
