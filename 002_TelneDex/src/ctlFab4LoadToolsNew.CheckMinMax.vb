@@ -35,10 +35,10 @@ Partial Public Class ctlFab4LoadToolsNew
             Dim dvt As DataView
 
             Dim Angle As Single
-            Dim Bodin As Single
+            Dim StepLength As Single
             Dim Length As Single
             Dim Diameter As Single
-            Dim ToolLen As Integer
+            Dim iDrillRow As Integer
 
             Select Case drv("FabLocation").ToString
                 Case "TOP"
@@ -84,22 +84,22 @@ Partial Public Class ctlFab4LoadToolsNew
                     dvGlobalDrillLib.Sort = "DrillName"
                 End If
 
-                ' Holds the row index from Find, which is -1 when no drill has this name.
-                ToolLen = dvGlobalDrillLib.Find(NullCheckStr(drv("Tool")))
+                ' Find gives -1 when no drill has this name.
+                iDrillRow = dvGlobalDrillLib.Find(NullCheckStr(drv("Tool")))
 
-                If ToolLen = -1 Then
+                If iDrillRow = -1 Then
                     Return "TOOL NOT FOUND"
                 End If
 
-                Angle = NullCheckSingle(dvGlobalDrillLib(ToolLen)("CSAngle"), 0)
-                Bodin = NullCheckSingle(dvGlobalDrillLib(ToolLen)("StepLength"), 0)
-                Diameter = NullCheckSingle(dvGlobalDrillLib(ToolLen)("DrillDia"), 0)
-                Length = NullCheckSingle(dvGlobalDrillLib(ToolLen)("DrillLen"), 0)
+                Angle = NullCheckSingle(dvGlobalDrillLib(iDrillRow)("CSAngle"), 0)
+                StepLength = NullCheckSingle(dvGlobalDrillLib(iDrillRow)("StepLength"), 0)
+                Diameter = NullCheckSingle(dvGlobalDrillLib(iDrillRow)("DrillDia"), 0)
+                Length = NullCheckSingle(dvGlobalDrillLib(iDrillRow)("DrillLen"), 0)
             Else
                 ' Without the robot, the drill data comes from the tool loaded in the chuck for
                 ' this side.
                 Angle = tool(ActiveChuck).CSAngle
-                Bodin = tool(ActiveChuck).StepLen 'Step size before retraction
+                StepLength = tool(ActiveChuck).StepLen 'Step size before retraction
                 Diameter = tool(ActiveChuck).DrillDia
                 Length = tool(ActiveChuck).DrillLen
             End If
@@ -107,9 +107,9 @@ Partial Public Class ctlFab4LoadToolsNew
             Depth = Val(drv("Depth"))
 
             ' The Angle > 0 guard keeps Tan from being zero, so the division stays finite.
-            ' Example: Depth 10, Diameter 4, Angle 90, Bodin 1 gives 1 + 3 / tan(45°) = 4.
+            ' Example: Depth 10, Diameter 4, Angle 90, StepLength 1 gives 1 + 3 / tan(45°) = 4.
             If drv("ActionDescriptor") = "CTSK" And Angle > 0 Then
-                Depth = Bodin + ((Depth - Diameter) / 2) / Math.Tan((Angle / 2) * (3.14159 / 180))
+                Depth = StepLength + ((Depth - Diameter) / 2) / Math.Tan((Angle / 2) * (3.14159 / 180))
             Else
                 Depth = Val(drv("Depth"))
             End If
