@@ -7,7 +7,7 @@ Partial Public Class ctlFab4LoadToolsNew
     Inherits BaseUC
 
     Private Sub fgUniqueFabs_RowColChange(sender As Object, e As EventArgs) Handles fgUniqueFabs.RowColChange
-        On Error GoTo L1
+        On Error GoTo ErrorHandler
         'set cut type permissions
         If modFenveTra.CurrentClearanceLevel = "1" Then
             ' This turns off editing for the whole grid and returns before the per-column rules
@@ -83,7 +83,7 @@ Partial Public Class ctlFab4LoadToolsNew
         End If
 
         Exit Sub
-L1:
+ErrorHandler:
         ' An error here, including a column name the grid lacks, is shown to the operator and the
         ' rest of the handler is skipped.
         Call modDbsUtils.SafelyDisplayError(Err.Description, "")
@@ -126,7 +126,7 @@ L1:
 
     'Split pid name from HSK code
     Public Sub RefreshToolInfo()
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
 
         'Make sure the drili can is reloaded
         If dvGlobalDrillLib IsNot Nothing Then
@@ -160,7 +160,7 @@ L1:
         Me.txtDiaBack.Text = tool(4).DrillDia
         Me.txtLengthBack.Text = tool(4).DrillLen
         Exit Sub
-L0:
+ErrorHandler:
         ' An error partway through leaves the remaining text boxes holding their earlier values.
         Call modDbsUtils.SafelyDisplayError(Err.Description, "")
     End Sub
@@ -168,14 +168,14 @@ L0:
     Private Function GetCutlistRowFromID(CutlistID As Integer) As DataRowView
         Dim dvCutlist As DataView
         Dim sSQL As String
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         ' CutlistID is turned into text and joined straight into the query.
         sSQL = "SELECT * FROM Cutlist WHERE PKey = " & CStr(CutlistID)
         dvCutlist = GetDataView(sSQL, DataDB, "", True)
         ' An empty result makes this index raise an error. The handler then shows the error and
         ' the function returns Nothing.
         Return dvCutlist(0)
-L0:
+ErrorHandler:
         Call modDbsUtils.SafelyDisplayError(Err.Description, "")
     End Function
 
@@ -367,7 +367,7 @@ L0:
     ''' (their switches and panels), the part's unique fabs and the saw feeds.
     ''' </summary>
     Public Sub LoadScreen()
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         bLoading = True
         bLoadingScreenData = True
 
@@ -425,7 +425,7 @@ L0:
         bLoading = False
         bLoadingScreenData = False
         Exit Sub
-L0:
+ErrorHandler:
         bLoading = False
         bLoadingScreenData = False
         SafelyDisplayError(Err.Description, "")
