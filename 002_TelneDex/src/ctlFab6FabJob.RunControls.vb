@@ -118,8 +118,7 @@ PROC_ERR:
     Private Function GetPartDepth(ByVal PartName As String) As Single
         Dim dv As DataView = ParamView("SELECT DEPTH FROM EXTRUSION WHERE PART_NAME = @p0", DataDB, PartName)
         If dv Is Nothing OrElse dv.Count = 0 Then
-            Dim sMsg As String = "PART " & PartName & " IS NOT IN THE PARTS LIBRARY"
-            OPTMSG(sMsg, True)
+            OPTMSG("PART " & PartName & " IS NOT IN THE PARTS LIBRARY", True)
             Return -1
         End If
         Return NullCheckSingle(dv(0)("DEPTH"), 0)
@@ -421,8 +420,7 @@ PROC_ERR:
     Private Sub btnSkip_Click(sender As Object, e As EventArgs) Handles btnSkip.Click
         On Error GoTo PROC_ERR
         If fgPatternDetails.Row < 1 Then Exit Sub
-        Dim sMsg As String = "SKIP " & NullCheckStr(fgPatternDetails(fgPatternDetails.Row, "NAME")) & "?"
-        If Not OptYesNo(sMsg, False, 0) Then Exit Sub
+        If Not OptYesNo("SKIP " & NullCheckStr(fgPatternDetails(fgPatternDetails.Row, "NAME")) & "?", False, 0) Then Exit Sub
         Dim cmd As New SqlClient.SqlCommand("UPDATE CUTLIST SET Skipped = 1 WHERE PKey = @PKey", DataDB)
         cmd.Parameters.AddWithValue("@PKey", NullCheckLong(fgPatternDetails(fgPatternDetails.Row, "CutlistID")))
         cmd.ExecuteNonQuery()
