@@ -21,7 +21,6 @@ Partial Public Class ctlFab6FabJob
         Dim sBlockFilter As String
         Dim dvFabsInPosition As DataView
         Dim Collection As System.Windows.Forms.FormCollection
-        Dim Texta As String
         Dim TopLst(), BtmLst(), FntLst(), BackLst() As Integer
         Dim a As Integer
         Dim P1 As Integer
@@ -175,8 +174,7 @@ REPEAT_THIS_WHOLE_FAB_CALL:
                             ' text as they are.
                             dvPriorityCheck = GetDataView("SELECT * FROM Cutlist WHERE OrderID = " & FabRun.OrderID & " AND Qty > Qty_Cut AND FrameName IN " & PriorityListArray, DataDB)
                             If dvPriorityCheck.Count > 0 Then
-                                Texta = "YOU HAVE CUT THE LAST PRIORITY FRAME PART. WOULD YOU LIKE TO SELECT A NEW PART?"
-                                If OptYesNo(Texta) Then
+                                If OptYesNo("YOU HAVE CUT THE LAST PRIORITY FRAME PART. WOULD YOU LIKE TO SELECT A NEW PART?") Then
                                     ScreenStack.Clear() : ScreenStack.Push(ShowScreenTypes.MainMenu)
                                     ScreenStack.Push(ShowScreenTypes.Fab1Job) : ScreenStack.Push(ShowScreenTypes.Fab2CutList)
                                     ShowScreen(ShowScreenTypes.Fab2CutList, True)
