@@ -129,7 +129,7 @@ PROC_ERR:
     ''' pattern order), as the door-select screen does.
     ''' </summary>
     Private Sub SetDoorImage()
-        On Error GoTo Err_Renamed
+        On Error GoTo PROC_ERR
         Dim Location As DataView = ParamView("SELECT DISTINCT DoorSide, Pattern FROM FabData INNER JOIN CUTLIST ON FabData.CutListID = CUTLIST.PKey " &
                                              "WHERE (CUTLIST.QTY_CUT < CUTLIST.QTY) AND (FabData.OrderID = @p0) AND (CUTLIST.FINISH = @p1) AND (CUTLIST.NAME = @p2) AND (CUTLIST.BATCH = @p3) AND DoorGUID = @p4 ORDER BY Cutlist.Pattern",
                                              DataDB, FabRun.OrderID, FabRun.Finish, FabRun.PartName, FabRun.Batch, FabRun.DoorGUID.ToString)
@@ -141,7 +141,7 @@ PROC_ERR:
                 picDie.Image = My.Resources.Resources.DoorImageLock
         End Select
         Exit Sub
-Err_Renamed:
+PROC_ERR:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
