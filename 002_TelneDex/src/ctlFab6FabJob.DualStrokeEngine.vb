@@ -66,19 +66,19 @@ Skip:           Next
 
     ''' <summary>
     ''' Runs every pattern from the current one to the total, cutting each pusher position in turn.
-    ''' Any runtime error goes to L5, which stops the saw and dust output before showing the error.
+    ''' Any runtime error goes to ErrorHandler, which stops the saw and dust output before showing the error.
     ''' </summary>
     Public Sub DualStrokeEngine()
-        On Error GoTo L5
+        On Error GoTo ErrorHandler
 
         Yas1.TurnOffOutput(TENSION_ROLLER_IN)
 
         Dim JustLoaded As Boolean
 
-L0:
+RunStart:
         While True
 
-            ' A halt that sent control back to L0 is cleared so the new pass is not stopped by it.
+            ' A halt that sent control back to RunStart is cleared so the new pass is not stopped by it.
             If SystemHalt Then SystemHalt = False
 
             ' The loop ends as soon as the operator leaves this screen.
@@ -119,14 +119,14 @@ L0:
                 iPrevPattern = Val(txtCurrentPattern.Text)
 
                 ' A failed load ends the run: the stop button forces an e-stop, a halt restarts
-                ' from L0, and anything else just returns.
+                ' from RunStart, and anything else just returns.
                 If Not GetFabListAndLoad(JustLoaded) Then
                     If Stop_Button(mPusher) Then
                         GoToEstop(False)
                         Exit Sub
                     End If
                     If SystemHalt Then
-                        GoTo L0
+                        GoTo RunStart
                     End If
                     Exit Sub
                 End If
@@ -483,7 +483,7 @@ ExitMe:
         If RhinoVersion = RV.v214 Then Yas1.TurnOffOutput(DUST_MITER)
         Exit Sub
 
-L5:
+ErrorHandler:
         Yas1.SAW_OFF()
         If RhinoVersion = RV.v214 Then Yas1.TurnOffOutput(DUST_MITER)
         SafelyDisplayError(Err.Description, "DualStrokeEngine")
