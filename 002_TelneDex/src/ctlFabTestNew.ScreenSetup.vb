@@ -215,7 +215,7 @@ PROC_ERR:
 
     End Sub
 
-    Private Sub cboToolTop_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolFront.SelectedValueChanged, cboToolBack.SelectedValueChanged, cboToolBottom.SelectedValueChanged, cboToolTop.SelectedValueChanged
+    Private Sub cboTool_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboToolFront.SelectedValueChanged, cboToolBack.SelectedValueChanged, cboToolBottom.SelectedValueChanged, cboToolTop.SelectedValueChanged
 
         On Error GoTo PROC_ERR
 
