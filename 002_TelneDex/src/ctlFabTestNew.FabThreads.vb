@@ -2,7 +2,7 @@ Imports System.Threading
 Imports C1.Win.C1FlexGrid
 Partial Public Class ctlFabTestNew
     Inherits BaseUC
-#Region "M3 - Rollers On/Off"
+#Region "Fab Threads"
 
 
 
