@@ -110,7 +110,7 @@ PROC_ERR:
     dPrevDepth = Val(txtDepth.Text)
   End Sub
 
-  Private Sub txtSawFeed_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSquareFeed.Leave
+  Private Sub txtSquareFeed_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSquareFeed.Leave
     If bLoading Then Exit Sub
     dPrevSawFeed = Val(txtSquareFeed.Text)
   End Sub

@@ -460,14 +460,14 @@ ErrorHandler:
         Exit Sub
         Resume
     End Sub
-    Private Sub btnSawFeed_Click( ByVal sender As System.Object,  ByVal e As System.EventArgs) Handles btnSquareFeed.Click
+    Private Sub btnSquareFeed_Click( ByVal sender As System.Object,  ByVal e As System.EventArgs) Handles btnSquareFeed.Click
         On Error GoTo ErrorHandler
         frmKeypad.sValue = txtSquareFeed.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txtSquareFeed.Text = frmKeypad.sValue
         txtSquareFeed.Focus()
-        txtSawFeed_leave(Nothing, Nothing)
+        txtSquareFeed_leave(Nothing, Nothing)
         Exit Sub
 ErrorHandler:
         Call SafelyDisplayError(Err.Description, "")
