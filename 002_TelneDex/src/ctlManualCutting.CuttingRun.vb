@@ -68,10 +68,8 @@ PROC_ERR:
   Private Sub txtStkLen_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStkLen.Leave
     On Error GoTo PROC_ERR
     If bLoading Then Exit Sub
-    Dim sMsg As String
     If Val(txtStkLen.Text) <= 0 Then
-      sMsg = "STOCK LENGTH IS TOO SMALL!" & vbCrLf & vbCrLf & "MUST BE AT LEAST 0"
-      OptOK(sMsg, False, 0)
+      OptOK("STOCK LENGTH IS TOO SMALL!" & vbCrLf & vbCrLf & "MUST BE AT LEAST 0", False, 0)
       txtStkLen.Text = dPrevStockLen
       txtStkLen.Focus()
       Exit Sub
@@ -86,10 +84,8 @@ PROC_ERR:
   Private Sub txtRepeat_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRepeat.Leave
     On Error GoTo PROC_ERR
     If bLoading Then Exit Sub
-    Dim sMsg As String
     If Val(txtRepeat.Text) <= 0 Then
-      sMsg = "INVALID INPUT" & vbCrLf & vbCrLf & "MUST BE AT LEAST 1"
-      OptOK(sMsg, False, 0)
+      OptOK("INVALID INPUT" & vbCrLf & vbCrLf & "MUST BE AT LEAST 1", False, 0)
       txtRepeat.Text = dPrevRepeat
       txtRepeat.Focus()
       Exit Sub
@@ -142,16 +138,13 @@ PROC_ERR:
   End Sub
 
   Private Function AngleInRange(ByVal Angle As Single) As Boolean
-    Dim sMsg As String
     If bHasMiter AndAlso mMiter <> -1 Then
       If Angle < MinDim(mMiter) OrElse Angle > MaxDim(mMiter) Then
-        sMsg = "ANGLE MUST BE BETWEEN " & MinDim(mMiter) & " AND " & MaxDim(mMiter)
-        OptOK(sMsg, False, 0)
+        OptOK("ANGLE MUST BE BETWEEN " & MinDim(mMiter) & " AND " & MaxDim(mMiter), False, 0)
         Return False
       End If
     ElseIf Angle <> 90 Then
-      sMsg = "THIS MACHINE CUTS ONLY AT 90"
-      OptOK(sMsg, False, 0)
+      OptOK("THIS MACHINE CUTS ONLY AT 90", False, 0)
       Return False
     End If
     Return True
