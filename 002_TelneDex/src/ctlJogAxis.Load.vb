@@ -1,7 +1,7 @@
 Partial Public Class ctlJogAxis
     Inherits TelneDex.BaseUC
 
-    Private Sub ctlJog2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctlJogAxis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo err_
         CurctlJogAxis = Me
         BottomMenu = tlpBottomMenu

@@ -5,7 +5,7 @@ Partial Public Class ctlJogAxis1400
     ''' Runs once when the panel loads. It registers this panel as the current jog screen and then
     ''' fills its values.
     ''' </summary>
-    Private Sub ctlJog2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctlJogAxis1400_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any error in registering or in LoadScreen jumps to L0. It is reported there and does not
         ' propagate out of the Load event.
         On Error GoTo L0
