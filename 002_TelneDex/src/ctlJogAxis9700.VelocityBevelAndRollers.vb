@@ -246,7 +246,7 @@ Err:
     Private Sub btnClampsOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClampsOn.Click
     End Sub
 
-    Private Sub btnMoveTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRoller1Move.Click, btnRoller2Move.Click, btnRoller3Move.Click, btnRoller4Move.Click
+    Private Sub btnRollerMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRoller1Move.Click, btnRoller2Move.Click, btnRoller3Move.Click, btnRoller4Move.Click
         On Error GoTo Err
 
         If SystemHalt = True Then
@@ -361,7 +361,7 @@ Err:
         End If
     End Sub
 
-    Private Sub btnTopX_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnPusherNeg.MouseUp, btnPusherPos.MouseUp, btnRoller4Neg.MouseUp, btnRoller1Neg.MouseUp, btnRoller2Neg.MouseUp, btnRoller3Neg.MouseUp, btnRoller1Pos.MouseUp, btnRoller2Pos.MouseUp, btnRoller3Pos.MouseUp, btnRoller4Pos.MouseUp
+    Private Sub btnJog_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnPusherNeg.MouseUp, btnPusherPos.MouseUp, btnRoller4Neg.MouseUp, btnRoller1Neg.MouseUp, btnRoller2Neg.MouseUp, btnRoller3Neg.MouseUp, btnRoller1Pos.MouseUp, btnRoller2Pos.MouseUp, btnRoller3Pos.MouseUp, btnRoller4Pos.MouseUp
         Dim b As Button = CType(sender, Button)
 
         ' Cases are tested in order and the first Contains match wins. The names here must match

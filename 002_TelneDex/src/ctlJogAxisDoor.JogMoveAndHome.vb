@@ -97,7 +97,7 @@ Partial Public Class ctlJogAxisDoor
     ''' This one handler stops both directions of every axis. The speed is set to 0 first, and then
     ''' the jog trigger is dropped.
     ''' </summary>
-    Private Sub btnTopX_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btnBotXneg.MouseUp, btnBotYneg.MouseUp, btnBotZneg.MouseUp, btnBotXpos.MouseUp, btnBotYpos.MouseUp, btnBotZpos.MouseUp, btnPusherNeg.MouseUp, btnPusherPos.MouseUp, btnTopXneg.MouseUp, btnTopYneg.MouseUp, btnTopZneg.MouseUp, btnTopXpos.MouseUp, btnTopYpos.MouseUp, btnTopZpos.MouseUp, btnBackXneg.MouseUp, btnBackYneg.MouseUp, btnBackZneg.MouseUp, btnBackXpos.MouseUp, btnBackYpos.MouseUp, btnBackZpos.MouseUp, btnRoller4Neg.MouseUp, btnRoller1Neg.MouseUp, btnRoller2Neg.MouseUp, btnRoller3Neg.MouseUp, btnRoller1Pos.MouseUp, btnRoller2Pos.MouseUp, btnRoller3Pos.MouseUp, btnRoller4Pos.MouseUp
+    Private Sub btnJog_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btnBotXneg.MouseUp, btnBotYneg.MouseUp, btnBotZneg.MouseUp, btnBotXpos.MouseUp, btnBotYpos.MouseUp, btnBotZpos.MouseUp, btnPusherNeg.MouseUp, btnPusherPos.MouseUp, btnTopXneg.MouseUp, btnTopYneg.MouseUp, btnTopZneg.MouseUp, btnTopXpos.MouseUp, btnTopYpos.MouseUp, btnTopZpos.MouseUp, btnBackXneg.MouseUp, btnBackYneg.MouseUp, btnBackZneg.MouseUp, btnBackXpos.MouseUp, btnBackYpos.MouseUp, btnBackZpos.MouseUp, btnRoller4Neg.MouseUp, btnRoller1Neg.MouseUp, btnRoller2Neg.MouseUp, btnRoller3Neg.MouseUp, btnRoller1Pos.MouseUp, btnRoller2Pos.MouseUp, btnRoller3Pos.MouseUp, btnRoller4Pos.MouseUp
         Dim Button As Button = DirectCast(sender, Button)
         Select Case True
             Case Button.Name.ToUpper.Contains("PUSHER")
