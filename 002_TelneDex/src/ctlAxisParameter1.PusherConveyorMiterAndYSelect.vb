@@ -226,7 +226,7 @@ L0:     SafelyDisplayError(Err.Description, "")
         txtMaximum.Enabled = True
     End Sub
 
-    Private Sub btnMiter_Click_1(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
+    Private Sub btnMiter_Click(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
         On Error GoTo L0
 
         If TxtEdited.count > 0 Then

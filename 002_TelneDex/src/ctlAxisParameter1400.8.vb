@@ -60,7 +60,7 @@ Public Class ctlAxisParameter1400
         AddHandler btnBottom.Click, AddressOf btnBottom_Click
         AddHandler btnFront.Click, AddressOf btnFront_Click
         AddHandler btnConveyor.Click, AddressOf btnConveyor_Click
-        AddHandler btnMiter.Click, AddressOf btnMiter_Click_1
+        AddHandler btnMiter.Click, AddressOf btnMiter_Click
         AddHandler btnTop.Click, AddressOf btnTop_Click
         AddHandler btnY.Click, AddressOf btnY_Click
         AddHandler btnZ.Click, AddressOf btnZ_Click

@@ -139,7 +139,7 @@ error_handler:
     ''' The miter loads from mStroke and is treated as the Z sub-axis, so Z is highlighted and X and
     ''' Y are disabled.
     ''' </summary>
-    Private Sub btnMiter_Click_1(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
+    Private Sub btnMiter_Click(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
 
         On Error GoTo error_handler
 
