@@ -4,7 +4,7 @@ Partial Public Class ctlAxisParameter1
 
 
     Private Sub btnPusher_Click(sender As System.Object, e As System.EventArgs) Handles btnPusher.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         ' Any pending edit triggers this prompt before the station changes. Yes saves through
         ' btnUpdate_Click before the fields are overwritten. No lets the new station's values
@@ -112,12 +112,12 @@ Partial Public Class ctlAxisParameter1
 
         Exit Sub
 ' Resume Next continues after the statement that raised the error once the message has been shown.
-L0:     SafelyDisplayError(Err.Description, "")
+ErrHandler: SafelyDisplayError(Err.Description, "")
         Resume Next
     End Sub
 
     Private Sub btnConveyor_Click(sender As System.Object, e As System.EventArgs) Handles btnConveyor.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         If TxtEdited.count > 0 Then
             Dim iChoice As DialogResult
@@ -211,7 +211,7 @@ L0:     SafelyDisplayError(Err.Description, "")
         WhitenTextboxes()
 
         Exit Sub
-L0:     SafelyDisplayError(Err.Description, "")
+ErrHandler: SafelyDisplayError(Err.Description, "")
         Resume Next
     End Sub
 
@@ -227,7 +227,7 @@ L0:     SafelyDisplayError(Err.Description, "")
     End Sub
 
     Private Sub btnMiter_Click(sender As System.Object, e As System.EventArgs) Handles btnMiter.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         If TxtEdited.count > 0 Then
             Dim iChoice As DialogResult
@@ -349,12 +349,12 @@ L0:     SafelyDisplayError(Err.Description, "")
         bLoading = False
 
         Exit Sub
-L0:     SafelyDisplayError(Err.Description, "")
+ErrHandler: SafelyDisplayError(Err.Description, "")
         Resume Next
     End Sub
 
     Private Sub btnY_Click(sender As System.Object, e As System.EventArgs) Handles btnY.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         If TxtEdited.count > 0 Then
             Dim iChoice As DialogResult
@@ -456,7 +456,7 @@ L0:     SafelyDisplayError(Err.Description, "")
         WhitenTextboxes()
 
         Exit Sub
-L0:     SafelyDisplayError(Err.Description, "")
+ErrHandler: SafelyDisplayError(Err.Description, "")
         Resume Next
     End Sub
 

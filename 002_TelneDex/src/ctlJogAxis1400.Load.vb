@@ -6,9 +6,9 @@ Partial Public Class ctlJogAxis1400
     ''' fills its values.
     ''' </summary>
     Private Sub ctlJogAxis1400_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any error in registering or in LoadScreen jumps to L0. It is reported there and does not
-        ' propagate out of the Load event.
-        On Error GoTo L0
+        ' Any error in registering or in LoadScreen jumps to ErrHandler. It is reported there and
+        ' does not propagate out of the Load event.
+        On Error GoTo ErrHandler
 
         ' This is set before LoadScreen, so the global refers to this panel even if LoadScreen
         ' fails partway through.
@@ -17,7 +17,7 @@ Partial Public Class ctlJogAxis1400
         LoadScreen()
 
         Exit Sub
-L0:
+ErrHandler:
         ' After the error is displayed, the handler exits and the panel stays open with whatever
         ' values were filled.
         SafelyDisplayError(Err.Description, "")

@@ -2,7 +2,7 @@ Partial Public Class ctlJogAxis9700
     Inherits BaseUC
 
     Private Sub btnHomeDrills_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomeDrills.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Me.Enabled = False
 
         ' Demo mode returns before any controller call, so nothing is stopped, switched off or
@@ -245,7 +245,7 @@ skipReturnPlunger:
 
 ' Every runtime error in the sequence lands here. The control and cursor are re-enabled, so the
 ' screen never stays locked after a failure.
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
@@ -255,15 +255,15 @@ L0:
 
     Private Sub btnPusherMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPusherMove.Click
         Me.btnPusherMove.Enabled = False
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         If SystemHalt Then SystemHalt = False
         frmKeypad.sValue = Me.lblPusherPos.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         ' If the keypad returns the value already shown, the move is skipped.
         If frmKeypad.sValue <> Me.lblPusherPos.Text Then
-            ' CSng raises an error on non-numeric keypad text, which jumps to L0. A non-number
-            ' therefore never reaches CheckMoveTo or SMMove.
+            ' CSng raises an error on non-numeric keypad text, which jumps to ErrHandler. A
+            ' non-number therefore never reaches CheckMoveTo or SMMove.
             If CheckMoveTo(mPusher, CSng(frmKeypad.sValue)) = False Then
                 Me.btnPusherMove.Enabled = True
                 Exit Sub
@@ -283,7 +283,7 @@ L0:
         Me.btnPusherMove.Enabled = True
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.btnPusherMove.Enabled = True
         Exit Sub
@@ -291,7 +291,7 @@ L0:
     End Sub
 
     Private Sub btnAngleMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAngleMove.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Me.btnAngleMove.Enabled = False
         If SystemHalt Then SystemHalt = False
         frmKeypad.sValue = Me.lblAnglePos.Text
@@ -331,7 +331,7 @@ L0:
         Me.btnAngleMove.Enabled = True
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.btnAngleMove.Enabled = True
         Exit Sub
@@ -339,7 +339,7 @@ L0:
     End Sub
 
     Private Sub btnAngleMoveBevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAngleMoveBevel.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Me.btnAngleMoveBevel.Enabled = False
         If SystemHalt Then SystemHalt = False
         frmKeypad.sValue = Me.lblAnglePosBevel.Text
@@ -383,7 +383,7 @@ L0:
         Me.btnAngleMoveBevel.Enabled = True
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.btnAngleMoveBevel.Enabled = True
         Exit Sub
@@ -393,7 +393,7 @@ L0:
     Private Sub btnStrokeMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStrokeMove.Click
         Me.btnStrokeMove.Enabled = False
         If SystemHalt Then SystemHalt = False
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         frmKeypad.sValue = Me.lblStrokePos.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
@@ -421,7 +421,7 @@ L0:
         Me.btnStrokeMove.Enabled = True
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.btnStrokeMove.Enabled = True
         Exit Sub
@@ -431,7 +431,7 @@ L0:
     Private Sub btnStrokeMoveBevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStrokeMoveBevel.Click
         Me.btnStrokeMoveBevel.Enabled = False
         If SystemHalt Then SystemHalt = False
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         frmKeypad.sValue = Me.lblStrokePosBevel.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
@@ -459,7 +459,7 @@ L0:
         Me.btnStrokeMoveBevel.Enabled = True
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.btnStrokeMoveBevel.Enabled = True
         Exit Sub
@@ -472,7 +472,7 @@ L0:
     ''' </summary>
     Private Sub btnHomeSaw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomeSaw.Click
         Dim bHomeMiterAfterStrokeMove As Boolean
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Me.btnHomeSaw.Enabled = False
         Me.Enabled = False
 
@@ -508,7 +508,7 @@ L0:
 
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.btnHomeSaw.Enabled = True
@@ -532,7 +532,7 @@ L0:
     End Sub
 
     Private Sub btnTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         topClicked = True
         frontClicked = False
@@ -602,7 +602,7 @@ L0:
 
         Me.lblFabPosition.Text = "TOP"
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.btnTop.Enabled = True
         Exit Sub
@@ -610,7 +610,7 @@ L0:
     End Sub
 
     Private Sub btnFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFront.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         topClicked = False
         frontClicked = True
         bottomClicked = False
@@ -677,7 +677,7 @@ L0:
         Me.lblFabPosition.Text = "FRONT"
         Exit Sub
 
-L0:
+ErrHandler:
 
         SafelyDisplayError(Err.Description, "")
         ' After an error, only this view's button is re-enabled. The view flags keep the values

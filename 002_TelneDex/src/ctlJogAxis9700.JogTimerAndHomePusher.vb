@@ -7,7 +7,7 @@ Partial Public Class ctlJogAxis9700
     ''' happen before it is switched off, so it keeps running then.
     ''' </summary>
     Private Sub tmrJog_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrJog.Tick
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim YasDone As Boolean
         ' The motor that the last SMJog was sent to, so it can be stopped if another axis is
         ' pressed before a stop tick.
@@ -230,7 +230,7 @@ StartMotor:
 JogLoop:
         tmrJog.Enabled = True
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         tmrJog.Enabled = True
         Exit Sub
@@ -238,7 +238,7 @@ Err_Renamed:
     End Sub
 
     Private Sub btnHomePusher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHomePusher.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
         Me.Enabled = False
         If Demo Then
@@ -373,7 +373,7 @@ HomeDone:
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         frmMain.Cursor = Cursors.Default
@@ -381,7 +381,7 @@ Err_Renamed:
         Resume
     End Sub
     Private Sub btnVelocity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVelocity.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim tempSpeed As Double
         ' The button is disabled while the keypad is open so that a second press cannot open it
         ' again.
@@ -402,7 +402,7 @@ Err_Renamed:
         lblVelocity.Text = Format(angleVelocity, UoMformat)
         btnVelocity.Enabled = True
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         btnVelocity.Enabled = True
         Exit Sub
