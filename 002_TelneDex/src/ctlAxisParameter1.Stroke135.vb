@@ -8,14 +8,14 @@ Partial Public Class ctlAxisParameter1
         ' Only asks when edits are pending. Yes saves and No discards before the new values
         ' overwrite the fields. Cancel leaves the current stroke and fields untouched.
         If TxtEdited.Count > 0 Then
-            Dim sz As Int32 = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
-            If sz = vbYes Then
+            Dim iResponse As Int32 = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
+            If iResponse = vbYes Then
                 ' Called with Nothing for both arguments. After saving, loading of the 135 stroke
                 ' continues.
                 btnUpdate_Click(Nothing, Nothing)
-            ElseIf sz = vbNo Then
+            ElseIf iResponse = vbNo Then
                 WhitenTextboxes()
-            ElseIf sz = vbCancel Then
+            ElseIf iResponse = vbCancel Then
                 Exit Sub
             End If
         End If
