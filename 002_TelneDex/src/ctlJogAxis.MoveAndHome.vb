@@ -152,7 +152,7 @@ errHandler:
     ''' </summary>
     Private Sub MoveAxisTo(btn As Button, txtPos As Control, Motor As Integer)
         btn.Enabled = False
-        If SystemHalt Then SystemHalt = False
+        SystemHalt = False
         On Error GoTo errHandler
 
         With frmKeypad
@@ -162,7 +162,7 @@ errHandler:
         End With 'frmKeypad
         If frmKeypad.sValue <> txtPos.Text Then
             txtPos.Text = frmKeypad.sValue
-            Yas1.SMMove(CSng(Val(frmKeypad.sValue)), Motor)
+            Yas1.SMMove(Val(frmKeypad.sValue), Motor)
             If Stop_Button(0) Then
             ElseIf SystemHalt Then 'Any Motion Stops with System Halt TRUE
                 SystemHalt = False
@@ -189,7 +189,7 @@ errHandler:
         tmrJog.Enabled = False
         For Each Motor As Integer In Motors
             If Motor <> -1 Then
-                If SystemHalt Then SystemHalt = False
+                SystemHalt = False
                 Yas1.SMHome(Motor)
                 If Stop_Button(0) Then Exit For
             End If
