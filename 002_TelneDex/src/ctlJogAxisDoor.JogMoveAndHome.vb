@@ -296,8 +296,7 @@ Err:
         SetVelocity(btnRollerVelocity, txtRollerVelocity)
     End Sub
     ''' <summary>
-    ''' Opens the keypad at the shown position and moves the motor to the entered value, as
-    ''' btnStrokeMove does for the stroke.
+    ''' Opens the keypad at the shown position and moves the motor to the entered value.
     ''' </summary>
     Private Sub MoveAxisTo(btn As Button, txtPos As Control, Motor As Integer)
         btn.Enabled = False
