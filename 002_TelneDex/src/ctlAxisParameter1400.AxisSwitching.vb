@@ -550,18 +550,18 @@ err:
         SetAllButtonsToFalse()
         xBtnClicked = True
         topClicked = True
-        txtHomeVelocity.Text = CStr(Home_Velocity(mTX))
-        txtMoveVelocity.Text = CStr(Vel(mTX))
-        txtAcceleration.Text = CStr(accel(mTX))
-        txtTorqueLimit.Text = CStr(Move_Strength(mTX))
-        txtHomeTorque.Text = CStr(Home_Strength(mTX))
-        txtMinimum.Text = CStr(MinDim(mTX))
-        txtMaximum.Text = CStr(MaxDim(mTX))
-        txtCalibration.Text = CStr(YasCalibration(mTX))
-        txtToolIndex.Text = CStr(ToolIndex(mTX))
-        txtTolerance.Text = CStr(Tol(mTX))
+        txtHomeVelocity.Text = Home_Velocity(mTX)
+        txtMoveVelocity.Text = Vel(mTX)
+        txtAcceleration.Text = accel(mTX)
+        txtTorqueLimit.Text = Move_Strength(mTX)
+        txtHomeTorque.Text = Home_Strength(mTX)
+        txtMinimum.Text = MinDim(mTX)
+        txtMaximum.Text = MaxDim(mTX)
+        txtCalibration.Text = YasCalibration(mTX)
+        txtToolIndex.Text = ToolIndex(mTX)
+        txtTolerance.Text = Tol(mTX)
         ' A missing Y offset is shown as 0 rather than left blank.
-        txtYOffset.Text = CStr(NullCheckSingle(YOffset(mTX), 0))   'ver 1.6.5.104
+        txtYOffset.Text = NullCheckSingle(YOffset(mTX), 0)   'ver 1.6.5.104
         btnX.Enabled = True
         ' With no Y axis on this clamp, the Y button is disabled and the Y offset field is offered
         ' in its place. With a Y axis, the offset field is hidden.
