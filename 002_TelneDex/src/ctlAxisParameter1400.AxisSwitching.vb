@@ -10,14 +10,11 @@ Partial Public Class ctlAxisParameter1400
         If TxtEdited.Count > 0 Then
             Dim sMsg As String = "WOULD YOU LIKE TO SAVE CHANGES?"
             Select Case MsgBox(sMsg, vbYesNoCancel)
-                Case 6
-                    '6 = Yes
+                Case vbYes
                     Call btnUpdate_Click(Nothing, Nothing)
-                Case 7
-                    '7 = No
+                Case vbNo
                     Call WhitenTextboxes()
-                Case 2
-                    ' 2 = cancel
+                Case vbCancel
                     Exit Sub
             End Select
         End If
@@ -240,13 +237,10 @@ errHandler:
         If TxtEdited.Count > 0 Then
             Dim sMsg As String = "WOULD YOU LIKE TO SAVE CHANGES?"
             Select Case MsgBox(sMsg, vbYesNoCancel)
-                Case 6
-                    '6 = Yes
+                Case vbYes
                     Call btnUpdate_Click(Nothing, Nothing)
-                Case 7
-                    '7 = No
-                Case 2
-                    ' 2 = cancel
+                Case vbNo
+                Case vbCancel
                     Exit Sub
             End Select
         End If
@@ -369,14 +363,11 @@ err:
         If TxtEdited.Count > 0 Then
             Dim sMsg As String = "WOULD YOU LIKE TO SAVE CHANGES?"
             Select Case MsgBox(sMsg, vbYesNoCancel)
-                Case 6
-                    '6 = Yes
+                Case vbYes
                     Call btnUpdate_Click(Nothing, Nothing)
-                Case 7
-                    '7 = No
+                Case vbNo
                     Call WhitenTextboxes()
-                Case 2
-                    ' 2 = cancel
+                Case vbCancel
                     Exit Sub
             End Select
         End If

@@ -71,14 +71,13 @@ Public Class ctlAxisParametersDual
         ' TxtEdited can hold the same name more than once. Only whether it is empty matters here.
         If TxtEdited.Count > 0 Then
             Dim Response As Integer = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
-            ' MsgBox returns 6 for Yes, 7 for No and 2 for Cancel.
-            If Response = 6 Then
+            If Response = vbYes Then
                 ' Saves to the pusher that is still selected. This must run before the flags below
                 ' switch to the other pusher, or the edits would be written to the wrong motor.
                 btnUpdate_Click(Nothing, Nothing)
-            ElseIf Response = 7 Then
+            ElseIf Response = vbNo Then
                 WhitenTextboxes()
-            ElseIf Response = 2 Then
+            ElseIf Response = vbCancel Then
                 ' Cancel leaves the current pusher and its edited fields as they are.
                 Exit Sub
             End If
@@ -123,11 +122,11 @@ err:    SafelyDisplayError(Err.Description)
         On Error GoTo err
         If TxtEdited.Count > 0 Then
             Dim Response As Integer = MsgBox("WOULD YOU LIKE TO SAVE CHANGES?", MsgBoxStyle.YesNoCancel)
-            If Response = 6 Then
+            If Response = vbYes Then
                 btnUpdate_Click(Nothing, Nothing)
-            ElseIf Response = 7 Then
+            ElseIf Response = vbNo Then
                 WhitenTextboxes()
-            ElseIf Response = 2 Then
+            ElseIf Response = vbCancel Then
                 Exit Sub
             End If
 
