@@ -202,7 +202,7 @@ Err_Handler:
     End Sub
     Private Sub btnHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHome.Click
         If bMultiThreading = True Then
-            InitializeFabThreads()
+            InitializeHomeThreads()
             t1.Start(mPusher)
             t2.Start(mPusher2)
 
@@ -276,7 +276,7 @@ Err_Handler:
     ''' Each lambda captures a local copy, so t1 binds to Yas1 and t2 to YasPusherDLL as they were
     ''' when the threads were created.
     ''' </summary>
-    Private Sub InitializeFabThreads()
+    Private Sub InitializeHomeThreads()
         Dim localYAS1 As YASKAWA = Yas1
 
         t1 = New Thread(Sub(a0 As Object) localYAS1.SMHome(a0))
