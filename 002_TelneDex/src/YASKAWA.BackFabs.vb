@@ -43,10 +43,10 @@ Partial Public Class YASKAWA
         ' the row loop below never runs.
         Dim bDrillNotCompleted(dvBackFabs.Count - 1) As Boolean
         Dim Back_ZPos As Single
-        Dim dt As String
+        Dim PocketType As String
         Dim Back_Height As Single
         Dim Back_Width As Single
-        Dim Back_Y As Single
+        Dim Back_Diameter As Single
         Dim RoutY0 As Single
         Dim RoutZ0 As Single
 
@@ -106,22 +106,21 @@ DrillPass1:
 
             Back_Width = NCSingle(dvBackFabs(iFubBack).Item("Width"), 0)
             Back_Height = NCSingle(dvBackFabs(iFubBack).Item("Height"), 0)
-            ' C-Diameter is stored in Back_Y and compared with the tool diameter below; it is not
-            ' a Y coordinate.
-            Back_Y = NCSingle(dvBackFabs(iFubBack).Item("C-Diameter"), 0)
+            ' C-Diameter is stored in Back_Diameter and compared with the tool diameter below.
+            Back_Diameter = NCSingle(dvBackFabs(iFubBack).Item("C-Diameter"), 0)
             bIsSRaC = NCBool(dvBackFabs(iFubBack).Item("SRaC"))
             ClockwiseBack = NCBool(dvBackFabs(iFubBack).Item("Clockwise"))
             ' The touch-off runs only when the Tap column is true.
             SkipBackTap1 = Not NCBool(dvBackFabs(iFubBack).Item("Tap"))
             SecondPassRoutBACK1 = NCBool(dvBackFabs(iFubBack).Item("2ndPass"))
 
-            dt = NCStr(dvBackFabs(iFubBack).Item("Pocket"))
+            PocketType = NCStr(dvBackFabs(iFubBack).Item("Pocket"))
 
             iSteps = NCLong(dvBackFabs(iFubBack).Item("Steps"))
 
             ' Any Pocket text other than empty or N/A forces the square-rout path, whatever the
             ' SRaC column holds.
-            If dt <> "" And dt <> "N/A" Then bIsSRaC = True
+            If PocketType <> "" And PocketType <> "N/A" Then bIsSRaC = True
 
             bIsCornerRout = False
 
@@ -236,19 +235,19 @@ DrillStep1:
                     ' and the two must stay in the same order.
                     Select Case True
                         Case Math.Abs(Back_Height - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Width - tool(4).DrillDia) < 0.001 And
-                                Math.Abs(Back_Y - tool(4).DrillDia) < 0.001
+                                Math.Abs(Back_Diameter - tool(4).DrillDia) < 0.001
                             'Drill at Y
                             'drill hole
                             RoutY0 = BackY_Pos
                             RoutZ0 = Back_ZPos
                         Case Math.Abs(Back_Height - tool(4).DrillDia) < 0.001 And Back_Width > tool(4).DrillDia And
-                                Math.Abs(Back_Y - tool(4).DrillDia) < 0.001
+                                Math.Abs(Back_Diameter - tool(4).DrillDia) < 0.001
                             'Rout at Y
                             'rout slot X dim (back_width)
                             RoutY0 = Back_Width + BackY_Pos - tool(4).DrillDia
                             RoutZ0 = Back_ZPos
                         Case Back_Height - tool(4).DrillDia > 0.001 And Math.Abs(Back_Width - tool(4).DrillDia) < 0.001 And
-                                Math.Abs(Back_Y - tool(4).DrillDia) < 0.001
+                                Math.Abs(Back_Diameter - tool(4).DrillDia) < 0.001
                             'Rout at Z
                             'rout slot Z dim (back_height)
                             RoutY0 = BackY_Pos
@@ -289,8 +288,8 @@ DrillStep1:
 
                             Else
                                 ' A C-Diameter that differs from the tool diameter marks rounded
-                                ' corners. Back_Y / 2 is passed to the rectangle calls later.
-                                If Math.Abs(Back_Y - tool(4).DrillDia) > 0.001 Then bIsCornerRout = True
+                                ' corners. Back_Diameter / 2 is passed to the rectangle calls later.
+                                If Math.Abs(Back_Diameter - tool(4).DrillDia) > 0.001 Then bIsCornerRout = True
                                 ' Below two tool diameters, the centre-line width is shorter than
                                 ' one tool diameter, so the cut is centred on the width. Example:
                                 ' width 0.4 and tool 0.25 give a start 0.075 past BackY_Pos.
@@ -326,9 +325,9 @@ DrillStep1:
                         ' Circle: the start Y is BackY_Pos plus the diameter less the tool.
                         ' Example: C-Diameter 1.0 and tool 0.25 give a start at +0.75, and
                         ' RoutCircle later cuts radius 0.375.
-                        Case (Back_Y > tool(4).DrillDia) And (NCStr(dvBackFabs(iFubBack).Item("FabCode")).ToUpper.Trim = "CL")
+                        Case (Back_Diameter > tool(4).DrillDia) And (NCStr(dvBackFabs(iFubBack).Item("FabCode")).ToUpper.Trim = "CL")
 
-                            RoutY0 = Back_Y + BackY_Pos - tool(4).DrillDia
+                            RoutY0 = Back_Diameter + BackY_Pos - tool(4).DrillDia
                             RoutZ0 = Back_ZPos
 
                         Case Else
@@ -516,7 +515,7 @@ DrillStep1:
 
                 Select Case True
 
-                    Case Math.Abs(Back_Height - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Width - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Y - tool(4).DrillDia) < 0.001
+                    Case Math.Abs(Back_Height - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Width - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Diameter - tool(4).DrillDia) < 0.001
 
                         ' Peck drilling: each step retracts to RoutX0 and, except on the last
                         ' step, plunges Rout_Depth deeper. Example: 3 steps of 0.25 end at
@@ -547,7 +546,7 @@ DrillStep1:
                     ' Y slot: the first RoutSlot cuts from the far end back to BackY_Pos at the
                     ' first depth. In the step loop, odd steps cut toward BackY_Pos, and each step
                     ' but the last plunges deeper and cuts toward the far end.
-                    Case Math.Abs(Back_Height - tool(4).DrillDia) < 0.001 And Back_Width - tool(4).DrillDia > 0.001 And Math.Abs(Back_Y - tool(4).DrillDia) < 0.001
+                    Case Math.Abs(Back_Height - tool(4).DrillDia) < 0.001 And Back_Width - tool(4).DrillDia > 0.001 And Math.Abs(Back_Diameter - tool(4).DrillDia) < 0.001
                         'Rout at Y
                         'rout slot X dim (back_width)
                         If Not RoutSlot(mBackY, BackY_Pos, tool(4).StepFeed,
@@ -621,7 +620,7 @@ DrillStep1:
                     ' Z slot: cuts from the top down to the low end first, then each step plunges
                     ' deeper and recuts. bIsRoutCircle is only ever set in the rectangle branch,
                     ' so it is false here.
-                    Case Back_Height - tool(4).DrillDia > 0.001 And Math.Abs(Back_Width - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Y - tool(4).DrillDia) < 0.001
+                    Case Back_Height - tool(4).DrillDia > 0.001 And Math.Abs(Back_Width - tool(4).DrillDia) < 0.001 And Math.Abs(Back_Diameter - tool(4).DrillDia) < 0.001
                         'Rout at Z
                         'rout slot Z dim (backHeight)
                         If Not RoutSlot(mBackZ, Back_ZPos - Back_Height / 2 + tool(4).DrillDia / 2, tool(4).StepFeed, tool(4).StepRPM, DRILL_BACK, 0, 0, 0, 0, 0, False) Then
@@ -702,12 +701,12 @@ DrillStep1:
                     ' second pass with deduction 0.02 first cuts 1.71 x 0.71.
                     Case Back_Height - tool(4).DrillDia > 0.001 And Back_Width - tool(4).DrillDia > 0.001
                         'Rout Rect Pocket
-                        If dt <> "" And dt <> "N/A" Then
+                        If PocketType <> "" And PocketType <> "N/A" Then
                             ' Always true here: a Pocket value other than empty or N/A already
                             ' forced bIsSRaC at the top of the row.
                             If bIsSRaC = True Then
                                 For i As Integer = 1 To iSteps
-                                    If Not RoutRectanglePocket("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), dt, tool(4).StepFeed, tool(4).StepRPM) Then
+                                    If Not RoutRectanglePocket("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), PocketType, tool(4).StepFeed, tool(4).StepRPM) Then
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo DrillStep1
                                         ParkDrills("BACK")
@@ -770,7 +769,7 @@ DrillStep1:
                                 Else
                                     If bIsCornerRout = True Then
                                         If bIsRoutCircle Then
-                                            If Not RoutRectangleCenter("BACK", (Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2)), (Back_Height - tool(4).DrillDia - (FirstPassDeduction * 2)), tool(4).StepFeed, tool(4).StepRPM, True, (Back_Y / 2)) Then
+                                            If Not RoutRectangleCenter("BACK", (Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2)), (Back_Height - tool(4).DrillDia - (FirstPassDeduction * 2)), tool(4).StepFeed, tool(4).StepRPM, True, (Back_Diameter / 2)) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo DrillStep1
                                                 ParkDrills("BACK")
@@ -780,7 +779,7 @@ DrillStep1:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo DrillStep1
                                         Else
-                                            If Not RoutRectangleNew("BACK", (Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2)), (Back_Height - tool(4).DrillDia - (FirstPassDeduction * 2)), tool(4).StepFeed, tool(4).StepRPM, True, ((Back_Y) / 2)) Then
+                                            If Not RoutRectangleNew("BACK", (Back_Width - tool(4).DrillDia - (FirstPassDeduction * 2)), (Back_Height - tool(4).DrillDia - (FirstPassDeduction * 2)), tool(4).StepFeed, tool(4).StepRPM, True, ((Back_Diameter) / 2)) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo DrillStep1
                                                 ParkDrills("BACK")
@@ -985,7 +984,7 @@ DrillStep1:
                                 If SystemHalt Then GoTo DrillStep1
                             ElseIf bIsCornerRout = True Then
                                 If bIsRoutCircle Then
-                                    If Not RoutRectangleCenter("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, (Back_Y / 2)) Then
+                                    If Not RoutRectangleCenter("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, (Back_Diameter / 2)) Then
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo DrillStep1
                                         ParkDrills("BACK")
@@ -995,7 +994,7 @@ DrillStep1:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo DrillStep1
                                 Else
-                                    If Not RoutRectangleNew("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, ((Back_Y) / 2)) Then
+                                    If Not RoutRectangleNew("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, ((Back_Diameter) / 2)) Then
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo DrillStep1
                                         ParkDrills("BACK")
@@ -1050,7 +1049,7 @@ DrillStep1:
                                 Else
                                     If bIsCornerRout = True Then
                                         If bIsRoutCircle Then
-                                            If Not RoutRectangleCenter("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, (Back_Y / 2)) Then
+                                            If Not RoutRectangleCenter("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, (Back_Diameter / 2)) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo DrillStep1
                                                 ParkDrills("BACK")
@@ -1060,7 +1059,7 @@ DrillStep1:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo DrillStep1
                                         Else
-                                            If Not RoutRectangleNew("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, ((Back_Y) / 2)) Then
+                                            If Not RoutRectangleNew("BACK", (Back_Width - tool(4).DrillDia), (Back_Height - tool(4).DrillDia), tool(4).StepFeed, tool(4).StepRPM, True, ((Back_Diameter) / 2)) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo DrillStep1
                                                 ParkDrills("BACK")
@@ -1186,13 +1185,13 @@ DrillStep1:
                         End If
 
 
-                    Case (Back_Y > tool(4).DrillDia) And (NCStr(dvBackFabs(iFubBack).Item("FabCode")).ToUpper.Trim = "CL")
+                    Case (Back_Diameter > tool(4).DrillDia) And (NCStr(dvBackFabs(iFubBack).Item("FabCode")).ToUpper.Trim = "CL")
                         If SecondPassRoutBACK1 = True Then
                             For i As Integer = 1 To iSteps
                                 ' The step radius uses the diameter less the deduction. Example:
                                 ' C-Diameter 1.0, deduction 0.02 and tool 0.25 give 0.365 on the
                                 ' steps and 0.375 on the final recut.
-                                RoutCircle(mBackZ, ((Back_Y - FirstPassDeduction) / 2) - tool(4).DrillDia / 2, tool(4).StepFeed, -360)
+                                RoutCircle(mBackZ, ((Back_Diameter - FirstPassDeduction) / 2) - tool(4).DrillDia / 2, tool(4).StepFeed, -360)
 
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo DrillStep1
@@ -1214,7 +1213,7 @@ DrillStep1:
                             Next
                             ' A failed return move after the step loop parks the drill and skips
                             ' to the next row.
-                            If Not SMDualMove(mBackZ, Back_ZPos, mBackY, Back_Y + BackY_Pos - tool(4).DrillDia, False, 0, 0, False, False) Then
+                            If Not SMDualMove(mBackZ, Back_ZPos, mBackY, Back_Diameter + BackY_Pos - tool(4).DrillDia, False, 0, 0, False, False) Then
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo DrillStep1
                                 ParkDrills("BACK")
@@ -1225,7 +1224,7 @@ DrillStep1:
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo DrillStep1
 
-                            RoutCircle(mBackZ, ((Back_Y) / 2) - tool(4).DrillDia / 2, tool(4).StepFeed, -360)
+                            RoutCircle(mBackZ, ((Back_Diameter) / 2) - tool(4).DrillDia / 2, tool(4).StepFeed, -360)
 
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo DrillStep1
@@ -1233,7 +1232,7 @@ DrillStep1:
                             ' Without a second pass, each step cuts a full circle of radius
                             ' (C-Diameter - tool) / 2 and then plunges Rout_Depth deeper.
                             For i As Integer = 1 To iSteps
-                                RoutCircle(mBackZ, ((Back_Y) / 2) - tool(4).DrillDia / 2, tool(4).StepFeed, -360)
+                                RoutCircle(mBackZ, ((Back_Diameter) / 2) - tool(4).DrillDia / 2, tool(4).StepFeed, -360)
 
                                 If Stop_Button(0) Then Exit Sub
 

@@ -14,14 +14,14 @@ Partial Public Class YASKAWA
         ' Holds one flag per row of the view, set True when that row's operation failed and the
         ' drills were parked. The restart check at the end uses it so failed rows don't send the
         ' loop back again.
-        Dim dt(dvBottomFabs.Count - 1) As Boolean
+        Dim bRowFailed(dvBottomFabs.Count - 1) As Boolean
         Dim cZPos As Single
         Dim Depth As Single
         Dim DOUBLEYRETRACT As Single
         Dim e As Boolean
-        Dim EndY As Single
+        Dim StartX As Single
         Dim f As Boolean
-        Dim GotoheightY As Single
+        Dim StartY As Single
         Dim i As Single
         Dim j As Integer
         Dim k As Integer
@@ -138,8 +138,8 @@ RunBottomFabs2:
             If SystemHalt Then
                 ' A halt clears every failure flag, so after a halt each unfinished row, including
                 ' ones that failed, is attempted again on the next pass.
-                For j = 0 To dt.Count - 1
-                    dt(j) = False
+                For j = 0 To bRowFailed.Count - 1
+                    bRowFailed(j) = False
                 Next
                 SystemHalt = False
                 BottomFabStatus = "SYSTEM HALT"
@@ -158,8 +158,8 @@ RunBottomFabs2:
             '1.9.8A fix rout both sides
             If NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim = "PA" Then
                 'For PA's use X and first Y shift
-                EndY = X_Position
-                GotoheightY = Y_Move1
+                StartX = X_Position
+                StartY = Y_Move1
             Else
                 ' The first matching case wins, and all comparisons use a 0.001 tolerance against
                 ' the drill diameter. Equal height, width and diameter is a hole. Width alone
@@ -167,19 +167,19 @@ RunBottomFabs2:
                 ' is a rectangle, and a larger diameter with FabCode CL is a circle.
                 Select Case True
                     Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
-                        EndY = X_Position
-                        GotoheightY = Y_Move1
+                        StartX = X_Position
+                        StartY = Y_Move1
                     Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Overwidth - tool(2).DrillDia > 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
-                        EndY = X_Position
+                        StartX = X_Position
                         ' The Y slot starts at its far end and is routed back to Y_Move1. Example:
                         ' width 1.0, drill 0.25, Y_Move1 2.0 gives a start of 2.75.
-                        GotoheightY = Overwidth + Y_Move1 - tool(2).DrillDia
+                        StartY = Overwidth + Y_Move1 - tool(2).DrillDia
                     Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
                         ' The X slot starts half a length minus the tool radius past the centre
                         ' and is routed to the opposite end. Example: X 10, height 2, drill 0.25
                         ' starts at 10.875 and ends at 9.125.
-                        EndY = X_Position + Overheight / 2 - tool(2).DrillDia / 2
-                        GotoheightY = Y_Move1
+                        StartX = X_Position + Overheight / 2 - tool(2).DrillDia / 2
+                        StartY = Y_Move1
                     Case Overheight - tool(2).DrillDia > 0.001 And Overwidth - tool(2).DrillDia > 0.001
                         If f = True Then 'Rout around
                             c = False
@@ -192,19 +192,19 @@ RunBottomFabs2:
                                     ' A second-pass first cut starts FirstPassDeduction*2 inside
                                     ' the full outline on each axis. The full-size finishing pass
                                     ' comes after the stroke loop.
-                                    EndY = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2)
-                                    GotoheightY = Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2) + Y_Move1
+                                    StartX = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2)
+                                    StartY = Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2) + Y_Move1
                                 Else
-                                    EndY = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) '2.0J tool clearance machines need 1/2inch
-                                    GotoheightY = (Overwidth - tool(2).DrillDia) + Y_Move1
+                                    StartX = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) '2.0J tool clearance machines need 1/2inch
+                                    StartY = (Overwidth - tool(2).DrillDia) + Y_Move1
                                 End If
                             Else
                                 If SecondPassRoutBOTTOM1 Then
-                                    EndY = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2)
-                                    GotoheightY = Y_Move1 + (FirstPassDeduction * 2)
+                                    StartX = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2)
+                                    StartY = Y_Move1 + (FirstPassDeduction * 2)
                                 Else
-                                    EndY = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) '2.0J tool clearance machines need 1/2inch
-                                    GotoheightY = Y_Move1
+                                    StartX = X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) '2.0J tool clearance machines need 1/2inch
+                                    StartY = Y_Move1
                                 End If
                             End If
                         Else
@@ -214,49 +214,49 @@ RunBottomFabs2:
                             ' e marks a rectangle narrower than two drill diameters. These are cut
                             ' with the centre routine, starting mid-width.
                             If Overwidth < (tool(2).DrillDia * 2) Then e = True
-                            EndY = X_Position
+                            StartX = X_Position
                             If e = True Then
                                 ' Example: width 0.4, drill 0.25 gives a start 0.075 past Y_Move1.
-                                GotoheightY = Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)
+                                StartY = Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)
                             Else
                                 If FEED_LEFT_TO_RIGHT And ClockwiseBottom Or Not FEED_LEFT_TO_RIGHT And Not ClockwiseBottom Then
                                     If SecondPassRoutBOTTOM1 Then
-                                        GotoheightY = Y_Move1 + (FirstPassDeduction * 2) + (tool(2).DrillDia / 2)
+                                        StartY = Y_Move1 + (FirstPassDeduction * 2) + (tool(2).DrillDia / 2)
                                     Else
-                                        GotoheightY = Y_Move1 + (tool(2).DrillDia / 2)
+                                        StartY = Y_Move1 + (tool(2).DrillDia / 2)
                                     End If
                                 Else
                                     If SecondPassRoutBOTTOM1 Then
-                                        GotoheightY = Overwidth + Y_Move1 - (tool(2).DrillDia * 1.5) - (FirstPassDeduction * 2)
+                                        StartY = Overwidth + Y_Move1 - (tool(2).DrillDia * 1.5) - (FirstPassDeduction * 2)
                                     Else
-                                        GotoheightY = Overwidth + Y_Move1 - (tool(2).DrillDia * 1.5)
+                                        StartY = Overwidth + Y_Move1 - (tool(2).DrillDia * 1.5)
                                     End If
                                 End If
                             End If
                         End If
                     Case i > tool(2).DrillDia And NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim = "CL"
-                        EndY = X_Position
+                        StartX = X_Position
                         ' The circle starts at the far side of its diameter. Example: diameter
                         ' 2.0, drill 0.25, Y_Move1 1.0 gives 2.75.
-                        GotoheightY = i + Y_Move1 - tool(2).DrillDia
+                        StartY = i + Y_Move1 - tool(2).DrillDia
 
                     Case Else
                         ' Dimensions that match none of the shapes show this message, and the
                         ' row is flagged and skipped.
                         Dim StrErrMsg As String = "INVALID FAB DATA, CHECK HEIGHT/WIDTH/DIAMETER OF A BOTTOM " & NCStr(dvBottomFabs(l1).Item("Type"))
                         Call OPTMSG(StrErrMsg, False)
-                        dt(l1) = True
+                        bRowFailed(l1) = True
                         Continue For
 
                 End Select
             End If
-            ' A failed move parks the drills, flags the row in dt and goes on to the next row. The
+            ' A failed move parks the drills, flags the row in bRowFailed and goes on to the next row. The
             ' row is left incomplete.
-            If Not SMDualMove(mBX, EndY, mBY, GotoheightY) Then  '3.0.2
+            If Not SMDualMove(mBX, StartX, mBY, StartY) Then  '3.0.2
                 If Stop_Button(0) Then Exit Sub
                 If SystemHalt Then GoTo RunBottomFabs2
                 Call ParkDrills("BOTTOM")
-                dt(l1) = True
+                bRowFailed(l1) = True
                 Continue For
             End If
             If Stop_Button(0) Then Exit Sub
@@ -283,7 +283,7 @@ RunBottomFabs2:
                 PlungerAdjustment = GetProbDistance()
                 bPlunged = True
                 X_Position = X_Position + PlungerAdjustment
-                EndY = EndY + PlungerAdjustment
+                StartX = StartX + PlungerAdjustment
             End If
             ' Approach height: the tool's clearance height plus this fab's Z position.
             zpostap = (ToolIndex(mBZ) - tool(2).DrillLen - PreDrillOffset - chuck(2).Dim2 + ZPosition)
@@ -329,7 +329,7 @@ RunBottomFabs2:
                         If Stop_Button(0) Then Exit Sub
                         If SystemHalt Then GoTo RunBottomFabs2
                         ParkDrills("BOTTOM")
-                        dt(l1) = True
+                        bRowFailed(l1) = True
                         Continue For
                     End If
                 End If
@@ -361,12 +361,12 @@ RunBottomFabs2:
             If mBY <> -1 Then
                 ' Repositions only when either axis has drifted more than 0.003 from the start
                 ' point.
-                If Math.Abs(SMPosition(mBY) - GotoheightY) > 0.003 Or Math.Abs(SMPosition(mBX) - EndY) > 0.003 Then
-                    If Not SMDualMove(mBX, EndY, mBY, GotoheightY) Then
+                If Math.Abs(SMPosition(mBY) - StartY) > 0.003 Or Math.Abs(SMPosition(mBX) - StartX) > 0.003 Then
+                    If Not SMDualMove(mBX, StartX, mBY, StartY) Then
                         If Stop_Button(0) Then Exit Sub
                         If SystemHalt Then GoTo RunBottomFabs2
                         Call ParkDrills("BOTTOM")
-                        dt(l1) = True
+                        bRowFailed(l1) = True
                         Continue For
                     End If
                     If Stop_Button(0) Then Exit Sub
@@ -374,15 +374,15 @@ RunBottomFabs2:
                 End If
             End If
             If (NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim) = "PA" Then
-                ' Pattern fabs hand the whole cut to RunPattern, with EndY and GotoheightY holding
+                ' Pattern fabs hand the whole cut to RunPattern, with StartX and StartY holding
                 ' the X and first Y shift.
-                RunPattern(dvBottomFabs(l1), zpostap, TapDepth, EndY, GotoheightY, SteperStrokes, NextStrokeY)
+                RunPattern(dvBottomFabs(l1), zpostap, TapDepth, StartX, StartY, SteperStrokes, NextStrokeY)
             Else
                 If Not Y_Move(zpostap, mBZ) Then  '1.8F to enable bottom lift option  '2.0F Just still lifts the bottom, they don't both go.
                     If Stop_Button(0) Then Exit Sub
                     If SystemHalt Then GoTo RunBottomFabs2
                     Call ParkDrills("BOTTOM")
-                    dt(l1) = True
+                    bRowFailed(l1) = True
                     Continue For
                 End If
                 If Stop_Button(0) Then Exit Sub
@@ -391,7 +391,7 @@ RunBottomFabs2:
                     If Stop_Button(0) Then Exit Sub
                     If SystemHalt Then GoTo RunBottomFabs2
                     Call ParkDrills("BOTTOM")
-                    dt(l1) = True
+                    bRowFailed(l1) = True
                     Continue For
                 End If
                 If Stop_Button(0) Then Exit Sub
@@ -404,7 +404,7 @@ RunBottomFabs2:
                         If Stop_Button(0) Then Exit Sub
                         If SystemHalt Then GoTo RunBottomFabs2
                         Call ParkDrills("BOTTOM")
-                        dt(l1) = True
+                        bRowFailed(l1) = True
                         Continue For
                     End If
                     If Stop_Button(0) Then Exit Sub
@@ -413,7 +413,7 @@ RunBottomFabs2:
                         If Stop_Button(0) Then Exit Sub
                         If SystemHalt Then GoTo RunBottomFabs2
                         Call ParkDrills("BOTTOM")
-                        dt(l1) = True
+                        bRowFailed(l1) = True
                         Continue For
                     End If
                     If Stop_Button(0) Then Exit Sub
@@ -423,7 +423,7 @@ RunBottomFabs2:
                         If Stop_Button(0) Then Exit Sub
                         If SystemHalt Then GoTo RunBottomFabs2
                         Call ParkDrills("BOTTOM")
-                        dt(l1) = True
+                        bRowFailed(l1) = True
                         Continue For
                     End If
                     If Stop_Button(0) Then Exit Sub
@@ -445,7 +445,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     ' Exit For leaves only the stroke loop, so the retract, dust
                                     ' and finish logging after RunBottomFabs3 still run for this
                                     ' row. Continue For elsewhere skips all of them.
@@ -460,7 +460,7 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                         Call ParkDrills("BOTTOM")
-                                        dt(l1) = True
+                                        bRowFailed(l1) = True
                                         Exit For
                                     End If
                                     If Stop_Button(0) Then Exit Sub
@@ -477,7 +477,7 @@ RunBottomFabs2:
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo RunBottomFabs2
                             Call ParkDrills("BOTTOM")
-                            dt(l1) = True
+                            bRowFailed(l1) = True
                             Continue For
                         End If
                         If Stop_Button(0) Then Exit Sub
@@ -491,7 +491,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -500,7 +500,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -512,7 +512,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -521,7 +521,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -535,7 +535,7 @@ RunBottomFabs2:
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo RunBottomFabs2
                             Call ParkDrills("BOTTOM")
-                            dt(l1) = True
+                            bRowFailed(l1) = True
                             Continue For
                         End If
                         If Stop_Button(0) Then Exit Sub
@@ -548,7 +548,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -561,7 +561,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -570,7 +570,7 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     Call ParkDrills("BOTTOM")
-                                    dt(l1) = True
+                                    bRowFailed(l1) = True
                                     Exit For
                                 End If
                                 If Stop_Button(0) Then Exit Sub
@@ -588,7 +588,7 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                         Call ParkDrills("BOTTOM")
-                                        dt(l1) = True
+                                        bRowFailed(l1) = True
                                         Exit For
                                     End If
                                     If Stop_Button(0) Then Exit Sub
@@ -596,11 +596,11 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     If SteperStrokes > 1 And j < SteperStrokes Then
-                                        If Not SMDualMove(mBX, EndY, mBY, GotoheightY) Then  '3.0.2
+                                        If Not SMDualMove(mBX, StartX, mBY, StartY) Then  '3.0.2
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -610,7 +610,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -629,7 +629,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -641,7 +641,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -651,7 +651,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -663,7 +663,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -673,7 +673,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -688,7 +688,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -698,7 +698,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -710,7 +710,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -721,7 +721,7 @@ RunBottomFabs2:
                                                         If Stop_Button(0) Then Exit Sub
                                                         If SystemHalt Then GoTo RunBottomFabs2
                                                         Call ParkDrills("BOTTOM")
-                                                        dt(l1) = True
+                                                        bRowFailed(l1) = True
                                                         Exit For
                                                     End If
                                                     If Stop_Button(0) Then Exit Sub
@@ -731,7 +731,7 @@ RunBottomFabs2:
                                                         If Stop_Button(0) Then Exit Sub
                                                         If SystemHalt Then GoTo RunBottomFabs2
                                                         Call ParkDrills("BOTTOM")
-                                                        dt(l1) = True
+                                                        bRowFailed(l1) = True
                                                         Exit For
                                                     End If
                                                     If Stop_Button(0) Then Exit Sub
@@ -744,7 +744,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -761,7 +761,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Continue For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -771,7 +771,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Continue For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -783,7 +783,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Continue For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -794,7 +794,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
-                                                dt(l1) = True
+                                                bRowFailed(l1) = True
                                                 Continue For
                                             End If
                                             If Stop_Button(0) Then Exit Sub
@@ -804,7 +804,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
-                                                dt(l1) = True
+                                                bRowFailed(l1) = True
                                                 Continue For
                                             End If
                                             If Stop_Button(0) Then Exit Sub
@@ -821,7 +821,7 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                         Call ParkDrills("BOTTOM")
-                                        dt(l1) = True
+                                        bRowFailed(l1) = True
                                         Continue For
                                     End If
                                     If Stop_Button(0) Then Exit Sub
@@ -833,7 +833,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
-                                                dt(l1) = True
+                                                bRowFailed(l1) = True
                                                 Continue For
                                             End If
                                             If Stop_Button(0) Then Exit Sub
@@ -843,7 +843,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
-                                                dt(l1) = True
+                                                bRowFailed(l1) = True
                                                 Continue For
                                             End If
                                             If Stop_Button(0) Then Exit Sub
@@ -855,7 +855,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
-                                                dt(l1) = True
+                                                bRowFailed(l1) = True
                                                 Continue For
                                             End If
                                             If Stop_Button(0) Then Exit Sub
@@ -865,7 +865,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
-                                                dt(l1) = True
+                                                bRowFailed(l1) = True
                                                 Continue For
                                             End If
                                             If Stop_Button(0) Then Exit Sub
@@ -884,7 +884,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -896,7 +896,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -906,7 +906,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -918,7 +918,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -928,7 +928,7 @@ RunBottomFabs2:
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
-                                                    dt(l1) = True
+                                                    bRowFailed(l1) = True
                                                     Exit For
                                                 End If
                                                 If Stop_Button(0) Then Exit Sub
@@ -939,11 +939,11 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                     If SteperStrokes > 1 And j < SteperStrokes Then
-                                        If Not SMDualMove(mBX, EndY, mBY, GotoheightY) Then  '3.0.2
+                                        If Not SMDualMove(mBX, StartX, mBY, StartY) Then  '3.0.2
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -953,7 +953,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                             Call ParkDrills("BOTTOM")
-                                            dt(l1) = True
+                                            bRowFailed(l1) = True
                                             Exit For
                                         End If
                                         If Stop_Button(0) Then Exit Sub
@@ -977,7 +977,7 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                         Call ParkDrills("BOTTOM")
-                                        dt(l1) = True
+                                        bRowFailed(l1) = True
                                         Exit For
                                     End If
                                     If Stop_Button(0) Then Exit Sub
@@ -992,7 +992,7 @@ RunBottomFabs2:
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo RunBottomFabs2
                                 Call ParkDrills("BOTTOM")
-                                dt(l1) = True
+                                bRowFailed(l1) = True
                                 Continue For
                             End If
                             If Stop_Button(0) Then Exit Sub
@@ -1012,7 +1012,7 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                         Call ParkDrills("BOTTOM")
-                                        dt(l1) = True
+                                        bRowFailed(l1) = True
                                         Exit For
                                     End If
                                     If Stop_Button(0) Then Exit Sub
@@ -1109,9 +1109,9 @@ RunBottomFabs3:
             For Z1 As Integer = 0 To dvBottomFabs.Count - 1
                 If NCBool(dvBottomFabs(Z1).Item("IsComplete")) <> True Then
                     ' Jumps back to the top of the job list while any row is neither complete nor
-                    ' flagged in dt. dt is not cleared on this jump, so rows that failed are not
+                    ' flagged in bRowFailed. bRowFailed is not cleared on this jump, so rows that failed are not
                     ' retried.
-                    If dt(Z1) = False Then GoTo RunBottomFabs1
+                    If bRowFailed(Z1) = False Then GoTo RunBottomFabs1
                 End If
             Next
             bBottomRunning = False
