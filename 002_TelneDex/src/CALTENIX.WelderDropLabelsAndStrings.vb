@@ -576,14 +576,14 @@ PrintError:
 	''' <summary>
 	''' Returns C8 when the two are equal.
 	''' </summary>
-	Function Iax(ByVal C9 As Integer, ByVal C8 As Integer) As Integer
+	Function LargerOf(ByVal C9 As Integer, ByVal C8 As Integer) As Integer
         ' This function returns the larger of two numbers.
         On Error GoTo ExitFunction
 11760:
         If C9 > C8 Then
-            Iax = C9
+            LargerOf = C9
         Else
-            Iax = C8
+            LargerOf = C8
         End If
 ExitFunction:
         If Err.Number Then

@@ -109,7 +109,7 @@ ErrorHandler:
         Dim Ctr As Integer
         Dim X As Integer
 
-        Dim DROP_COUNT As Integer = Iax(1, COUNT_(DROP_LIST, 92))
+        Dim DROP_COUNT As Integer = LargerOf(1, COUNT_(DROP_LIST, 92))
         ' The extra slots stay zero and act as the terminator MIN_RVECGRZERO stops on.
         Dim DROP_VEC1(DROP_COUNT + 2) As Single
         UsedPieces = ""
