@@ -581,32 +581,32 @@ L1:
             ' Of each six-character block, the first three characters are the whole part and the
             ' last three become a decimal fraction. For example, 500 gives ".500", which is 0.5.
             Dim dNotInto As Single = "." + CStr(NullCheckNum(sNotInto.Substring(3, 3), 0)).PadLeft(3, "0"c)
-            Dim sNotInto16th As String
-            Dim dNotInto32nd As String
+            Dim sNotIntoWhole As String
+            Dim sNotInto32nd As String
 
             ' When FRAC renders the fraction as "0.0", only the whole part is used. Otherwise
             ' FRAC's fraction text follows the whole part.
             If FRAC(dNotInto, False).ToString <> "0.0" Then
-                sNotInto16th = CStr(NullCheckNum(sNotInto.Substring(0, 3), 0))
+                sNotIntoWhole = CStr(NullCheckNum(sNotInto.Substring(0, 3), 0))
                 dNotInto = "." + CStr(NullCheckNum(sNotInto.Substring(3, 3), 0)).PadLeft(3, "0"c)
-                dNotInto32nd = sNotInto16th & FRAC(dNotInto, False).ToString
+                sNotInto32nd = sNotIntoWhole & FRAC(dNotInto, False).ToString
             Else
-                dNotInto32nd = CStr(NullCheckNum(sNotInto.Substring(0, 3), 0))
+                sNotInto32nd = CStr(NullCheckNum(sNotInto.Substring(0, 3), 0))
             End If
 
             Dim dNotWideInto As Single = "." + CStr(NullCheckNum(sNotWideInto.Substring(3, 3), 0)).PadLeft(3, "0"c)
             Dim sNotWideInto32nd As String
-            Dim sNotWideInto16th As String
+            Dim sNotWideIntoWhole As String
 
             If FRAC(dNotWideInto, False).ToString <> "0.0" Then
-                sNotWideInto16th = CStr(NullCheckNum(sNotWideInto.Substring(0, 3), 0))
+                sNotWideIntoWhole = CStr(NullCheckNum(sNotWideInto.Substring(0, 3), 0))
                 dNotWideInto = "." + CStr(NullCheckNum(sNotWideInto.Substring(3, 3), 0)).PadLeft(3, "0"c)
-                sNotWideInto32nd = sNotWideInto16th & FRAC(dNotWideInto, False).ToString
+                sNotWideInto32nd = sNotWideIntoWhole & FRAC(dNotWideInto, False).ToString
             Else
                 sNotWideInto32nd = CStr(NullCheckNum(sNotWideInto.Substring(0, 3), 0))
             End If
 
-            sPartDesc = dNotInto32nd & " X " & sNotWideInto32nd & "\" & Chr(34)
+            sPartDesc = sNotInto32nd & " X " & sNotWideInto32nd & "\" & Chr(34)
 
             sPartLength = Trim(FRAC(Val(sPartLength), False))
 
