@@ -797,13 +797,13 @@ ErrHandler:
         For Each iMove As Integer In Moves
             If iMove <= 0 Then Continue For
             If Stop_Button(0) Or SystemHalt Then Return False
-            If Not MoveRobotToNextPosition(CShort(iMove), MoveType, SkipEstopCheck) Then Return False
+            If Not MoveRobotToNextPosition(iMove, MoveType, SkipEstopCheck) Then Return False
         Next
         Return True
     End Function
 
     Public Function Move_Robot_ONE_Move(ByVal WhichLocation As Integer, Optional ByVal MoveType As Boolean = False) As Boolean
-        Return MoveRobotToNextPosition(CShort(WhichLocation), MoveType)
+        Return MoveRobotToNextPosition(WhichLocation, MoveType)
     End Function
 
     ''' <summary>

@@ -632,8 +632,8 @@ Drop:
     ''' 60 RPM per hertz, so 3000 RPM gives 50 Hz).
     ''' </summary>
     Public Sub SetSawHertz()
-        Saw_Hertz = CInt(SawRPM / 60)
-        Bevel_Hertz = CInt(BevelRPM / 60)
+        Saw_Hertz = SawRPM / 60
+        Bevel_Hertz = BevelRPM / 60
     End Sub
 
     ''' <summary>
