@@ -131,7 +131,7 @@ EZError:
     ''' </summary>
     Public Function ExecuteCutorTrim(ByVal CutAngle As Single, ByVal MiterAngle As Single, ByVal bTrim As Boolean, ByVal bPartCut As Boolean, ByVal Location As String, ByVal LastCutPosition As Single, ByVal StickEnd As String, ByVal PusherPosition As Single, Optional ByVal bLastFlag As Boolean = False) As Boolean
         On Error GoTo EZError
-        Return CBool(frmCutTest.ExecuteCut(CutAngle, Location))
+        Return frmCutTest.ExecuteCut(CutAngle, Location)
 EZError:
         SafelyDisplayError(Err.Description)
         Return False
