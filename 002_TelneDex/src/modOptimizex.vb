@@ -126,7 +126,7 @@ Partial Module modOptimize
         HDT.AddRow(HDR)
 
         pKey = NullCheckLong(HDR("PKey"))
-        runKeys = runKeys & IIf(runKeys = "", "", ",") & CStr(pKey)
+        runKeys = runKeys & IIf(runKeys = "", "", ",") & pKey
         ' iCount restarts for each pattern and counts its detail rows.
         iCount = 0
       End If
