@@ -403,10 +403,10 @@ vbErrorHandler:
         Exit Function
         Resume
     End Function
-    Public Function Yas_SetAnolog_value(ByVal OutputNumber As Integer, ByVal Percent As Integer) As Boolean
+    Public Function Yas_SetAnalog_value(ByVal OutputNumber As Integer, ByVal Percent As Integer) As Boolean
         On Error GoTo vbErrorHandler
         If bIsSigma7 Then
-            Yas_SetAnolog_value = YasControlSigma7.xWriteAnalogOutput(OutputNumber, Percent)
+            Yas_SetAnalog_value = YasControlSigma7.xWriteAnalogOutput(OutputNumber, Percent)
         End If 'add sigma7 1400Rhino 2/15/18
         Exit Function
 vbErrorHandler:
@@ -414,10 +414,10 @@ vbErrorHandler:
         Exit Function
         Resume
     End Function
-    Public Function Yas_ReadAnolog_value(ByVal OutputNumber As Integer) As Integer
+    Public Function Yas_ReadAnalog_value(ByVal OutputNumber As Integer) As Integer
         On Error GoTo vbErrorHandler
         If bIsSigma7 Then
-            Yas_ReadAnolog_value = YasControlSigma7.xWriteAnalogOutputStatusRead(OutputNumber)
+            Yas_ReadAnalog_value = YasControlSigma7.xWriteAnalogOutputStatusRead(OutputNumber)
         End If
         Exit Function
 vbErrorHandler:

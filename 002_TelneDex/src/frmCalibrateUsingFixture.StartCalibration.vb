@@ -245,9 +245,9 @@ Partial Public Class frmCalibrateUsingFixture
             Wait(1)
             ' The clutches stay at 10 and 1 for the pusher tap, then are raised to 40 and 5 once
             ' the fixture has been found.
-            Yas1.Yas_SetAnolog_value(HORIZ_CLUTCH, 10)
+            Yas1.Yas_SetAnalog_value(HORIZ_CLUTCH, 10)
             Wait(0.25)
-            Yas1.Yas_SetAnolog_value(POLY_CLUTCH, 1)
+            Yas1.Yas_SetAnalog_value(POLY_CLUTCH, 1)
             Wait(0.25)
 
 
@@ -271,9 +271,9 @@ CalibratechuckFirst:
                 GoTo ExitSub
             End If
             lblStatus.Text = "CALIBRATING TOP..."
-            Yas1.Yas_SetAnolog_value(HORIZ_CLUTCH, 40)
+            Yas1.Yas_SetAnalog_value(HORIZ_CLUTCH, 40)
             Wait(0.25)
-            Yas1.Yas_SetAnolog_value(POLY_CLUTCH, 5)
+            Yas1.Yas_SetAnalog_value(POLY_CLUTCH, 5)
             Wait(0.25)
             Yas1.TurnOnOutput(CLAMP_F_IN)
             Yas1.TurnOnOutput(CLAMP_F_OUT)
