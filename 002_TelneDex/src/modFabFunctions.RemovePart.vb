@@ -158,7 +158,6 @@ Partial Module modFabFunctions
                         End If
                     Else
 
-                        'BUG 871
                         If CurctlFab6FabJob.fgPatternDetails.Row = CurctlFab6FabJob.fgPatternDetails.Rows.Count - 1 Then 'LAST PART, IS THIS THE LAST PART THEN CALC NEED TO REMOVE
 
                             If RhinoVersion <> RV.vRhinoPusher_1 And RhinoVersion <> RV.vRhinoStop_1 And RhinoVersion <> RV.vRhinoPusher_2 And RhinoVersion <> RV.vRhinoStop_2 Then
@@ -366,8 +365,8 @@ Partial Module modFabFunctions
 
                                     Yas1.TurnOffRollerDoor(mRoller1)
                                     Yas1.TurnOffRollerDoor(mRoller2)
-                                    Yas1.TurnOffRollerDoor(mRoller3, True, False) 'BUG 1715
-                                    Yas1.TurnOffRollerDoor(mRoller4, True, False) 'BUG 1715
+                                    Yas1.TurnOffRollerDoor(mRoller3, True, False)
+                                    Yas1.TurnOffRollerDoor(mRoller4, True, False)
 
                                     'MOVE BACK TO CATCH PART IF UNLOADER
                                     If OffloaderSystem And bUseUnloader And FabRun.UseUnloader And FabRun.PartDepth <= 9.75 AndAlso NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurctlFab6FabJob.fgPatternDetails.Row, "Length"), 0) > MinUnloaderPart Then
@@ -393,8 +392,8 @@ Partial Module modFabFunctions
 
                                         Yas1.TurnOffRollerDoor(mRoller1)
                                         Yas1.TurnOffRollerDoor(mRoller2)
-                                        Yas1.TurnOffRollerDoor(mRoller3, True, False) 'BUG 1715
-                                        Yas1.TurnOffRollerDoor(mRoller4, True, False) 'BUG 1715
+                                        Yas1.TurnOffRollerDoor(mRoller3, True, False)
+                                        Yas1.TurnOffRollerDoor(mRoller4, True, False)
 
                                     Else
 
@@ -456,7 +455,7 @@ Partial Module modFabFunctions
                                 ' On door machines, rollers 4 and 3 are turned off again
                                 ' whichever way the operator answered.
                                 If RhinoVersion = RV.vDoorMachine OrElse RhinoVersion = RV.vDoorMachineFS OrElse FabRun.DoorMachineMode = DoorMode.Door Then 'Door Machine
-                                    Yas1.TurnOffRollerDoor(mRoller4, True, False) 'BUG 1715
+                                    Yas1.TurnOffRollerDoor(mRoller4, True, False)
                                     Yas1.TurnOffRollerDoor(mRoller3, False, True)
                                 End If
 
@@ -617,7 +616,6 @@ GetUnloader:
                 ' FabOnly door has just been completed.
                 If Mfg.ToUpper.Contains("EVLETIA") Or Mfg.ToUpper.Contains("BRIVATIA") Then
 
-                    'BUG 1597
                     'CHECK TO SEE IF DOUBLE LABELS IS ENABLED
                     'THIS IS AN EXCEPTION
                     'LABEL PRINT REQUESTED ON EACH PIECE IN JOB, EACH PECE IS DECREMENTED BY 1 UNTIL ONLY SINGLE
@@ -708,7 +706,7 @@ GetUnloader:
                                     End If
 
 
-                                ElseIf RhinoVersion = RV.v145_Sigma7 AndAlso Mfg.ToUpper.Contains("TORROLIO") Then 'BUG 4719
+                                ElseIf RhinoVersion = RV.v145_Sigma7 AndAlso Mfg.ToUpper.Contains("TORROLIO") Then
 
 
                                     'Print the number of labels requested for the cut process
@@ -745,7 +743,6 @@ GetUnloader:
                                         PrintTorroLioRhino145SO(FabRun.PartName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, NullCheckStr(dv(0)("BIN_INFO")), NullCheckStr(dv(0)("ToolingCode")), NullCheckStr(dv(0)("ProductLine")), NullCheckStr(dv(0)("ReinforcementCode")), NullCheckStr(dv(0)("PartDescription")), NullCheckStr(dv(0)("PartRouting")), NullCheckStr(dv(0)("OrderLineWindow")))
                                     End If
 
-                                    'END BUG 4719
 
                                 Else
 
@@ -816,25 +813,25 @@ GetUnloader:
                                             Case "LEFT JAMB"
                                                 If Not dv2.Table.Columns.Contains("LJambLabel") Then
                                                     PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1"), strCartRow)
-                                                    PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow) 'BUG5682 FIX
+                                                    PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow)
                                                 Else
                                                     If dv2(0)("LJambLabel").ToString.Contains("PART") Then
-                                                        PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1").ToString, strCartRow) 'BUG5682 FIX
+                                                        PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1").ToString, strCartRow)
                                                     End If
                                                     If dv2(0)("LJambLabel").ToString.Contains("WELDER") Then
-                                                        PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow) 'BUG5682 FIX
+                                                        PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow)
                                                     End If
                                                 End If
                                             Case "HEAD"
                                                 If Not dv2.Table.Columns.Contains("HeadLabel") Then
                                                     PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1").ToString, strCartRow)
-                                                    PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow) 'BUG5682 FIX
+                                                    PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow)
                                                 Else
                                                     If dv2(0)("HeadLabel").ToString.Contains("PART") Then
                                                         PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1").ToString, strCartRow)
                                                     End If
                                                     If dv2(0)("HeadLabel").ToString.Contains("WELDER") Then
-                                                        PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow) 'BUG5682 FIX
+                                                        PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow)
                                                     End If
                                                 End If
                                             Case "RIGHT JAMB"
@@ -852,7 +849,7 @@ GetUnloader:
                                             Case "SILL"
                                                 If Not dv2.Table.Columns.Contains("SillLabel") Then
                                                     PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1").ToString, strCartRow)
-                                                    PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow) 'BUG5682 FIX
+                                                    PrintTorroLioWelderLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("OrderLineWindow").ToString, strCartRow)
                                                 Else
                                                     If dv2(0)("SillLabel").ToString.Contains("PART") Then
                                                         PrintTorroLioPartLabel(FabRun.PartName, FabRun.OrderName, NullCheckSingle(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "Length"), 0).ToString, dv(0)("BIN_INFO").ToString, Remarks, CurctlFab6FabJob.txtFinish.Text, dv(0)("ProductLine").ToString, NullCheckLong(CurctlFab6FabJob.fgPatternDetails.Item(CurRow, "QTY")), dv(0)("PartFunction").ToString, -1, dv(0)("ToolingCode").ToString, dv(0)("QASetting1").ToString, strCartRow)

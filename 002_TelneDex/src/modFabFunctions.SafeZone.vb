@@ -21,7 +21,6 @@ Partial Module modFabFunctions
         ' NOTE: We were running into PreMiterPosition checking because SawToHousingIn was causing  
         '       the pusher to go home. Need to add checks for both pusher and sawtohousingin. 
         '       For 1400, use saw clamp angle to determine SawToHousingIn
-        '   Ticket 1743
         If bHasMiter Then
             If PartHeight < PusherArmHt And TargetPosition < SawToVSawIn + 1 Then
                 ' When the part is lower than the pusher arm and the target is near the vertical
