@@ -9,7 +9,7 @@ Partial Module CALTENIX
 	Public Sub INSERT(ByRef CC8_ As String, ByRef LST_ As String, NN As Integer, C_ As String)
 		Dim PP As Integer
 		Dim QQ, RR As Integer
-		On Error GoTo L0
+		On Error GoTo ErrHandler
 		
 		'. PLACE CC8_ AS THE NNth STRING INTO LST_ SEPARATED BY CHAR "C_"
 5400:	If Len(LST_) = 0 And Len(CC8_) = 0 Or Len(C_) = 0 Or NN = 0 Then Exit Sub
@@ -36,7 +36,7 @@ Partial Module CALTENIX
 5520:	LST_ = lef_(LST_, RR + PP - 1) & CC8_ & rit_(LST_, Len(LST_) - (RR + PP - 1))
 		
 5538:	Exit Sub
-L0: 
+ErrHandler: 
 		SafelyDisplayError(Err.Description, "")
 		Exit Sub
 		Resume

@@ -10,7 +10,7 @@ Partial Module CALTENIX
     ''' separately.
     ''' </summary>
     Public Sub SortIntoBatchesOLD2(ByVal OrderID As Integer, Optional ByVal bUseCustomerBatches As Boolean = False)
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim cutlist As DataCls
         Dim i As Integer
         Dim dv As DataView
@@ -144,7 +144,7 @@ Partial Module CALTENIX
         Exit Sub
 ' Any error shows the message and stops; groups already written by UpdateTable keep their new
 ' batches.
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description)
         Exit Sub
         Resume
@@ -157,7 +157,7 @@ L0:
     ''' </summary>
     Public Sub SortIntoBatchesOld(ByVal OrderID As Integer, Optional ByVal bUseCustomerBatches As Boolean = False)
         Dim bFabOnly As Boolean
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim cutlist As DataCls
         Dim i As Integer
         Dim dv As DataView
@@ -311,7 +311,7 @@ L0:
 
         Exit Sub
 ' Any error shows the message and stops; groups already saved keep their batches.
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description)
         Exit Sub
         Resume

@@ -9,7 +9,7 @@ Partial Module CALTENIX
     ''' </summary>
     Function COUNT_(ByRef LST_ As String, ByVal NN As Integer) As Integer
         Dim Complete_Len As Integer
-        On Error GoTo L2
+        On Error GoTo ErrHandler
 5795:
         Complete_Len = Len(LST_)
         If NN < 0 Or Complete_Len = 0 Then
@@ -24,7 +24,7 @@ bye:
         Exit Function
 
 
-L2:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -75,7 +75,7 @@ L0:
     Public Function vbfindeq(ByRef MBSTRING As String, ByRef search_string_ As String, Optional ByVal STARTING_BYTE As Integer = 1, Optional ByVal NO_OF_BYTES As Integer = 0, Optional ByVal STEP_SIZE As Integer = 1, Optional ByVal X_COUNT As Integer = 1) As Long
         Dim FIND_ As Integer, LAST_BYTE As Integer, FIRST_BYTE As Integer, search_for_ As String
 
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         REAL_X_COUNT = X_COUNT
         If Len(search_string_) = 0 Or X_COUNT < 1 Then
             vbfindeq = 0
@@ -134,7 +134,7 @@ L0:
         vbfindeq = FIND_
         Exit Function
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -146,7 +146,7 @@ L0:
     ''' IsBevel. The limits come from the miter axis, or are 45 to 135 when mMiter is -1.
     ''' </summary>
     Function AngleCutAdd(ByVal Angle As Single, ByVal Side As Single, Optional ByVal IsBevel As Boolean = False) As Single
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim ACOS As Single
         Dim ANTRI As Integer, ANGLE_TEST1 As Single, ANGLE_TEST2 As Single
 
@@ -169,7 +169,7 @@ L0:
         AngleCutAdd = ACOS
         Exit Function
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -180,7 +180,7 @@ L0:
     ''' At 90 degrees or outside the miter limits the plain kerf is used.
     ''' </summary>
     Function AngleKerf(ByVal Angle As Single, Optional ByVal Kerf As Single = -1) As Single
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         'DETERMINE IF WE'RE DOING A "BEVELCUT"
         Dim BEVEL_NOW As Boolean = False
 
@@ -220,7 +220,7 @@ L0:
         End If
         Exit Function
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -232,7 +232,7 @@ L0:
     ''' the default Tangle leaves only the lead term. The default limits here are 44 to 136.
     ''' </summary>
     Function MiterAdjust(Langle As Single, Optional Tangle As Single = 90) As Single
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim i As Integer, J As Integer, MIter_A_ As Single, MITER_B As Single
         Dim ANGLE_TEST1 As Single, ANGLE_TEST2 As Single
 
@@ -313,7 +313,7 @@ L0:
         MiterAdjust = MIter_A_ + MITER_B
         Exit Function
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -326,7 +326,7 @@ L0:
     Function MiterAdjust2(ByVal Angle As Single, Optional ByVal bIsLeadAngle As Boolean = True) As Single
         'PRO CALCULATES A MITER ADD FOR A STRAIGHT MITER CUT
         'THIS ROUTINE ASSUMES THE BLADE DIAM IS LARGER THAN ENTIRE MITERED WOOD.
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         MiterParams.Angle = Angle
 
@@ -524,7 +524,7 @@ L0:
         MiterParams.AngleToothKerf = AngleToothKerf
         Return MiterAdjust2
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         ' On error MiterParams is left partly filled.
         Return 0
@@ -532,8 +532,8 @@ L0:
     End Function
 
     Sub FindContinue()
-        On Error GoTo L1
-L0:
+        On Error GoTo ErrHandler
+StartWait:
         SystemHalt = False
         If Demo Then Return
         Dim TimeDelay As Single = 0.04
@@ -551,22 +551,22 @@ L0:
                 TimeDelay = 0.04
                 Wait(TimeDelay)         '<-Don't want Contin_S to halt the motion
                 If Yas1.SMStop(mPusher, False) Or Stop_Button(0) Or Demo Then Return
-                ' A halt restarts from L0, which clears SystemHalt and the continue latch again.
-                If SystemHalt Then GoTo L0
+                ' A halt restarts from StartWait, which clears SystemHalt and the continue latch again.
+                If SystemHalt Then GoTo StartWait
             End If
 
             TimeDelay = 0.125
             Wait(TimeDelay)
         End While
         Exit Sub
-L1:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Sub FindPartLoaded()
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         SystemHalt = False
         If Demo Then Exit Sub
 
@@ -584,14 +584,14 @@ L1:
         End While
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Sub FindEyeIn()
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         If Stop_Button(0) Or SystemHalt Then Exit Sub
         If Demo Then Exit Sub
         ' Halts the pusher before the jog so no earlier motion is still running.
@@ -610,7 +610,7 @@ L0:
         Yas1.SMHalt(mPusher, True)
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -626,7 +626,7 @@ L0:
     ''' empty one, counts as passing.
     ''' </summary>
     Function AutoLoaderChkManual(ByRef strMSG As String) As Boolean
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         With frmOPTMSG
             .btnAffirmative.Visible = True
@@ -648,7 +648,7 @@ L0:
             AutoLoaderChkManual = False
         End If
         Exit Function
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -659,7 +659,7 @@ L0:
     ''' error gives "".
     ''' </summary>
     Function AutoLoaderChk(ByRef strMSG As String) As String
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim returnStr As String = ""
 
         Using myfrmConveyorMSG As New frmConveyorMSG
@@ -673,7 +673,7 @@ L0:
         AutoLoaderChk = returnStr
 
         Exit Function
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Return ""
         Resume
@@ -685,7 +685,7 @@ L0:
     ''' 0) and (0.3, 0.3) give False, although they are 0.424 apart against 0.375.
     ''' </summary>
     Function CollisionChecker(ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single, ByVal DrillDia1 As Single, ByVal DrillDia2 As Single) As Boolean
-        On Error GoTo L1
+        On Error GoTo ErrHandler
         Dim DrillRadius As Double
 
         DrillRadius = (DrillDia1 + DrillDia2) / 2
@@ -697,7 +697,7 @@ L0:
         End If
         Return True
 
-L1:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -708,7 +708,7 @@ L1:
     ''' close to iPlane on that face, gives False. An unmatched FabLocation gives True.
     ''' </summary>
     Function CollisionChecker2(ByVal FabLocation As String, ByVal Location As Single, ByVal PartHeight As Single, ByVal PartDepth As Single, ByVal DrillDepth As Single, ByVal ToolName As String, ByVal iPlane As Single, Optional ByVal dvDrillInfo As DataView = Nothing) As Boolean
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Dim TempDepth As Single
         Dim TempLoc As Single
         Dim DrillRow As Integer
@@ -791,7 +791,7 @@ L1:
 
         Return True
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Return False
         Resume

@@ -19,7 +19,7 @@ Partial Module CALTENIX
     Public Sub PrintTorroLioRhino100(ByVal PartName As String, ByVal sPartLen As String, ByVal BinID As String, ByVal RemField As String, ByVal PartFunction As String, Optional CWBatch As String = "", Optional sModel As String = "", Optional sWindowType As String = "", Optional sMillInstructions As String = "")
         ' Every error in this routine, including a bad length value or a failed send, ends in the
         ' same printer error box.
-        On Error GoTo L1
+        On Error GoTo ErrHandler
 
         '====================================================================
         '||  PrintTorroLioRhino100                                    ||
@@ -139,7 +139,7 @@ Partial Module CALTENIX
 
         ' Keeps the success path out of the error handler below.
         Exit Sub
-L1:
+ErrHandler:
         MsgBox("PRINTER ERROR!" & vbCrLf & "Check Printer and Connections.")
         Exit Sub
         Resume
