@@ -8,7 +8,7 @@ Partial Public Class YASKAWA
         On Error GoTo ErrHandler
         bBottomRunning = True
         BottomFabStatus = "BOTTOM FAB STARTED"
-        Dim c As Boolean
+        Dim bIsCornerRout As Boolean
         Dim CLockCheck As Single = 0
         Dim ClockHoleDictionary As New Dictionary(Of Single, Single)
         ' Holds one flag per row of the view, set True when that row's operation failed and the
@@ -18,11 +18,11 @@ Partial Public Class YASKAWA
         Dim cZPos As Single
         Dim Depth As Single
         Dim DOUBLEYRETRACT As Single
-        Dim e As Boolean
+        Dim bIsNarrowRect As Boolean
         Dim StartX As Single
-        Dim f As Boolean
+        Dim bIsSRaC As Boolean
         Dim StartY As Single
-        Dim i As Single
+        Dim CDiameter As Single
         Dim j As Integer
         Dim k As Integer
         Dim NextStrokeY As Single
@@ -80,8 +80,8 @@ RunBottomFabs1:
 
             Overwidth = NCSingle(dvBottomFabs(l1).Item("Width"))
             Overheight = NCSingle(dvBottomFabs(l1).Item("Height"))
-            i = NCSingle(dvBottomFabs(l1).Item("C-Diameter"))
-            f = NCBool(dvBottomFabs(l1).Item("SRaC"))
+            CDiameter = NCSingle(dvBottomFabs(l1).Item("C-Diameter"))
+            bIsSRaC = NCBool(dvBottomFabs(l1).Item("SRaC"))
             ClockwiseBottom = NCBool(dvBottomFabs(l1).Item("Clockwise")) '3.0.9 Clockwise Routing
             ' The Tap column turns on surface touch-off, and SkipBottomTap1 is its inverse.
             SkipBottomTap1 = Not (NCBool(dvBottomFabs(l1).Item("Tap")))
@@ -90,10 +90,10 @@ RunBottomFabs1:
             SteperStrokes = NCLong(dvBottomFabs(l1).Item("Steps")) '2.0J
 
             ' A pocket is always cut as a rout-around, whatever the SRaC column says. This is why
-            ' the pocket branch below always finds f True.
-            If Pocket <> "" And Pocket <> "N/A" Then f = True
+            ' the pocket branch below always finds bIsSRaC True.
+            If Pocket <> "" And Pocket <> "N/A" Then bIsSRaC = True
 
-            c = False
+            bIsCornerRout = False
 
             ' Start times are logged only on the job screen.
             If Not (CurctlFab6FabJob Is Nothing) And CurScreen = ShowScreenTypes.Fab6FabJob Then  '2.0H Add
@@ -108,7 +108,7 @@ RunBottomFabs1:
                     bPlunged = True
                 End If
             End If
-            e = False
+            bIsNarrowRect = False
             ' X includes the tool index and plunger adjustment. Y is set only when a bottom Y axis
             ' exists, where -1 means absent.
             X_Position = (NCSingle(dvBottomFabs(l1).Item("XPosition")) + ToolIndex(mBX) + PlungerAdjustment)
@@ -166,23 +166,23 @@ RunBottomFabs2:
                 ' larger is a slot along Y, and height alone larger is a slot along X. Both larger
                 ' is a rectangle, and a larger diameter with FabCode CL is a circle.
                 Select Case True
-                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
+                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(CDiameter - tool(2).DrillDia) < 0.001
                         StartX = X_Position
                         StartY = Y_Move1
-                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Overwidth - tool(2).DrillDia > 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
+                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Overwidth - tool(2).DrillDia > 0.001 And Math.Abs(CDiameter - tool(2).DrillDia) < 0.001
                         StartX = X_Position
                         ' The Y slot starts at its far end and is routed back to Y_Move1. Example:
                         ' width 1.0, drill 0.25, Y_Move1 2.0 gives a start of 2.75.
                         StartY = Overwidth + Y_Move1 - tool(2).DrillDia
-                    Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
+                    Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(CDiameter - tool(2).DrillDia) < 0.001
                         ' The X slot starts half a length minus the tool radius past the centre
                         ' and is routed to the opposite end. Example: X 10, height 2, drill 0.25
                         ' starts at 10.875 and ends at 9.125.
                         StartX = X_Position + Overheight / 2 - tool(2).DrillDia / 2
                         StartY = Y_Move1
                     Case Overheight - tool(2).DrillDia > 0.001 And Overwidth - tool(2).DrillDia > 0.001
-                        If f = True Then 'Rout around
-                            c = False
+                        If bIsSRaC = True Then 'Rout around
+                            bIsCornerRout = False
                             ' In VB And binds tighter than Or, so this is true when the feed
                             ' direction and the clockwise setting are both on or both off. The
                             ' start corner is picked from that so the rectangle is cut in the
@@ -208,14 +208,14 @@ RunBottomFabs2:
                                 End If
                             End If
                         Else
-                            ' c marks a corner radius different from the drill. The radius i/2 is
+                            ' bIsCornerRout marks a corner radius different from the drill. The radius CDiameter/2 is
                             ' then passed to the rectangle routines.
-                            If Math.Abs(i - tool(2).DrillDia) > 0.001 Then c = True '3.0.9z7
-                            ' e marks a rectangle narrower than two drill diameters. These are cut
+                            If Math.Abs(CDiameter - tool(2).DrillDia) > 0.001 Then bIsCornerRout = True '3.0.9z7
+                            ' bIsNarrowRect marks a rectangle narrower than two drill diameters. These are cut
                             ' with the centre routine, starting mid-width.
-                            If Overwidth < (tool(2).DrillDia * 2) Then e = True
+                            If Overwidth < (tool(2).DrillDia * 2) Then bIsNarrowRect = True
                             StartX = X_Position
-                            If e = True Then
+                            If bIsNarrowRect = True Then
                                 ' Example: width 0.4, drill 0.25 gives a start 0.075 past Y_Move1.
                                 StartY = Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)
                             Else
@@ -234,11 +234,11 @@ RunBottomFabs2:
                                 End If
                             End If
                         End If
-                    Case i > tool(2).DrillDia And NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim = "CL"
+                    Case CDiameter > tool(2).DrillDia And NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim = "CL"
                         StartX = X_Position
                         ' The circle starts at the far side of its diameter. Example: diameter
                         ' 2.0, drill 0.25, Y_Move1 1.0 gives 2.75.
-                        StartY = i + Y_Move1 - tool(2).DrillDia
+                        StartY = CDiameter + Y_Move1 - tool(2).DrillDia
 
                     Case Else
                         ' Dimensions that match none of the shapes show this message, and the
@@ -434,7 +434,7 @@ RunBottomFabs2:
                 ' These cases must stay in step with the start-point Select above, so that the
                 ' tool sits at the start point this cut expects.
                 Select Case True
-                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
+                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(CDiameter - tool(2).DrillDia) < 0.001
                         'tapping on the bottom
                         If SteperStrokes > 1 Then
                             ' After the first plunge each stroke retracts to the approach height
@@ -470,7 +470,7 @@ RunBottomFabs2:
                             Next
                         End If
                         'tapping on the side
-                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Overwidth - tool(2).DrillDia > 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
+                    Case Math.Abs(Overheight - tool(2).DrillDia) < 0.001 And Overwidth - tool(2).DrillDia > 0.001 And Math.Abs(CDiameter - tool(2).DrillDia) < 0.001
                         ' The first slot pass runs from the far end back to Y_Move1 at the current
                         ' depth.
                         If Not RoutSlot(mBY, Y_Move1, tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM) Then '1.9.6  a
@@ -528,7 +528,7 @@ RunBottomFabs2:
                                 If SystemHalt Then GoTo RunBottomFabs2
                             End If
                         Next
-                    Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(i - tool(2).DrillDia) < 0.001
+                    Case Overheight - tool(2).DrillDia > 0.001 And Math.Abs(Overwidth - tool(2).DrillDia) < 0.001 And Math.Abs(CDiameter - tool(2).DrillDia) < 0.001
                         ' The first X slot pass runs from the start end to the opposite end,
                         ' X_Position minus half the length plus the tool radius.
                         If Not RoutSlot(mBX, X_Position - (Overheight / 2) + (tool(2).DrillDia / 2), tool(2).StepFeed, tool(2).StepRPM, DRILL_BTM) Then '1.9.6 a
@@ -579,7 +579,7 @@ RunBottomFabs2:
                         Next
                     Case Overheight - tool(2).DrillDia > 0.001 And Overwidth - tool(2).DrillDia > 0.001
                         If Pocket <> "" And Pocket <> "N/A" Then
-                            If f = True Then
+                            If bIsSRaC = True Then
                                 For j = 1 To SteperStrokes
                                     ' Each stroke cuts the pocket at the current depth. Between
                                     ' strokes the tool returns to the start corner before going
@@ -624,7 +624,7 @@ RunBottomFabs2:
                             ' at the final depth only.
                             If SecondPassRoutBOTTOM1 Then
                                 For j = 1 To SteperStrokes
-                                    If f = True Then
+                                    If bIsSRaC = True Then
                                         If Not RoutRectangle("BOTTOM", Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2), Overheight - tool(2).DrillDia - (FirstPassDeduction * 2), tool(2).StepFeed, tool(2).StepRPM) Then
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
@@ -635,9 +635,9 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                     Else
-                                        If c Then
-                                            If e Then
-                                                If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2), Overheight - tool(2).DrillDia - (FirstPassDeduction * 2), tool(2).StepFeed, tool(2).StepRPM, True, (i / 2)) Then
+                                        If bIsCornerRout Then
+                                            If bIsNarrowRect Then
+                                                If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2), Overheight - tool(2).DrillDia - (FirstPassDeduction * 2), tool(2).StepFeed, tool(2).StepRPM, True, (CDiameter / 2)) Then
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
@@ -647,7 +647,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                             Else
-                                                If Not RoutRectangleNew("BOTTOM", Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2), Overheight - tool(2).DrillDia - (FirstPassDeduction * 2), tool(2).StepFeed, tool(2).StepRPM, True, (i / 2)) Then
+                                                If Not RoutRectangleNew("BOTTOM", Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2), Overheight - tool(2).DrillDia - (FirstPassDeduction * 2), tool(2).StepFeed, tool(2).StepRPM, True, (CDiameter / 2)) Then
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
@@ -658,7 +658,7 @@ RunBottomFabs2:
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                             End If
                                         Else
-                                            If e Then
+                                            If bIsNarrowRect Then
                                                 If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2), Overheight - tool(2).DrillDia - (FirstPassDeduction * 2), tool(2).StepFeed, tool(2).StepRPM, False) Then
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
@@ -682,7 +682,7 @@ RunBottomFabs2:
                                         End If
                                     End If
                                     If SteperStrokes > 1 And j < SteperStrokes Then
-                                        If f = True Then
+                                        If bIsSRaC = True Then
                                             If FEED_LEFT_TO_RIGHT And ClockwiseBottom Or Not FEED_LEFT_TO_RIGHT And Not ClockwiseBottom Then
                                                 If Not SMDualMove(mBX, X_Position + (Overheight / 2) - (tool(2).DrillDia / 2) - (FirstPassDeduction * 2), mBY, Overwidth - tool(2).DrillDia - (FirstPassDeduction * 2) + Y_Move1) Then  '3.0.2
                                                     If Stop_Button(0) Then Exit Sub
@@ -705,7 +705,7 @@ RunBottomFabs2:
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                             End If
                                         Else
-                                            If e Then
+                                            If bIsNarrowRect Then
                                                 If Not SMDualMove(mBX, X_Position, mBY, Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)) Then  '3.0.2
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
@@ -755,7 +755,7 @@ RunBottomFabs2:
                                 If SystemHalt Then GoTo RunBottomFabs2
                                 ' Moves to the full-size start point for the finishing pass, with
                                 ' the same corner and direction rules as the first start point.
-                                If f = True Then
+                                If bIsSRaC = True Then
                                     If FEED_LEFT_TO_RIGHT And ClockwiseBottom Or Not FEED_LEFT_TO_RIGHT And Not ClockwiseBottom Then
                                         If Not SMDualMove(mBX, X_Position + (Overheight / 2) - (tool(2).DrillDia / 2), mBY, Overwidth - tool(2).DrillDia + Y_Move1) Then  '3.0.2
                                             If Stop_Button(0) Then Exit Sub
@@ -778,7 +778,7 @@ RunBottomFabs2:
                                         If SystemHalt Then GoTo RunBottomFabs2
                                     End If
                                 Else
-                                    If e Then
+                                    If bIsNarrowRect Then
                                         If Not SMDualMove(mBX, X_Position, mBY, Y_Move1 + ((Overwidth - tool(2).DrillDia) / 2)) Then    '3.0.2
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
@@ -814,9 +814,9 @@ RunBottomFabs2:
                                 End If
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo RunBottomFabs2
-                                ' Finishing pass at full size. The c and e choices match those
+                                ' Finishing pass at full size. The bIsCornerRout and bIsNarrowRect choices match those
                                 ' used for the inset pass.
-                                If f = True Then
+                                If bIsSRaC = True Then
                                     If Not RoutRectangle("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, False) Then
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
@@ -827,9 +827,9 @@ RunBottomFabs2:
                                     If Stop_Button(0) Then Exit Sub
                                     If SystemHalt Then GoTo RunBottomFabs2
                                 Else
-                                    If c Then
-                                        If e Then
-                                            If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (i / 2)) Then
+                                    If bIsCornerRout Then
+                                        If bIsNarrowRect Then
+                                            If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (CDiameter / 2)) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
@@ -839,7 +839,7 @@ RunBottomFabs2:
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
                                         Else
-                                            If Not RoutRectangleNew("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (i / 2)) Then
+                                            If Not RoutRectangleNew("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (CDiameter / 2)) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                                 Call ParkDrills("BOTTOM")
@@ -850,7 +850,7 @@ RunBottomFabs2:
                                             If SystemHalt Then GoTo RunBottomFabs2
                                         End If
                                     Else
-                                        If e Then
+                                        If bIsNarrowRect Then
                                             If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, False) Then
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
@@ -879,7 +879,7 @@ RunBottomFabs2:
                                 ' Single pass: the full-size outline is cut once per stroke,
                                 ' returning to the start point before each deeper stroke.
                                 For j = 1 To SteperStrokes
-                                    If f = True Then
+                                    If bIsSRaC = True Then
                                         If Not RoutRectangle("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, False) Then '1.7.7C
                                             If Stop_Button(0) Then Exit Sub
                                             If SystemHalt Then GoTo RunBottomFabs2
@@ -890,9 +890,9 @@ RunBottomFabs2:
                                         If Stop_Button(0) Then Exit Sub
                                         If SystemHalt Then GoTo RunBottomFabs2
                                     Else
-                                        If c Then
-                                            If e Then
-                                                If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (i / 2)) Then
+                                        If bIsCornerRout Then
+                                            If bIsNarrowRect Then
+                                                If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (CDiameter / 2)) Then
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
@@ -902,7 +902,7 @@ RunBottomFabs2:
                                                 If Stop_Button(0) Then Exit Sub
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                             Else
-                                                If Not RoutRectangleNew("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (i / 2)) Then
+                                                If Not RoutRectangleNew("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, True, (CDiameter / 2)) Then
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
                                                     Call ParkDrills("BOTTOM")
@@ -913,7 +913,7 @@ RunBottomFabs2:
                                                 If SystemHalt Then GoTo RunBottomFabs2
                                             End If
                                         Else
-                                            If e Then
+                                            If bIsNarrowRect Then
                                                 If Not RoutRectangleCenter("BOTTOM", Overwidth - tool(2).DrillDia, Overheight - tool(2).DrillDia, tool(2).StepFeed, tool(2).StepRPM, False) Then
                                                     If Stop_Button(0) Then Exit Sub
                                                     If SystemHalt Then GoTo RunBottomFabs2
@@ -962,13 +962,13 @@ RunBottomFabs2:
                                 Next
                             End If
                         End If
-                    Case i - tool(2).DrillDia > 0.001 And NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim = "CL"
+                    Case CDiameter - tool(2).DrillDia > 0.001 And NCStr(dvBottomFabs(l1).Item("FabCode")).ToUpper.Trim = "CL"
                         If SecondPassRoutBOTTOM1 Then
                             For j = 1 To SteperStrokes '2.0K Adding 2nd pass Steps
                                 ' The inset circle radius is reduced by half of
                                 ' FirstPassDeduction. Example: diameter 2.0, FirstPassDeduction
                                 ' 0.05, drill 0.25 gives 0.85 against a final 0.875.
-                                RoutCircle(mBX, ((i - FirstPassDeduction) / 2) - (tool(2).DrillDia / 2), tool(2).StepFeed, -360)
+                                RoutCircle(mBX, ((CDiameter - FirstPassDeduction) / 2) - (tool(2).DrillDia / 2), tool(2).StepFeed, -360)
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo RunBottomFabs2
                                 If SteperStrokes > 1 And j < SteperStrokes Then
@@ -988,7 +988,7 @@ RunBottomFabs2:
                             Next
                             ' Moves to the full-size circle start, then cuts one finishing circle
                             ' at the final depth only.
-                            If Not SMDualMove(mBX, X_Position, mBY, i + Y_Move1 - tool(2).DrillDia) Then  '3.0.2
+                            If Not SMDualMove(mBX, X_Position, mBY, CDiameter + Y_Move1 - tool(2).DrillDia) Then  '3.0.2
                                 If Stop_Button(0) Then Exit Sub
                                 If SystemHalt Then GoTo RunBottomFabs2
                                 Call ParkDrills("BOTTOM")
@@ -997,14 +997,14 @@ RunBottomFabs2:
                             End If
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo RunBottomFabs2
-                            RoutCircle(mBX, (i / 2) - (tool(2).DrillDia / 2), tool(2).StepFeed, -360)
+                            RoutCircle(mBX, (CDiameter / 2) - (tool(2).DrillDia / 2), tool(2).StepFeed, -360)
                             If Stop_Button(0) Then Exit Sub
                             If SystemHalt Then GoTo RunBottomFabs2
                         Else
                             ' One full circle per stroke, going NextStrokeY deeper between
                             ' circles.
                             For j = 1 To SteperStrokes
-                                RoutCircle(mBX, (i / 2) - (tool(2).DrillDia / 2), tool(2).StepFeed, -360)
+                                RoutCircle(mBX, (CDiameter / 2) - (tool(2).DrillDia / 2), tool(2).StepFeed, -360)
                                 If Stop_Button(0) Then Exit Sub
                                 If SteperStrokes > 1 And j < SteperStrokes Then
                                     TapDepth = TapDepth + NextStrokeY
