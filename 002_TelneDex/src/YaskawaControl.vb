@@ -16,7 +16,7 @@ Partial Public Class YASKAWA
     ''' For each row it positions the two face axes, optionally probes the face and feeds to depth.
     ''' It then slots, routs or cuts a circle as the row's sizes require, retracts and switches dust
     ''' collection. Stop_Button(0) returns at once, and SystemHalt restarts the current row from
-    ''' Tooooop.
+    ''' ResumeAfterHalt.
     ''' </summary>
     Public Sub RunFrontFabs(ByVal dvFrontFabs As DataView)
         On Error GoTo ErrorHandler
@@ -132,7 +132,7 @@ Spin:
             ' of 0 is treated as 1, so the whole depth is cut in one pass.
             dStepMove = drDepth / iNumSteps
 
-Tooooop:
+ResumeAfterHalt:
             ' Halt recovery. It clears every row's stopped flag, so rows abandoned earlier become
             ' pending again for the Spin repeat. It then homes the feed axis mFX, clears
             ' SystemHalt, re-checks the pusher and reruns the current row from the clearance move.
@@ -170,7 +170,7 @@ Tooooop:
                 End If
 
                 If Stop_Button(0) = True Then Exit Sub
-                If SystemHalt = True Then GoTo Tooooop
+                If SystemHalt = True Then GoTo ResumeAfterHalt
             End If
 
             ' Patterns (FabCode "PA") start at the raw row position, and RunPattern does the
@@ -295,7 +295,7 @@ Tooooop:
             'move to drill position
             If Not SMDualMove(mFY, PierceWid, mFZ, dDrillPos, False) Then
                 If Stop_Button(0) = True Then Exit Sub
-                If SystemHalt = True Then GoTo Tooooop
+                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                 ParkDrills("FRONT")
                 bStoppedDrills(x) = True
@@ -303,7 +303,7 @@ Tooooop:
             End If
 
             If Stop_Button(0) = True Then Exit Sub
-            If SystemHalt = True Then GoTo Tooooop
+            If SystemHalt = True Then GoTo ResumeAfterHalt
 
             'wait till pusher in position
             If Not (curctlFab6FabJob Is Nothing) And CurScreen = ShowScreenTypes.Fab6FabJob AndAlso _
@@ -364,7 +364,7 @@ Tooooop:
 
                     If Not SMMove(dWidAbs, mFX) Then
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         ParkDrills("FRONT")
                         bStoppedDrills(x) = True
@@ -372,7 +372,7 @@ Tooooop:
                     End If
 
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                     ' dCalcHite is read after this call as the found face position and is cached
                     ' below when probing once per height.
@@ -385,7 +385,7 @@ Tooooop:
                 If bHasSharedFrontDrill Then
                     If Not SMMove(dCalcHite + PreDrillOffset, mFX) Then
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         ParkDrills("FRONT")
                         bStoppedDrills(x) = True
@@ -393,11 +393,11 @@ Tooooop:
                     End If
 
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
                 Else
                     If Not SMMove(dCalcHite - PreDrillOffset, mFX) Then
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         ParkDrills("FRONT")
                         bStoppedDrills(x) = True
@@ -405,7 +405,7 @@ Tooooop:
                     End If
 
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
                 End If
 
                 ' From here dWidAbs is the real axis position after backing off from the probed
@@ -418,7 +418,7 @@ Tooooop:
                 ' move.
                 If Not TestSettings.bTestRun AndAlso Not Drill_ON(3, tool(3).DrillRPM) Then
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
                     ParkDrills("FRONT")
                     bStoppedDrills(x) = True
                     Continue For
@@ -469,7 +469,7 @@ Tooooop:
             If Math.Abs(SMPosition(mFY) - PierceWid) > 0.003 Or Math.Abs(SMPosition(mFZ) - dDrillPos) > 0.003 Then
                 If Not SMDualMove(mFY, PierceWid, mFZ, dDrillPos, False) Then
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                     ParkDrills("FRONT")
                     bStoppedDrills(x) = True
@@ -477,7 +477,7 @@ Tooooop:
                 End If
 
                 If Stop_Button(0) = True Then Exit Sub
-                If SystemHalt = True Then GoTo Tooooop
+                If SystemHalt = True Then GoTo ResumeAfterHalt
             End If
 
 
@@ -489,7 +489,7 @@ GoToDrilling:
                 'drill hole
                 If Not SMMove(dWidAbs, mFX) Then
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                     ParkDrills("FRONT")
                     bStoppedDrills(x) = True
@@ -497,7 +497,7 @@ GoToDrilling:
                 End If
 
                 If Stop_Button(0) = True Then Exit Sub
-                If SystemHalt = True Then GoTo Tooooop
+                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                 ' Step drill, used only when the depth exceeds StepLen. The first feed goes
                 ' StepLen plus PreDrillOffset past the approach point at drill feed and RPM. The
@@ -507,7 +507,7 @@ GoToDrilling:
                     If bHasSharedFrontDrill Then
                         If Not SMDrillMove(mFX, dWidAbs - PreDrillOffset - tool(3).StepLen, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_TOP) Then
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             ParkDrills("FRONT")
                             bStoppedDrills(x) = True
@@ -515,11 +515,11 @@ GoToDrilling:
                         End If
 
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
                     Else
                         If Not SMDrillMove(mFX, dWidAbs + PreDrillOffset + tool(3).StepLen, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_TOP) Then
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             ParkDrills("FRONT")
                             bStoppedDrills(x) = True
@@ -527,15 +527,15 @@ GoToDrilling:
                         End If
 
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
                     End If
 
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                     If Not SMDrillMove(mFX, dDepth, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         ParkDrills("FRONT")
                         bStoppedDrills(x) = True
@@ -543,11 +543,11 @@ GoToDrilling:
                     End If
 
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
                 Else
                     If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         ParkDrills("FRONT")
                         bStoppedDrills(x) = True
@@ -555,11 +555,11 @@ GoToDrilling:
                     End If
 
                     If Stop_Button(0) = True Then Exit Sub
-                    If SystemHalt = True Then GoTo Tooooop
+                    If SystemHalt = True Then GoTo ResumeAfterHalt
                 End If
 
                 If Stop_Button(0) = True Then Exit Sub
-                If SystemHalt = True Then GoTo Tooooop
+                If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                 ' This Select must keep the same cases in the same order as the one that set
@@ -579,7 +579,7 @@ GoToDrilling:
                             For i = 1 To iNumSteps
                                 If Not SMMove(dWidAbs, mFX) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -591,7 +591,7 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                                 If Stop_Button(0) = True Then Exit Sub
@@ -605,7 +605,7 @@ GoToDrilling:
 
                                     If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                         ParkDrills("FRONT")
                                         bStoppedDrills(x) = True
@@ -613,7 +613,7 @@ GoToDrilling:
                                     End If
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     If Stop_Button(0) = True Then Exit Sub
                                 End If
@@ -628,7 +628,7 @@ GoToDrilling:
                         'go to 1/2 width
                         If Not RoutSlot(mFY, dYAbs, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             ParkDrills("FRONT")
                             bStoppedDrills(x) = True
@@ -636,7 +636,7 @@ GoToDrilling:
                         End If
 
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                         If Stop_Button(0) = True Then Exit Sub
@@ -649,7 +649,7 @@ GoToDrilling:
                                 'go to location 2
                                 If Not RoutSlot(mFY, dYAbs, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -657,12 +657,12 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                 'go to location 1
                                 If Stop_Button(0) = True Then Exit Sub
                                 If Not RoutSlot(mFZ, dZ, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -670,7 +670,7 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 If Stop_Button(0) = True Then Exit Sub
                             End If
@@ -683,7 +683,7 @@ GoToDrilling:
                                 End If
                                 If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -691,13 +691,13 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 If Stop_Button(0) = True Then Exit Sub
                                 'go to width
                                 If Not SMDrillMove(mFY, dWid + dYAbs - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -705,7 +705,7 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 If Stop_Button(0) = True Then Exit Sub
                             End If
@@ -720,7 +720,7 @@ GoToDrilling:
 
                         If Not RoutSlot(mFZ, dZ - dHite / 2 + tool(3).DrillDia / 2, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             ParkDrills("FRONT")
                             bStoppedDrills(x) = True
@@ -728,7 +728,7 @@ GoToDrilling:
                         End If
 
                         If Stop_Button(0) = True Then Exit Sub
-                        If SystemHalt = True Then GoTo Tooooop
+                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         If Stop_Button(0) = True Then Exit Sub
                         ' Odd passes rout back to the low end. Every pass but the last then feeds
@@ -740,7 +740,7 @@ GoToDrilling:
 
                                 If Not RoutSlot(mFZ, dZ - dHite / 2 + tool(3).DrillDia / 2, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -748,7 +748,7 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                 'go to location 1
 
                                 If Stop_Button(0) = True Then Exit Sub
@@ -763,7 +763,7 @@ GoToDrilling:
 
                                 If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -771,13 +771,13 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 If Stop_Button(0) = True Then Exit Sub
                                 'go to height
                                 If Not SMDrillMove(mFZ, dZ + dHite / 2 - tool(3).DrillDia / 2, tool(3).StepFeed, tool(3).StepRPM, DRILL_FNT) Then
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     ParkDrills("FRONT")
                                     bStoppedDrills(x) = True
@@ -785,7 +785,7 @@ GoToDrilling:
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 If Stop_Button(0) = True Then Exit Sub
                             End If
@@ -802,7 +802,7 @@ GoToDrilling:
                                     ' is given the path of the cutter centre.
                                     If Not RoutRectanglePocket("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, sPocket, tool(3).StepFeed, tool(3).StepRPM) Then
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                                         ParkDrills("FRONT")
@@ -812,16 +812,16 @@ GoToDrilling:
                                     End If
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     If iNumSteps > 1 And IntRunAtHeight < iNumSteps Then
                                         'go back cut of pierce hole
                                         If Not SMDualMove(mFZ, dDrillPos, mFY, PierceWid) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -829,7 +829,7 @@ GoToDrilling:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                                         If bHasSharedFrontDrill Then
@@ -839,20 +839,20 @@ GoToDrilling:
                                         End If
                                         If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
                                         Else
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         End If
                                     End If
                                 Next
                             End If
 
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                         Else 'not a pocket
 CutNotch:
@@ -863,7 +863,7 @@ CutNotch:
                                     If bSRC Then
                                         If Not RoutRectangle("FRONT", dWid - tool(3).DrillDia - FirstPassDeduction * 2, dHite - tool(3).DrillDia - FirstPassDeduction * 2, tool(3).StepFeed, tool(3).StepRPM) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                                             ParkDrills("FRONT")
@@ -873,7 +873,7 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     Else
                                         ' RoutRectangleCenter goes with a pierce in the middle of
                                         ' a narrow width, and RoutRectangleNew goes with a side
@@ -883,7 +883,7 @@ CutNotch:
                                             If bPiercePoint Then
                                                 If Not RoutRectangleCenter("FRONT", dWid - tool(3).DrillDia - FirstPassDeduction * 2, dHite - tool(3).DrillDia - FirstPassDeduction * 2, tool(3).StepFeed, tool(3).StepRPM, True, dDia / 2) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -891,11 +891,11 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             Else
                                                 If Not RoutRectangleNew("FRONT", dWid - tool(3).DrillDia - FirstPassDeduction * 2, dHite - tool(3).DrillDia - FirstPassDeduction * 2, tool(3).StepFeed, tool(3).StepRPM, True, dDia / 2) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -903,13 +903,13 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             End If
                                         Else
                                             If bPiercePoint Then
                                                 If Not RoutRectangleCenter("FRONT", dWid - tool(3).DrillDia - FirstPassDeduction * 2, dHite - tool(3).DrillDia - FirstPassDeduction * 2, tool(3).StepFeed, tool(3).StepRPM, False) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -917,11 +917,11 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             Else
                                                 If Not RoutRectangleNew("FRONT", dWid - tool(3).DrillDia - FirstPassDeduction * 2, dHite - tool(3).DrillDia - FirstPassDeduction * 2, tool(3).StepFeed, tool(3).StepRPM, False) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -929,7 +929,7 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             End If
                                         End If
                                     End If
@@ -940,7 +940,7 @@ CutNotch:
                                             If (FEED_LEFT_TO_RIGHT And ClockwiseFront) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseFront) Then
                                                 If Not SMDualMove(mFZ, dDrillPos, mFY, PierceWid) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -948,11 +948,11 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             Else
                                                 If Not SMDualMove(mFZ, dDrillPos, mFY, PierceWid) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -960,13 +960,13 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             End If
                                         Else
                                             If bPiercePoint Then
                                                 If Not SMDualMove(mFY, dYAbs + ((dWid - tool(3).DrillDia) / 2), mFZ, dZ) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -974,12 +974,12 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             Else
                                                 If (FEED_LEFT_TO_RIGHT And ClockwiseFront) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseFront) Then
                                                     If Not SMDualMove(mFZ, dZ, mFY, dYAbs + FirstPassDeduction * 2 + tool(3).DrillDia / 2) Then
                                                         If Stop_Button(0) = True Then Exit Sub
-                                                        If SystemHalt = True Then GoTo Tooooop
+                                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                         ParkDrills("FRONT")
                                                         bStoppedDrills(x) = True
@@ -987,11 +987,11 @@ CutNotch:
                                                     End If
 
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
                                                 Else
                                                     If Not SMDualMove(mFZ, dZ, mFY, dWid + dYAbs - tool(3).DrillDia * 1.5 - (FirstPassDeduction * 2)) Then
                                                         If Stop_Button(0) = True Then Exit Sub
-                                                        If SystemHalt = True Then GoTo Tooooop
+                                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                         ParkDrills("FRONT")
                                                         bStoppedDrills(x) = True
@@ -999,7 +999,7 @@ CutNotch:
                                                     End If
 
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
                                                 End If
                                             End If
                                         End If
@@ -1012,7 +1012,7 @@ CutNotch:
 
                                         If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1020,13 +1020,13 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     End If
                                 Next
 
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 ' Returns to the start point of the full-size finishing pass.
                                 If bSRC Then
@@ -1035,7 +1035,7 @@ CutNotch:
                                         If Not SMDualMove(mFZ, dZ + dHite / 2 - tool(3).DrillDia / 2, _
                                                           mFY, dWid - tool(3).DrillDia + dYAbs) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1043,12 +1043,12 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     Else
                                         If Not SMDualMove(mFZ, dZ + dHite / 2 - tool(3).DrillDia / 2, _
                                                           mFY, dYAbs) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1056,13 +1056,13 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     End If
                                 Else
                                     If bPiercePoint Then
                                         If Not SMDualMove(mFZ, dZ, mFY, dYAbs + (dWid - tool(3).DrillDia) / 2) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1070,12 +1070,12 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     Else
                                         If (FEED_LEFT_TO_RIGHT And ClockwiseFront) Or (Not FEED_LEFT_TO_RIGHT And Not ClockwiseFront) Then
                                             If Not SMDualMove(mFZ, dZ, mFY, dYAbs + tool(3).DrillDia / 2) Then
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                 ParkDrills("FRONT")
                                                 bStoppedDrills(x) = True
@@ -1083,11 +1083,11 @@ CutNotch:
                                             End If
 
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         Else
                                             If Not SMDualMove(mFZ, dZ, mFY, dWid + dYAbs - tool(3).DrillDia * 1.5) Then
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                 ParkDrills("FRONT")
                                                 bStoppedDrills(x) = True
@@ -1095,18 +1095,18 @@ CutNotch:
                                             End If
 
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         End If
                                     End If
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 If bSRC Then
                                     If Not RoutRectangle("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM) Then
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                         ParkDrills("FRONT")
                                         bStoppedDrills(x) = True
@@ -1114,13 +1114,13 @@ CutNotch:
                                     End If
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
                                 Else
                                     If bComp Then
                                         If bPiercePoint Then
                                             If Not RoutRectangleCenter("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, True, dDia / 2) Then
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                 ParkDrills("FRONT")
                                                 bStoppedDrills(x) = True
@@ -1128,11 +1128,11 @@ CutNotch:
                                             End If
 
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         Else
                                             If Not RoutRectangleNew("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, True, dDia / 2) Then
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                 ParkDrills("FRONT")
                                                 bStoppedDrills(x) = True
@@ -1140,13 +1140,13 @@ CutNotch:
                                             End If
 
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         End If
                                     Else
                                         If bPiercePoint Then
                                             If Not RoutRectangleCenter("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, False) Then
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                 ParkDrills("FRONT")
                                                 bStoppedDrills(x) = True
@@ -1154,11 +1154,11 @@ CutNotch:
                                             End If
 
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         Else
                                             If Not RoutRectangleNew("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, False) Then
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                 ParkDrills("FRONT")
                                                 bStoppedDrills(x) = True
@@ -1166,13 +1166,13 @@ CutNotch:
                                             End If
 
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
                                         End If
                                     End If
                                 End If
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             Else
                                 'make hole bigger
@@ -1180,7 +1180,7 @@ CutNotch:
                                     If bSRC Then
                                         If Not RoutRectangle("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1188,13 +1188,13 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     Else
                                         If bComp Then
                                             If bPiercePoint Then
                                                 If Not RoutRectangleCenter("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, True, dDia / 2) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -1202,11 +1202,11 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             Else
                                                 If Not RoutRectangleNew("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, True, dDia / 2) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -1214,13 +1214,13 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             End If
                                         Else
                                             If bPiercePoint Then
                                                 If Not RoutRectangleCenter("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, False) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -1228,11 +1228,11 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             Else
                                                 If Not RoutRectangleNew("FRONT", dWid - tool(3).DrillDia, dHite - tool(3).DrillDia, tool(3).StepFeed, tool(3).StepRPM, False) Then
                                                     If Stop_Button(0) = True Then Exit Sub
-                                                    If SystemHalt = True Then GoTo Tooooop
+                                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                                     ParkDrills("FRONT")
                                                     bStoppedDrills(x) = True
@@ -1240,13 +1240,13 @@ CutNotch:
                                                 End If
 
                                                 If Stop_Button(0) = True Then Exit Sub
-                                                If SystemHalt = True Then GoTo Tooooop
+                                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                             End If
                                         End If
                                     End If
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
 
                                     'if last drill dont drill anymore
@@ -1255,7 +1255,7 @@ CutNotch:
 
                                         If Not SMDualMove(mFZ, dDrillPos, mFY, PierceWid) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1263,7 +1263,7 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                         If bHasSharedFrontDrill Then
                                             dDepth -= dStepMove
@@ -1273,7 +1273,7 @@ CutNotch:
 
                                         If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                             If Stop_Button(0) = True Then Exit Sub
-                                            If SystemHalt = True Then GoTo Tooooop
+                                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                             ParkDrills("FRONT")
                                             bStoppedDrills(x) = True
@@ -1281,10 +1281,10 @@ CutNotch:
                                         End If
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
                                     End If
                                 Next
                             End If
@@ -1304,7 +1304,7 @@ CutNotch:
                                 RoutCircle(mFZ, (dDia - FirstPassDeduction) / 2 - tool(3).DrillDia / 2, tool(3).StepFeed, -360)
 
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
                                 If iNumSteps > 1 And IntRunAtHeight < iNumSteps Then
                                     If bHasSharedFrontDrill Then
                                         dDepth -= dStepMove
@@ -1313,7 +1313,7 @@ CutNotch:
                                     End If
                                     If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                         ParkDrills("FRONT")
                                         bStoppedDrills(x) = True
@@ -1321,10 +1321,10 @@ CutNotch:
                                     End If
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 End If
                             Next
@@ -1334,7 +1334,7 @@ CutNotch:
                             ' at the final depth.
                             If Not SMDualMove(mFZ, dZ, mFY, dDia + dYAbs - tool(3).DrillDia, False) Then
                                 If Stop_Button(0) = True Then Exit Sub
-                                If SystemHalt = True Then GoTo Tooooop
+                                If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 ParkDrills("FRONT")
                                 bStoppedDrills(x) = True
@@ -1343,16 +1343,16 @@ CutNotch:
                             End If
 
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
 
                             'cut circle out
                             RoutCircle(mFZ, dDia / 2 - tool(3).DrillDia / 2, tool(3).StepFeed, -360)
 
                             If Stop_Button(0) = True Then Exit Sub
-                            If SystemHalt = True Then GoTo Tooooop
+                            If SystemHalt = True Then GoTo ResumeAfterHalt
                         Else
 
                             ' Single pass. The full circle is cut at each depth, feeding one
@@ -1370,17 +1370,17 @@ CutNotch:
                                     End If
                                     If Not SMDrillMove(mFX, dDepth, tool(3).DrillFeed, tool(3).DrillRPM, DRILL_FNT) Then
                                         If Stop_Button(0) = True Then Exit Sub
-                                        If SystemHalt = True Then GoTo Tooooop
+                                        If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                         bStoppedDrills(x) = True
                                         Exit For
                                     End If
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                     If Stop_Button(0) = True Then Exit Sub
-                                    If SystemHalt = True Then GoTo Tooooop
+                                    If SystemHalt = True Then GoTo ResumeAfterHalt
 
                                 End If
                             Next
@@ -1402,7 +1402,7 @@ FinishFab:
             End If
 
             If Stop_Button(0) = True Then Exit Sub
-            If SystemHalt = True Then GoTo Tooooop
+            If SystemHalt = True Then GoTo ResumeAfterHalt
 
             ' Dust collection runs through the retract and is switched off again at the end of the
             ' row.
