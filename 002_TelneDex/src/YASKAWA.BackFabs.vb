@@ -23,7 +23,7 @@ Partial Public Class YASKAWA
     Public Sub RunBackFabs(ByVal dvBackFabs As DataView)
 
         ' Any runtime error jumps to errhandler, which reports it, switches AIR_KNIFE_2 off,
-        ' clears bBackRunning and returns. Nothing after L4 runs on that path.
+        ' clears bBackRunning and returns. Nothing after AfterRows runs on that path.
         On Error GoTo errhandler
 
         ' Cleared at the end only on the Fab6FabJob and FabTestNew screens, and by errhandler.
@@ -89,7 +89,7 @@ Partial Public Class YASKAWA
             AddDataViewColumns(dvBackFabs, "Steps", "I", "", "")
         End If
 
-        ' The air knife stays on for the whole run and is switched off at L4.
+        ' The air knife stays on for the whole run and is switched off at AfterRows.
         TurnOnOutput(AIR_KNIFE_2)
 
 DrillPass1:
@@ -125,7 +125,7 @@ DrillPass1:
             bIsCornerRout = False
 
             If CurctlFab6FabJob IsNot Nothing And CurScreen = ShowScreenTypes.Fab6FabJob Then
-                ' Start time of this row; the end time is written at L2.
+                ' Start time of this row; the end time is written at LogRowEnd.
                 UpdateFabLog(NCLong(dvBackFabs(iFubBack).Item("FabID")), Now.ToString("MM/dd/yyyy HH:mm:ss"), "")
             End If
 
@@ -1259,7 +1259,7 @@ DrillStep1:
                 End Select
             End If
 
-L2:
+LogRowEnd:
             ' TapsCol is never assigned, so it stays 0 and only the screen test matters. Rows
             ' whose steps ended through an inner Exit For also arrive here and get an end time.
             If (CurctlFab6FabJob IsNot Nothing And CurScreen = ShowScreenTypes.Fab6FabJob) AndAlso TapsCol <> -1 Then
@@ -1308,9 +1308,9 @@ L2:
             End If
 
             If Stop_Button(0) Then Exit Sub
-            ' SystemHalt is still set when this jumps to L2, so after the end time is logged again
+            ' SystemHalt is still set when this jumps to LogRowEnd, so after the end time is logged again
             ' the halt check there sends the row back to DrillStep1 and the whole cut is repeated.
-            If SystemHalt Then GoTo L2
+            If SystemHalt Then GoTo LogRowEnd
 
             ' Extra retract, limited to the X minimum. Example: at 5 with ExtraRetract 2 and
             ' MinDim 0 the axis goes to 3; starting at 1 it stops at 0.
@@ -1325,7 +1325,7 @@ L2:
 
 
             If Stop_Button(0) Then Exit Sub
-            If SystemHalt Then GoTo L2
+            If SystemHalt Then GoTo LogRowEnd
 
             OilPulseOff(OIL_BACK)
 
@@ -1357,7 +1357,7 @@ L2:
 
         Next
 
-L4:
+AfterRows:
         ' Reached when the row loop ends.
         TurnOffOutput(AIR_KNIFE_2)
 

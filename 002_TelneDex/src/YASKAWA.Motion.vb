@@ -193,7 +193,7 @@ Err_:
     ''' failed DrillMove.
     ''' </summary>
     Function SMDrillMove(ByVal Motor As Integer, ByVal Position As Single, ByVal FeedRate As Single, ByVal DrillRPM As Single, Optional ByVal Drill_Motor As Integer = -1, Optional skip_tolerance As Boolean = False, Optional ByVal AXIS_MOTOR As Integer = -1, Optional ByVal skip_oil As Boolean = False) As Boolean
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         If Motor = -1 Then 'ignore
             Exit Function
@@ -353,7 +353,7 @@ TRYDRILLSPINDLESAGAIN:
 
         Return True
 
-L0:
+ErrHandler:
         SafelyDisplayYasError(Err.Description,Motor)
         Exit Function
         Resume
@@ -368,7 +368,7 @@ L0:
         Dim tempApos = SMPosition(motorA, False)
         Dim tempBPos = SMPosition(motorB, False)
 
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         If PositionA < 0 Then
             Dim MOVE_ERR As String = "ERROR MOVE TOO SMALL: " & GetMotorNameFromIndex(motorA) & " - " & PositionA
@@ -393,7 +393,7 @@ L0:
 
         Return True
 ' Every error path returns False. Spindles are turned off only when SMStop reports a stop.
-L0:
+ErrHandler:
         If SMStop(0, False) Then
             AllDrillsOff(False)
         End If
@@ -463,7 +463,7 @@ L0:
     ''' torque limit is set here.
     ''' </summary>
     Sub Y_DualUnattendedMove(ByVal motorA As Integer, ByVal PositionA As Single, ByVal motorB As Integer, ByVal PositionB As Single, Optional ByVal feedRate As Single = 0, Optional ByVal slopeRatio As Single = 1)
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         If motorA = mFX Or motorB = mBX Then
             Dim x = 0
         End If
@@ -520,7 +520,7 @@ L0:
         completed = YasTriggerAbsolute(motorB)
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayYasError(Err.Description,motorA)
         Exit Sub
         Resume
