@@ -10,7 +10,7 @@ Partial Module modOptimize
     ''' </summary>
     Public Function CalculateFabRun(dvPatternDetails As DataView, ByVal MeasuredLength As Single, PartName As String) As Object
 
-        On Error GoTo L1
+        On Error GoTo ErrHandler
 
         Dim TempLeadAngle As Single
         Dim TempTrailAngle As Single
@@ -1177,7 +1177,7 @@ LeadCutDone:
         End If
         Return outputview
 
-L1:
+ErrHandler:
 
         SafelyDisplayError(Err.Description, "CalculateFabRun")
 

@@ -10,10 +10,10 @@ Partial Module modOptimize
     ''' </summary>
     Public Function OPTIMIZE(ByRef fileType As Int16, ByRef DataPath As String, Optional ByVal bTempOpt As Boolean = False, Optional ByRef dvTempPatterns As DataView = Nothing, Optional ByRef dvTempPatternDetails As DataView = Nothing,
             Optional ByVal TempPartName As String = "", Optional ByVal TempFinish As String = "", Optional ByVal TempBatch As String = "") As Boolean
-        ' Any runtime error jumps to L5, which shows it and exits with the default False.
-        On Error GoTo L5
+        ' Any runtime error jumps to ErrHandler, which shows it and exits with the default False.
+        On Error GoTo ErrHandler
         ' Collects every stock and drop length offered to the optimizer. It is cleared and
-        ' released at L4.
+        ' released at ReleaseStockSizes.
         OrigStockSizes = New List(Of Single)
         Dim sSQL As String
         Dim dv As DataView
@@ -142,7 +142,7 @@ SkipInventoryPull:
         dv = modDbsUtils.GetDataView("SELECT * FROM SystemSettings WHERE MachineNumber = " & CInt(RhinoVersion), modDbsUtils.DataDB, "", True)
         ' A mitred part (LeadAngle not 90) whose OPTLength still equals LENGTH gets 0.25 added.
         ' After the update the two differ, so a later run does not add it again. With no matching
-        ' cutlist row, dvCheckRS(0) raises and control goes to L5.
+        ' cutlist row, dvCheckRS(0) raises and control goes to ErrHandler.
         If bUseSecondScreen AndAlso (Mfg.ToUpper.Contains("CUSTOM WINDOW") Or Mfg.ToUpper.Contains("ELVOVIO")) Then
             Dim dvCheckRS As DataView
             If bTempOpt Then
@@ -546,13 +546,13 @@ NextDrop:
         Speed_Counter = 0
         PART_NAME1 = PartName
         ' Zero unique sizes skips the optimizer, and the run still returns True. More than 249
-        ' sizes returns False through L3.
+        ' sizes returns False through NotOptimized.
         No_Unique_Pieces = Determine_Uniques(VendorNumber, PART_NAME1, sCurrentOptFinish, CurOrigStockLen, optBatch)
         If No_Unique_Pieces = 0 Then
         Else
             If No_Unique_Pieces > 249 Then
                 MsgBox("The number of unique sizes for " & PART_NAME1 & " exceeds the max for the optimizer." & vbNewLine & "Please contact Northwind Machinery.  This optimization will not stop.")
-                GoTo L3
+                GoTo NotOptimized
             End If
             OptSheet = ".01\1.0\.90\S\5.5\10\288\"
             SupportsSecondScreen = False
@@ -715,16 +715,16 @@ NextDrop:
         If bQtySaved Then
             RestoreOptimizeTempQty()
         End If
-        GoTo L4
-L3:
+        GoTo ReleaseStockSizes
+NotOptimized:
         OPTIMIZE = False
         If bQtySaved Then RestoreOptimizeTempQty()
-L4:
-        ' Both the success path and L3 release OrigStockSizes. The error path at L5 does not.
+ReleaseStockSizes:
+        ' Both the success path and NotOptimized release OrigStockSizes. The error path at ErrHandler does not.
         OrigStockSizes.Clear()
         OrigStockSizes = Nothing
         Exit Function
-L5:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         If bQtySaved Then RestoreOptimizeTempQty()
         Exit Function

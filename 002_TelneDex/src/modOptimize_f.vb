@@ -25,8 +25,8 @@ Partial Module modOptimize
                                         ByVal MeasuredLength As Single, _
                                         ByVal PartName As String)
 
-        ' Any runtime error jumps to L0, which shows the message and returns Nothing.
-        On Error GoTo L0
+        ' Any runtime error jumps to ErrHandler, which shows the message and returns Nothing.
+        On Error GoTo ErrHandler
 
         Dim alFabLocationsMade As New ArrayList
         Dim FabRunLengthLessCurrentFab As Single
@@ -1137,7 +1137,7 @@ BevelAdjusted:
 
         Return dvFabRun
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "CalculateFabRun")
         Exit Function
         Resume
