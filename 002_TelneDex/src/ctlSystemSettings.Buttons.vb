@@ -232,7 +232,7 @@ DbErrorHandler:
     ''' <summary>
     ''' Edits the default stock length field.
     ''' </summary>
-    Private Sub btnDrillSafeZone_Click(sender As Object, e As EventArgs) Handles btnDefaultStockLength.Click
+    Private Sub btnDefaultStockLength_Click(sender As Object, e As EventArgs) Handles btnDefaultStockLength.Click
 
         On Error GoTo ErrorHandler
 
@@ -388,7 +388,7 @@ ErrorHandler:
     ''' <summary>
     ''' Edits the bevel kerf field.
     ''' </summary>
-    Private Sub btnSawToEyeOut_Click(sender As Object, e As EventArgs) Handles btnBevelKerf.Click
+    Private Sub btnBevelKerf_Click(sender As Object, e As EventArgs) Handles btnBevelKerf.Click
 
         On Error GoTo ErrorHandler
 
@@ -584,7 +584,7 @@ ErrorHandler:
 #End Region
 
 #Region "External Access"
-    Private Sub btnChangeServer_Click(sender As Object, e As EventArgs) Handles btnRSDBSettings.Click
+    Private Sub btnRSDBSettings_Click(sender As Object, e As EventArgs) Handles btnRSDBSettings.Click
         Using frmRSLogin As New frmRSLogin
             frmRSLogin.ShowDialog()
         End Using

@@ -21,10 +21,10 @@ Partial Public Class ctlSystemSettings
         End If
     End Sub
     ''' <summary>
-    ''' Despite its name, this handler is wired to btnUserList. It opens the user list as a modal
-    ''' dialog, and control returns here only once that dialog is closed.
+    ''' Opens the user list as a modal dialog; control returns here only once that dialog is
+    ''' closed.
     ''' </summary>
-    Private Sub btnSecurity_Click(sender As Object, e As EventArgs) Handles btnUserList.Click
+    Private Sub btnUserList_Click(sender As Object, e As EventArgs) Handles btnUserList.Click
         frmUsers.ShowDialog()
     End Sub
 
