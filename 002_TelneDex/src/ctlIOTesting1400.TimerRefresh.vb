@@ -6,9 +6,9 @@ Partial Public Class ctlIOTesting1400
     ''' output lamps and, on heated-drill machines, the spindle temperatures.
     ''' </summary>
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
-        ' Any error jumps to L0 and skips the rest of this pass, so labels and lamps not yet
+        ' Any error jumps to ErrHandler and skips the rest of this pass, so labels and lamps not yet
         ' reached keep the values from the previous tick.
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         ' The timer stays off while the controller is read, so the next interval starts only after
         ' this pass has finished.
         Timer1.Enabled = False
@@ -394,7 +394,7 @@ Partial Public Class ctlIOTesting1400
         ' The timer is turned back on only after a pass that finishes without error.
         Timer1.Enabled = True
         Exit Sub
-L0:
+ErrHandler:
         ' The error text is shown and polling resumes, so a failing read repeats its message on
         ' each tick until it stops failing.
         SafelyDisplayError(Err.Description, "")

@@ -49,7 +49,7 @@ Partial Public Class ctlToolLibrary
         txtDim3.TextChanged, txtDim4.TextChanged, txtCollet.TextChanged, txtCSAngle.TextChanged, txtFeed.TextChanged, txtRPM.TextChanged,
         txtStepFeed.TextChanged, txtStepRPM.TextChanged, txtToolName.TextChanged, txtCSOffset.TextChanged
 
-        On Error GoTo L1
+        On Error GoTo ErrHandler
 
         ' Row 0 is the header and -1 means no selection, so both are skipped.
         If fg1.Row < 1 Then Exit Sub
@@ -162,7 +162,7 @@ Partial Public Class ctlToolLibrary
         End Select
 
         Exit Sub
-L1:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
 
     End Sub
@@ -172,7 +172,7 @@ L1:
     ''' highlights follow the tool rather than a grid row index.
     ''' </summary>
     Private Sub MakeCellsYellow()
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         Dim PKeyColumn As Integer = fg1.Cols.IndexOf("PKey")
         Dim WhiteCell As CellStyle = fg1.Styles.Add("White")
@@ -199,7 +199,7 @@ L1:
         Next
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
 
     End Sub
@@ -224,7 +224,7 @@ L0:
     End Sub
 
     Private Sub MouseDownTimer_Tick(sender As Object, e As EventArgs) Handles MouseDownTimer.Tick
-        On Error GoTo L1
+        On Error GoTo ErrHandler
 
         If MousedownStopWatch.ElapsedMilliseconds > 250 Then
             MouseDownTimer.Interval = 100
@@ -242,25 +242,25 @@ L0:
         End If
 
         Exit Sub
-L1:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
 
     End Sub
 
     Private Sub btnScrollDown_MouseUp(sender As Object, e As MouseEventArgs) Handles btnScrollDown.MouseUp
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         MouseDownTimer.Stop()
         MousedownStopWatch.Stop()
         bUp = True
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
     Private Sub btnScrollUp_MouseDown(sender As Object, e As MouseEventArgs) Handles btnScrollUp.MouseDown
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         bUp = False
         ScrollDirection1 = ScrollDirection.ScrollUp
 
@@ -275,18 +275,18 @@ L0:
         MouseDownTimer.Start()
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
     Private Sub btnScrollUp_MouseUp(sender As Object, e As MouseEventArgs) Handles btnScrollUp.MouseUp
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         MouseDownTimer.Stop()
         MousedownStopWatch.Stop()
         bUp = True
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
