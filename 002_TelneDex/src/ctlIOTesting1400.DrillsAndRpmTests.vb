@@ -296,24 +296,24 @@ ErrorHandler:
     Private Sub btnMiterSaw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMiterSaw.Click
         On Error GoTo ErrorHandler
 
-        Dim nSpeedConvertFactor As Integer
+        Dim nJogSpeed As Integer
 
         ' Convert RPMs to pulses/second here
         Select Case RhinoVersion
             Case RV.v214, RV.v645
                 'pulses/sec = RPM * 0.0333 (use for 532 3.5, dfx is no longer available on 532s)
                 If bIs3_0 Then
-                    ' nSpeedConvertFactor is an Integer, so the pulses/sec value is rounded. On a
+                    ' nJogSpeed is an Integer, so the pulses/sec value is rounded. On a
                     ' 3.0 machine 1800 RPM gives 1800 / 60 = 30; on the other listed versions it
                     ' gives 1800 / 30 = 60.
-                    nSpeedConvertFactor = Val(Me.txtMiterRPM.Text) * 0.016666666666666666
+                    nJogSpeed = Val(Me.txtMiterRPM.Text) * 0.016666666666666666
                 Else
-                    nSpeedConvertFactor = Val(Me.txtMiterRPM.Text) * 0.03333333333333333
+                    nJogSpeed = Val(Me.txtMiterRPM.Text) * 0.03333333333333333
                 End If
             Case Else
                 ' Versions not listed above use a third factor. For example, 1150 RPM x 0.01739
                 ' gives 20 pulses/sec.
-                nSpeedConvertFactor = Val(Me.txtMiterRPM.Text) * 0.017391304347826087
+                nJogSpeed = Val(Me.txtMiterRPM.Text) * 0.017391304347826087
         End Select
 
         ' The saw's running state is read back from the drive and is not stored here. A velocity
@@ -324,11 +324,11 @@ ErrorHandler:
         Else
             ' Small RPM values round to zero. At the 1/30 rate anything up to 15 RPM gives 0, so
             ' the jog is stopped and SMJog is not called with a zero speed.
-            If nSpeedConvertFactor < 1 Then
+            If nJogSpeed < 1 Then
                 Yas1.YasTriggerJog(SAW_MOTOR, False)
                 btnMiterSaw.BackColor = Color.DimGray
             Else
-                Yas1.SMJog(SAW_MOTOR, nSpeedConvertFactor, 0)
+                Yas1.SMJog(SAW_MOTOR, nJogSpeed, 0)
                 btnMiterSaw.BackColor = Color.Green
             End If
         End If
@@ -344,7 +344,7 @@ ErrorHandler:
     Private Sub btnBevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBevel.Click
         On Error GoTo ErrorHandler
 
-        Dim nSpeedConvertFactor As Integer
+        Dim nJogSpeed As Integer
 
         'If the motor is not moving get ready to turn it on
         If Yas1.YasReadVelocity(mBevelDrive) > 1 Then
@@ -354,8 +354,8 @@ ErrorHandler:
             ' On 3.0 the bevel speed is RPM / 30 rounded to an Integer. Otherwise RPM / 60 is
             ' passed unrounded, so 600 RPM gives 20 or 10.
             If bIs3_0 Then
-                nSpeedConvertFactor = Val(Me.txtBevel.Text) * 0.03333333333333333
-                Yas1.SMJog(mBevelDrive, nSpeedConvertFactor, 0)
+                nJogSpeed = Val(Me.txtBevel.Text) * 0.03333333333333333
+                Yas1.SMJog(mBevelDrive, nJogSpeed, 0)
             Else
             Yas1.SMJog(mBevelDrive, (Val(Me.txtBevel.Text) / 60), 0)
             End If

@@ -194,25 +194,25 @@ ErrHandler:
     Private Sub btnMiterSaw_Click(sender As Object, e As EventArgs) Handles btnMiterSaw.Click
         On Error GoTo ErrHandler
 
-        Dim dir As Integer
+        Dim nJogSpeed As Integer
 
         Select Case RhinoVersion
             Case RV.v645, RV.v1400, RV.v1500
                 'RPM to Degrees Miter Saw 
                 If bIs3_0 Then
-                    ' dir is an Integer, so the product is rounded. An entry of 3000 gives 3000 *
+                    ' nJogSpeed is an Integer, so the product is rounded. An entry of 3000 gives 3000 *
                     ' 60 / 3600 = 50 on 3.0 machines, and 3000 * 60 / 1800 = 100 otherwise. A
-                    ' blank or non-numeric box gives Val = 0, so dir is 0.
-                    dir = Val(txtMiterRPM.Text) * (60 / 3600) 'Deg/MIN TO Degrees per SEC
+                    ' blank or non-numeric box gives Val = 0, so nJogSpeed is 0.
+                    nJogSpeed = Val(txtMiterRPM.Text) * (60 / 3600) 'Deg/MIN TO Degrees per SEC
                 Else
-                    dir = Val(txtMiterRPM.Text) * (60 / 1800) 'Deg/MIN TO Degrees per SEC
+                    nJogSpeed = Val(txtMiterRPM.Text) * (60 / 1800) 'Deg/MIN TO Degrees per SEC
                 End If
             Case RV.v214
                 ' The same entry scales differently by model. 3450 * 60 / 3450 = 60 here, while
                 ' the Case Else also uses 3450.
-                dir = Val(txtMiterRPM.Text) * (60 / 3450) 'Deg/MIN TO Degrees per SEC
+                nJogSpeed = Val(txtMiterRPM.Text) * (60 / 3450) 'Deg/MIN TO Degrees per SEC
             Case Else
-                dir = Val(txtMiterRPM.Text) * (60 / 3450) 'Deg/MIN TO Degrees per SEC
+                nJogSpeed = Val(txtMiterRPM.Text) * (60 / 3450) 'Deg/MIN TO Degrees per SEC
         End Select
 
         ' The button acts as a toggle. A velocity above 1 counts as running, so this click stops
@@ -222,13 +222,13 @@ ErrHandler:
             btnMiterSaw.BackColor = Color.DimGray
         Else
 
-            ' A dir below 1 covers a blank box, negative entries and small entries rounded down to
+            ' A jog speed below 1 covers a blank box, negative entries and small entries rounded down to
             ' 0. In that case the jog trigger is switched off and SMJog is not sent.
-            If dir < 1 Then
+            If nJogSpeed < 1 Then
                 Yas1.YasTriggerJog(SAW_MOTOR, False)  'TURN THE MOTOR OFF
                 btnMiterSaw.BackColor = Color.DimGray
             Else
-                Yas1.SMJog(SAW_MOTOR, dir, 0) 'assume dir is in degrees/sec
+                Yas1.SMJog(SAW_MOTOR, nJogSpeed, 0) 'assume nJogSpeed is in degrees/sec
                 btnMiterSaw.BackColor = Color.Green
             End If
         End If
