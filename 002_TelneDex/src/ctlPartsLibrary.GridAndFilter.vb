@@ -134,7 +134,7 @@ PROC_ERR:
             Dim img As Image
             img = Bitmap.FromStream(fs)
             fs.Close()
-            If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
+            If Not fs Is Nothing Then fs.Dispose()
             picDie.Image = img
         Else
             picDie.Image = Nothing
@@ -188,7 +188,7 @@ PROC_ERR:
         Dim fs As Stream = File.OpenRead(GetAppPath(True) & "\DIES\" & NullCheckStr(fg1(fg1.Row, "PART_NAME")) & ".jpg")
         Dim img As Image
         img = Bitmap.FromStream(fs)
-        If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
+        If Not fs Is Nothing Then fs.Dispose()
         picDie.Image = img
         My.Application.DoEvents()
 
@@ -220,7 +220,7 @@ PROC_ERR:
         Dim img As Image
         img = Bitmap.FromStream(fs)
         fs.Close()
-        If Not fs Is Nothing Then CType(fs, IDisposable).Dispose()
+        If Not fs Is Nothing Then fs.Dispose()
         picDie.Image = img
         My.Application.DoEvents()
 
