@@ -529,15 +529,13 @@ Err_:
     ''' </summary>
     Private Sub btnHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHome.Click
         Dim i As Integer
-        Dim msg As String
         Try
             Stop_Button(0) = False
             SystemHalt = False
             If RhinoVersion <> RV.vRhinoPusher_1 And RhinoVersion <> RV.vRhinoStop_1 _
                  And RhinoVersion <> RV.vRhinoPusher_2 And RhinoVersion <> RV.vRhinoStop_2 _
                  And Yas1.check_oil() = True Then
-                msg = "CUTTING OIL IS LOW OR EMPTY - ADD OIL!"
-                OPTMSG(msg, False)
+                OPTMSG("CUTTING OIL IS LOW OR EMPTY - ADD OIL!", False)
             End If
 
             btnHome.Enabled = False
