@@ -13,7 +13,7 @@ Partial Public Class ctlHomeMultithreadingDoor
     Public tRoller4 As Thread
     Private bSingleThreadHome As Boolean = True
 
-    Private Sub ctlHomeMultiThreading_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctlHomeMultithreadingDoor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Set before LoadScreen so other code can reach this instance while the screen loads.
         CurctlHomeMultithreadingDoor = Me

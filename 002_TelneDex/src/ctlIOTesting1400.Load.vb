@@ -5,7 +5,7 @@ Partial Public Class ctlIOTesting1400
     ''' Any runtime error in this handler jumps to ErrorHandler, reports the message and exits. The
     ''' remaining visibility steps and LoadScreen are then skipped.
     ''' </summary>
-    Private Sub ctlIOTesting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ctlIOTesting1400_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error GoTo ErrorHandler
 
         ' This is set first, so it stays pointing at this instance even if a later step fails.

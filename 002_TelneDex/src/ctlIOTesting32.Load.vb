@@ -5,7 +5,7 @@ Partial Public Class ctlIOTesting32
     ''' Load order matters: drill controls are hidden and spindle temperature labels are set before
     ''' LoadScreen runs. An error in any step jumps to errHandler, so LoadScreen is then skipped.
     ''' </summary>
-    Private Sub ctlIOTesting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ctlIOTesting32_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error GoTo errHandler
 
         CurctlIOTesting32 = Me

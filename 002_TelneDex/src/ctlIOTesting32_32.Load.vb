@@ -1,7 +1,7 @@
 Partial Public Class ctlIOTesting32_32
     Inherits BaseUC
 
-   Private Sub ctlIOTesting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+   Private Sub ctlIOTesting32_32_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
       ' Any runtime error below jumps to the handler, so the remaining steps, including
       ' LoadScreen, are skipped for that load.
       On Error GoTo ExceptionHandler
