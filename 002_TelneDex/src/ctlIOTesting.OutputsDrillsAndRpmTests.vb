@@ -390,7 +390,7 @@ ErrHandler:
         Resume
     End Sub
 
-    Private Sub btnMiterSaw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMiterRPM.Click
+    Private Sub btnMiterRPM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMiterRPM.Click
         On Error GoTo ErrHandler
         ' A velocity above 1 counts as running, so this click stops the jog. Otherwise it starts
         ' one at the typed speed. Val returns 0 for text that does not start with a number.
