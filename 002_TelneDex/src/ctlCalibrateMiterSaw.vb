@@ -1,5 +1,5 @@
 Public Class ctlCalibrateMiterSaw
-    Private Sub ctlCalibrateBevelSaw1_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub ctlCalibrateMiterSaw_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         modScreens.CurctlCalibrateMiterSaw = Me
         LoadScreen()
     End Sub

@@ -17,7 +17,7 @@ Public Class ctlCalibratePusher
         AddHandler btnMeasuringTorque.Click, AddressOf btnMeasuringTorque_Click
     End Sub
 
-    Private Sub ctlCalibrateMeasuring_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ctlCalibratePusher_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Set current control reference.
         CurctlCalibratePusher = Me
 

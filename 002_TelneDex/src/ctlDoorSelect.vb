@@ -3,7 +3,7 @@ Public Class ctlDoorSelect
     Private ScrollDirection1 As ScrollDirection
     Private itxtFinishHeight As Integer
 
-    Private Sub ctlFab5DoorSelect_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub ctlDoorSelect_Load(sender As Object, e As EventArgs) Handles Me.Load
         CurctlFab5DoorSelect = Me
         ' The label takes the picture's old left edge before the picture moves, so the two swap
         ' places without overlapping.

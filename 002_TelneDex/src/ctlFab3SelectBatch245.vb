@@ -16,7 +16,7 @@ Public Class ctlFab3SelectBatch245
     Public sT1PartFinish As String
     Public sT2PartFinish As String
 
-    Private Sub ctlFab3SelectPart245_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ctlFab3SelectBatch245_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         CurctlFab3SelectPart245 = Me
         SetupToggleSwitches(tsDepleteDrops, False)
         SetupToggleSwitches(tsUseDrops, False)

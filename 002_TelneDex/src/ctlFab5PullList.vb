@@ -11,7 +11,7 @@ Public Class ctlFab5PullList
     Private bLoading As Boolean
     Private swAutoSelectPart As New Stopwatch
 
-    Private Sub ctlFab6PullList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ctlFab5PullList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If RhinoVersion = RV.vDoorMachine Or RhinoVersion = RV.vDoorMachineFS OrElse FabRun.DoorMachineMode = DoorMode.Door Then
             ' hide these because they're always plain wood doors
             GroupBox1.Visible = False

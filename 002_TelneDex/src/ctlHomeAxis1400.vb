@@ -11,7 +11,7 @@ Public Class ctlHomeAxis1400
         AddHandler btnHome.Click, AddressOf btnHome_Click
     End Sub
 
-    Private Sub ctlHomeAxis2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ctlHomeAxis1400_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         BottomMenu = tlpBottomMenu
 

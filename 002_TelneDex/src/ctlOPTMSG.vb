@@ -23,7 +23,7 @@ err_:
         Resume
     End Sub
 
-    Private Sub frmOPTMSG_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ctlOPTMSG_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Call SetControlLocations()
     End Sub
 
@@ -60,7 +60,7 @@ err_:
         Call SetControlLocations()
     End Sub
 
-    Private Sub frmOPTMSG_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub ctlOPTMSG_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Call SetControlLocations()
     End Sub
 
