@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 ''' Screens add their own buttons through TableLayoutPanel2, the only Public panel.
 ''' </summary>
 Public Class ctlBottomMenu
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles btnMainMenu.Click
+    Private Sub btnMainMenu_Click(sender As System.Object, e As System.EventArgs) Handles btnMainMenu.Click
 
     End Sub
 End Class

@@ -224,7 +224,7 @@ Err_Renamed:
         tlpEnterValues.Enabled = False
     End Sub
 
-    Private Sub btnStart_Click_1(sender As System.Object, e As System.EventArgs) Handles btnStart.Click
+    Private Sub btnStart_Click(sender As System.Object, e As System.EventArgs) Handles btnStart.Click
         On Error GoTo Err_Renamed2
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         Me.Enabled = False

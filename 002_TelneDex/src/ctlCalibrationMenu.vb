@@ -221,7 +221,7 @@ Public Class ctlCalibrationMenu
 
     End Sub
 
-    Private Sub btnSetRollerTorque_Click(sender As System.Object, e As System.EventArgs) Handles btnCalibrateRollers.Click
+    Private Sub btnCalibrateRollers_Click(sender As System.Object, e As System.EventArgs) Handles btnCalibrateRollers.Click
         Using F As New frmCalibrateRollers
             F.ShowDialog()
         End Using

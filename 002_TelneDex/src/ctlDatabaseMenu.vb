@@ -45,7 +45,7 @@ Public Class ctlDatabaseMenu
 
   End Sub
 
-  Private Sub btnCutList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReports.Click
+  Private Sub btnReports_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReports.Click
     Me.Enabled = False
     ShowScreen(ShowScreenTypes.Reports, True, False, True)
     Me.Enabled = True

@@ -27,9 +27,9 @@ Public Class ctlMachineSetupMenu
     ''' Define the btnCalibrate button.
     ''' The plunger calibration is performed here.  For VPC and NO PC both.
     ''' </summary>
-    Private Sub btnCalibratePlunger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalibrate.Click
+    Private Sub btnCalibrate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalibrate.Click
         ' Machines with drills and these three versions use the newer calibration screen. Every
-        ' other model falls through to StinkerCalibrate.
+        ' other model falls through to the plunger calibration.
         If bHasDrills = True OrElse RhinoVersion = RV.v545_2 OrElse RhinoVersion = RV.v145_Sigma7 OrElse RhinoVersion = RV.v345 Then
             ShowScreen(ShowScreenTypes.CalibrationMenu, True, False, True)
         Else
@@ -46,11 +46,10 @@ Public Class ctlMachineSetupMenu
     End Sub
 
     ''' <summary>
-    ''' Define the btnTestConveyor button.
+    ''' Define the btnDiagnostic button.
     ''' </summary>
-    Private Sub btnTestConveyor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDiagnostic.Click
-        ' btnDiagnostic is labelled "OLD FAB TEST" and opens the cut screen, whatever this
-        ' handler's name says.
+    Private Sub btnDiagnostic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDiagnostic.Click
+        ' btnDiagnostic is labelled "OLD FAB TEST" and opens the cut screen.
         ShowScreen(ShowScreenTypes.FABTest, True, False, True)
     End Sub
 

@@ -230,7 +230,7 @@ PROC_ERR:
         GoTo PROC_EXIT
     End Sub
 
-    Private Sub btnScrollDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.MouseDown
+    Private Sub btnScrollDown_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollDown
         ' Moves one row at once, then starts the hold-to-repeat timer.
         If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then fg1.Select(fg1.Row + 1, 1)
