@@ -65,7 +65,7 @@ Partial Public Class BComboBox
 
     Protected Overrides Sub OnMouseEnter(e As System.EventArgs)
         MyBase.OnMouseEnter(e)
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
         If Me.Width < GetStringWidth(Me.Text, Me.Font) Then
             ToolTip1.Active = True
             ToolTip1.SetToolTip(Me, Me.Text)
@@ -77,7 +77,7 @@ Partial Public Class BComboBox
             ToolTip1.SetToolTip(Me, "")
         End If
         Exit Sub
-err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -139,7 +139,7 @@ err_Renamed:
         End Select
     End Sub
     Protected Overrides Sub OnLeave(e As System.EventArgs)
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
         Dim IXFound As Integer
         ' If nothing matches exactly, this is -1 and the selection is cleared. The change still
         ' goes through SelectedIndexChanging, so a listener can veto it.
@@ -147,7 +147,7 @@ err_Renamed:
         Me.SelectedIndex = IXFound
         MyBase.OnLeave(e)
         Exit Sub
-err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume

@@ -21,14 +21,14 @@ Partial Public Class ctlCalibrateBevelSaw
     ''' Opens the keypad on a value box and writes the entry back.
     ''' </summary>
     Private Sub EnterValue(txt As TextBox)
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txt.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txt.Text = frmKeypad.sValue
         txt.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -56,7 +56,7 @@ Err_Renamed:
     ''' Called by the parts library when a part is selected: takes its height and depth.
     ''' </summary>
     Public Function UpdatePartParam() As Boolean
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim dvTable As DataView
         If SelectedPart <> "" Then
             dvTable = GetDataView("SELECT * FROM EXTRUSION WHERE PART_NAME = '" & Replace(SelectedPart, "'", "''") & "'", DataDB, "", True)
@@ -71,7 +71,7 @@ Err_Renamed:
         End If
         UpdatePartParam = True
         Exit Function
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Function
 

@@ -14,7 +14,7 @@ Public Class ctlCalibrateMiterSaw
     End Sub
 
     Private Sub btnPartLength_Click(sender As System.Object, e As System.EventArgs) Handles btnPartLength.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' The keypad is seeded with the current text, and whatever it returns is written back
         ' unchecked. Parsing happens in btnStart_Click.
         frmKeypad.sValue = txtStockSize.Text
@@ -22,87 +22,87 @@ Public Class ctlCalibrateMiterSaw
         txtStockSize.Text = frmKeypad.sValue
         txtStockSize.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
     Private Sub btnTrim_Click(sender As System.Object, e As System.EventArgs) Handles btnTrim.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txtTrim.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txtTrim.Text = frmKeypad.sValue
         txtTrim.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
     Private Sub btnCutLength_Click(sender As System.Object, e As System.EventArgs) Handles btnCutLength.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txtCutLength.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txtCutLength.Text = frmKeypad.sValue
         txtCutLength.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Private Sub btnHeight_Click(sender As System.Object, e As System.EventArgs) Handles btnHeight.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txtHeight.Text
         frmKeypad.ShowDialog()
         txtHeight.Text = frmKeypad.sValue
         txtHeight.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
     Private Sub btnDepth_Click(sender As System.Object, e As System.EventArgs) Handles btnDepth.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txtDepth.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txtDepth.Text = frmKeypad.sValue
         txtDepth.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Private Sub btnMeasuredValue_Click(sender As System.Object, e As System.EventArgs) Handles btnMeasuredValue.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txtMeasuredValue.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txtMeasuredValue.Text = frmKeypad.sValue
         txtMeasuredValue.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
     End Sub
 
     Private Sub btnMiterFeed_Click(sender As System.Object, e As System.EventArgs) Handles btnMiterFeed.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         frmKeypad.sValue = txtMiterFeed.Text
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
         txtMiterFeed.Text = frmKeypad.sValue
         txtMiterFeed.Focus()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -119,7 +119,7 @@ Err_Renamed:
     ''' matches or an error was shown.
     ''' </summary>
     Public Function UpdatePartParam() As Boolean
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim dvTable As DataView
         If SelectedPart <> "" Then
             ' Single quotes are doubled so a part name containing ' stays inside the SQL string
@@ -140,7 +140,7 @@ Err_Renamed:
         End If
         UpdatePartParam = True
         Exit Function
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Function
         Resume
@@ -169,7 +169,7 @@ Err_Renamed:
     ''' An error in any step is shown and the steps after it still run.
     ''' </summary>
     Public Sub GoToEstop()
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         MDR(0) = False
 
         Yas1.YasTriggerJog(SAW_MOTOR, False)
@@ -185,7 +185,7 @@ Err_Renamed:
         If LOADER_TURNED_ON Then AUTO_LOADER_LOADED = True
         Yas1.TurnOffOutput(DUST)
         Exit Sub
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "GoToEStop")
         Resume Next
         Resume
@@ -225,7 +225,7 @@ Err_Renamed:
     End Sub
 
     Private Sub btnStart_Click(sender As System.Object, e As System.EventArgs) Handles btnStart.Click
-        On Error GoTo Err_Renamed2
+        On Error GoTo ErrHandler
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         Me.Enabled = False
 
@@ -253,20 +253,20 @@ Err_Renamed:
         MiterFeed = Val(txtMiterFeed.Text)
 
         ' The bevel steps run only when mBevelStroke is not -1. A failed stroke move leaves
-        ' through Err_Renamed with no status text.
+        ' through ExitRun with no status text.
         If mBevelStroke <> -1 Then
             Yas1.SMJog(mBevelDrive, 0, 0)
-            If Not Yas1.SMMove(0.125, mBevelStroke, False, False, 0, False, False, 0) Then GoTo Err_Renamed
+            If Not Yas1.SMMove(0.125, mBevelStroke, False, False, 0, False, False, 0) Then GoTo ExitRun
             If Stop_Button(0) OrElse SystemHalt Then
                 Call GoToEstop()
                 lblStatus.Text = "ESTOP"
-                GoTo Err_Renamed
+                GoTo ExitRun
             End If
             Yas1.Y_UnattendedMove(mBevel, 180, 0, False)
             If Stop_Button(0) OrElse SystemHalt Then
                 Call GoToEstop()
                 lblStatus.Text = "ESTOP"
-                GoTo Err_Renamed
+                GoTo ExitRun
             End If
         End If
 
@@ -274,7 +274,7 @@ Err_Renamed:
         FabRun.TrailTrim = Val(txtTrim.Text)
         FabRun.PartDepth = Val(txtDepth.Text)
         FabRun.PartHeight = Val(txtHeight.Text)
-        ' Unlike Val, CSng throws on text that is not a number, which lands in Err_Renamed2 before
+        ' Unlike Val, CSng throws on text that is not a number, which lands in ErrHandler before
         ' any stock is loaded.
         PartHeight = CSng(txtHeight.Text)
         PartDepth = CSng(txtDepth.Text)
@@ -297,7 +297,7 @@ Cut_Part:
         If Stop_Button(0) Then
             Call GoToEstop()
             lblStatus.Text = "ESTOP"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
 
         If SystemHalt Then
@@ -309,7 +309,7 @@ Cut_Part1:
         If Stop_Button(0) And Not Demo Then
             Call GoToEstop()
             lblStatus.Text = "ESTOP"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
 
         If SystemHalt Then
@@ -327,7 +327,7 @@ Measure1:
             If Stop_Button(0) And Not Demo Then
                 Call GoToEstop()
                 lblStatus.Text = "ESTOP"
-                GoTo Err_Renamed
+                GoTo ExitRun
             End If
 
             If SystemHalt Then
@@ -336,7 +336,7 @@ Measure1:
 
             Call GoToEstop()
             lblStatus.Text = "INVALID MEASUREMENT"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
 
         FabRun.CurrentPartLength = dPartLength
@@ -347,7 +347,7 @@ Infeed_Clamp1:
             If Stop_Button(0) And Not Demo Then
                 Call GoToEstop()
                 lblStatus.Text = "ESTOP"
-                GoTo Err_Renamed
+                GoTo ExitRun
             End If
 
             If SystemHalt Then
@@ -356,7 +356,7 @@ Infeed_Clamp1:
 
             Call GoToEstop()
             lblStatus.Text = "INFEED CLAMP FAILED"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
         ' This is non-Nothing only when a halt jumped back to Start_Process and reran this part.
         ' The previous cut list is released first.
@@ -397,7 +397,7 @@ Infeed_Clamp1:
         If drMiterCuts Is Nothing Then
             Call GoToEstop()
             lblStatus.Text = "NO FABS FOUND"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
 
         Dim dvFabRun As DataView
@@ -456,7 +456,7 @@ Move_Material1:
                 If Stop_Button(0) And Not Demo Then
                     Call GoToEstop()
                     lblStatus.Text = "ESTOP"
-                    GoTo Err_Renamed
+                    GoTo ExitRun
                 End If
 
                 If SystemHalt Then
@@ -475,7 +475,7 @@ Move_Material1:
                     If Stop_Button(0) And Not Demo Then
                         Call GoToEstop()
                         lblStatus.Text = "ESTOP"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
 
                     If SystemHalt Then
@@ -491,7 +491,7 @@ Move_Material1:
                 If Stop_Button(0) And Not Demo Then
                     Call GoToEstop()
                     lblStatus.Text = "ESTOP"
-                    GoTo Err_Renamed
+                    GoTo ExitRun
                 End If
 
                 If SystemHalt Then
@@ -503,7 +503,7 @@ Move_Material1:
                     If Stop_Button(0) And Not Demo Then
                         Call GoToEstop()
                         lblStatus.Text = "ESTOP"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
 
                     If SystemHalt Then
@@ -525,7 +525,7 @@ Chop_Part:
                     If Stop_Button(0) And Not Demo Then
                         Call GoToEstop()
                         lblStatus.Text = "ESTOP"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
                     GoTo Chop_Part
                 End If
@@ -538,7 +538,7 @@ Chop_Part:
                     If Stop_Button(0) And Not Demo Then
                         Call GoToEstop()
                         lblStatus.Text = "ESTOP"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
 
                     If SystemHalt Then
@@ -548,7 +548,7 @@ Chop_Part:
                     If Not Yas1.StopSawsWaitForCompleteStop Then
                         Call GoToEstop()
                         lblStatus.Text = "ISSUE TURNING OFF SAW"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
                     Yas1.TurnOnOutput(GREEN_LIGHT)
                     OPTMSG("REMOVE SMALL PART", False)
@@ -559,7 +559,7 @@ Chop_Part:
                     If Stop_Button(0) And Not Demo Then
                         Call GoToEstop()
                         lblStatus.Text = "ESTOP"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
 
                     If SystemHalt Then
@@ -569,7 +569,7 @@ Chop_Part:
                     If Not Yas1.StopSawsWaitForCompleteStop Then
                         Call GoToEstop()
                         lblStatus.Text = "ISSUE TURNING OFF SAW"
-                        GoTo Err_Renamed
+                        GoTo ExitRun
                     End If
                     Yas1.TurnOnOutput(GREEN_LIGHT)
                     OPTMSG("REMOVE SMALL PART", False)
@@ -583,7 +583,7 @@ Chop_Part:
                         Me.Enabled = True
                         lblStatus.Text = "ESTOP"
                         Me.Cursor = System.Windows.Forms.Cursors.Default
-                        ' This stop exits directly instead of through Err_Renamed, so it restores
+                        ' This stop exits directly instead of through ExitRun, so it restores
                         ' Enabled and the cursor itself. Unlike the trim branch, it honours the
                         ' stop button in Demo mode too, and SystemHalt is left as it is.
                         Exit Sub
@@ -607,7 +607,7 @@ Chop_Part:
                                 If Stop_Button(0) And Not Demo Then
                                     Call GoToEstop()
                                     lblStatus.Text = "ESTOP"
-                                    GoTo Err_Renamed
+                                    GoTo ExitRun
                                 End If
 
                                 If SystemHalt Then
@@ -617,7 +617,7 @@ Chop_Part:
                                 If Not Yas1.StopSawsWaitForCompleteStop Then
                                     Call GoToEstop()
                                     lblStatus.Text = "ISSUE TURNING OFF SAW"
-                                    GoTo Err_Renamed
+                                    GoTo ExitRun
                                 End If
                                 Yas1.TurnOnOutput(GREEN_LIGHT)
                                 OPTMSG("REMOVE SMALL PART", False)
@@ -630,7 +630,7 @@ Chop_Part:
                                 If Stop_Button(0) And Not Demo Then
                                     Call GoToEstop()
                                     lblStatus.Text = "ESTOP"
-                                    GoTo Err_Renamed
+                                    GoTo ExitRun
                                 End If
 
                                 If SystemHalt Then
@@ -640,7 +640,7 @@ Chop_Part:
                                 If Not Yas1.StopSawsWaitForCompleteStop Then
                                     Call GoToEstop()
                                     lblStatus.Text = "ISSUE TURNING OFF SAW"
-                                    GoTo Err_Renamed
+                                    GoTo ExitRun
                                 End If
                                 Yas1.TurnOnOutput(GREEN_LIGHT)
                                 OPTMSG("REMOVE SMALL PART", False)
@@ -657,7 +657,7 @@ Chop_Part:
                         If Stop_Button(0) And Not Demo Then
                             Call GoToEstop()
                             lblStatus.Text = "ESTOP"
-                            GoTo Err_Renamed
+                            GoTo ExitRun
                         End If
                         SystemHalt = False
                     Else
@@ -672,7 +672,7 @@ Chop_Part:
                             If Stop_Button(0) And Not Demo Then
                                 Call GoToEstop()
                                 lblStatus.Text = "ESTOP"
-                                GoTo Err_Renamed
+                                GoTo ExitRun
                             End If
                             SystemHalt = False
                         Else
@@ -693,13 +693,13 @@ Chop_Part:
         If Stop_Button(0) And Not Demo Then
             Call GoToEstop()
             lblStatus.Text = "ESTOP"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
 
         If SystemHalt Then
             Call GoToEstop()
             lblStatus.Text = "ESTOP"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
         Yas1.TurnOffOutput(YELLOW_LIGHT)
         LOADER_TURNED_ON = False
@@ -710,7 +710,7 @@ Chop_Part:
         If Stop_Button(0) And Not Demo Then
             Call GoToEstop()
             lblStatus.Text = "ESTOP"
-            GoTo Err_Renamed
+            GoTo ExitRun
         End If
 
         ' This is reached only when every cut and the final retract succeeded.
@@ -718,13 +718,13 @@ Chop_Part:
 
 ' The success path falls through here too. This label is the shared exit that restores the
 ' control, the cursor and SystemHalt.
-Err_Renamed:
+ExitRun:
         Me.Enabled = True
         Me.Cursor = System.Windows.Forms.Cursors.Default
         SystemHalt = False
         Exit Sub
 ' Only runtime errors land here, through On Error, and GoToEstop is not called on this path.
-Err_Renamed2:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = System.Windows.Forms.Cursors.Default

@@ -18,7 +18,7 @@ Public Class ctlDoorSelect
     End Sub
 
     Public Sub LoadScreen()
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
         Dim onerow As DataView
 
@@ -105,7 +105,7 @@ Public Class ctlDoorSelect
         SetDoorImage(onerow(0)("DoorGUID").ToString)
         Exit Sub
 
-Err_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
@@ -181,7 +181,7 @@ Err_Renamed:
     End Sub
 
     Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' Select is disabled while the data loads and the dialog is open. Every exit path turns it
         ' back on.
         btnSelect.Enabled = False
@@ -232,13 +232,13 @@ Err_Renamed:
         ShowScreen(ShowScreenTypes.Fab6FabJob, True, False, True)
         Exit Sub
 
-Err_Renamed:
+ErrHandler:
         btnSelect.Enabled = True
         SafelyDisplayError(Err.Description, "")
     End Sub
 
     Private Sub SetDoorImage(ByVal DoorGUID As String)
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim Location As DataView = modDbsUtils.GetDataView("SELECT DISTINCT DoorSide, Pattern FROM FabData INNER JOIN CUTLIST ON FabData.CutListID = CUTLIST.PKey " &
                                                            "WHERE (CUTLIST.QTY_CUT < CUTLIST.QTY) AND (FabData.OrderID = " & FabRun.OrderID.ToString & ") AND (CUTLIST.FINISH = '" & FabRun.Finish.Replace("'", "''") & "') AND (CUTLIST.NAME = '" &
                                                            FabRun.PartName.Replace("'", "''") & "') AND (CUTLIST.BATCH = '" & FabRun.Batch.Replace("'", "''") & "') AND DoorGUID = '" & DoorGUID & "' ORDER BY Cutlist.Pattern", DataDB, "", True)
@@ -255,7 +255,7 @@ Err_Renamed:
 
         Exit Sub
 
-Err_Renamed:
+ErrHandler:
         btnSelect.Enabled = True
         SafelyDisplayError(Err.Description, "")
     End Sub
