@@ -719,11 +719,9 @@ EZError:
     ''' </summary>
     Private Sub GET_NEXT_BATCH_TO_CUT()
         On Error GoTo EZError
-        Dim sMsg As String
         Dim dvLeft As DataView = ParamView("SELECT SUM(QTY - QTY_CUT) AS QtyLeft FROM CUTLIST WHERE OrderID = @p0 AND QTY > QTY_CUT", DataDB, FabRun.OrderID)
         If dvLeft IsNot Nothing AndAlso dvLeft.Count > 0 AndAlso NullCheckLong(dvLeft(0)("QtyLeft")) > 0 Then
-            sMsg = "BATCH " & FabRun.Batch & " COMPLETED."
-            OptOK(sMsg)
+            OptOK("BATCH " & FabRun.Batch & " COMPLETED.")
             ScreenStack.Clear()
             ScreenStack.Push(ShowScreenTypes.MainMenu)
             ScreenStack.Push(ShowScreenTypes.Fab1Job)
@@ -733,8 +731,7 @@ EZError:
             cmd.Parameters.AddWithValue("@PKey", FabRun.OrderID)
             cmd.ExecuteNonQuery()
             cmd.Dispose()
-            sMsg = FabRun.OrderName & " COMPLETED."
-            OptOK(sMsg)
+            OptOK(FabRun.OrderName & " COMPLETED.")
             ScreenStack.Clear()
             ScreenStack.Push(ShowScreenTypes.MainMenu)
             ShowScreen(ShowScreenTypes.Fab1Job)
