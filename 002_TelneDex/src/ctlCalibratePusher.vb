@@ -179,7 +179,7 @@ Public Class ctlCalibratePusher
         On Error GoTo ErrHandler
         If SystemHalt Then SystemHalt = False
         Me.Enabled = False
-        Yas1.SMMove(CSng(Val(txtExpectedCut.Text)), iPusherMotor)
+        Yas1.SMMove(Val(txtExpectedCut.Text), iPusherMotor)
         Me.Enabled = True
         If Stop_Button(0) Then Exit Sub
         txtExpectedCut.Enabled = False
@@ -241,7 +241,7 @@ ErrHandler:
         On Error GoTo ErrHandler
         If SystemHalt Then SystemHalt = False
         Me.Enabled = False
-        Yas1.SMMove(CSng(Val(txtMoveTo1.Text)), iPusherMotor)
+        Yas1.SMMove(Val(txtMoveTo1.Text), iPusherMotor)
         Me.Enabled = True
         If Stop_Button(0) Then Exit Sub
         btnMoveTo.Enabled = True
@@ -255,7 +255,7 @@ ErrHandler:
         On Error GoTo ErrHandler
         If SystemHalt Then SystemHalt = False
         Me.Enabled = False
-        Yas1.SMMove(CSng(Val(txtMoveTo2.Text)), iPusherMotor)
+        Yas1.SMMove(Val(txtMoveTo2.Text), iPusherMotor)
         Me.Enabled = True
         If Stop_Button(0) Then Exit Sub
         txtMeasuredMove.Enabled = True

@@ -94,7 +94,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         fg1.FinishEditing()
-        CType(Me.BindingContext.Item(fg1.DataSource, fg1.DataMember), CurrencyManager).EndCurrentEdit()
+        Me.BindingContext.Item(fg1.DataSource, fg1.DataMember).EndCurrentEdit()
         dcDrops.UpdateTable()
         dcDrops.Dispose()
         BindData()

@@ -38,9 +38,9 @@ Public Class ctlFab3SelectPart
             .ExtendLastCol = True
             .Cols("NAME").Caption = "PART"
             .Cols("TotalQuantity").Caption = "QUANTITY"
-            .Cols("NAME").Width = CInt(.Width * 0.35)
-            .Cols("FINISH").Width = CInt(.Width * 0.3)
-            .Cols("BATCH").Width = CInt(.Width * 0.15)
+            .Cols("NAME").Width = .Width * 0.35
+            .Cols("FINISH").Width = .Width * 0.3
+            .Cols("BATCH").Width = .Width * 0.15
         End With
         ' The part run last stays selected when it still has pieces to cut.
         If fg1.Rows.Count > 1 Then fg1.Select(1, 1)

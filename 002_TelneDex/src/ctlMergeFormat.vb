@@ -83,8 +83,8 @@ ErrHandler:
 
 
             dr = ds.DT.NewRow
-            dr("SkipLine") = NullCheckBool(Me.tsSkipHeaderRow.Checked)
-            dr("DelOldFile") = NullCheckBool(Me.tsDeleteFilesAfterMerge.Checked)
+            dr("SkipLine") = Me.tsSkipHeaderRow.Checked
+            dr("DelOldFile") = Me.tsDeleteFilesAfterMerge.Checked
             dr("FileExtension") = NullCheckStr(Me.cboFileExtension.Text)
             dr("F_Delimiter") = NullCheckStr(Me.cboDelimiter.Text)
             ' "N/A" is saved as 0, and the load side reads 0 or null back as "N/A". So 0 means the
@@ -177,8 +177,8 @@ ErrHandler:
 
             dr = ds.DT.Rows(0)
 
-            dr("SkipLine") = NullCheckBool(Me.tsSkipHeaderRow.Checked)
-            dr("DelOldFile") = NullCheckBool(Me.tsDeleteFilesAfterMerge.Checked)
+            dr("SkipLine") = Me.tsSkipHeaderRow.Checked
+            dr("DelOldFile") = Me.tsDeleteFilesAfterMerge.Checked
             dr("FileExtension") = NullCheckStr(Me.cboFileExtension.Text)
             dr("F_Delimiter") = NullCheckStr(Me.cboDelimiter.Text)
             If Me.cboPart.Text = "N/A" Then
