@@ -20,7 +20,7 @@ Public Class ctlDoorSelect
     Public Sub LoadScreen()
         On Error GoTo ErrHandler
 
-        Dim onerow As DataView
+        Dim dvDoors As DataView
 
         ' A door left selected from an earlier visit is cleared, and the patterns are rebuilt with
         ' no door, before the list is reloaded.
@@ -29,7 +29,7 @@ Public Class ctlDoorSelect
             CreateFabOnlyPatterns("")
         End If
 
-        onerow = modDbsUtils.GetDataView("SELECT PullList.NAME, Cutlist.DoorName, PullList.LENGTH, PullList.FINISH, PullList.QTY, PullList.OrderID, PullList.SourceID, Cutlist.StickID, Cutlist.StartPoint, Cutlist.DoorGUID FROM PullList INNER JOIN " &
+        dvDoors = modDbsUtils.GetDataView("SELECT PullList.NAME, Cutlist.DoorName, PullList.LENGTH, PullList.FINISH, PullList.QTY, PullList.OrderID, PullList.SourceID, Cutlist.StickID, Cutlist.StartPoint, Cutlist.DoorGUID FROM PullList INNER JOIN " &
                    "Cutlist ON PullList.CutlistID = Cutlist.Pkey WHERE PullList.OrderID = " & FabRun.OrderID.ToString &
                   "  GROUP BY Cutlist.DoorGUID, PullList.NAME, PullList.LENGTH, PullList.FINISH, PullList.QTY, PullList.RACK, PullList.BinNumber, PullList.RackType, PullList.OrderID, PullList.SourceID, Cutlist.StickID, Cutlist.StartPoint, " &
                             "Cutlist.DoorName", DataDB, "", True)
@@ -38,12 +38,12 @@ Public Class ctlDoorSelect
         Dim QtyCount As Integer
         ' This must run before the grid is bound, so the grid shows the counted Qty rather than
         ' the PullList value.
-        For i As Integer = 0 To onerow.Count - 1
-            CutlistView.RowFilter = "DoorGUID = '" & onerow(i)("DoorGUID").ToString & "'"
+        For i As Integer = 0 To dvDoors.Count - 1
+            CutlistView.RowFilter = "DoorGUID = '" & dvDoors(i)("DoorGUID").ToString & "'"
             ' Qty is replaced by the number of unfinished Cutlist rows for this door in the
             ' current part, finish and batch, not by the remaining pieces. A door with three rows,
             ' one already cut, shows 2.
-            onerow(i)("Qty") = CutlistView.Count
+            dvDoors(i)("Qty") = CutlistView.Count
 
         Next
         CutlistView.Dispose()
@@ -52,7 +52,7 @@ Public Class ctlDoorSelect
         With fg1
 
 
-            .DataSource = onerow
+            .DataSource = dvDoors
 
             .AllowDelete = True
             .AllowAddNew = False
@@ -102,7 +102,7 @@ Public Class ctlDoorSelect
         txtFinish.Text = FabRun.Finish
         ' The first row's door sets the opening image. An empty list raises here and goes to the
         ' error handler after the grid is already filled.
-        SetDoorImage(onerow(0)("DoorGUID").ToString)
+        SetDoorImage(dvDoors(0)("DoorGUID").ToString)
         Exit Sub
 
 ErrHandler:
@@ -193,18 +193,18 @@ ErrHandler:
             Exit Sub
         End If
         txtFinish.Height = itxtFinishHeight
-        Dim DataView1 As DataView = GetDataView("SELECT * FROM Extrusion WHERE PART_NAME = '" & Replace(FabRun.PartName, "'", "''") & "'", DataDB, "", True)
+        Dim dvExtrusion As DataView = GetDataView("SELECT * FROM Extrusion WHERE PART_NAME = '" & Replace(FabRun.PartName, "'", "''") & "'", DataDB, "", True)
 
-        If DataView1.Count > 0 Then
-            PartHeight = NullCheckSingle(DataView1(0)("HEIGHT"), 0)
-            PartDepth = NullCheckSingle(DataView1(0)("DEPTH"), 0)
-            FabRun.PartHeight = NullCheckSingle(DataView1(0)("HEIGHT"), 0)
-            FabRun.PartDepth = NullCheckSingle(DataView1(0)("DEPTH"), 0)
-            FabRun.TrimFeed = NullCheckNum(DataView1(0)("TrimFeed"), 0)
-            FabRun.Oil = NullCheckBool(DataView1(0)("Oil"))
-            FabRun.CutSteps = NullCheckNum(DataView1(0)("CutSteps"), 0)
+        If dvExtrusion.Count > 0 Then
+            PartHeight = NullCheckSingle(dvExtrusion(0)("HEIGHT"), 0)
+            PartDepth = NullCheckSingle(dvExtrusion(0)("DEPTH"), 0)
+            FabRun.PartHeight = NullCheckSingle(dvExtrusion(0)("HEIGHT"), 0)
+            FabRun.PartDepth = NullCheckSingle(dvExtrusion(0)("DEPTH"), 0)
+            FabRun.TrimFeed = NullCheckNum(dvExtrusion(0)("TrimFeed"), 0)
+            FabRun.Oil = NullCheckBool(dvExtrusion(0)("Oil"))
+            FabRun.CutSteps = NullCheckNum(dvExtrusion(0)("CutSteps"), 0)
             FabRun.DoorGUID = fg1.Item(fg1.Row, "DoorGUID")
-            FabRun.RollerTorque = NullCheckNum(DataView1(0)("RollerTorque"), 0)
+            FabRun.RollerTorque = NullCheckNum(dvExtrusion(0)("RollerTorque"), 0)
 
             ' CutSteps is kept at 1 or more.
             If FabRun.CutSteps < 1 Then
@@ -215,18 +215,18 @@ ErrHandler:
             PartHeight = 10
             PartDepth = 10
         End If
-        DataView1.Dispose()
-        DataView1 = Nothing
+        dvExtrusion.Dispose()
+        dvExtrusion = Nothing
 
         CreateFabOnlyPatterns(fg1.Item(fg1.Row, "DoorGUID").ToString)
 
         Dim CutlistView As DataView = modDbsUtils.GetDataView("SELECT * FROM Cutlist WHERE DoorGUID = '" & fg1.Item(fg1.Row, "DoorGUID").ToString & "' AND QTY > QTY_CUT AND Batch = '" & Replace(FabRun.Batch, "'", "''") & "'", DataDB, "", True)
 
-        Dim ItemScreen1 As New frmPlotDoor
-        ItemScreen1.sDoorGUID = fg1.Item(fg1.Row, "DoorGUID").ToString
+        Dim dlgPlotDoor As New frmPlotDoor
+        dlgPlotDoor.sDoorGUID = fg1.Item(fg1.Row, "DoorGUID").ToString
 
-        ' The dialog is modal, so the DoorPart screen opens only after the plot dialog closes.
-        ItemScreen1.ShowDialog()
+        ' The dialog is modal, so the fab job screen opens only after the plot dialog closes.
+        dlgPlotDoor.ShowDialog()
 
         btnSelect.Enabled = True
         ShowScreen(ShowScreenTypes.Fab6FabJob, True, False, True)
