@@ -80,14 +80,14 @@ Partial Module CALTENIX
 
     ''' <summary>
     ''' Shows inches as whole plus fraction in 32nds, or 16ths when Sixteenths is set. When Metric
-    ''' is on it shows a decimal instead. rc9 is ByRef, so the caller's variable keeps the 0.0015
+    ''' is on it shows a decimal instead. Length is ByRef, so the caller's variable keeps the 0.0015
     ''' nudge away from zero made below.
     ''' </summary>
-    Function FRAC(ByRef rc9 As Single, Optional ByRef Sixteenths As Boolean = False) As String
-        Dim cc As String
-        Dim rca As Short
-        Dim rce As Single, rcd As Single
-        Dim rcf As Short, NEG As Short
+    Function FRAC(ByRef Length As Single, Optional ByRef Sixteenths As Boolean = False) As String
+        Dim sFraction As String
+        Dim iNumerator As Short
+        Dim dTicks As Single, dReduceBy As Single
+        Dim iDenominator As Short, NEG As Short
         Dim DefaultDivisor As Short
 
         On Error GoTo TRAP
@@ -101,75 +101,75 @@ Partial Module CALTENIX
         If Metric = True Then
             ' Gives up to three decimals with at least one, e.g. 12.5 gives "12.5" and 0 gives
             ' "0.0".
-            FRAC = Format(rc9, "###0.0##")
+            FRAC = Format(Length, "###0.0##")
             Exit Function
         End If
 
         NEG = 1
-        If rc9 < 0 Then NEG = -1
+        If Length < 0 Then NEG = -1
         ' Moves a value just under a tick onto it, e.g. 2.499 becomes 2.5005 and reads as 16/32
         ' rather than 15/32.
-        rc9 = rc9 + NEG * 0.0015
+        Length = Length + NEG * 0.0015
         ' The fraction is truncated to whole ticks, e.g. 3.40625 becomes 3.40775, and 0.40775 * 32
         ' = 13.05 gives 13, i.e. 13/32.
-        rce = Int((Math.Abs(rc9) - Int(Math.Abs(rc9))) * DefaultDivisor)
-        rcd = 1
+        dTicks = Int((Math.Abs(Length) - Int(Math.Abs(Length))) * DefaultDivisor)
+        dReduceBy = 1
 
         ' This runs before the whole-number branch, so 0 returns "0.0" rather than " 0".
-        If Math.Abs(rc9) < 0.03 Then
+        If Math.Abs(Length) < 0.03 Then
             FRAC = "0.0"
             Exit Function
         End If
 
         ' With no ticks only the whole part is returned, and Str adds a leading space, e.g. 4.0
         ' gives " 4".
-        If rce = 0 Then
-            cc = Str(Int(Math.Abs(rc9)))
+        If dTicks = 0 Then
+            sFraction = Str(Int(Math.Abs(Length)))
             If NEG = -1 Then
-                cc = "-" & cc
+                sFraction = "-" & sFraction
             End If
 
-            FRAC = cc
+            FRAC = sFraction
             Exit Function
         End If
 
 
-1940:
-        If rce Mod rcd <> 2 * (rce Mod rcd Mod 2) Or rcd >= rce Then
-            rcd = rcd * 2
-            If rcd > 10000 Then rcd = 1 : GoTo NODUC
-            GoTo 1940
+FindReduceBy:
+        If dTicks Mod dReduceBy <> 2 * (dTicks Mod dReduceBy Mod 2) Or dReduceBy >= dTicks Then
+            dReduceBy = dReduceBy * 2
+            If dReduceBy > 10000 Then dReduceBy = 1 : GoTo NODUC
+            GoTo FindReduceBy
         End If
 NODUC:
 
-        ' Under one inch cc stays Nothing, so the result is only the fraction, e.g. 0.25 gives "
-        ' 1/4".
-        If Int(Math.Abs(rc9)) > 0 Then
-            cc = Str(Int(Math.Abs(rc9)))
+        ' Under one inch sFraction stays Nothing, so the result is only the fraction, e.g. 0.25
+        ' gives " 1/4".
+        If Int(Math.Abs(Length)) > 0 Then
+            sFraction = Str(Int(Math.Abs(Length)))
         End If
-        If rce / rcd Mod (DefaultDivisor / rcd) = 0 Then
-            cc = cc & " " & Str(rce / rcd) & "/" & Str(DefaultDivisor / rcd)
+        If dTicks / dReduceBy Mod (DefaultDivisor / dReduceBy) = 0 Then
+            sFraction = sFraction & " " & Str(dTicks / dReduceBy) & "/" & Str(DefaultDivisor / dReduceBy)
             GoTo CVT
 
         End If
-        rca = rce / rcd
-        rcf = DefaultDivisor / rcd
+        iNumerator = dTicks / dReduceBy
+        iDenominator = DefaultDivisor / dReduceBy
 
-' Halves numerator and denominator while the numerator is even, e.g. 24/32 becomes 3/4. rca is at
-' least 1 here, so the loop ends.
+' Halves numerator and denominator while the numerator is even, e.g. 24/32 becomes 3/4.
+' iNumerator is at least 1 here, so the loop ends.
 NXTRDUC2:
-        If rca Mod 2 = 0 Then
-            rca = rca / 2
-            rcf = rcf / 2
+        If iNumerator Mod 2 = 0 Then
+            iNumerator = iNumerator / 2
+            iDenominator = iDenominator / 2
             GoTo NXTRDUC2
         End If
         ' Str gives the numerator its separating space, but the denominator is joined without Str,
         ' e.g. 3.75 gives " 3 3/4".
-        cc = cc & Str(rca) & "/" & rcf
+        sFraction = sFraction & Str(iNumerator) & "/" & iDenominator
 
 CVT:
-        If NEG = -1 Then cc = "-" & cc
-        FRAC = cc
+        If NEG = -1 Then sFraction = "-" & sFraction
+        FRAC = sFraction
         Exit Function
 ' Every trap in this module shows the error and leaves with whatever result was already set. The
 ' Resume after Exit is never reached.
@@ -304,13 +304,13 @@ Trap:
     ''' ("aaaa", "aa") gives 2.
     ''' </summary>
     Function CountOf(ByRef List As String, ByRef mark As String) As Integer
-        Dim rc8 As String, rc1 As Integer
+        Dim sWithoutMarks As String, iMarks As Integer
 
         On Error GoTo TRAP
 
-        rc8 = Replace(List, mark, "")
-        rc1 = (Len(List) - Len(rc8)) / Len(mark)
-        CountOf = rc1
+        sWithoutMarks = Replace(List, mark, "")
+        iMarks = (Len(List) - Len(sWithoutMarks)) / Len(mark)
+        CountOf = iMarks
         Exit Function
 TRAP:
         Call SafelyDisplayError(Err.Description, "")
@@ -321,31 +321,31 @@ TRAP:
 
     ''' <summary>
     ''' Counts overlapping matches, because each search restarts one character after the last match
-    ''' start, e.g. ("aaaa", "aa") gives 3. tc8 is ByRef and is RTrimmed in place.
+    ''' start, e.g. ("aaaa", "aa") gives 3. sText is ByRef and is RTrimmed in place.
     ''' </summary>
-    Public Function Vvcount_(ByRef tc8 As String, ByRef tc9 As String) As Integer
-        Dim T1 As Integer
-        Dim T2 As Integer
-        Dim T3 As Integer
+    Public Function Vvcount_(ByRef sText As String, ByRef sMark As String) As Integer
+        Dim iMatches As Integer
+        Dim iPos As Integer
+        Dim iLength As Integer
 
         On Error GoTo trap
 
         'ANOTHER VERSION
-        tc8 = RTrim(tc8)
-        T3 = Len(tc8)
-        T2 = InStr(1, tc8, tc9)
+        sText = RTrim(sText)
+        iLength = Len(sText)
+        iPos = InStr(1, sText, sMark)
 
-        T1 = 0
-        If T2 = 0 Then GoTo 122
-100:
-        If T2 > T3 Then GoTo 122
-        T2 = InStr(T2, tc8, tc9)
-        If T2 = 0 Then GoTo 122
-        T1 = T1 + 1
-        T2 = T2 + 1
-        GoTo 100
-122:
-        Vvcount_ = T1
+        iMatches = 0
+        If iPos = 0 Then GoTo Done
+NextMatch:
+        If iPos > iLength Then GoTo Done
+        iPos = InStr(iPos, sText, sMark)
+        If iPos = 0 Then GoTo Done
+        iMatches = iMatches + 1
+        iPos = iPos + 1
+        GoTo NextMatch
+Done:
+        Vvcount_ = iMatches
         Exit Function
 Trap:
         Call SafelyDisplayError(Err.Description, "")
@@ -354,22 +354,22 @@ Trap:
     End Function
 
     ''' <summary>
-    ''' Returns the CTEMP-th piece of tc8, where each piece ends at a mark, e.g. ("10,20,30", 2,
+    ''' Returns the CTEMP-th piece of sText, where each piece ends at a mark, e.g. ("10,20,30", 2,
     ''' ",") gives "20". This CTEMP parameter hides the module-level one. With no mark given,
     ''' pieces end at "^".
     ''' </summary>
-    Public Function TEXTRACT(ByRef tc8 As String, ByVal CTEMP As Short, Optional ByRef mark As String = "^") As String
+    Public Function TEXTRACT(ByRef sText As String, ByVal CTEMP As Short, Optional ByRef mark As String = "^") As String
         Dim i As Integer, Result As Integer, j As Integer, K As Integer
-        Dim c8t As String
-        Dim X(20000) As Integer
+        Dim sOriginal As String
+        Dim iMarkPos(20000) As Integer
 
         On Error GoTo Trap
 
-        c8t = tc8 'temporary variable for use in case of error
+        sOriginal = sText 'temporary variable for use in case of error
 
         'Provides String with termination character in it.
-        tc8 = RTrim(tc8) & " "
-        K = Len(tc8)
+        sText = RTrim(sText) & " "
+        K = Len(sText)
 
         ' Counts below 1 read the first piece.
         If CTEMP < 1 Then CTEMP = 1
@@ -379,10 +379,10 @@ Trap:
         For i = 1 To CTEMP
 
             'SAVES THE POSITION OF EACH APPEARANCE OF MARK
-            Result = InStr(Result + 1, tc8, mark)
-            ' X(i) keeps the position of the i-th mark, so the piece lies between X(CTEMP-1) and
-            ' X(CTEMP).
-            X(i) = Result
+            Result = InStr(Result + 1, sText, mark)
+            ' iMarkPos(i) keeps the position of the i-th mark, so the piece lies between
+            ' iMarkPos(CTEMP-1) and iMarkPos(CTEMP).
+            iMarkPos(i) = Result
 
             ' With fewer than CTEMP marks the whole original text comes back trimmed, e.g.
             ' ("10,20,30", 3, ",") gives "10,20,30".
@@ -394,41 +394,41 @@ Trap:
 
         Next i
 
-        'LOOKS FOR THE INCORRECT TEXT AND REPLACES WITH THE ORIGNINAL FORMAT OF THE "tc8" string.
-        If Result = 0 Then tc8 = c8t
+        'LOOKS FOR THE INCORRECT TEXT AND REPLACES WITH THE ORIGNINAL FORMAT OF THE "sText" string.
+        If Result = 0 Then sText = sOriginal
 
         'LEFT SIDE OF TEXT
         If Result Then
 
-            tc8 = Microsoft.VisualBasic.Left(tc8, Result - 1)
+            sText = Microsoft.VisualBasic.Left(sText, Result - 1)
 
             'END POSITION OF THE PIECE BEING EXTRACTED
-            j = X(CTEMP) - 1
+            j = iMarkPos(CTEMP) - 1
 
             'POSITION OF THE MARK BEFORE THE PIECE
-            K = X(CTEMP - 1)
+            K = iMarkPos(CTEMP - 1)
 
             'FIRST PIECE ENDS AT THE FIRST MARK
             If CTEMP = 1 Then K = j
 
             'LEFT SIDE OF COORDINATE
-            If CTEMP = 1 Then tc8 = Microsoft.VisualBasic.Left(tc8, K)
+            If CTEMP = 1 Then sText = Microsoft.VisualBasic.Left(sText, K)
 
             'SKIP LETTERS CALCULATION
-            If CTEMP = 1 Then GoTo 110
+            If CTEMP = 1 Then GoTo ReturnPiece
 
             'RIGHT SIDE OF COORDINATE
             K = j - K
             ' For "10,20", j = 5 and the previous mark is at 3, so the rightmost 2 characters give
             ' "20".
-            tc8 = Microsoft.VisualBasic.Right(tc8, K)
+            sText = Microsoft.VisualBasic.Right(sText, K)
         End If
 
-110:
-        'RESETS tc8 (string variable) - restores its original value
-        TEXTRACT = Trim(tc8)
-        ' tc8 is ByRef, so it is put back and the caller sees its original string.
-        tc8 = c8t
+ReturnPiece:
+        'RESETS sText (string variable) - restores its original value
+        TEXTRACT = Trim(sText)
+        ' sText is ByRef, so it is put back and the caller sees its original string.
+        sText = sOriginal
 
         Exit Function
 Trap:
