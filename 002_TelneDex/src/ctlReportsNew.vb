@@ -37,7 +37,7 @@ Public Class ctlReportsNew
     Public Sub LoadScreen()
         ' Any failure shows the error and skips the rest of the loading, including the totals and
         ' the timer start.
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
 
         cboDates.Items.Clear()
@@ -182,7 +182,7 @@ Public Class ctlReportsNew
 
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -216,7 +216,7 @@ L0:
         Return If(sValue, "").Replace("'", "''")
     End Function
     Private Sub btnApply_Click(sender As Object, e As EventArgs) Handles btnApply.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         sWhere = ""
         ' Values checked within one list are joined with OR inside parentheses, and the lists are
         ' joined with AND. For example, orders A and B plus part P give WHERE (JobName = 'A' OR
@@ -362,7 +362,7 @@ L0:
         BindGrid()
         GetTotals()
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -382,7 +382,7 @@ L0:
         bExporting = False
     End Sub
     Public Sub BindGrid()
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
 
         fg1.DataSource = dvFabLog
@@ -531,7 +531,7 @@ L0:
         lvLocations.Columns(0).Width = lngMaxWidth + 30
         lvLocations.ShowItemToolTips = True
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -860,7 +860,7 @@ L0:
     ''' unchanged. An empty filter clears the RowFilter.
     ''' </summary>
     Public Sub FilterTool(Optional ByVal FilterString As String = "", Optional ByVal DoNotSelect As Boolean = False)
-        On Error GoTo L2
+        On Error GoTo ErrHandler
 
 
         If FilterString.Trim = "" Then
@@ -895,7 +895,7 @@ L0:
         bTemp = False
 
         Exit Sub
-L2:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         fg1.EndUpdate()
         Exit Sub

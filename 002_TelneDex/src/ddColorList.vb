@@ -39,18 +39,18 @@ Public Class ddColorList
   End Sub
 
   Private Sub ddPartList_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-    On Error GoTo L0
+    On Error GoTo ErrHandler
 
     bUsedEnterKey = False
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
   Public Sub LoadItems()
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     Dim i As Integer, j As Integer
 
     Dim sWhereClause As String = ""
@@ -127,13 +127,13 @@ L0:
     Me.Width = Me.Width + 1
     Me.Width = Me.Width - 1
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
   Private Sub ddPartList_Open(sender As Object, e As System.EventArgs) Handles MyBase.Open
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     ' Each open resets the commit flag and the search text so state from the previous open is not
     ' carried over.
     Dim sCurrentStandardMetal As String = NullCheckStr(OwnerControl.Value)
@@ -149,7 +149,7 @@ L0:
 
     LoadItems()
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
@@ -167,7 +167,7 @@ L0:
   End Sub
 
   Private Sub ddPartList_PostChanges(sender As Object, e As System.EventArgs) Handles MyBase.PostChanges
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     ' The owner value is only written when Enter, Tab or a click set this flag. Any other close
     ' leaves the field unchanged.
     If bUsedEnterKey = False Then
@@ -195,37 +195,37 @@ L0:
     WaterMarkTextBox1.Clear()
     frmMain.Cursor = Cursors.Default
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Private Sub fg1_Click(sender As Object, e As System.EventArgs) Handles fg1.Click
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     bUsedEnterKey = True
     CloseDropDown(True)
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Private Sub fg1_DoubleClick(sender As Object, e As System.EventArgs) Handles fg1.DoubleClick
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     CloseDropDown(True)
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Private Sub fg1_PreviewKeyDown(sender As Object, e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles fg1.PreviewKeyDown
-    On Error GoTo L0
+    On Error GoTo ErrHandler
 
     ' Arrow and Enter keys are left to the grid so it can navigate and commit.
     If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then Exit Sub
@@ -263,7 +263,7 @@ L0:
     WaterMarkTextBox1.SelectionStart = WaterMarkTextBox1.Text.Length
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
@@ -293,10 +293,10 @@ L0:
   End Sub
 
   Private Sub WaterMarkTextBox1_TextChanged(sender As Object, e As System.EventArgs) Handles WaterMarkTextBox1.TextChanged
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     FilterTool(WaterMarkTextBox1.Text.Trim())
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Exit Sub
     Resume Next
@@ -304,7 +304,7 @@ L0:
   End Sub
 
   Private Sub CheckedListBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     If e.KeyCode = Keys.Tab Then
       e.Handled = True
       bUsedEnterKey = True
@@ -312,18 +312,18 @@ L0:
     End If
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Private Sub CheckedListBox1_SelectedValueChanged(sender As Object, e As System.EventArgs)
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     LoadItems()
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
@@ -335,7 +335,7 @@ L0:
     fg1.Cols(0).Width = fg1.Width * 0.5
     fg1.Cols(1).Width = fg1.Width * 0.05
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
@@ -356,7 +356,7 @@ L0:
 
 
   Private Sub fg1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles fg1.KeyPress
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     If Asc(e.KeyChar) = Keys.Tab Then
       bUsedEnterKey = True
       CloseDropDown(True)
@@ -365,14 +365,14 @@ L0:
 
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Private Sub fg1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles fg1.KeyDown
-    On Error GoTo L0
+    On Error GoTo ErrHandler
 
 
     If e.KeyCode = Keys.Tab Then
@@ -381,7 +381,7 @@ L0:
     End If
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
@@ -390,7 +390,7 @@ L0:
 
 
   Protected Function _MeasureDisplayStringWidth(graphics As System.Drawing.Graphics, text As String, font As System.Drawing.Font) As Integer
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     If text = "" Then Return 0
     Dim iReturnValue As Integer
 
@@ -415,47 +415,47 @@ L0:
 
 
     Exit Function
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
 
   End Function
   Private Sub optAllMetalGroups_CheckedChanged(sender As Object, e As System.EventArgs)
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     ' Reload only while the form is visible.
     If Me.Visible Then LoadItems()
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
   Private Sub cboVendors_SelectedIndexChanged(sender As Object, e As System.EventArgs)
-    On Error GoTo L0
+    On Error GoTo ErrHandler
     If Me.Visible Then LoadItems()
 
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Private Sub btnAddItem_Click(sender As Object, e As System.EventArgs) Handles btnAddItem.Click
-    On Error GoTo L0
+    On Error GoTo ErrHandler
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     Resume Next
     Resume
   End Sub
 
   Public Sub FilterTool(Optional FilterString As String = "", Optional DoNotSelect As Boolean = False)
-    On Error GoTo L0
+    On Error GoTo ErrHandler
 
     Dim sWhereClause As String = ""
     Dim sJoinClause As String = ""
@@ -503,7 +503,7 @@ L0:
 
 
     Exit Sub
-L0:
+ErrHandler:
     modDbsUtils.SafelyDisplayError(Err.Description, "")
     fg1.EndUpdate()
 

@@ -37,10 +37,10 @@ Public Class ddPartList
     End Sub
 
     Private Sub ddPartList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         bUsedEnterKey = False
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         ' Execution continues with the statement after the one that failed, so one error does not
         ' abort the rest of the handler.
@@ -50,7 +50,7 @@ SafelyDisplayError:
 
 
     Public Sub LoadItems()
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         Dim X As Integer
         Dim iRow As Integer
         Dim sFilterString As String = ""
@@ -123,14 +123,14 @@ SafelyDisplayError:
 
 
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
     End Sub
 
     Private Sub ddPartList_Open(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Open
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         Dim sCurrentValue As String
         Dim sList As String
         sCurrentValue = NullCheckStr(CType(OwnerControl, C1.Win.C1Input.C1TextBox).Value)
@@ -149,7 +149,7 @@ SafelyDisplayError:
 
 
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -165,7 +165,7 @@ SafelyDisplayError:
     End Sub
 
     Private Sub ddPartList_PostChanges(ByVal sender As Object, ByVal e As EventArgs) Handles Me.PostChanges
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         ' The owner's value is written only after Enter, Tab or a click has set the commit flag.
         ' Closing the list any other way leaves the owner text box unchanged.
         If bUsedEnterKey = False Then Exit Sub
@@ -184,7 +184,7 @@ SafelyDisplayError:
         WaterMarkTextBox1.Clear()
         frmMain.Cursor = Cursors.Default
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -192,22 +192,22 @@ SafelyDisplayError:
 
 
     Private Sub fg1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fg1.Click
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         bUsedEnterKey = True
         CloseDropDown(True)
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
     End Sub
 
     Private Sub fg1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles fg1.DoubleClick
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         ' A double-click raises Click first, and that has already set the commit flag.
         CloseDropDown(True)
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -216,7 +216,7 @@ SafelyDisplayError:
 
 
     Private Sub fg1_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles fg1.PreviewKeyDown
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         ' Arrows and Enter stay with the grid. Any other key pressed in the grid is sent to the
         ' search box instead.
         If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then Exit Sub
@@ -247,7 +247,7 @@ SafelyDisplayError:
         ' The caret moves to the end so further typing appends to the search.
         WaterMarkTextBox1.SelectionStart = WaterMarkTextBox1.Text.Length
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -281,10 +281,10 @@ SafelyDisplayError:
     ''' </summary>
     Private bUsedEnterKey As Boolean
     Private Sub WaterMarkTextBox1_TextChanged(sender As Object, e As System.EventArgs) Handles WaterMarkTextBox1.TextChanged
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         FilterTool(WaterMarkTextBox1.Text.Trim())
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         ' A failed filter leaves the list as it was rather than continuing with the remaining
         ' statements.
@@ -294,7 +294,7 @@ SafelyDisplayError:
     End Sub
 
     Private Sub CheckedListBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
 
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
@@ -303,17 +303,17 @@ SafelyDisplayError:
             Exit Sub
         End If
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
     End Sub
 
     Private Sub CheckedListBox1_SelectedValueChanged(sender As Object, e As System.EventArgs)
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         LoadItems()
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -326,7 +326,7 @@ SafelyDisplayError:
         Me.fg1.Cols(0).Width = Me.fg1.Width * 0.5
         Me.fg1.Cols(1).Width = Me.fg1.Width * 0.05
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -344,27 +344,27 @@ SafelyDisplayError:
     End Sub
 
     Private Sub fg1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles fg1.KeyPress
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         ' Asc gives the character code, and 9 equals Keys.Tab, so a Tab character commits.
         If Asc(e.KeyChar) = Keys.Tab Then
             bUsedEnterKey = True
             CloseDropDown(True)
         End If
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
     End Sub
 
     Private Sub fg1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles fg1.KeyDown
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         If e.KeyCode = Keys.Tab Then
             bUsedEnterKey = True
             CloseDropDown(True)
         End If
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -376,7 +376,7 @@ SafelyDisplayError:
     ''' counted, and empty text gives 0.
     ''' </summary>
     Protected Function _MeasureDisplayStringWidth(ByVal graphics As System.Drawing.Graphics, ByVal text As String, ByVal font As System.Drawing.Font) As Integer
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         If text = "" Then
             _MeasureDisplayStringWidth = 0
             Return 0
@@ -390,7 +390,7 @@ SafelyDisplayError:
         regions = graphics.MeasureCharacterRanges(text, font, rect, format)
         rect = regions(0).GetBounds(graphics)
         Return CType(rect.Right, Integer)
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -398,20 +398,20 @@ SafelyDisplayError:
 
 
     Private Sub optAllMetalGroups_CheckedChanged(sender As System.Object, e As System.EventArgs)
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         If Me.Visible = True Then LoadItems()
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
     End Sub
 
     Private Sub cboVendors_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         If Me.Visible = True Then LoadItems()
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -420,10 +420,10 @@ SafelyDisplayError:
     Private bListUpdated As Boolean = False
 
     Private Sub btnAddItem_Click(sender As System.Object, e As System.EventArgs) Handles btnAddItem.Click
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
 
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
         Resume
@@ -431,7 +431,7 @@ SafelyDisplayError:
 
     Public Sub FilterTool(Optional ByVal FilterString As String = "", _
                            Optional ByVal DoNotSelect As Boolean = False)
-        On Error GoTo SafelyDisplayError
+        On Error GoTo ErrHandler
         Dim sFilterString As String = ""
 
         If sFilterString <> "" Then sFilterString = "(" & sFilterString & ")"
@@ -479,7 +479,7 @@ SafelyDisplayError:
             Me.fg1.EndUpdate()
         End If
         Exit Sub
-SafelyDisplayError:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.fg1.EndUpdate()
         Exit Sub

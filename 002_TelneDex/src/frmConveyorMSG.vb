@@ -19,13 +19,13 @@ Public Class frmConveyorMSG
 
 
     Private Sub btnNegative_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNegative.Click
-        On Error GoTo eh
+        On Error GoTo ErrHandler
         returnStr = btnNegative.Text
         bCancel = True
         Me.Close()
         Exit Sub
 
-eh:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Resume Next
 

@@ -2,7 +2,7 @@ Public Class frmDiagnostic
     Private iCurrentMotor As Integer
     Private Sub frmDiagnostic_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         ' The timer ticks on the UI thread, so no tick runs until Load returns and a motor has
         ' been picked.
         Timer1.Enabled = True
@@ -35,7 +35,7 @@ Public Class frmDiagnostic
             robotloc.Text = Robot_position
         End If
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -57,7 +57,7 @@ L0:
         If SystemHalt Then
             SystemHalt = False
         End If
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         txtFeedbackTorque.BackColor = Color.White
         frmKeypad.sValue = txtCurrentPos.Text
         frmKeypad.bPassCode = False
@@ -75,7 +75,7 @@ L0:
         btnMoveTo.Enabled = True
         Exit Sub
 
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         btnMoveTo.Enabled = True
         Exit Sub
@@ -197,7 +197,7 @@ L0:
     End Sub
 
     Private Sub btnRefindMotorsAfterHighVoltageShutdown_Click(sender As Object, e As EventArgs) Handles btnRefindMotorsAfterHighVoltageShutdown.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Cursor = Cursors.WaitCursor
         frmMain.Cursor = Cursors.WaitCursor
         ' The form stays disabled through the waits, and both exits restore it and the cursors.
@@ -225,7 +225,7 @@ L0:
         Me.Cursor = Cursors.Default
         frmMain.Cursor = Cursors.Default
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Me.Cursor = Cursors.Default

@@ -50,7 +50,7 @@ Public Class frmDualCutTest
         End Try
     End Sub
     Private Sub btnCut_Click(sender As Object, e As EventArgs) Handles btnStart.Click
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         Me.Enabled = False
 
@@ -110,7 +110,7 @@ Public Class frmDualCutTest
 
         Me.Enabled = True
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
         Exit Sub

@@ -418,7 +418,7 @@ PrintError:
 
         ' Any error while an edit is synced to the barcode view is ignored, and the edit stays in
         ' the grid.
-        On Error GoTo Err
+        On Error GoTo ErrHandler
 
         sColumnName = fgFields.Cols(e.Col).Name
         Select Case (sColumnName)
@@ -479,7 +479,7 @@ PrintError:
                 End If
         End Select
         Exit Sub
-Err:
+ErrHandler:
         Exit Sub
         Resume
     End Sub
@@ -504,7 +504,7 @@ Err:
     End Sub
 
     Private Sub fgFields_CellButtonClick(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgFields.CellButtonClick
-        On Error GoTo Err
+        On Error GoTo ErrHandler
 
         frmLabelFields.FieldGUID = NullCheckStr(fgFields.Item(e.Row, "FieldGUID"))
         frmLabelFields.ShowDialog()
@@ -515,12 +515,12 @@ Err:
         ' A value set in code raises no AfterEdit, so its barcode row is brought along here.
         Call fgFields_AfterEdit(sender, e)
         Exit Sub
-Err:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
     End Sub
 
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
-        On Error GoTo Err
+        On Error GoTo ErrHandler
 
         Dim dcFields As DataCls
         Dim dcBarcodes As DataCls
@@ -629,7 +629,7 @@ Err:
         Next
         dcBarcodes.UpdateTable()
         Exit Sub
-Err:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -655,7 +655,7 @@ Err:
     End Sub
 
     Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
-        On Error GoTo Err
+        On Error GoTo ErrHandler
 
         Dim dcLabels As DataCls
         Dim dcFields As DataCls
@@ -730,7 +730,7 @@ Err:
 
         Call LoadScreen()
         Exit Sub
-Err:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume

@@ -2,14 +2,14 @@ Public Class frmManualDrillCalibration
 
     Private Sub frmManualDrillCalibration_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         'DISPLAY ANY MOTORS THAT HAVE BEEN INSTALLED:
         Dim i As Integer
         ' Rows 0 to 3 of both panels are TOP, FRONT, BOTTOM and BACK. A motor index of -1 hides
         ' that row, and btnEnterValues_Click skips the same row with the same test. Every cell in
         ' these rows must hold a control, because GetControlFromPosition gives Nothing for an
-        ' empty cell, and that error jumps to L0 with the later rows still shown.
+        ' empty cell, and that error jumps to ErrHandler with the later rows still shown.
         If mTZ = -1 Then
             'HIDE ALL TABLE LAYOUT PANALE
             For i = 0 To tlpExpected.ColumnCount - 1
@@ -48,7 +48,7 @@ Public Class frmManualDrillCalibration
         End If
 
         Exit Sub
-L0:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -56,7 +56,7 @@ L0:
 
     Private Sub btnEnterValues_Click(sender As Object, e As EventArgs) Handles btnEnterValues.Click
 
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         ' Offsets are added to, not set, so a second click with the same text would apply each
         ' difference again. The button stays disabled while the corrections run.
@@ -214,7 +214,7 @@ L0:
 
         btnEnterValues.Enabled = True
         Exit Sub
-L0:
+ErrHandler:
         btnEnterValues.Enabled = True
         SafelyDisplayError(Err.Description, "")
         Me.Enabled = True
@@ -227,7 +227,7 @@ L0:
     ''' </summary>
     Private Sub LogToolIndices()
 
-        On Error GoTo L0
+        On Error GoTo ErrHandler
 
         Dim DC As New DataCls("SELECT * FROM ToolIndexLog", DataDB, True, True, True)
         Dim DR As DataRow
@@ -348,7 +348,7 @@ L0:
         DC = Nothing
 
         Exit Sub
-L0:
+ErrHandler:
         If DC IsNot Nothing Then DC.Dispose()
         DC = Nothing
         SafelyDisplayError(Err.Description, "")

@@ -7,7 +7,7 @@ Public Class frmTimeLog
     Dim bDatecboChanged As Boolean = False
 
     Private Sub frmTimeLog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        On Error GoTo Error_Renamed
+        On Error GoTo ErrHandler
 
         'get all data from jobTimeLog
         dvTimeLog = GetDataView("SELECT * FROM JobTimeLog", DataDB, "", True)
@@ -91,7 +91,7 @@ Public Class frmTimeLog
 
         ' Exit Sub keeps a successful load from running into the error handler.
         Exit Sub
-Error_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Cursor = Cursors.Default
         Me.Enabled = True
@@ -101,7 +101,7 @@ Error_Renamed:
     End Sub
 
     Private Sub btnExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExport.Click
-        On Error GoTo Error_Renamed
+        On Error GoTo ErrHandler
 
         ' The form stays disabled until the export finishes, so it cannot be started twice; the
         ' error handler turns it back on.
@@ -113,7 +113,7 @@ Error_Renamed:
         Cursor = Cursors.Default
         Enabled = True
         Exit Sub
-Error_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Me.Cursor = Cursors.Default
         Me.Enabled = True
@@ -123,7 +123,7 @@ Error_Renamed:
     End Sub
 
     Private Sub btnApply_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApply.Click
-        On Error GoTo Error_Renamed
+        On Error GoTo ErrHandler
 
         'make a where clause and filter dataview to match
         sWhere = ""
@@ -166,7 +166,7 @@ Error_Renamed:
         RefreshTotals()
 
         Exit Sub
-Error_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -261,7 +261,7 @@ Error_Renamed:
     End Sub
 
     Private Sub RefreshTotals()
-        On Error GoTo Error_Renamed
+        On Error GoTo ErrHandler
 
         ' Totals are built from dvTimeLog, which already has the current RowFilter applied.
         dvTotals = GetTimeLogTotals(dvTimeLog)
@@ -279,7 +279,7 @@ Error_Renamed:
         End With
 
         Exit Sub
-Error_Renamed:
+ErrHandler:
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
