@@ -408,14 +408,14 @@ LocalErr:
         ' A miter move is needed only when the axis is more than 0.05 off. The later waits allow
         ' 0.1.
         If bHasMiter = True And Not Orientation = "BEVEL" And Abs(CutAngle - Yas1.SMPosition(mMiter)) > 0.05 Then
-            GoTo M10
+            GoTo MoveMiter
         Else
-            GoTo M30
+            GoTo MoveBevel
         End If
 
 ' Each halt resets the clamps and reissues the move. There is no retry limit, only Stop_Button
 ' ends it.
-M10:
+MoveMiter:
         If SystemHalt Then
             Yas1.ResetClamps()
             SystemHalt = False
@@ -430,10 +430,10 @@ M10:
         ElseIf SystemHalt Then
             SystemHalt = False
             Yas1.ResetClamps()
-            GoTo M10
+            GoTo MoveMiter
         End If
-        GoTo M50
-M30:
+        GoTo WaitAndCut
+MoveBevel:
         If Not mBevel = -1 And Orientation = "BEVEL" Then
             ' The gap is measured against dBevelComp, but CutAngle is what gets passed to
             ' SMBevelAngleMove.
@@ -446,7 +446,7 @@ M30:
                     Exit Function
                 ElseIf SystemHalt Then
                     SystemHalt = False
-                    GoTo M30
+                    GoTo MoveBevel
                 ElseIf Not mBevelStroke = -1 Then
                     If Not Yas1.SMMove(0.125, mBevelStroke) Then
                         Return False
@@ -456,7 +456,7 @@ M30:
                     Exit Function
                 ElseIf SystemHalt Then
                     SystemHalt = False
-                    GoTo M30
+                    GoTo MoveBevel
                 End If
 
                 If Not Yas1.SMBevelAngleMove(CutAngle) Then
@@ -464,7 +464,7 @@ M30:
                 End If
             End If
         End If
-M50:
+WaitAndCut:
         ' After a halt the clamps are reset and the whole wait-and-cut sequence repeats until a
         ' cut finishes or Stop_Button is set.
         Do While True
@@ -492,7 +492,7 @@ M50:
                                 Exit Function
                             ElseIf SystemHalt Then
                                 SystemHalt = False
-                                GoTo M50
+                                GoTo WaitAndCut
                             Else
                                 Exit Do
                             End If
