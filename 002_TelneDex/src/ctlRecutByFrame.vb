@@ -7,7 +7,7 @@ Public Class ctlRecutByFrame
     Private dvNewFabData As DataView
     Private dvCheckedNodes As DataView
 
-    Private Sub ctlFabFrames_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ctlRecutByFrame_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         CurctlRecutFrames = Me
         LoadScreen()
     End Sub

@@ -30,7 +30,7 @@ Public Class ctlReportsNew
     Dim bShowIncomplete As Boolean
     Dim bSettingDates As Boolean
 
-    Private Sub frmFabLog_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub ctlReportsNew_Load(sender As Object, e As EventArgs) Handles Me.Load
         CurctlReports = Me
         LoadScreen()
     End Sub

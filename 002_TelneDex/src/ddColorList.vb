@@ -18,12 +18,12 @@ Public Class ddColorList
   End Sub
 
 
-    Private Sub ddPartList_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ddColorList_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     On Error Resume Next
 
 
   End Sub
-  Private Sub ddPartList_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+  Private Sub ddColorList_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
     ' The character code is compared against Keys values. Keys.Enter is 13 and Keys.Tab is 9,
     ' which match the Enter and Tab character codes.
@@ -38,7 +38,7 @@ Public Class ddColorList
 
   End Sub
 
-  Private Sub ddPartList_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+  Private Sub ddColorList_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
     On Error GoTo ErrHandler
 
     bUsedEnterKey = False
@@ -132,7 +132,7 @@ ErrHandler:
     Resume Next
     Resume
   End Sub
-  Private Sub ddPartList_Open(sender As Object, e As System.EventArgs) Handles MyBase.Open
+  Private Sub ddColorList_Open(sender As Object, e As System.EventArgs) Handles MyBase.Open
     On Error GoTo ErrHandler
     ' Each open resets the commit flag and the search text so state from the previous open is not
     ' carried over.
@@ -155,7 +155,7 @@ ErrHandler:
     Resume
   End Sub
 
-  Private Sub ddPartList_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+  Private Sub ddColorList_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
     On Error Resume Next
 
     ' Scroll the current row into view only after a list update, and only when that row is hidden.
@@ -166,7 +166,7 @@ ErrHandler:
     Exit Sub
   End Sub
 
-  Private Sub ddPartList_PostChanges(sender As Object, e As System.EventArgs) Handles MyBase.PostChanges
+  Private Sub ddColorList_PostChanges(sender As Object, e As System.EventArgs) Handles MyBase.PostChanges
     On Error GoTo ErrHandler
     ' The owner value is only written when Enter, Tab or a click set this flag. Any other close
     ' leaves the field unchanged.
@@ -328,7 +328,7 @@ ErrHandler:
     Resume Next
     Resume
   End Sub
-  Private Sub ddPartList_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
+  Private Sub ddColorList_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
     On Error Resume Next
     ' For a grid 388 wide, column 0 gets 194 and column 1 gets 19. ExtendLastCol fills the
     ' remainder.

@@ -4,7 +4,7 @@ Imports System.Net.NetworkInformation
 
 Public NotInheritable Class frmAboutBox
 
-    Private Sub AboutBox1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmAboutBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         frmMain.Cursor = Cursors.WaitCursor
 
         ' Set the title of the form.
@@ -114,7 +114,7 @@ ErrHandler:
     End Sub
 
 
-    Private Sub btnClose_Click1(sender As Object, e As EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 

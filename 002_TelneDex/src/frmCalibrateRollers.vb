@@ -27,7 +27,7 @@ Public Class frmCalibrateRollers
         Me.Dispose()
     End Sub
 
-    Private Sub frmCalibrationTorque_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCalibrateRollers_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         On Error GoTo LocalError
         Dim DAView As DataView
 
@@ -314,9 +314,9 @@ LocalError:
     End Sub
 
     ''' <summary>
-    ''' Handles btnRoller4Torque with the same sequence as roller 1, applied to mRoller4.
+    ''' Same sequence as roller 1, applied to mRoller4.
     ''' </summary>
-    Private Sub btnSetBackTorque_Click(sender As System.Object, e As System.EventArgs) Handles btnRoller4Torque.Click
+    Private Sub btnRoller4Torque_Click(sender As System.Object, e As System.EventArgs) Handles btnRoller4Torque.Click
         On Error GoTo LocalError
         Me.Enabled = False
         Me.Cursor = Cursors.WaitCursor
@@ -409,9 +409,9 @@ LocalError:
     End Sub
 
     ''' <summary>
-    ''' Handles btnRoller2Torque with the same sequence as roller 1, applied to mRoller2.
+    ''' Same sequence as roller 1, applied to mRoller2.
     ''' </summary>
-    Private Sub btnSetFrontTorque_Click(sender As System.Object, e As System.EventArgs) Handles btnRoller2Torque.Click
+    Private Sub btnRoller2Torque_Click(sender As System.Object, e As System.EventArgs) Handles btnRoller2Torque.Click
         On Error GoTo LocalError
         Me.Enabled = False
         Me.Cursor = Cursors.WaitCursor

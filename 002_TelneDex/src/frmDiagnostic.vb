@@ -83,7 +83,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub btnZNeg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnNeg.MouseDown
+    Private Sub btnNeg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnNeg.MouseDown
 
         Yas1.SMJog(iCurrentMotor, -1 * Val(txtTargetJogVelocity.Text), Val(txtTargetAccel.Text))
     End Sub
@@ -92,12 +92,12 @@ ErrHandler:
     ''' Both jog buttons share this release handler. The jog is set to zero speed and then the jog
     ''' trigger is dropped.
     ''' </summary>
-    Private Sub btnZNeg_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnNeg.MouseUp, btnPos.MouseUp
+    Private Sub btnNeg_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnNeg.MouseUp, btnPos.MouseUp
         Yas1.SMJog(iCurrentMotor, 0, 0)
         Yas1.YasTriggerJog(iCurrentMotor, False)
     End Sub
 
-    Private Sub btnZPos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnPos.MouseDown
+    Private Sub btnPos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnPos.MouseDown
         Yas1.SMJog(iCurrentMotor, Val(txtTargetJogVelocity.Text), Val(txtTargetAccel.Text))
     End Sub
 

@@ -49,7 +49,7 @@ Public Class frmDualCutTest
 
         End Try
     End Sub
-    Private Sub btnCut_Click(sender As Object, e As EventArgs) Handles btnStart.Click
+    Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
         On Error GoTo ErrHandler
 
         Me.Enabled = False

@@ -3,7 +3,7 @@ Public Class frmKeypad
 	Public sValue As String = ""
 	Public bPassCode As Boolean = False
 
-	Private Sub frmKeypad2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+	Private Sub frmKeypad_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		' The typed value is copied back only when the keypad was closed with Enter. After Cancel,
 		' sValue keeps the value it was opened with.
 		If ctlKeypad21.bEnter Then
@@ -23,7 +23,7 @@ Public Class frmKeypad
 		Me.Focus()
 	End Sub
 
-	Private Sub frmKeypad2vb_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmKeypad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		ctlKeypad21.sKeypadValue = sValue
 		ctlKeypad21.IsPasscode = bPassCode
 		ctlKeypad21.TextBox1.Text = ctlKeypad21.sKeypadValue

@@ -22,7 +22,7 @@ Public Class frmProgress
     End Sub
 
 
-    Private Sub frmProgrss_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmProgress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         If UseTimer Then
             Timer1.Interval = 10
             Timer1.Enabled = True

@@ -174,7 +174,7 @@ cmdOK_Error:
 
     End Sub
 
-    Private Sub frmLogin_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmServerLogin_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         SetForegroundWindow(Me.Handle)
 
 
@@ -182,7 +182,7 @@ cmdOK_Error:
 
     Private Declare Auto Function SetForegroundWindow Lib "user32.dll" (ByVal hWnd As IntPtr) As Long
 
-    Private Sub frmLogin_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub frmServerLogin_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim KeyAscii As Short = VB.Asc(eventArgs.KeyChar)
 
         ' KeyPreview lets the form see Enter first. TabIndex 0 is the server combo. Both the user
@@ -199,8 +199,8 @@ cmdOK_Error:
 
     End Sub
 
-    Private Sub frmLogin_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        On Error GoTo frmLogin_Load_Error
+    Private Sub frmServerLogin_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        On Error GoTo frmServerLogin_Load_Error
 
         Dim lCurrentUser As Short = -1
         Dim sUserList, sServerList As String
@@ -263,13 +263,13 @@ cmdOK_Error:
 
         Exit Sub
 
-frmLogin_Load_Error:
+frmServerLogin_Load_Error:
 
         SafelyDisplayError(VB.Err.Description)
 
     End Sub
 
-    <System.Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1811")> Private Sub frmLogin_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    <System.Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1811")> Private Sub frmServerLogin_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
 
         ' End stops the whole application, not just this form, whenever the first login closes
