@@ -280,10 +280,10 @@ Err_Handler:
             bAnyDate = False
 
         ElseIf cboDates.Text = "This Week" Then
-            Dim sunday As DateTime = DateTime.Today
+            Dim dtToday As DateTime = DateTime.Today
             ' Counts back to Monday; on a Wednesday DayOfWeek is 3, so 2 days are taken off.
-            Dim todaysWeekDay As Integer = (sunday.DayOfWeek + 6) Mod 7
-            Dim firstDayOfTheWeek As DateTime = sunday.AddDays(-todaysWeekDay)
+            Dim todaysWeekDay As Integer = (dtToday.DayOfWeek + 6) Mod 7
+            Dim firstDayOfTheWeek As DateTime = dtToday.AddDays(-todaysWeekDay)
             dtFromDate.Text = firstDayOfTheWeek
             bAnyDate = False
         ElseIf cboDates.Text = "This Month" Then

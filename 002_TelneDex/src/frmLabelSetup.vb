@@ -211,7 +211,7 @@ Public Class frmLabelSetup
         Dim dvExtrusion As DataView
         Dim dt As Date
         Dim value As Single
-        Dim bool As Boolean
+        Dim bSixteenths As Boolean
         Dim drField() As System.Data.DataRow
 
         NumLabels = 0
@@ -274,8 +274,8 @@ Public Class frmLabelSetup
                             End If
                             If NullCheckStr(dvFields.Item(i).Item("FracDec")) = "Frac" Then
                                 value = NullCheckNum(sValue, 0)
-                                bool = False
-                                sValue = FRAC(value, bool)
+                                bSixteenths = False
+                                sValue = FRAC(value, bSixteenths)
                             ElseIf NullCheckStr(dvFields.Item(i).Item("FracDec")) = "Dec" Then
                                 sValue = FracToDec(NullCheckStr(sValue))
                             Else
@@ -289,8 +289,8 @@ Public Class frmLabelSetup
                             If dvCutlist.Table.Columns.Contains(aFields(x)) Then
                                 If NullCheckStr(dvFields.Item(i).Item("FracDec")) = "Frac" Then
                                     value = NullCheckNum(dvCutlist.Item(0).Item(aFields(x)), 0)
-                                    bool = False
-                                    sValue = sValue & FRAC(value, bool)
+                                    bSixteenths = False
+                                    sValue = sValue & FRAC(value, bSixteenths)
                                 ElseIf NullCheckStr(dvFields.Item(i).Item("FracDec")) = "Dec" Then
                                     sValue = sValue & FracToDec(NullCheckStr(dvCutlist.Item(0).Item(aFields(x))))
                                 Else
@@ -300,8 +300,8 @@ Public Class frmLabelSetup
                             ElseIf dvExtrusion.Table.Columns.Contains(aFields(x)) Then
                                 If NullCheckStr(dvFields.Item(i).Item("FracDec")) = "Frac" Then
                                     value = NullCheckNum(dvExtrusion.Item(0).Item(aFields(x)), 0)
-                                    bool = False
-                                    sValue = sValue & FRAC(value, bool)
+                                    bSixteenths = False
+                                    sValue = sValue & FRAC(value, bSixteenths)
                                 ElseIf NullCheckStr(dvFields.Item(i).Item("FracDec")) = "Dec" Then
                                     sValue = sValue & FracToDec(NullCheckStr(dvExtrusion.Item(0).Item(aFields(x))))
                                 Else
@@ -336,8 +336,8 @@ Public Class frmLabelSetup
                         If dvCutlist.Table.Columns.Contains(aFields(x)) Then
                             If NullCheckStr(drField(0).Item("FracDec")) = "Frac" Then
                                 value = NullCheckNum(dvCutlist.Item(0).Item(aFields(x)), 0)
-                                bool = False
-                                sValue = sValue & FRAC(value, bool)
+                                bSixteenths = False
+                                sValue = sValue & FRAC(value, bSixteenths)
                             ElseIf NullCheckStr(drField(0).Item("FracDec")) = "Dec" Then
                                 sValue = sValue & FracToDec(NullCheckStr(dvCutlist.Item(0).Item(aFields(x))))
                             Else
@@ -346,8 +346,8 @@ Public Class frmLabelSetup
                         ElseIf dvExtrusion.Table.Columns.Contains(aFields(x)) Then
                             If NullCheckStr(drField(0).Item("FracDec")) = "Frac" Then
                                 value = NullCheckNum(dvExtrusion.Item(0).Item(aFields(x)), 0)
-                                bool = False
-                                sValue = sValue & FRAC(value, bool)
+                                bSixteenths = False
+                                sValue = sValue & FRAC(value, bSixteenths)
                             ElseIf NullCheckStr(drField(0).Item("FracDec")) = "Dec" Then
                                 sValue = sValue & FracToDec(NullCheckStr(dvExtrusion.Item(0).Item(aFields(x))))
                             Else
