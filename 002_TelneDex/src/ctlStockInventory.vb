@@ -706,7 +706,7 @@ ErrorHandler:
     End Sub
 
     Private Sub btnNewRack_Click(sender As Object, e As EventArgs) Handles btnNewRack.Click
-        ShowScreen(31, True, False, True)
+        ShowScreen(ShowScreenTypes.Racks, True, False, True)
         CurctlRacks.BindFGData()
     End Sub
 
@@ -868,11 +868,11 @@ ErrorHandler:
                 Me.Enabled = True
                 Me.Cursor = Cursors.Default
 
-                ShowScreen(25, True, False, True)
+                ShowScreen(ShowScreenTypes.Fab5PullList, True, False, True)
 
             Else
 
-                ShowScreen(23, True, False, True)
+                ShowScreen(ShowScreenTypes.Fab4LoadTools, True, False, True)
 
                 bChanged = False
                 Me.Enabled = True
@@ -896,7 +896,7 @@ ErrorHandler:
 
             End If
             RunOptimization()
-            ShowScreen(25, True, False, True)
+            ShowScreen(ShowScreenTypes.Fab5PullList, True, False, True)
 
 
         End If
@@ -1005,7 +1005,7 @@ ErrorHandler:
         sJobFinish = ""
         CheckIfDataChanged()
         If bChanged Then Exit Sub
-        ShowScreen(30, True, False, True)
+        ShowScreen(ShowScreenTypes.Back, True, False, True)
 
     End Sub
 
