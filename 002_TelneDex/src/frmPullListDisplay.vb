@@ -751,7 +751,6 @@ Handler:
         'Purpose:   to build a string of column names, datatypes and
         '           ordinal positions separated by commas and add this to a dataview
 
-        Dim FieldNames1 As String = FieldNames
         Dim aNames() As String
         Dim aTypes() As String
         Dim aOrdinals() As String
@@ -760,7 +759,7 @@ Handler:
         Dim dt As DataTable
         Dim iCount As Integer
         Dim eUniquePrimaryKey(0) As DataColumn ' as column
-        aNames = FieldNames1.Split(",")
+        aNames = FieldNames.Split(",")
         aTypes = DataTypes.Split(",") 'split the string of datatypes into an array
         If Ordinals <> "" Then aOrdinals = Ordinals.Split(",") 'split the ordinals into an array
         If DefaultValues <> "" Then aDefaultValues = DefaultValues.Split(",") 'split the deafult values into an array
