@@ -5,9 +5,9 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build stubs/SqlServer/SqlServerStandIn.csproj -c Release -v:q -clp:NoSummary
-dotnet build 002_TelneDex/tests/TelneDex.Tests.vbproj -v:q -clp:NoSummary
-dotnet build stubs/AutoUpdate/AutoUpdate.csproj -v:q -clp:NoSummary -o 002_TelneDex/src/bin/Debug/net48
-out=002_TelneDex/tests/bin/Debug/net48
+dotnet build TelneDex/tests/TelneDex.Tests.vbproj -v:q -clp:NoSummary
+dotnet build stubs/AutoUpdate/AutoUpdate.csproj -v:q -clp:NoSummary -o TelneDex/src/bin/Debug/net48
+out=TelneDex/tests/bin/Debug/net48
 bash stubs/pp_optimize/build.sh "$out"
 
 # Each test class runs in a program of its own (as a start of the program would), against a SQL Server
@@ -16,7 +16,7 @@ bash stubs/pp_optimize/build.sh "$out"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 tmp=$(mktemp -d)
 passed=0; failed=0
-for cls in $(grep -ho '^Public Class \w*' 002_TelneDex/tests/*.vb | awk '{print $3}'); do
+for cls in $(grep -ho '^Public Class \w*' TelneDex/tests/*.vb | awk '{print $3}'); do
   pid=$(bash stubs/SqlServer/start.sh "$tmp/$cls.db" 14331)
   export TELNEDEX_TEST_CONNECTION="Data Source=127.0.0.1,14331;Initial Catalog=TelneDex;User ID=sa;Password=TelneDex;"
   xvfb-run -a mono "$runner" "$out/TelneDex.Tests.dll" -parallel none -noshadow -appdomains denied -class "TelneDex.Tests.$cls" -xml "$tmp/$cls.xml" || true

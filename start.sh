@@ -7,5 +7,5 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 mkdir -p data
 if ! (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null; then bash stubs/SqlServer/start.sh "$PWD/data/TelneDex.db" 14330; fi
-exe=002_TelneDex/src/bin/Debug/net48/TelneDex.exe
+exe=TelneDex/src/bin/Debug/net48/TelneDex.exe
 if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono "$exe"; fi
