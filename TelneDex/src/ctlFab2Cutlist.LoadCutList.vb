@@ -249,6 +249,8 @@ Partial Public Class ctlFab2Cutlist
         ' This keeps a normal run from falling into the error handler.
         Exit Sub
 EH:
+        fgCutList.EndUpdate()
+        bLoadingFabs = False
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume

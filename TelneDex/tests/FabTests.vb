@@ -166,6 +166,37 @@ Public Class FabTests
     End Sub
 
     <Fact>
+    Public Sub ACutListThatFailsToLoadStillDrawsItsGrid()
+        ' A cut list table without its FrameSet column: the cut list's load stops on that column.
+        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES ('JOBF', @p0, 0, 0)", Now.ToString)
+        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = 'JOBF'")(0)("PKey")
+        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (@p0, 'JOBF', 'PARTF', 'WHITE', 1, 0, 20, 'A')", lOrder)
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow("JOBF", 1, jobs.Cols.IndexOf("NAME"), False)
+        TestHost.Sql("EXEC sp_rename 'Cutlist.FrameSet', 'FrameSetGone', 'COLUMN'")
+        Try
+            TestHost.Click(js.btnSelectList)
+        Finally
+            TestHost.Sql("EXEC sp_rename 'Cutlist.FrameSetGone', 'FrameSet', 'COLUMN'")
+        End Try
+        Dim cutList As C1.Win.C1FlexGrid.C1FlexGrid = Grid(Shown(Of ctlFab2Cutlist)(), "fgCutList")
+        Assert.NotEmpty(TestHost.Messages)
+        ' The error is said, and the grid still paints its piece: more than its bare background.
+        Using bmp As New System.Drawing.Bitmap(cutList.Width, cutList.Height)
+            cutList.DrawToBitmap(bmp, New System.Drawing.Rectangle(0, 0, bmp.Width, bmp.Height))
+            Dim colours As New HashSet(Of Integer)
+            For x As Integer = 0 To bmp.Width - 1 Step 4
+                For y As Integer = 0 To bmp.Height - 1 Step 4
+                    colours.Add(bmp.GetPixel(x, y).ToArgb)
+                Next
+            Next
+            Assert.True(colours.Count > 1, "the cut list grid does not paint")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeleteAllRemovesEveryOpenJobWithItsCutList()
         Dim lOrders As New List(Of Long)
         For Each sName As String In {"JOBD1", "JOBD2"}
