@@ -388,6 +388,7 @@ PROC_ERR:
         fg1.Rows(fg1.Row).Item("ColletSize") = txtColletSize.Text
 
         fg1.Rows(fg1.Row).Item("ChuckNAME") = txtChuckName.Text
+        bChanged = True
 
         Dim txt As TextBox = CType(sender, TextBox)
         If txt.Name <> "txtChuckName" Then

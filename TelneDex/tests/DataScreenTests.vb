@@ -447,6 +447,17 @@ Public Class DataScreenTests
         TestHost.Click(scr.btnUpdate)
         Assert.Equal(1, Rows("SELECT * FROM ChuckLibrary2 WHERE ChuckName = @p0", "CHUCK A").Count)
     End Sub
+
+    <Fact>
+    Public Sub ChuckLibraryAsksToSaveASizeTypedIntoItsBoxAtExit()
+        Sql("INSERT INTO ChuckLibrary2 (ChuckName) VALUES ('CHUCK B')")
+        Dim scr As ctlChuckLibrary = FromDatabaseMenu(Function(menu) menu.btnChuckLibrary, ShowScreenTypes.ChuckLibrary)
+        Grid(scr).Select(Grid(scr).FindRow("CHUCK B", 1, Grid(scr).Cols.IndexOf("ChuckName"), False), 1)
+        scr.txtDim1.Text = "12.5"
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnExit)
+        Assert.Contains("Do you wish to save your changes?", TestHost.Messages)
+    End Sub
     <Fact>
     Public Sub ToolLibraryAddsAToolAndNamesItsTypeFromTheName()
         Dim scr As ctlToolLibrary = FromDatabaseMenu(Function(menu) menu.btnToolLibrary, ShowScreenTypes.ToolLibrary)
