@@ -68,6 +68,7 @@ Partial Public Class ctlPartsLibrary
 
 
 		Next r
+		bFixValues = False
 
 		'Make sure all grid cells are set to white before updating the database
 		s1 = fg1.Styles.Add("White")
@@ -232,7 +233,7 @@ ERR_Handler:
 #Region "Exit Button"
 	Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
 		CheckiFDataChanged()
-		ShowScreen(ShowScreenTypes.Back, True, False, True)
+		If Not bFixValues Then ShowScreen(ShowScreenTypes.Back, True, False, True)
 	End Sub
 
 	Public Sub CheckiFDataChanged()
@@ -244,8 +245,8 @@ ERR_Handler:
 
 		If DataChanged Then
 			If MsgBox("Do you wish to save your changes?", MsgBoxStyle.YesNo, "Save Changes") = MsgBoxResult.Yes Then
-				' The save can stop on a validation message, but DataChanged is still cleared
-				' below.
+				' The save can stop on a validation message; bFixValues then keeps DataChanged
+				' set below.
 				btnUpdate_Click(Nothing, Nothing)
 			Else
 				bFixValues = False
@@ -261,7 +262,7 @@ ERR_Handler:
 				My.Application.DoEvents()
 			End If
 		End If
-		DataChanged = False
+		If Not bFixValues Then DataChanged = False
 
 		Exit Sub
 ERR_Handler:

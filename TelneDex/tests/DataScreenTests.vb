@@ -429,6 +429,33 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub PartsLibraryStaysWhenTheSaveAskedForAtExitStopsOnAPartWithoutAName()
+        Sql("INSERT INTO EXTRUSION (PART_NAME) VALUES ('LIB PART E')")
+        Dim scr As ctlPartsLibrary = FromDatabaseMenu(Function(menu) menu.btnPartsLibrary, ShowScreenTypes.PartsLibrary)
+        TestHost.Click(scr.btnAdd)
+        TypeIn(Grid(scr), Grid(scr).FindRow("LIB PART E", 1, Grid(scr).Cols.IndexOf("PART_NAME"), False), "DEPTH", "2")
+        ' Yes to the save question (TestHost's closer, which answers No, waits till then); the
+        ' added part has no name, so the save stops.
+        Dim closer As Timer = GetType(TestHost).GetField("_Dismisser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        closer.Stop()
+        Restore = AddressOf closer.Start
+        TestHost.Answers.Add(Function(f)
+                                 If f.GetType().Name <> "MessageBoxForm" Then Return False
+                                 TestHost.Find(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                 closer.Start()
+                                 Return True
+                             End Function)
+        TestHost.Messages.Clear()
+        TestHost.ClickAndAnswer(scr.btnExit)
+        Assert.Contains("PLEASE ENTER A PART NAME", TestHost.Messages)
+        Assert.Equal(ShowScreenTypes.PartsLibrary, CurScreen)
+        ' The edits are still unsaved, so leaving asks again (closed unanswered: not saved).
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnExit)
+        Assert.Contains("Do you wish to save your changes?", TestHost.Messages)
+    End Sub
+
+    <Fact>
     Public Sub StockInventoryAddsStockWithTheDefaultLengthAndQuantity()
         Dim stock As ctlStockInventory = FromDatabaseMenu(Function(menu) menu.btnStockInventory, ShowScreenTypes.StockInventory)
 
