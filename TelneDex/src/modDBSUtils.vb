@@ -921,6 +921,9 @@ ErrHandler:
         GoTo ExitProcedure
 
 RestOfProcess:
+        sQuery = "SELECT * FROM [" & TableName & "] WHERE NAME = @p0"
+        DA = New SqlDataAdapter(sQuery, DBase)
+        DA.SelectCommand.Parameters.AddWithValue("@p0", ItemName)
         TableDT = New DataTable()
         TableDT.Locale = System.Globalization.CultureInfo.InvariantCulture
         DA.Fill(TableDT)
