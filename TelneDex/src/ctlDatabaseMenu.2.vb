@@ -179,9 +179,9 @@ Public Class ctlDatabaseMenu
     End Sub
 
     Private Sub btnChangeDataSource_Click(sender As Object, e As EventArgs) Handles btnChangeDataSource.Click
-        ' Cancel or an empty entry sets DBDataSource to an empty string before the defaults are
-        ' updated.
-        DBDataSource = InputBox("Enter new data source, current data source: " & DBDataSource, "", "", -1, -1)
+        ' Cancel or an empty entry keeps DBDataSource before the defaults are updated.
+        Dim sDataSource As String = InputBox("Enter new data source, current data source: " & DBDataSource, "", "", -1, -1)
+        If sDataSource <> "" Then DBDataSource = sDataSource
         PID_TPS.Update_defaults()
     End Sub
 

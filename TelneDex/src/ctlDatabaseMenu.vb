@@ -146,8 +146,9 @@ Public Class ctlDatabaseMenu
 
   Private Sub btnChangeDataSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeDataSource.Click
 
-    ' InputBox returns an empty string on Cancel, and that value is stored as is.
-    DBDataSource = InputBox("Enter new data source, current data source: " & DBDataSource, "")
+    ' InputBox returns an empty string on Cancel, and then the data source is kept.
+    Dim sDataSource As String = InputBox("Enter new data source, current data source: " & DBDataSource, "")
+    If sDataSource <> "" Then DBDataSource = sDataSource
     PID_TPS.Update_defaults()
 
   End Sub
