@@ -120,6 +120,8 @@ Public Class ctlDatabaseMenu
           ' A new id is created only when both the in-memory UMID and the stored value are empty.
           dc.DT.Rows(0).Item("UMID") = NewUUID
           dc.UpdateTable()
+        Else
+          UMID = NullCheckStr(dc.DT.Rows(0).Item("UMID"))
         End If
         dc.Dispose()
         dc = Nothing

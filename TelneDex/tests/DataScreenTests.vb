@@ -583,6 +583,19 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub BackupWritesTheStoredUMIDWhenNoneIsInMemory()
+        Dim oldUMID As String = UMID
+        Restore = Sub() UMID = oldUMID
+        Dim stored As String = Guid.NewGuid().ToString()
+        Sql("UPDATE SystemSettings SET UMID = @p0 WHERE MachineNumber = @p1", stored, CInt(RhinoVersion))
+        ShowScreen(ShowScreenTypes.Databases, True, False, True)
+        Dim menu As ctlDatabaseMenu = ScreenList(CurScreen)
+        UMID = ""
+        Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() menu.btnBackupDatabases.PerformClick())
+        Assert.Equal({"C:\RhinoDB", stored}, IO.File.ReadAllLines(IO.Path.Combine(GetAppPath(True), "UpdateInfo.txt")))
+    End Sub
+
+    <Fact>
     Public Sub RacksAddEditAndDeleteARackWithAMinimumOfAtLeast24()
         Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
 
