@@ -151,6 +151,7 @@ Public Class ctlDatabaseMenu
                     Dim newId As Guid = Guid.NewGuid()
                     UMID = newId.ToString()
                     TmpDT.DT.Rows(0).Item("UMID") = newId
+                    TmpDT.UpdateTable()
                 Else
                     UMID = NullCheckStr(TmpDT.DT.Rows(0).Item("UMID"))
                 End If
