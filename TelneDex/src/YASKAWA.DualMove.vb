@@ -34,22 +34,22 @@ Partial Public Class YASKAWA
                     Case mTY, mFY, mBY
                         Return False
                     Case Else
-                        SMMove(PositionB, motorB, False, False, 0, False, False, 0)
+                        result = SMMove(PositionB, motorB, False, False, 0, False, False, 0)
                         If Stop_Button(0) Then Return False
                         If SystemHalt Then SystemHalt = False : Return False
                 End Select
-                Exit Function
+                Return result
             End If
             If motorB = mTY Or motorB = mFY Or motorB = mBY Then
                 Select Case motorA
                     Case mTY, mFY, mBY
                         Return False
                     Case Else
-                        SMMove(PositionA, motorA, False, False, 0, False, False, 0)
+                        result = SMMove(PositionA, motorA, False, False, 0, False, False, 0)
                         If Stop_Button(0) Then Return False
                         If SystemHalt Then SystemHalt = False : Return False
                 End Select
-                Exit Function
+                Return result
             End If
         End If
 

@@ -1023,4 +1023,15 @@ Public Class MachineTests
             FabRun.PartName = sPart
         End Try
     End Sub
+
+    ''' <summary>
+    ''' On a 600 a dual move that pairs a Y axis (which it never moves) with another axis moves the
+    ''' other axis only, and reports that move's success.
+    ''' </summary>
+    <Fact>
+    Public Sub DualMoveOfA600WithAYAxisMovesTheOtherAxisAndReportsSuccess()
+        UseModel(RV.v600_1)
+        Assert.True(Yas1.Y_DualMove(mTY, 1, mTX, 2), Said())
+        Assert.Equal(2.0, Yas1.YasReadPosition(mTX), 2)
+    End Sub
 End Class
