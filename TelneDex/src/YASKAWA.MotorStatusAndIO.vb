@@ -104,7 +104,7 @@ Find_motors:
         ' The retry loop restarts at Find_motors, which clears motorcnt and the axis list and
         ' reapplies the direction settings. The only ways out are a pass that meets this count or
         ' a refusal in EstopRetry.
-        If motorcnt < rs.Count - 1 Then 'not all motors found do loop again?
+        If motorcnt < rs.Count Then 'not all motors found do loop again?
             If Not My.Forms.m_frmOPTMSG Is Nothing Then
                 frmOPTMSG.Dispose()
                 My.Forms.frmOPTMSG = Nothing

@@ -209,10 +209,10 @@ Partial Public Class YASKAWA
                 counter = counter + 2
             End If
             ' counter holds the motors whose status read above zero, plus two when the shared
-            ' front drill skips mFX and mFY. The loop exits once counter reaches dv.Count - 1, so
-            ' one uncounted row is tolerated. With 6 rows and 4 counted, 4 < 5 and the retry
-            ' prompt appears; with 5 counted it exits.
-            If counter < dv.Count - 1 Then
+            ' front drill skips mFX and mFY. The loop exits once counter reaches dv.Count, so
+            ' every row must be counted. With 6 rows and 5 counted, 5 < 6 and the retry
+            ' prompt appears; with 6 counted it exits.
+            If counter < dv.Count Then
                 ' The message form is disposed before the retry prompt so it does not stay on top
                 ' of it. A declined retry leaves the loop with the motors as they are.
                 If Not frmOPTMSG Is Nothing Then frmOPTMSG.Dispose() : frmOPTMSG = Nothing 'leave outside

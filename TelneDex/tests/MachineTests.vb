@@ -1034,4 +1034,23 @@ Public Class MachineTests
         Assert.True(Yas1.Y_DualMove(mTY, 1, mTX, 2), Said())
         Assert.Equal(2.0, Yas1.YasReadPosition(mTX), 2)
     End Sub
+
+    ''' <summary>
+    ''' Finding the motors of a Sigma 5 machine where one listed motor does not answer (the roller,
+    ''' which its controllers do not drive) asks to retry, and the retry finds them all once the
+    ''' roller is taken out of the list.
+    ''' </summary>
+    <Fact>
+    Public Sub FindingMotorsWithOneMotorNotAnsweringAsksToRetry()
+        UseModel(RV.v545, Motors:="roller1 21")
+        Dim before As Integer = TestHost.Messages.Count
+        ' Once asked (the retry is answered as usual), the roller leaves the list.
+        TestHost.Answers.Add(Function(f)
+                                 If Not TestHost.Messages.Skip(before).Any(Function(m) m.StartsWith("NOT ALL MOTORS")) Then Return False
+                                 TestHost.Sql("DELETE FROM MotorSettings WHERE MachineNumber = @p0 AND motor_number = 21", CInt(RhinoVersion))
+                                 Return True
+                             End Function)
+        Yas1.FindYasMotorsSigma5()
+        Assert.Contains(TestHost.Messages.Skip(before), Function(m) m.StartsWith("NOT ALL MOTORS WERE FOUND! "))
+    End Sub
 End Class
