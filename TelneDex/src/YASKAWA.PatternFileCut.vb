@@ -351,14 +351,14 @@ PATTERN_FILE_CUT_err:
 
                             End If
                         Case 4
-                            If cx > MaxDim(mFZ) Or cy > MaxDim(mFY) Then
+                            If cx > MaxDim(mBackZ) Or cy > MaxDim(mBackY) Then
                                 Dim s As String = "NUMBERS TOO LARGE FOR BACK X OR BACK Y AXIS"
                                 OPTMSG(s, True)
                                 Exit Function
                             End If 'x> 2000 Or y > 500
                             If Demo = True Then
                             Else
-                                go_command = YasAddPathQueueLine(mFZ, cx, cy, False)
+                                go_command = YasAddPathQueueLine(mBackZ, cx, cy, False)
 
                             End If
                     End Select  'selectCase axis
