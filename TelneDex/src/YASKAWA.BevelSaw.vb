@@ -45,7 +45,7 @@ Restart:
         If Stop_Button(0) = True Then Return False
         If SystemHalt = True Then GoTo Restart
 
-        TurnOnOutput(OIL_Bevel)
+        If Oil = True Then TurnOnOutput(OIL_Bevel)
         If bIs3_0 = False Then YasSetTorque(mBevelDrive, TorqueLimit)
 
         My.Application.DoEvents()
