@@ -43,7 +43,7 @@ Partial Public Class YASKAWA
                     End If
 
                     ' If the user clicked Stop, cancel the move.
-                    If Stop_Button(0) = True Then Exit Sub
+                    If Stop_Button(0) = True Then InTorqueMove(Motor) = False : Exit Sub
 
                     ' If the user clicked GO, skip the move.
                     If SystemHalt = True Then
@@ -118,6 +118,7 @@ Partial Public Class YASKAWA
                             strMSG = "FIND MINIMUM TORQUE, TORQUE AT FINAL ATTEMPT: " & MinimumTorque
                             OPTMSG(strMSG, False)
                             completed = YasTriggerTorque(Motor, False)
+                            InTorqueMove(Motor) = False
                             Exit Sub
                         Else
                             MinimumTorque = MinimumTorque + 2           ' Increase by 2%
@@ -135,6 +136,7 @@ Partial Public Class YASKAWA
                         strMSG = "MAX DIM REACHED, TORQUE AT FINAL ATTEMPT: " & MinimumTorque
                         OPTMSG(strMSG, False)
                         completed = YasTriggerTorque(Motor, False)
+                        InTorqueMove(Motor) = False
                         Exit Sub
                     End If
 
