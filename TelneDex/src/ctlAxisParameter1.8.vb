@@ -40,7 +40,6 @@ Partial Public Class ctlAxisParameter1
         AddHandler txtTolerance.TextChanged, AddressOf txtHomeVelocity_TextChanged
         AddHandler btnTolerance.Click, AddressOf btnTolerance_Click
         AddHandler btnStroke45.Click, AddressOf btnStroke45_Click
-        AddHandler btnStroke135.Click, AddressOf btnStroke135_Click
     End Sub
 
     Private Sub txtMinimum_Leave(sender As Object, e As EventArgs) Handles txtMinimum.Leave
