@@ -18,7 +18,7 @@ Partial Public Class ctlCalibrateUnloader
                         OPTMSG("Value Entered is Invalid, Please enter a Valid Number between 7 and " & SawtoGripperOutOffset & ".", False)
                     End If
                     .Focus()
-                ElseIf CSng(CType(sender, System.Windows.Forms.TextBox).Text) < 0 Or
+                ElseIf CSng(CType(sender, System.Windows.Forms.TextBox).Text) < If(bHasMiter, 11.25, 7) Or
                     CDbl(CType(sender, System.Windows.Forms.TextBox).Text) > SawtoGripperOutOffset Then
                     If bHasMiter Then
                         OPTMSG("Value entered does not Fall within a Valid Range, Please enter a Valid Number between 11.25 and " & SawtoGripperOutOffset & ".", False)

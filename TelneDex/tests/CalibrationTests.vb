@@ -336,4 +336,20 @@ Public Class CalibrationTests
             TestHost.UseNoRobot()
         End Try
     End Sub
+    <Fact>
+    Public Sub UnloaderMinimumPartBelowTheShortestAllowedIsRefused()
+        Dim was As Single = SawtoGripperOutOffset
+        Try
+            SawtoGripperOutOffset = 100
+            ShowScreen(ShowScreenTypes.CalibrateUnloader, True, False, True)
+            Dim cal As ctlCalibrateUnloader = Shown(Of ctlCalibrateUnloader)()
+            Dim before As Integer = TestHost.Messages.Count
+            ' 5 is under the 7 (11.25 with a miter) the message names as the shortest minimum.
+            cal.txtMinUnloaderPart.Text = "5"
+            Application.DoEvents()
+            Assert.Contains(MessagesSince(before), Function(m) m.Contains("does not Fall within a Valid Range"))
+        Finally
+            SawtoGripperOutOffset = was
+        End Try
+    End Sub
 End Class
