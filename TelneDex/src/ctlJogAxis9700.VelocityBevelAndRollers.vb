@@ -70,10 +70,10 @@ Err:
             If nValue < 0.1 Then
                 MessageBox.Show("SPEED IS TOO SLOW", "MINIMUM: 0.1", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                strokeVelocity = nValue
+                strokeVelocityBevel = nValue
             End If
         End If
-        txtVelocityStrokeBevel.Text = Format(strokeVelocity, UoMformat)
+        txtVelocityStrokeBevel.Text = Format(strokeVelocityBevel, UoMformat)
 
         btnVelocityStrokeBevel.Enabled = True
         Exit Sub
