@@ -64,7 +64,7 @@ Public Class frmClampPositions
         SawToVSawIn = txtVSawIn.Text
         SawToVSawOut = txtVSawOut.Text
 
-        If RhinoVersion = RV.v145_Sigma7 Then
+        If btnTensionRollerIn.Text = "V Roll In" Then
             SawToVRollIn = txtTensionRollerIn.Text
         Else
             SawToTensionRollerIn = txtTensionRollerIn.Text

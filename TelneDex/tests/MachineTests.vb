@@ -281,6 +281,23 @@ Public Class MachineTests
         End Try
     End Sub
 
+    ''' <summary>On the 145 Sigma 7 the dialog's hidden tension roller row holds the tension roller value; Update keeps the V roll value.</summary>
+    <Fact>
+    Public Sub ClampPositionsUpdateKeepsTheVRollWhereItsRowIsNotShown()
+        UseModel(RV.v145_Sigma7)
+        Dim vRoll As Single = SawToVRollIn, tension As Single = SawToTensionRollerIn
+        Try
+            SawToVRollIn = 3 : SawToTensionRollerIn = 8
+            TestHost.AnswerDialog(Of frmClampPositions)(Sub(f) f.btnUpdate.PerformClick())
+            Global.TelneDex.My.MyProject.Forms.frmClampPositions.ShowDialog()
+            Assert.Equal(3.0, CDbl(SawToVRollIn), 3)
+            Assert.Equal(8.0, CDbl(SawToTensionRollerIn), 3)
+        Finally
+            SawToVRollIn = vRoll : SawToTensionRollerIn = tension
+            PID_TPS.Update_defaults()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub HomeAxisHomesThePusherAndReturnsToTheMainMenu()
         Yas1.SMMove(50, mPusher)
