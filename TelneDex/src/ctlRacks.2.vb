@@ -164,7 +164,7 @@ Public Class ctlRacks
         ' Unsaved changes are checked before leaving for the next screen.
         CheckiFDataChanged()
 
-        ShowScreen(ShowScreenTypes.prgRepackCode, True, False, True)
+        If Not bFixValues Then ShowScreen(ShowScreenTypes.prgRepackCode, True, False, True)
     End Sub
     Private Sub btnMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMin.Click
         'Show the Numeric Keypad and allow the user to enter a value

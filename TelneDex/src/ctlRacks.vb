@@ -391,10 +391,12 @@ PROC_ERR:
         If DataChanged Then
             If MsgBox("Do you wish to save your changes?", vbYesNo, "Save Changes") = vbYes Then
                 btnUpdate_Click(Nothing, Nothing)
+            Else
+                bFixValues = False
             End If
         End If
-        ' Cleared whether or not the user chose to save.
-        DataChanged = False
+        ' Kept while the save stopped on a row to fix.
+        If Not bFixValues Then DataChanged = False
 PROC_EXIT:
         Exit Sub
 
@@ -406,7 +408,7 @@ PROC_ERR:
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         CheckiFDataChanged()
 
-        ShowScreen(ShowScreenTypes.Back, True, False, True)
+        If Not bFixValues Then ShowScreen(ShowScreenTypes.Back, True, False, True)
 
     End Sub
 

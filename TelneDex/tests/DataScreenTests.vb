@@ -638,6 +638,33 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub RacksStayWhenTheSaveAskedForAtExitStopsOnAMinimumBelow24()
+        Sql("INSERT INTO RackNames (RACKID, RackName, RACKTYPE, DEFAULTRACK, MinSize, MaxSize, NoBins, PartsPerBin) VALUES (1, @p0, 'DROP', 0, 30, 240, 4, 10)", "ZZ DROP RACK")
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
+        TypeIn(Grid(scr), Grid(scr).Rows.Count - 2, "MINSIZE", "12")
+        ' Yes to the save question, as in the parts library's case above.
+        Dim closer As Timer = GetType(TestHost).GetField("_Dismisser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        closer.Stop()
+        Restore = Sub()
+                      closer.Start()
+                      Sql("DELETE FROM RackNames WHERE RackName = @p0", "ZZ DROP RACK")
+                  End Sub
+        TestHost.Answers.Add(Function(f)
+                                 If f.GetType().Name <> "MessageBoxForm" Then Return False
+                                 TestHost.Find(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                 closer.Start()
+                                 Return True
+                             End Function)
+        TestHost.Messages.Clear()
+        TestHost.ClickAndAnswer(scr.btnExit)
+        Assert.Contains("MINIMUM SIZE MUST BE LARGER THAN 24", TestHost.Messages)
+        Assert.Equal(ShowScreenTypes.Racks, CurScreen)
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnExit)
+        Assert.Contains("Do you wish to save your changes?", TestHost.Messages)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
