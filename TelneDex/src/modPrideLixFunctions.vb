@@ -19,6 +19,8 @@ Module modPrideLixFunctions
                 Dim NewUMID As Guid = Guid.NewGuid
                 UMID = NewUMID.ToString
                 RSS.DT.Rows(0)("UMID") = NewUMID
+            Else
+                UMID = NullCheckStr(RSS.DT.Rows(0)("UMID"))
             End If
         End If
 
@@ -99,6 +101,8 @@ CheckCancelError:
                 UMID = NewUMID.ToString
                 RSS.DT.Rows(0)("UMID") = NewUMID
                 RSS.UpdateTable()
+            Else
+                UMID = NullCheckStr(RSS.DT.Rows(0)("UMID"))
             End If
         End If
 
