@@ -19,6 +19,7 @@ Module modPrideLixFunctions
                 Dim NewUMID As Guid = Guid.NewGuid
                 UMID = NewUMID.ToString
                 RSS.DT.Rows(0)("UMID") = NewUMID
+                RSS.UpdateTable()
             Else
                 UMID = NullCheckStr(RSS.DT.Rows(0)("UMID"))
             End If
