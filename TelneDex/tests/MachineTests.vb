@@ -756,20 +756,18 @@ Public Class MachineTests
     Public Sub TestPanelStrokeTestEndedByAHaltFreesThePanel()
         PressKey(Keys.F3)
         Dim tp As frmTesting = OpenForm(Of frmTesting)()
-        Dim halt As New Timer With {.Interval = 10}
-        AddHandler halt.Tick, Sub()
-                                  If tp.lblStrokeCount.Text = "1" Then SystemHalt = True : halt.Stop()
-                              End Sub
+        ' The halt comes as the first cycle is counted.
+        Dim halt As EventHandler = Sub() If tp.lblStrokeCount.Text = "1" Then SystemHalt = True
         Try
             tp.txtStrokeQty.Text = "3"
-            halt.Start()
+            AddHandler tp.lblStrokeCount.TextChanged, halt
             TestHost.Click(tp.btnTestStroke)
             Assert.Equal("1", tp.lblStrokeCount.Text)
             Assert.True(tp.Enabled, "panel still disabled")
             Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
             Assert.Equal("TEST STROKE", tp.btnTestStroke.Text)
         Finally
-            halt.Stop()
+            RemoveHandler tp.lblStrokeCount.TextChanged, halt
             SystemHalt = False
             tp.Enabled = True
             TestHost.MainForm().Cursor = Cursors.Default
