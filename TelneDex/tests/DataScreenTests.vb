@@ -57,26 +57,6 @@ Public Class DataScreenTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>
-    ''' Presses Yes on the next MessageBox. TestHost's closer, which shuts a MessageBox (No), waits till
-    ''' then; Restore starts it again should the box not come.
-    ''' </summary>
-    Private Sub AnswerYes()
-        Dim closer As Timer = GetType(TestHost).GetField("_Dismisser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        closer.Stop()
-        Dim before As Action = Restore
-        Restore = Sub()
-                      closer.Start()
-                      If before IsNot Nothing Then before()
-                  End Sub
-        TestHost.Answers.Add(Function(f)
-                                 If f.GetType().Name <> "MessageBoxForm" Then Return False
-                                 TestHost.Find(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
-                                 closer.Start()
-                                 Return True
-                             End Function)
-    End Sub
-
     ''' <summary>The screen's grid fg1 (private in some designers).</summary>
     Private Shared Function Grid(scr As Control) As C1.Win.C1FlexGrid.C1FlexGrid
         Return DirectCast(scr.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
@@ -455,9 +435,9 @@ Public Class DataScreenTests
         TestHost.Click(scr.btnAdd)
         TypeIn(Grid(scr), Grid(scr).FindRow("LIB PART E", 1, Grid(scr).Cols.IndexOf("PART_NAME"), False), "DEPTH", "2")
         ' Yes to the save question; the added part has no name, so the save stops.
-        AnswerYes()
+        TestHost.AnswerDialog("Yes")
         TestHost.Messages.Clear()
-        TestHost.ClickAndAnswer(scr.btnExit)
+        TestHost.Click(scr.btnExit)
         Assert.Contains("PLEASE ENTER A PART NAME", TestHost.Messages)
         Assert.Equal(ShowScreenTypes.PartsLibrary, CurScreen)
         ' The edits are still unsaved, so leaving asks again (closed unanswered: not saved).
@@ -654,9 +634,9 @@ Public Class DataScreenTests
         Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
         TypeIn(Grid(scr), Grid(scr).Rows.Count - 2, "MINSIZE", "12")
         Restore = Sub() Sql("DELETE FROM RackNames WHERE RackName = @p0", "ZZ DROP RACK")
-        AnswerYes()
+        TestHost.AnswerDialog("Yes")
         TestHost.Messages.Clear()
-        TestHost.ClickAndAnswer(scr.btnExit)
+        TestHost.Click(scr.btnExit)
         Assert.Contains("MINIMUM SIZE MUST BE LARGER THAN 24", TestHost.Messages)
         Assert.Equal(ShowScreenTypes.Racks, CurScreen)
         TestHost.Messages.Clear()

@@ -9,37 +9,6 @@ Public Class FabTests
         TestHost.Messages.Clear()
     End Sub
 
-    ''' <summary>
-    ''' Answers the next dialog the program opens that is not its own (file dialog, message box, input
-    ''' box), as an operator would: fills its first text field with sText (when given) and presses the
-    ''' button named sButton. TestHost's dismisser, which would only close it, waits meanwhile.
-    ''' </summary>
-    Private Shared Sub AnswerDialog(sButton As String, Optional sText As String = Nothing)
-        Dim dismisser As Timer = GetType(TestHost).GetField("_Dismisser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        dismisser.Stop()
-        Dim t As New Timer With {.Interval = 10}
-        Dim sw = Stopwatch.StartNew()
-        AddHandler t.Tick, Sub()
-                               If sw.ElapsedMilliseconds > 10000 Then t.Stop() : dismisser.Start() : Return
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.GetType().Assembly Is GetType(frmMain).Assembly Then Continue For
-                                   Dim all = TestHost.Find(Of Control)(f)
-                                   Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "").Trim = sButton)
-                                   If ok Is Nothing Then Continue For
-                                   If sText IsNot Nothing Then
-                                       Dim box As Control = all.FirstOrDefault(Function(c) (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown) OrElse TypeOf c Is TextBox)
-                                       If box Is Nothing Then Continue For
-                                       box.Text = sText
-                                   End If
-                                   t.Stop()
-                                   ok.PerformClick()
-                                   dismisser.Start()
-                                   Exit For
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Shared Function Grid(screen As Control, sName As String) As C1.Win.C1FlexGrid.C1FlexGrid
         Return screen.Controls.Find(sName, True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid).First()
     End Function
@@ -79,7 +48,7 @@ Public Class FabTests
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
         Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Assert.Equal("TEST", js.cboMergeProfiles.Text)
-        AnswerDialog("Open", sFile)
+        TestHost.AnswerDialog("Open", sFile)
         TestHost.Click(js.btnMergeList)
         Assert.False(IO.File.Exists(sFile), Said())
         Assert.True(IO.File.Exists(IO.Path.Combine(MergeLocation, "MergeBak", "JOB1.csv")), MergeLocation)
@@ -155,7 +124,7 @@ Public Class FabTests
 
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
         Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
-        AnswerDialog("Open", sFile)
+        TestHost.AnswerDialog("Open", sFile)
         TestHost.Click(js.btnMergeList)
 
         Dim dvOrder As DataView = modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE NAME = 'JOB22'", modDbsUtils.DataDB, "", True)
@@ -214,7 +183,7 @@ Public Class FabTests
         Assert.False(js.btnCancelOrder.Visible)
         Assert.True(jobs.Rows.Count > 2)
         jobs.Row = 1
-        AnswerDialog("Yes")
+        TestHost.AnswerDialog("Yes")
         TestHost.Click(js.btnDeleteAll)
         Assert.Equal(1, jobs.Rows.Count)
         For Each lOrder As Long In lOrders
@@ -245,7 +214,7 @@ Public Class FabTests
         ' RENAME: the order and its cut lines take the name typed.
         jobs.Row = FindJob("JOBR")
         jobs.Select(jobs.Row, jobs.Cols.IndexOf("NAME"))
-        AnswerDialog("OK", "JOBR2")
+        TestHost.AnswerDialog("OK", "JOBR2")
         TestHost.Click(js.btnRename)
         Assert.Equal("JOBR2", modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE PKey = " & lOrder, modDbsUtils.DataDB, "", True)(0)("NAME").ToString)
         Assert.Equal("JOBR2", modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True)(0)("OrderName").ToString)
@@ -260,7 +229,7 @@ Public Class FabTests
         js.chkShowComplete.Checked = True
         jobs.Row = FindJob("JOBR2")
         Assert.True(jobs.Row > 0)
-        AnswerDialog("Yes")
+        TestHost.AnswerDialog("Yes")
         TestHost.Click(js.btnDelete)
         Assert.Equal(0, modDbsUtils.GetDataView("SELECT * FROM ORDERS WHERE PKey = " & lOrder, modDbsUtils.DataDB, "", True).Count)
         Assert.Equal(0, modDbsUtils.GetDataView("SELECT * FROM CUTLIST WHERE OrderID = " & lOrder, modDbsUtils.DataDB, "", True).Count)

@@ -113,6 +113,36 @@ Friend Module TestHost
         Next
     End Sub
 
+    ''' <summary>
+    ''' Answers the next dialog the program opens that is not its own (file dialog, message box, input
+    ''' box), as an operator would: fills its first text field with sText (when given) and presses the
+    ''' button named sButton. The dismisser, which would only close it, waits meanwhile.
+    ''' </summary>
+    Public Sub AnswerDialog(sButton As String, Optional sText As String = Nothing)
+        Dismisser.Stop()
+        Dim t As New Timer With {.Interval = 10}
+        Dim sw = Stopwatch.StartNew()
+        AddHandler t.Tick, Sub()
+                               If sw.ElapsedMilliseconds > 10000 Then t.Stop() : Dismisser.Start() : Return
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.GetType().Assembly Is GetType(Global.TelneDex.frmMain).Assembly Then Continue For
+                                   Dim all = Find(Of Control)(f)
+                                   Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "").Trim = sButton)
+                                   If ok Is Nothing Then Continue For
+                                   If sText IsNot Nothing Then
+                                       Dim box As Control = all.FirstOrDefault(Function(c) (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown) OrElse TypeOf c Is TextBox)
+                                       If box Is Nothing Then Continue For
+                                       box.Text = sText
+                                   End If
+                                   t.Stop()
+                                   ok.PerformClick()
+                                   Dismisser.Start()
+                                   Exit For
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
     ''' <summary>Types Value on the next keypad shown and presses its Enter.</summary>
     Public Sub AnswerKeypad(Value As String)
         Answers.Add(Function(f)
