@@ -251,6 +251,8 @@ GoTo_MIXEDUP_BOTH_2:
                 End If
                 'End BOTTOM
             End If
+            If (SMStop(0, False)) Then Exit Sub
+            If (Stop_Button(0) Or SystemHalt) Then Exit Sub
         Loop
     End Sub
     ''' <summary>

@@ -153,6 +153,8 @@ Partial Public Class YASKAWA
                 completed = YasServoON(DRILL_BTM, True)
                 CALTENIX.Wait((0.5))
             End If
+            If SMStop(0, False) Then Exit Do
+            If Stop_Button(0) Or SystemHalt Then Exit Do
         Loop
     End Sub
 
