@@ -300,8 +300,8 @@ PATTERN_FILE_CUT_err:
                         arc_arcangle = arc_arcangle + -360
                     End If
                     arc_a1 = arc_a1 + 90
-                    ' Arcs are always queued on the top X axis, whatever SelectedAxis is.
-                    go_command = YasAddPathQueueArc(mTX, arc_radius, arc_a1, arc_arcangle, False)
+                    ' Arcs are queued on the selected head's path, as its lines are below.
+                    go_command = YasAddPathQueueArc(Choose(SelectedAxis, mTX, mBX, mFZ, mBackZ), arc_radius, arc_a1, arc_arcangle, False)
                 Else
                     cx = NCSingle(TEXTRACT(output, 1, "|"), 0)
                     cy = NCSingle(TEXTRACT(output, 2, "|"), 0)
