@@ -657,6 +657,7 @@ PROC_ERR:
         fg1.Rows(fg1.Row).Item("NOBINS") = Val(txtNoBins.Text)
         fg1.Rows(fg1.Row).Item("PARTSPERBIN") = Val(txtPerBin.Text)
         fg1.Rows(fg1.Row).Item("RACKNAME") = txtRackName.Text
+        DataChanged = True
 
         Dim stbRed As CellStyle
         Dim SendingTextBox As TextBox = CType(sender, TextBox)
@@ -741,6 +742,7 @@ PROC_ERR:
         If bLoadingNewRow = True Then Exit Sub
 
         fg1.Rows(fg1.Row).Item("RACKTYPE") = cboRackType.Text
+        DataChanged = True
 
         Dim stbRed As CellStyle
         stbRed = fg1.Styles.Add("Yellow")

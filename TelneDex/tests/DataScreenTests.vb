@@ -645,6 +645,18 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub RacksAskToSaveASizeTypedIntoItsBoxAtExit()
+        Sql("INSERT INTO RackNames (RACKID, RackName, RACKTYPE, DEFAULTRACK, MinSize, MaxSize, NoBins, PartsPerBin) VALUES (1, @p0, 'DROP', 0, 30, 240, 4, 10)", "ZZ DROP RACK")
+        Restore = Sub() Sql("DELETE FROM RackNames WHERE RackName = @p0", "ZZ DROP RACK")
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
+        Grid(scr).Select(Grid(scr).FindRow("ZZ DROP RACK", 1, Grid(scr).Cols.IndexOf("RACKNAME"), False), 1)
+        scr.txtMaxLength.Text = "200"
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnExit)
+        Assert.Contains("Do you wish to save your changes?", TestHost.Messages)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
