@@ -613,13 +613,13 @@ ErrorHandler:
         Dim vw = New DataView(dcStock.DT, "RACKNAME = '" & NullCheckStr(fg1.Item(e.Row, "RACKNAME")).Replace("'", "''") & "' AND BINNO = " & NullCheckNum(fg1.Item(e.Row, "BINNO"), 0) & " AND PARTNAME = '" & NullCheckStr(fg1.Item(e.Row, "PARTNAME")).Replace("'", "''") &
                     "' AND LENGTH = " & NullCheckNum(fg1.Item(e.Row, "LENGTH"), 0) & " AND FINISH = '" & NullCheckStr(fg1.Item(e.Row, "FINISH")).Replace("'", "''") & "'", "PARTNAME", DataViewRowState.CurrentRows)
 
-        'if new added line and vw =1 then problem. If vw = 0 then don't worry about it
+        'if new added line and vw >1 then problem. If vw = 1 then don't worry about it
         'if row not added and figure out if dup exists and it VW =1 then problem. if vw =0 then don't worry about it
 
         If bAdd Then
-            ' Right after Add or Copy, any match counts as a duplicate. For an existing row, the
-            ' edited row matches itself, so a duplicate needs more than one match.
-            If vw.Count > 0 Then
+            ' Add and Copy put the new row in the table, so, as an existing row does, the edited
+            ' row matches itself and a duplicate needs more than one match.
+            If vw.Count > 1 Then
                 bDup = True
             End If
         Else
@@ -633,8 +633,7 @@ ErrorHandler:
         vw.Dispose()
         vw = Nothing
 
-        ' Only the first edit after Add or Copy uses the new-row threshold. Later edits on the
-        ' same row use the "more than one" test.
+        ' bAdd holds only for the first edit after Add or Copy.
         bAdd = False
 
         If bDup Then

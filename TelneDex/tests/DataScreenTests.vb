@@ -457,6 +457,17 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub StockInventoryKeepsANewStockInPlaceAtItsFirstEdit()
+        Sql("INSERT INTO STOCK (RACKNAME, BINNO, PARTNAME, LENGTH, FINISH, QTY) VALUES ('R1', 1, 'STOCK PART M', 144, 'MILL', 5)")
+        Dim stock As ctlStockInventory = FromDatabaseMenu(Function(menu) menu.btnStockInventory, ShowScreenTypes.StockInventory)
+        TestHost.Click(stock.btnAdd)
+        ' The added stock is last; it matches no other stock, so it stays there.
+        Dim r As Integer = Grid(stock).Rows.Count - 2
+        TypeIn(Grid(stock), r, "PARTNAME", "STOCK PART N")
+        Assert.Equal("STOCK PART N", Grid(stock)(r, "PARTNAME"))
+    End Sub
+
+    <Fact>
     Public Sub ChuckLibraryTakesAChuckTypedIntoItsNewRow()
         Dim scr As ctlChuckLibrary = FromDatabaseMenu(Function(menu) menu.btnChuckLibrary, ShowScreenTypes.ChuckLibrary)
 
