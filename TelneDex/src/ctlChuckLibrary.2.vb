@@ -95,12 +95,14 @@ Public Class ctlChuckLibrary
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
 
+        ' With no chuck row selected (none, or the new-row line) there is nothing to delete.
+        If fg1.RowSel < 1 OrElse fg1.RowSel = fg1.Rows.Count - 1 Then Exit Sub
         btnDelete.Enabled = False
         ' This removes the row at RowSel. bChanged is set so that CheckIfDataChanged sees the
         ' deletion on exit.
         fg1.Rows.Remove(fg1.RowSel)
         bChanged = True
-        btnDelete.Enabled = False
+        btnDelete.Enabled = True
 
     End Sub
 

@@ -299,6 +299,8 @@ PROC_ERR:
     End Sub
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
+        ' With no chuck row selected (none, or the new-row line) there is nothing to delete.
+        If fg1.RowSel < 1 OrElse fg1.RowSel = fg1.Rows.Count - 1 Then Exit Sub
         btnDelete.Enabled = False
 
         fg1.Rows.Remove(fg1.RowSel)

@@ -488,6 +488,14 @@ Public Class DataScreenTests
         Assert.Contains("Do you wish to save your changes?", TestHost.Messages)
     End Sub
     <Fact>
+    Public Sub ChuckLibraryDeleteWithNoChuckListedLeavesTheButtonInUse()
+        Sql("DELETE FROM ChuckLibrary2")
+        Dim scr As ctlChuckLibrary = FromDatabaseMenu(Function(menu) menu.btnChuckLibrary, ShowScreenTypes.ChuckLibrary)
+        TestHost.Click(scr.btnDelete)
+        Assert.True(scr.btnDelete.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub ToolLibraryAddsAToolAndNamesItsTypeFromTheName()
         Dim scr As ctlToolLibrary = FromDatabaseMenu(Function(menu) menu.btnToolLibrary, ShowScreenTypes.ToolLibrary)
 
