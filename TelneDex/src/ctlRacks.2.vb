@@ -153,6 +153,8 @@ Public Class ctlRacks
 #Region "Bottom Menu Events"
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        ' With no rack row selected (none, or the new-row line) there is nothing to delete.
+        If fg1.RowSel < 1 OrElse fg1.RowSel = fg1.Rows.Count - 1 Then Exit Sub
         ' dAddedRacks is keyed by grid row index, so its entry must be dropped before the row
         ' goes.
         If dAddedRacks.ContainsKey(fg1.Row) Then dAddedRacks.Remove(fg1.Row)

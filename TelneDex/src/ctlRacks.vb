@@ -379,6 +379,8 @@ PROC_ERR:
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        ' With no rack row selected (none, or the new-row line) there is nothing to delete.
+        If fg1.RowSel < 1 OrElse fg1.RowSel = fg1.Rows.Count - 1 Then Exit Sub
         ' Removes only the deleted row's key.
         If dAddedRacks.ContainsKey(fg1.Row) Then dAddedRacks.Remove(fg1.Row)
         fg1.Rows.Remove(fg1.RowSel)

@@ -676,6 +676,16 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub RacksDeleteWithNoRackListedDeletesNothing()
+        Sql("DELETE FROM RackNames")
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
+        TestHost.Click(scr.btnDelete)
+        TestHost.Messages.Clear()
+        TestHost.Click(scr.btnExit)
+        Assert.DoesNotContain("Do you wish to save your changes?", TestHost.Messages)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
