@@ -456,7 +456,7 @@ BTN_ERROR:
         ' Val reads only the leading number in the text, so an empty or non-numeric quantity runs
         ' no cycles.
         For i = 1 To Val(NullCheckNum(txtPusherQty.Text, 0))
-            If bStopAll Then Exit Sub
+            If bStopAll Then RestorePusherTestButton() : Exit Sub
 
             ' Both ends of the stroke stay 0.125 inside the axis limits. For example, MinDim 0 and
             ' MaxDim 240 give moves to 0.125 and 239.875.
