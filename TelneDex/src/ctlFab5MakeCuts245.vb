@@ -223,7 +223,7 @@ Public Class ctlFab5MakeCuts245
         Try
             dvTrack1.RowFilter = "PatternNumber = " & PatternNumber
             If Not dvTrack2 Is Nothing Then dvTrack2.RowFilter = "PatternNumber = " & PatternNumber
-            If dvTrack1.Count = 0 And dvTrack2.Count = 0 Then OPTMSG("AN ERROR HAS OCCURRED", False) : Return False
+            If dvTrack1.Count = 0 AndAlso (dvTrack2 Is Nothing OrElse dvTrack2.Count = 0) Then OPTMSG("AN ERROR HAS OCCURRED", False) : Return False
 
             ' The load position is the pattern length plus Backup, for example 120 + 2 = 122. A
             ' result of 0 means the track has no rows in this pattern.
@@ -320,7 +320,7 @@ Public Class ctlFab5MakeCuts245
                 If dvKerf1.Count > 0 Then sngKerfAdd1 = NullCheckSingle(dvKerf1(0)("KerfAdd"))
                 dvKerf1.Dispose() : dvKerf1 = Nothing
             End If
-            If dvTrack2.Count > 0 Then
+            If Not dvTrack2 Is Nothing AndAlso dvTrack2.Count > 0 Then
                 Dim dvKerf2 As DataView = GetDataView("SELECT PART_NAME, KerfAdd FROM EXTRUSION WHERE (PART_NAME = '" & Replace(NullCheckStr(dvTrack2(0)("Name")), "'", "''") & "')", DataDB, "", True)
                 If dvKerf2.Count > 0 Then sngKerfAdd2 = NullCheckSingle(dvKerf2(0)("KerfAdd"))
                 dvKerf2.Dispose() : dvKerf2 = Nothing
