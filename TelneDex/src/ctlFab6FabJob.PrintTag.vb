@@ -206,7 +206,7 @@ Partial Public Class ctlFab6FabJob
             ' "S12_" followed by the barcode. If there was no CUTLIST row, the result is "S12_".
             FinalLabel = NullCheckStr(fgPatternDetails(Row, "StickID")) & "_" & Barcode
             Template = 0
-            PrintZebraTag(FabRun.PartName, FabRun.OrderName, Val(fgPatternDetails(Row, "Length")).ToString, FinalLabel, sRemarks, txtFinish.Text, txtCurrentPattern.Text, NullCheckLong(fgPatternDetails(Row, "QTY")), Template, dv(0)("PKey"), "", "", "")
+            PrintZebraTag(FabRun.PartName, FabRun.OrderName, Val(fgPatternDetails(Row, "Length")).ToString, FinalLabel, sRemarks, txtFinish.Text, txtCurrentPattern.Text, NullCheckLong(fgPatternDetails(Row, "QTY")), Template, If(dv.Count > 0, pKey, -1), "", "", "")
 
             dv.Dispose()
             dv = Nothing

@@ -470,4 +470,31 @@ Public Class FabTests
             modDbsUtils.ExecuteSQL("DELETE FROM DrillLib WHERE DRILLNAME = 'SLOT DRILL'", modDbsUtils.DataDB)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub PrintTagOfAPieceWhoseCutListLineIsGoneStillPrintsItsLabel()
+        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", "JOBT", Now.ToString)
+        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = @p0", "JOBT")(0)("PKey")
+        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (@p0, 'JOBT', 'PARTT', 'WHITE', 1, 0, 30, 'A')", lOrder)
+        TestHost.Sql("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH) VALUES ('PARTT', 'WHITE', 2, 2)")
+        TestHost.Sql("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY) VALUES ('PARTT', 'WHITE', 72, 1)")
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow("JOBT", 1, jobs.Cols.IndexOf("NAME"), False)
+        TestHost.Click(js.btnSelectList)
+        TestHost.Click(Shown(Of ctlFab2Cutlist)().btnFabList)
+        TestHost.Click(Shown(Of ctlFab3SelectPart)().btnSelect)
+        TestHost.Click(Shown(Of ctlFab4LoadToolsNew)().btnNext)
+        TestHost.Click(Shown(Of ctlFab5PullList)().btnNext)
+        Dim fj As ctlFab6FabJob = Shown(Of ctlFab6FabJob)()
+        ' The piece's cut list line is taken out of the job while the fab job shows it.
+        TestHost.Sql("DELETE FROM CUTLIST WHERE OrderID = @p0", lOrder)
+        TestHost.Messages.Clear()
+        TestHost.Click(fj.btnPrintTag)
+        Threading.Thread.Sleep(300)
+        Application.DoEvents()
+        ' The label is sent to the printer, which this machine does not have.
+        Assert.True(TestHost.Messages.Exists(Function(m) m.Contains("winspool")), Said())
+    End Sub
 End Class
