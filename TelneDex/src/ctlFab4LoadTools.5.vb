@@ -21,7 +21,7 @@ Partial Public Class ctlFab4LoadTools
                 fabGuid = Guid.NewGuid()
                 ' Every FabData row at this location with the same Depth, ActionDescriptor, Height
                 ' and Width gets this ID, whatever its order; null Height or Width match as 0.
-                ExecuteSQL("UPDATE FabData SET UniqueFabID = '" & fabGuid.ToString & "' WHERE FabLocation = '" & Replace(Location, "'", "''") & "' AND Depth = " & rsmain(i).Item("Depth") & " AND ActionDescriptor = '" & Replace(NullCheckStr(rsmain(i).Item("ActionDescriptor")), "'", "''") & "' AND Height = " & NullCheckNum(rsmain(i).Item("Height"), 0) & " AND Width = " & NullCheckNum(rsmain(i).Item("Width"), 0), DataDB)
+                ExecuteSQL("UPDATE FabData SET UniqueFabID = '" & fabGuid.ToString & "' WHERE FabLocation = '" & Replace(Location, "'", "''") & "' AND Depth = " & rsmain(i).Item("Depth") & " AND ActionDescriptor = '" & Replace(NullCheckStr(rsmain(i).Item("ActionDescriptor")), "'", "''") & "' AND ISNULL(Height, 0) = " & NullCheckNum(rsmain(i).Item("Height"), 0) & " AND ISNULL(Width, 0) = " & NullCheckNum(rsmain(i).Item("Width"), 0), DataDB)
 
                 ' The row gets the new ID so the grid shows it without a requery.
                 dRow = rsmain(i)

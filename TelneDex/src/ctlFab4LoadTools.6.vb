@@ -57,7 +57,7 @@ Partial Public Class ctlFab4LoadTools
                 NewFabGUID = Guid.NewGuid
 
                 ExecuteSQL("UPDATE FabData SET UniqueFabID = '" & NewFabGUID.ToString & "' WHERE FabLocation = '" & Replace(Location, "'", "''") & "' AND Depth = " & oView(i)("Depth") & " AND ActionDescriptor = '" & Replace(oView(i)("ActionDescriptor").ToString, "'", "''") &
-                           "' AND Height = " & NullCheckNum(oView(i)("Height"), 0) & " AND Width = " & NullCheckNum(oView(i)("Width"), 0), DataDB)
+                           "' AND ISNULL(Height, 0) = " & NullCheckNum(oView(i)("Height"), 0) & " AND ISNULL(Width, 0) = " & NullCheckNum(oView(i)("Width"), 0), DataDB)
                 ' The new ID is also written into the view row and committed, so the grid shows it
                 ' without querying again.
                 row = oView(i)

@@ -153,8 +153,8 @@ Partial Module modFabFunctions
                     If modDbsUtils.NullCheckStr(cdvFabList(det).Item("UniqueFabID")) = "" Then
                         Dim newID As Guid = Guid.NewGuid()
                         ExecuteSQL("UPDATE FabData SET UniqueFabID = '" & newID.ToString() & "' WHERE FabLocation = '" & cdvFabList(det).Item("FabLocation").ToString().Replace("'", "''") & "' AND Depth = " & cdvFabList(det).Item("Depth") &
-                        " AND ActionDescriptor = '" & cdvFabList(det).Item("ActionDescriptor").ToString().Replace("'", "''") & "' AND Height = " & modDbsUtils.NullCheckNum(cdvFabList(det).Item("Height"), 0) &
-                        " AND Width = " & modDbsUtils.NullCheckNum(cdvFabList(det).Item("Width"), 0) & " AND Diameter = " & modDbsUtils.NullCheckNum(cdvFabList(det).Item("Diameter"), 0), modDbsUtils.DataDB)
+                        " AND ActionDescriptor = '" & cdvFabList(det).Item("ActionDescriptor").ToString().Replace("'", "''") & "' AND ISNULL(Height, 0) = " & modDbsUtils.NullCheckNum(cdvFabList(det).Item("Height"), 0) &
+                        " AND ISNULL(Width, 0) = " & modDbsUtils.NullCheckNum(cdvFabList(det).Item("Width"), 0) & " AND Diameter = " & modDbsUtils.NullCheckNum(cdvFabList(det).Item("Diameter"), 0), modDbsUtils.DataDB)
                         Dim drv As DataRowView = cdvFabList(det)
                         drv.Item("UniqueFabID") = newID
                         drv.EndEdit()

@@ -186,8 +186,8 @@ Partial Module modFabFunctions
                             "FabLocation = '" & dvTop(r)("FabLocation") & "' AND " &
                             "Depth = " & dvTop(r)("Depth") & " AND " &
                             "ActionDescriptor = '" & dvTop(r)("ActionDescriptor") & "' AND " &
-                            "Height = " & NullCheckNum(dvTop(r)("Height")) & " AND " &
-                            "Width = " & NullCheckNum(dvTop(r)("Width")) & " AND " &
+                            "ISNULL(Height, 0) = " & NullCheckNum(dvTop(r)("Height")) & " AND " &
+                            "ISNULL(Width, 0) = " & NullCheckNum(dvTop(r)("Width")) & " AND " &
                             "Diameter = " & NullCheckNum(dvTop(r)("Diameter")) & " AND " &
                             "ZLocation = " & NullCheckNum(dvTop(r)("ZLocation")), DataDB)
 
@@ -236,8 +236,8 @@ Partial Module modFabFunctions
                             "FabLocation = '" & dvFront(r)("FabLocation") & "' AND " &
                             "Depth = " & dvFront(r)("Depth") & " AND " &
                             "ActionDescriptor = '" & dvFront(r)("ActionDescriptor") & "' AND " &
-                            "Height = " & NullCheckNum(dvFront(r)("Height")) & " AND " &
-                            "Width = " & NullCheckNum(dvFront(r)("Width")) & " AND " &
+                            "ISNULL(Height, 0) = " & NullCheckNum(dvFront(r)("Height")) & " AND " &
+                            "ISNULL(Width, 0) = " & NullCheckNum(dvFront(r)("Width")) & " AND " &
                             "Diameter = " & NullCheckNum(dvFront(r)("Diameter")) & " AND " &
                             "XLocation = " & NullCheckNum(dvFront(r)("XLocation")), DataDB)
 

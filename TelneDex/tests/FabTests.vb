@@ -424,6 +424,29 @@ Public Class FabTests
         Assert.Equal("00:00:00", TestHost.Rows("SELECT EstimatedRunTime FROM ORDERS WHERE PKey = @p0", lOrder)(0)(0).ToString)
     End Sub
 
+    <Fact>
+    Public Sub RunTimeStoresTheUniqueFabIDOfAHoleWithNoHeight()
+        ' A hole has a width and no height; RUN TIME names each distinct fab of the job in FabData.
+        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", "JOBU", Now.ToString)
+        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = @p0", "JOBU")(0)("PKey")
+        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, QtyUsed, LENGTH, OPTLength, CutLength, BATCH, LeadAngle, TrailAngle) VALUES (@p0, 'JOBU', 'PARTU', 'WHITE', 1, 0, 0, 30, 30, 30, 'A', 90, 90)", lOrder)
+        Dim lLine As Long = TestHost.Rows("SELECT * FROM CUTLIST WHERE OrderID = @p0", lOrder)(0)("PKey")
+        TestHost.Sql("INSERT INTO FabData (OrderID, CutListID, FabLocation, ActionDescriptor, XLocation, YLocation, Depth, Width, Diameter) VALUES (@p0, @p1, 'TOP', 'HOLE', 5, 1, 0.5, 0.25, 0.25)", lOrder, lLine)
+        TestHost.Sql("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH) VALUES ('PARTU', 'WHITE', 2, 2)")
+        TestHost.Sql("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY, RACKNAME, BINNO) VALUES ('PARTU', 'WHITE', 72, 1, 'R1', '1')")
+        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
+        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
+        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
+        jobs.Row = jobs.FindRow("JOBU", 1, jobs.Cols.IndexOf("NAME"), False)
+        TestHost.Click(js.btnRunTime)
+        Dim sw = Stopwatch.StartNew()
+        Do While js.tmrEstimate.Enabled AndAlso sw.ElapsedMilliseconds < 20000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(TestHost.Rows("SELECT * FROM FabData WHERE CutListID = @p0 AND UniqueFabID IS NOT NULL", lLine).Count = 1, Said() & " " & sEstimateStatus)
+    End Sub
+
     ''' <summary>
     ''' A slot on top and one below it, drilled together at one position (RunTopAndBottomFabs)
     ''' in Steps steps: the deepest top and bottom Z reached.
