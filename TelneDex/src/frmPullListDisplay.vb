@@ -137,8 +137,12 @@ Public Class frmPullListDisplay
         If iPatternIndex = -1 Then
             'this handles some refresh problems
             dvCurPatterns = GetDataViewLocal("SELECT * FROM Patterns", PLD_DB)
-
+            ' Only this order, part and batch are copied: none of their rows is cached, while rows
+            ' of other runs may be.
+            dvCurPatterns.RowFilter = dvGlobalPatterns.RowFilter
             dvCurPatterns.Sort = "PatternNumber"
+            dvCurPatternDetails = GetDataViewLocal("SELECT * FROM PatternDetails", PLD_DB)
+            dvCurPatternDetails.RowFilter = "OrderID = " & Me.OrderID & " AND NAME = '" & Replace(Me.PartName, "'", "''") & "' AND BATCH = '" & Replace(Me.Batch, "'", "''") & "'"
 
             If dvGlobalPatterns.Count = 0 Then
 
