@@ -167,16 +167,16 @@ Module modExcel
             sheet1(i + 7, 2).Value = dv(i)("Finish")
             sDateposted = dv(i)("StartTime").ToString.Replace("#", "")
             sheet1(i + 7, 3).Value = sDateposted
-            ' The earliest start and latest end are compared as text, not as dates.
+            ' The earliest start and latest end are compared as dates, not as text.
             If sTime = "" Then
                 sTime = sDateposted
-            ElseIf sTime > sDateposted Then
+            ElseIf CDate(sTime) > CDate(sDateposted) Then
                 sTime = sDateposted
             End If
             s = dv(i)("EndTime").ToString.Replace("#", "")
             If sEndTime = "" Then
                 sEndTime = s
-            ElseIf sEndTime < s Then
+            ElseIf CDate(sEndTime) < CDate(s) Then
                 sEndTime = s
             End If
             sheet1(i + 7, 4).Value = s

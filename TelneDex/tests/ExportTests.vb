@@ -151,4 +151,35 @@ Public Class ExportTests
         Assert.Equal(1, shown.Cast(Of DataRowView).Count(Function(r) r("JobName").ToString = job))
         TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
     End Sub
+
+    <Fact>
+    Public Sub TimeLogExportTakesTheUpTimeFromTheEarliestStartToTheLatestEnd()
+        ' One part timed on 30 December and again on 2 January: up from 08:00 on the first day to 10:00 on the last.
+        modDbsUtils.ExecuteSQL("DELETE FROM JobTimeLog", modDbsUtils.DataDB)
+        TestHost.Sql("INSERT INTO JobTimeLog (OrderID, OrderName, PartName, Finish, StartTime, EndTime, TimeTaken, Quantity, SecondsTaken) VALUES (1, 'TL1', 'EXT-500', 'WHITE', @p0, @p1, '3600', 1, 3600)", #12/30/2023 8:00:00 AM#, #12/30/2023 9:00:00 AM#)
+        TestHost.Sql("INSERT INTO JobTimeLog (OrderID, OrderName, PartName, Finish, StartTime, EndTime, TimeTaken, Quantity, SecondsTaken) VALUES (1, 'TL1', 'EXT-500', 'WHITE', @p0, @p1, '7200', 1, 7200)", #1/2/2024 8:00:00 AM#, #1/2/2024 10:00:00 AM#)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telnedex-timelog-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim wasTimeLog As Boolean = modFenveTra.bTimeLog, wasLocation As String = modFenveTra.FabLogLocation
+        Dim f As New frmTimeLog
+        Try
+            modFenveTra.bTimeLog = True
+            modFenveTra.FabLogLocation = dir
+            f.Show()
+            Application.DoEvents()
+            TestHost.Click(f.btnExport)
+            Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
+            Assert.Single(files)
+            Using fs As New FileStream(files(0), FileMode.Open, FileAccess.Read)
+                Dim wb As IWorkbook = WorkbookFactory.Create(fs)
+                Dim totals As String = SheetText(wb.GetSheetAt(0))
+                Assert.True(totals.Contains("Up Time: 74 HOURS, 0 MINUTES and 0 SECONDS"), totals)
+            End Using
+        Finally
+            f.Close()
+            modFenveTra.bTimeLog = wasTimeLog
+            modFenveTra.FabLogLocation = wasLocation
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
