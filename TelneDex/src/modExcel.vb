@@ -778,20 +778,24 @@ errHandler:
         sheetSummary(4, 0).Value = "Total Sticks: " & dvTotals(0)("Sticks")
         ' When no TRAIL cut was logged, part count falls back to the stick count.
         dblPartNames = NullCheckNum(dvTotals(0)("Parts"), 0)
-        If dblPartNames = 0 Then dblPartNames = dvTotals(0)("Sticks")
+        If dblPartNames = 0 Then dblPartNames = NullCheckNum(dvTotals(0)("Sticks"), 0)
         sheetSummary(5, 0).Value = "Total Parts: " & dblPartNames
         sheetSummary(6, 0).Value = "Total Cuts: " & NullCheckNum(dvTotals(0)("Cuts"), 0)
         ' Average is total ticks over the count, computed as a floating-point division and
-        ' converted back to whole ticks. Example: 01:30:00 over 6 sticks gives 00:15:00.
-        FabTime = New TimeSpan(TimeSpan.Parse(dvTotals(0)("TotalTime")).Ticks / dvTotals(0)("Sticks"))
-        sheetSummary(4, 1).Value = "Time Per Stick: " & FabTime.ToString
-        FabTime = New TimeSpan(TimeSpan.Parse(dvTotals(0)("TotalTime")).Ticks / dblPartNames)
-        sheetSummary(5, 1).Value = "Time Per Part: " & FabTime.ToString
-        dCount = NullCheckNum(dvTotals(0)("Cuts"), 0)
-        ' With no cuts the divisor is 1, so time per cut equals total time.
-        If dCount = 0 Then dCount = 1
-        FabTime = New TimeSpan(TimeSpan.Parse(dvTotals(0)("TotalTime")).Ticks / dCount)
-        sheetSummary(6, 1).Value = "Time Per Cut: " & FabTime.ToString
+        ' converted back to whole ticks. Example: 01:30:00 over 6 sticks gives 00:15:00. The
+        ' averages are written only when there is a TotalTime; with no sticks or parts the divisor
+        ' is 1.
+        If IsDBNull(dvTotals(0)("TotalTime")) = False Then
+            FabTime = New TimeSpan(TimeSpan.Parse(dvTotals(0)("TotalTime")).Ticks / Math.Max(NullCheckNum(dvTotals(0)("Sticks"), 0), 1))
+            sheetSummary(4, 1).Value = "Time Per Stick: " & FabTime.ToString
+            FabTime = New TimeSpan(TimeSpan.Parse(dvTotals(0)("TotalTime")).Ticks / Math.Max(dblPartNames, 1))
+            sheetSummary(5, 1).Value = "Time Per Part: " & FabTime.ToString
+            dCount = NullCheckNum(dvTotals(0)("Cuts"), 0)
+            ' With no cuts the divisor is 1, so time per cut equals total time.
+            If dCount = 0 Then dCount = 1
+            FabTime = New TimeSpan(TimeSpan.Parse(dvTotals(0)("TotalTime")).Ticks / dCount)
+            sheetSummary(6, 1).Value = "Time Per Cut: " & FabTime.ToString
+        End If
         sheetSummary(9, 0).Value = "Total Fabs: "
         sheetSummary(9, 1).Value = dvTotals(0)("Fabs")
         sheetSummary(11, 0).Value = "Total Standard Drills: "
@@ -904,14 +908,15 @@ errHandler:
             sheetJobSummary(iRow + 3, 0).Value = "Total Drops: " & NullCheckNum(dvJobs(i)("TotalDrops"), 0)
             sheetJobSummary(iRow + 4, 0).Value = "Total Sticks: " & NullCheckNum(dvJobs(i)("Sticks"), 0)
             dblPartNames = NullCheckNum(dvJobs(i)("Parts"), 0)
-            If dblPartNames = 0 Then dblPartNames = dvJobs(i)("Sticks")
+            If dblPartNames = 0 Then dblPartNames = NullCheckNum(dvJobs(i)("Sticks"), 0)
             sheetJobSummary(iRow + 5, 0).Value = "Total Parts: " & dblPartNames
             sheetJobSummary(iRow + 6, 0).Value = "Total Cuts: " & NullCheckNum(dvJobs(i)("Cuts"), 0)
-            ' Per-job averages are written only when the job has a TotalTime.
+            ' Per-job averages are written only when the job has a TotalTime; with no sticks or
+            ' parts the divisor is 1.
             If IsDBNull(dvJobs(i)("TotalTime")) = False Then
-                FabTime = New TimeSpan(TimeSpan.Parse(dvJobs(i)("TotalTime")).Ticks / dvJobs(i)("Sticks"))
+                FabTime = New TimeSpan(TimeSpan.Parse(dvJobs(i)("TotalTime")).Ticks / Math.Max(NullCheckNum(dvJobs(i)("Sticks"), 0), 1))
                 sheetJobSummary(iRow + 4, 1).Value = "Time Per Stick: " & FabTime.ToString
-                FabTime = New TimeSpan(TimeSpan.Parse(dvJobs(i)("TotalTime")).Ticks / dblPartNames)
+                FabTime = New TimeSpan(TimeSpan.Parse(dvJobs(i)("TotalTime")).Ticks / Math.Max(dblPartNames, 1))
                 sheetJobSummary(iRow + 5, 1).Value = "Time Per Part: " & FabTime.ToString
                 dCount = NullCheckNum(dvJobs(i)("Cuts"), 0)
                 If dCount = 0 Then dCount = 1

@@ -90,6 +90,44 @@ Public Class ExportTests
         End Try
     End Sub
     <Fact>
+    Public Sub ReportsExportOfCutsWithNoStickLoadedStillWritesTheSummarySheets()
+        Dim job As String = "NOSTICK " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
+        ' Only cuts: no stick load is in the log, so there is no stick count.
+        modDbsUtils.ExecuteSQL("DELETE FROM FabLog", modDbsUtils.DataDB)
+        AddFabLog("CUT", "LEAD", "EXT-600", job, Now.AddMinutes(-10), TimeSpan.FromSeconds(5))
+        AddFabLog("CUT", "TRAIL", "EXT-600", job, Now.AddMinutes(-9), TimeSpan.FromSeconds(5))
+
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telnedex-export-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnReports)
+            Dim scr As ctlReportsNew = TestHost.Current()
+            scr.txtExportLocation.Text = dir
+            scr.chkRawOnly.Checked = False
+            TestHost.Click(scr.btnExport)
+            Dim t As Threading.Thread = GetType(ctlReportsNew).GetField("tExportReport", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scr)
+            Dim until As Date = Now.AddSeconds(60)
+            While t.IsAlive AndAlso Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            Assert.False(t.IsAlive, "the totals export did not finish")
+
+            Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
+            Assert.Single(files)
+            Using fs As New FileStream(files(0), FileMode.Open, FileAccess.Read)
+                Dim wb As IWorkbook = WorkbookFactory.Create(fs)
+                Assert.Equal({"Summary", "Job Summary", "Part Summary", "Raw Data"},
+                             Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray())
+                Assert.Contains(job, SheetText(wb.GetSheet("Job Summary")))
+            End Using
+            TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ReportsExportWithRawDataOnlyWritesJustTheGrid()
         Dim job As String = "RAW " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
         AddFabLog("CUT", "LEAD", "EXT-200", job, Now.AddMinutes(-20), TimeSpan.FromSeconds(4))
