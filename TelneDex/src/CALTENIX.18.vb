@@ -568,7 +568,7 @@ Module CALTENIX
         'simple algorithm that tests original decimal against
         'incrementally smaller fractions until it breaks even
 
-        Do While n <> f
+        Do While Math.Abs(n - f) > 0.000001
 
             If n < f Then
 

@@ -1,7 +1,7 @@
 Partial Module CALTENIX
     ''' <summary>
     ''' Finds n/d by trial: raise n while the value is low, and when it is high move to the next d
-    ''' with n = CLng(f * d). It stops only when n / d equals f exactly. For 0.75 it tries 1/1, 2/2,
+    ''' with n = CLng(f * d). It stops when n / d is within 0.000001 of f. For 0.75 it tries 1/1, 2/2,
     ''' 2/3 and 3/3, then returns "3/4".
     ''' </summary>
     Public Function Dec2Frac(f As Double) As String
@@ -18,7 +18,7 @@ Partial Module CALTENIX
 
         ' CLng rounds halves to even, so 1.5 gives 2. Zero returns "0/2", a whole number such as 2
         ' returns "2/1", and -0.5 returns "-1/2".
-        While fn <> f
+        While Math.Abs(fn - f) > 0.000001
             If fn < f Then
                 n = n + inc
             Else

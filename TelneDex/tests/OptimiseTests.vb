@@ -317,6 +317,15 @@ Public Class OptimiseTests
     End Sub
 
     <Fact>
+    Public Sub Dec2FracEndsOnADecimalWithARoundingErrorAndGivesItsFraction()
+        ' 0.1 + 0.2 is 0.30000000000000004, no fraction of a small denominator exactly.
+        Dim t = Threading.Tasks.Task.Run(Function() CALTENIX.Dec2Frac(0.1 + 0.2))
+        Assert.True(t.Wait(10000), "Dec2Frac did not end")
+        Assert.Equal("3/10", t.Result)
+        Assert.Equal("3/4", CALTENIX.Dec2Frac(0.75))
+    End Sub
+
+    <Fact>
     Public Sub UpdatingTheTablesAgainFindsEveryColumnInPlaceAndReportsNothing()
         ' The start has brought the new database up to date; a second pass must find it so.
         Dim nMessages As Integer = TestHost.Messages.Count
