@@ -203,7 +203,7 @@ cmdOK_Error:
         On Error GoTo frmServerLogin_Load_Error
 
         Dim lCurrentUser As Short = -1
-        Dim sUserList, sServerList As String
+        Dim sUserList As String = "", sServerList As String
         Dim aUsers() As String
         Dim aServers() As String
         Dim iIndex, iServerIDX As Short

@@ -41,6 +41,22 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ServerLoginOpensWithItsServerListedAndItsPasswordMasked()
+        Dim nMessages As Integer = TestHost.Messages.Count
+        ' Not the first log in, so closing it does not end the program.
+        Dim f As New frmServerLogin With {.bInitialLogin = False}
+        Try
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal("*"c, f.Text1.PasswordChar)
+            Assert.Contains("<Refresh List>", f.cboSqlServers.Items.Cast(Of Object).Select(Function(o) o.ToString))
+            Assert.Empty(TestHost.Messages.Skip(nMessages))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EachMainMenuButtonOpensItsScreenAndBackReturns()
         ShowScreen(ShowScreenTypes.MainMenu, True, True)
         Dim menu As ctlMainMenu = TestHost.MainForm().ctlMainMenu1
