@@ -18,6 +18,12 @@ Public Class MachineTests
     Public Sub Dispose() Implements IDisposable.Dispose
         TestHost.Answers.Clear()
         ShowScreen(ShowScreenTypes.MainMenu, True, True, True)
+        ' A screen kept for reuse goes on running (the 9700 jog screen's timer clears every halt), so
+        ' none is carried into the next case.
+        For Each scr In ScreenList.Values.ToList()
+            TestHost.MainForm().C1TabCenter.TabPages.Remove(scr.CurTabPage) : scr.Dispose()
+        Next
+        ScreenList.Clear()
         Application.DoEvents()
         UseSeedModel()
     End Sub
