@@ -460,17 +460,18 @@ Public Class ctlFab5MakeCuts245
                 End If
             Next
 
-            ' Any DROP row in a track's pull list removes a drop at that track's pattern length.
-            ' The DROP filter stays on the pull list afterwards.
+            ' Any DROP row in a track's pull list removes a drop at that track's pattern length,
+            ' when the track has pieces in this pattern. The DROP filter stays on the pull list
+            ' afterwards.
             If Not CurctlFab3SelectPart245.dvTrack1PullList Is Nothing Then
                 CurctlFab3SelectPart245.dvTrack1PullList.RowFilter = "RackType = 'DROP'"
-                If CurctlFab3SelectPart245.dvTrack1PullList.Count > 0 Then
+                If CurctlFab3SelectPart245.dvTrack1PullList.Count > 0 AndAlso dvTrack1.Count > 0 Then
                     REMOVE_DROP(dvTrack1(0)("Pattern_Length"), dvTrack1(0)("Name"), dvTrack1(0)("Finish"))
                 End If
             End If            'Remove drop part
             If Not CurctlFab3SelectPart245.dvTrack2PullList Is Nothing Then
                 CurctlFab3SelectPart245.dvTrack2PullList.RowFilter = "RackType = 'DROP'"
-                If CurctlFab3SelectPart245.dvTrack2PullList.Count > 0 Then
+                If CurctlFab3SelectPart245.dvTrack2PullList.Count > 0 AndAlso dvTrack2.Count > 0 Then
                     REMOVE_DROP(dvTrack2(0)("Pattern_Length"), dvTrack2(0)("Name"), dvTrack2(0)("Finish"))
                 End If
             End If

@@ -205,4 +205,32 @@ Public Class TwoTrackTests
         Assert.True(CBool(Rows("SELECT IsComplete FROM ORDERS WHERE PKey = @p0", lOrder)(0)(0)))
         Assert.Equal(ShowScreenTypes.Fab1Job, CurScreen)
     End Sub
+
+    <Fact>
+    Public Sub APatternWithoutTrack2PiecesIsCutWhenTrack2PullsADrop()
+        ' Track 1 takes two 70" bars, track 2 its one piece from a 35" drop: pattern 2 has no track 2
+        ' piece while track 2's pull list holds its DROP row.
+        Dim lOrder As Integer = NewJob("TWO5", {"6225A", 40, 2}, {"6223B", 30, 1})
+        Sql("INSERT INTO DROPS (PARTNAME, FINISH, LENGTH, QTY, DontUseFor) VALUES ('6223B', 'WHITE', 35, 1, '')")
+        Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect("TWO5")
+        sb.tsUseDrops.Checked = True
+        TestHost.Click(sb.btnSelect)
+        Assert.Equal(1, sb.dvTrack2PullList.Cast(Of DataRowView).Count(Function(r) r("RackType").ToString = "DROP"))
+        TestHost.Click(Shown(Of ctlFab4PullList245)().btnNext)
+        Dim mc As ctlFab5MakeCuts245 = Shown(Of ctlFab5MakeCuts245)()
+        Assert.Equal("2", mc.txtTotalPatterns.Text)
+        TestSettings.bTestRun = True ' the F3 test panel's TEST RUN, as in the test above
+        TestHost.Click(mc.btnStart)
+        Dim sw = Stopwatch.StartNew()
+        Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        For Each r As DataRowView In Rows("SELECT * FROM CUTLIST WHERE OrderID = @p0", lOrder)
+            Assert.True(CInt(r("QTY_CUT")) = CInt(r("QTY")), r("NAME").ToString & " " & r("QTY_CUT").ToString & "/" & r("QTY").ToString & " " & Said())
+        Next
+        Assert.Equal(0, Rows("SELECT * FROM DROPS WHERE PARTNAME = '6223B'").Count)
+        Assert.True(TestHost.Messages.Contains("TWO5 COMPLETED."), Said())
+        Assert.Equal(ShowScreenTypes.Fab1Job, CurScreen)
+    End Sub
 End Class
