@@ -1074,8 +1074,8 @@ LeadCutDone:
                     If Not Thread.CurrentThread.Name Is Nothing AndAlso Thread.CurrentThread.Name = "PLD" Then
                     Else
                         ' The drop is rounded to 3 decimals and stored on the pattern of the last
-                        ' part.
-                        ExecuteSQL("UPDATE Patterns SET [Drop] = " & Math.Round(FabRunDropPosition, 3) & " WHERE PKey = " & dvPatternDetails(dvPatternDetails.Count - 1)("PatternID"), DataDB)
+                        ' part; details of no stored pattern (a trial run) store it nowhere.
+                        ExecuteSQL("UPDATE Patterns SET [Drop] = " & Math.Round(FabRunDropPosition, 3) & " WHERE PKey = " & NullCheckLong(dvPatternDetails(dvPatternDetails.Count - 1)("PatternID")), DataDB)
                     End If
                 End If
             End If

@@ -1036,8 +1036,8 @@ BevelAdjusted:
                 If Not Thread.CurrentThread.Name Is Nothing AndAlso Thread.CurrentThread.Name = "PLD" Then
                 Else
                     ' The drop is rounded to 3 places and stored on the pattern of the last detail
-                    ' row.
-                    ExecuteSQL("UPDATE Patterns SET [Drop] = " & Math.Round(DropLength, 3) & " WHERE PKey = " & dvPatternDetails(dvPatternDetails.Count - 1)("PatternID"), DataDB)
+                    ' row; details of no stored pattern (a trial run) store it nowhere.
+                    ExecuteSQL("UPDATE Patterns SET [Drop] = " & Math.Round(DropLength, 3) & " WHERE PKey = " & NullCheckLong(dvPatternDetails(dvPatternDetails.Count - 1)("PatternID")), DataDB)
                 End If
             End If
         End If

@@ -119,4 +119,20 @@ Public Class ScreenTests
         Dim labels = TestHost.Find(Of Label)(frmPullListDisplay1).Where(Function(l) l.Name.StartsWith("lbl")).Select(Function(l) l.Text).ToList()
         Assert.True(labels.Any(Function(t) t.StartsWith("#1: PARTP - WHITE")), String.Join(" | ", labels) & " " & Said())
     End Sub
+
+    <Fact>
+    Public Sub APullListDisplayFillsItsCleatsWithTheNextPartsPatternsWithoutAnError()
+        Sql("UPDATE Options SET UseSecondScreen = 1, AutoloadCleats = 3")
+        PID_TPS.Load_Defaults()
+        ' PARTR takes one bar: the next cleats get the patterns of the job's next part, PARTS.
+        NewJob("PLD2", {"PARTR", 45, 1, 0}, {"PARTS", 40, 2, 0})
+        OpenPullList("PARTR")
+        Dim sw = Stopwatch.StartNew()
+        Do While sw.ElapsedMilliseconds < 3000
+            Application.DoEvents()
+        Loop
+        Dim labels = TestHost.Find(Of Label)(frmPullListDisplay1).Where(Function(l) l.Name.StartsWith("lbl")).Select(Function(l) l.Text).ToList()
+        Assert.True(labels.Any(Function(t) t.StartsWith("#1: PARTS - WHITE")), String.Join(" | ", labels) & " " & Said())
+        Assert.False(TestHost.Messages.Any(Function(m) m.Contains("Error")), Said())
+    End Sub
 End Class
