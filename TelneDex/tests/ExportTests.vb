@@ -39,17 +39,11 @@ Public Class ExportTests
         Return sb.ToString()
     End Function
 
-    <Fact>
-    Public Sub ReportsExportWritesTheFabLogAndItsTotalsToOneWorkbook()
-        Dim job As String = "EXPORT " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
-        Dim t0 As Date = Now.AddMinutes(-30)
-        ' The totals are of the whole log: only this job's rows are in it.
-        modDbsUtils.ExecuteSQL("DELETE FROM FabLog", modDbsUtils.DataDB)
-        AddFabLog("LOAD STICK", "STOCK", "EXT-100", job, t0, TimeSpan.FromSeconds(20))
-        AddFabLog("CUT", "LEAD", "EXT-100", job, t0.AddMinutes(1), TimeSpan.FromSeconds(5))
-        AddFabLog("DRILL", "TOP", "EXT-100", job, t0.AddMinutes(2), TimeSpan.FromSeconds(7))
-        AddFabLog("CUT", "TRAIL", "EXT-100", job, t0.AddMinutes(3), TimeSpan.FromSeconds(5))
-
+    ''' <summary>
+    ''' REPORTS, Export To Excel with the totals into a new folder: the one workbook written there, read
+    ''' back once the totals thread is done; Back then leaves the screen.
+    ''' </summary>
+    Private Shared Function ExportWithTotals() As IWorkbook
         Dim dir As String = Path.Combine(Path.GetTempPath(), "telnedex-export-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Try
@@ -73,22 +67,35 @@ Public Class ExportTests
 
             Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
             Assert.Single(files)
-            Using fs As New FileStream(files(0), FileMode.Open, FileAccess.Read)
-                Dim wb As IWorkbook = WorkbookFactory.Create(fs)
-                Assert.Equal({"Summary", "Job Summary", "Part Summary", "Raw Data"},
-                             Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray())
-                ' The raw sheet is the report grid: its header row, then one row per fab log row.
-                Dim raw As String = SheetText(wb.GetSheet("Raw Data"))
-                Assert.Contains("JobName", raw, StringComparison.OrdinalIgnoreCase)
-                Assert.Equal(4, raw.Split({vbCrLf, vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains(job)))
-                Assert.Contains(job, SheetText(wb.GetSheet("Job Summary")))
-                Assert.Contains("EXT-100", SheetText(wb.GetSheet("Part Summary")))
-            End Using
             TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
+            Return WorkbookFactory.Create(New MemoryStream(File.ReadAllBytes(files(0))))
         Finally
             Directory.Delete(dir, True)
         End Try
+    End Function
+
+    <Fact>
+    Public Sub ReportsExportWritesTheFabLogAndItsTotalsToOneWorkbook()
+        Dim job As String = "EXPORT " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
+        Dim t0 As Date = Now.AddMinutes(-30)
+        ' The totals are of the whole log: only this job's rows are in it.
+        modDbsUtils.ExecuteSQL("DELETE FROM FabLog", modDbsUtils.DataDB)
+        AddFabLog("LOAD STICK", "STOCK", "EXT-100", job, t0, TimeSpan.FromSeconds(20))
+        AddFabLog("CUT", "LEAD", "EXT-100", job, t0.AddMinutes(1), TimeSpan.FromSeconds(5))
+        AddFabLog("DRILL", "TOP", "EXT-100", job, t0.AddMinutes(2), TimeSpan.FromSeconds(7))
+        AddFabLog("CUT", "TRAIL", "EXT-100", job, t0.AddMinutes(3), TimeSpan.FromSeconds(5))
+
+        Dim wb As IWorkbook = ExportWithTotals()
+        Assert.Equal({"Summary", "Job Summary", "Part Summary", "Raw Data"},
+                     Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray())
+        ' The raw sheet is the report grid: its header row, then one row per fab log row.
+        Dim raw As String = SheetText(wb.GetSheet("Raw Data"))
+        Assert.Contains("JobName", raw, StringComparison.OrdinalIgnoreCase)
+        Assert.Equal(4, raw.Split({vbCrLf, vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains(job)))
+        Assert.Contains(job, SheetText(wb.GetSheet("Job Summary")))
+        Assert.Contains("EXT-100", SheetText(wb.GetSheet("Part Summary")))
     End Sub
+
     <Fact>
     Public Sub ReportsExportOfCutsWithNoStickLoadedStillWritesTheSummarySheets()
         Dim job As String = "NOSTICK " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper
@@ -97,34 +104,10 @@ Public Class ExportTests
         AddFabLog("CUT", "LEAD", "EXT-600", job, Now.AddMinutes(-10), TimeSpan.FromSeconds(5))
         AddFabLog("CUT", "TRAIL", "EXT-600", job, Now.AddMinutes(-9), TimeSpan.FromSeconds(5))
 
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "telnedex-export-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        Try
-            TestHost.Click(TestHost.MainForm().ctlMainMenu1.btnReports)
-            Dim scr As ctlReportsNew = TestHost.Current()
-            scr.txtExportLocation.Text = dir
-            scr.chkRawOnly.Checked = False
-            TestHost.Click(scr.btnExport)
-            Dim t As Threading.Thread = GetType(ctlReportsNew).GetField("tExportReport", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scr)
-            Dim until As Date = Now.AddSeconds(60)
-            While t.IsAlive AndAlso Now < until
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            End While
-            Assert.False(t.IsAlive, "the totals export did not finish")
-
-            Dim files As String() = Directory.GetFiles(dir, "*.xlsx")
-            Assert.Single(files)
-            Using fs As New FileStream(files(0), FileMode.Open, FileAccess.Read)
-                Dim wb As IWorkbook = WorkbookFactory.Create(fs)
-                Assert.Equal({"Summary", "Job Summary", "Part Summary", "Raw Data"},
-                             Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray())
-                Assert.Contains(job, SheetText(wb.GetSheet("Job Summary")))
-            End Using
-            TestHost.Click(TestHost.Current().Controls.Find("ctlBackButton1", True).OfType(Of ctlBackButton).First().btnBack)
-        Finally
-            Directory.Delete(dir, True)
-        End Try
+        Dim wb As IWorkbook = ExportWithTotals()
+        Assert.Equal({"Summary", "Job Summary", "Part Summary", "Raw Data"},
+                     Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray())
+        Assert.Contains(job, SheetText(wb.GetSheet("Job Summary")))
     End Sub
 
     <Fact>

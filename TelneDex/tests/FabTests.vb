@@ -405,22 +405,27 @@ Public Class FabTests
         Assert.Equal(48.125, Val(mc.txtCutLength.Text), 3)
     End Sub
 
-    <Fact>
-    Public Sub RunTimeOfAJobWithNothingLeftToCutIsStoredAsNoTime()
-        ' Every line of the job is cut: RUN TIME finds nothing to add, and no time is a valid estimate.
-        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", "JOBE", Now.ToString)
-        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = @p0", "JOBE")(0)("PKey")
-        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (@p0, 'JOBE', 'PARTE', 'WHITE', 2, 2, 30, 'A')", lOrder)
+    ''' <summary>The job select screen's RUN TIME on the job named, waited out until its estimate is done.</summary>
+    Private Shared Sub PressRunTime(job As String)
         ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
         Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
         Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
-        jobs.Row = jobs.FindRow("JOBE", 1, jobs.Cols.IndexOf("NAME"), False)
+        jobs.Row = jobs.FindRow(job, 1, jobs.Cols.IndexOf("NAME"), False)
         TestHost.Click(js.btnRunTime)
         Dim sw = Stopwatch.StartNew()
         Do While js.tmrEstimate.Enabled AndAlso sw.ElapsedMilliseconds < 20000
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
+    End Sub
+
+    <Fact>
+    Public Sub RunTimeOfAJobWithNothingLeftToCutIsStoredAsNoTime()
+        ' Every line of the job is cut: RUN TIME finds nothing to add, and no time is a valid estimate.
+        TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", "JOBE", Now.ToString)
+        Dim lOrder As Long = TestHost.Rows("SELECT * FROM ORDERS WHERE NAME = @p0", "JOBE")(0)("PKey")
+        TestHost.Sql("INSERT INTO CUTLIST (OrderID, OrderName, NAME, FINISH, QTY, QTY_CUT, LENGTH, BATCH) VALUES (@p0, 'JOBE', 'PARTE', 'WHITE', 2, 2, 30, 'A')", lOrder)
+        PressRunTime("JOBE")
         Assert.Equal("00:00:00", TestHost.Rows("SELECT EstimatedRunTime FROM ORDERS WHERE PKey = @p0", lOrder)(0)(0).ToString)
     End Sub
 
@@ -434,16 +439,7 @@ Public Class FabTests
         TestHost.Sql("INSERT INTO FabData (OrderID, CutListID, FabLocation, ActionDescriptor, XLocation, YLocation, Depth, Width, Diameter) VALUES (@p0, @p1, 'TOP', 'HOLE', 5, 1, 0.5, 0.25, 0.25)", lOrder, lLine)
         TestHost.Sql("INSERT INTO EXTRUSION (PART_NAME, FINISH, HEIGHT, DEPTH) VALUES ('PARTU', 'WHITE', 2, 2)")
         TestHost.Sql("INSERT INTO STOCK (PARTNAME, FINISH, LENGTH, QTY, RACKNAME, BINNO) VALUES ('PARTU', 'WHITE', 72, 1, 'R1', '1')")
-        ShowScreen(ShowScreenTypes.Fab1Job, True, True, True)
-        Dim js As ctlFab1JobSelect = Shown(Of ctlFab1JobSelect)()
-        Dim jobs As C1.Win.C1FlexGrid.C1FlexGrid = Grid(js, "fg1")
-        jobs.Row = jobs.FindRow("JOBU", 1, jobs.Cols.IndexOf("NAME"), False)
-        TestHost.Click(js.btnRunTime)
-        Dim sw = Stopwatch.StartNew()
-        Do While js.tmrEstimate.Enabled AndAlso sw.ElapsedMilliseconds < 20000
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        PressRunTime("JOBU")
         Assert.True(TestHost.Rows("SELECT * FROM FabData WHERE CutListID = @p0 AND UniqueFabID IS NOT NULL", lLine).Count = 1, Said() & " " & sEstimateStatus)
     End Sub
 

@@ -26,6 +26,16 @@ Public Class TwoTrackTests
         Assert.Equal(Pusher2, mPusher2)
     End Sub
 
+    ''' <summary>START on make cuts, waited out until the job select screen is back (the job done) or 25 s.</summary>
+    Private Shared Sub RunTheJob(mc As ctlFab5MakeCuts245)
+        TestHost.Click(mc.btnStart)
+        Dim sw = Stopwatch.StartNew()
+        Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     ''' <summary>The machine is the seed's machine 0 again, and the test ends on the main menu.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         TestHost.Answers.Clear()
@@ -189,12 +199,7 @@ Public Class TwoTrackTests
                                  p2Moved = p2Moved OrElse Yas1.YasReadPosition(mPusher2) <> p2Start
                                  Return False
                              End Function)
-        TestHost.Click(mc.btnStart)
-        Dim sw = Stopwatch.StartNew()
-        Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        RunTheJob(mc)
         Dim dvCut As DataView = Rows("SELECT * FROM CUTLIST WHERE OrderID = @p0", lOrder)
         For Each r As DataRowView In dvCut
             Assert.True(CInt(r("QTY_CUT")) = CInt(r("QTY")), r("NAME").ToString & " " & r("QTY_CUT").ToString & "/" & r("QTY").ToString & " " & Said() & " status: " & mc.lblStatus.Text)
@@ -220,12 +225,7 @@ Public Class TwoTrackTests
         Dim mc As ctlFab5MakeCuts245 = Shown(Of ctlFab5MakeCuts245)()
         Assert.Equal("2", mc.txtTotalPatterns.Text)
         TestSettings.bTestRun = True ' the F3 test panel's TEST RUN, as in the test above
-        TestHost.Click(mc.btnStart)
-        Dim sw = Stopwatch.StartNew()
-        Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        RunTheJob(mc)
         For Each r As DataRowView In Rows("SELECT * FROM CUTLIST WHERE OrderID = @p0", lOrder)
             Assert.True(CInt(r("QTY_CUT")) = CInt(r("QTY")), r("NAME").ToString & " " & r("QTY_CUT").ToString & "/" & r("QTY").ToString & " " & Said())
         Next
