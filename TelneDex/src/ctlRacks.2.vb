@@ -156,8 +156,12 @@ Public Class ctlRacks
         ' With no rack row selected (none, or the new-row line) there is nothing to delete.
         If fg1.RowSel < 1 OrElse fg1.RowSel = fg1.Rows.Count - 1 Then Exit Sub
         ' dAddedRacks is keyed by grid row index, so its entry must be dropped before the row
-        ' goes.
-        If dAddedRacks.ContainsKey(fg1.Row) Then dAddedRacks.Remove(fg1.Row)
+        ' goes, and the keys of the rows below it move up one with their rows.
+        If dAddedRacks.ContainsKey(fg1.RowSel) Then dAddedRacks.Remove(fg1.RowSel)
+        For Each iKey As Integer In dAddedRacks.Keys.Where(Function(k) k > fg1.RowSel).OrderBy(Function(k) k).ToList()
+            dAddedRacks.Add(iKey - 1, dAddedRacks(iKey))
+            dAddedRacks.Remove(iKey)
+        Next
         fg1.Rows.Remove(fg1.RowSel)
         DataChanged = True
     End Sub

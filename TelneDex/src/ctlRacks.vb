@@ -381,8 +381,12 @@ PROC_ERR:
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         ' With no rack row selected (none, or the new-row line) there is nothing to delete.
         If fg1.RowSel < 1 OrElse fg1.RowSel = fg1.Rows.Count - 1 Then Exit Sub
-        ' Removes only the deleted row's key.
-        If dAddedRacks.ContainsKey(fg1.Row) Then dAddedRacks.Remove(fg1.Row)
+        ' Removes the deleted row's key. The rows below it move up one, and their keys with them.
+        If dAddedRacks.ContainsKey(fg1.RowSel) Then dAddedRacks.Remove(fg1.RowSel)
+        For Each iKey As Integer In dAddedRacks.Keys.Where(Function(k) k > fg1.RowSel).OrderBy(Function(k) k).ToList()
+            dAddedRacks.Add(iKey - 1, dAddedRacks.Item(iKey))
+            dAddedRacks.Remove(iKey)
+        Next
         fg1.Rows.Remove(fg1.RowSel)
         DataChanged = True
     End Sub

@@ -686,6 +686,21 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub ARackAddedAndThenARackAboveItDeletedIsSavedWithItsRackID()
+        Sql("INSERT INTO RackNames (RACKID, RackName, RACKTYPE, DEFAULTRACK, MinSize, MaxSize, NoBins, PartsPerBin) VALUES (1, @p0, 'DROP', 0, 30, 240, 4, 10)", "ZZ DROP RACK")
+        Restore = Sub() Sql("DELETE FROM RackNames WHERE RackName IN (@p0, @p1)", "ZZ DROP RACK", "STOCK RACK U")
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
+        TestHost.Click(scr.btnAdd)
+        scr.txtRackName.Text = "STOCK RACK U"
+        scr.txtMinLength.Text = "30" : scr.txtMaxLength.Text = "240" : scr.txtNoBins.Text = "4" : scr.txtPerBin.Text = "10"
+        Grid(scr).Select(Grid(scr).FindRow("ZZ DROP RACK", 1, Grid(scr).Cols.IndexOf("RACKNAME"), False), 1)
+        TestHost.Click(scr.btnDelete)
+        TestHost.Click(scr.btnUpdate)
+        ' The RackID reserved at ADD, which its accept items were written with.
+        Assert.NotEmpty(Rows("SELECT * FROM AcceptRackItems WHERE RACKID IN (SELECT RACKID FROM RackNames WHERE RackName = @p0)", "STOCK RACK U"))
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
