@@ -79,14 +79,15 @@ Public Class ctlRacks
 
     Private Sub btnScrollDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollDown
-        If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then
-            fg1.Select(fg1.Row + 1, 1)
-        End If
         ' Holding the button repeats the step. The timer first fires after 250 ms, and once the
-        ' stopwatch passes 250 ms it repeats every 100 ms.
+        ' stopwatch passes 250 ms it repeats every 100 ms. It starts before the step, whose row
+        ' change may run a quick click's MouseUp, so that MouseUp finds it started.
         MousedownStopWatch.Start()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
+        If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then
+            fg1.Select(fg1.Row + 1, 1)
+        End If
     End Sub
     Private Sub MouseDownTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MouseDownTimer.Tick
         If MousedownStopWatch.ElapsedMilliseconds > 250 Then
@@ -110,12 +111,12 @@ Public Class ctlRacks
 
     Private Sub btnScrollUp_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnScrollUp.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollUp
-        If fg1.Row > -1 And fg1.Rows.Count > 2 And fg1.Row - 1 >= 1 Then
-            fg1.Select(fg1.Row - 1, 1)
-        End If
         MousedownStopWatch.Start()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
+        If fg1.Row > -1 And fg1.Rows.Count > 2 And fg1.Row - 1 >= 1 Then
+            fg1.Select(fg1.Row - 1, 1)
+        End If
     End Sub
     Private Sub btnScrollUp_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnScrollUp.MouseUp
         MouseDownTimer.Stop()

@@ -232,11 +232,13 @@ PROC_ERR:
 
     Private Sub btnScrollDown_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrollDown.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollDown
-        ' Moves one row at once, then starts the hold-to-repeat timer.
-        If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then fg1.Select(fg1.Row + 1, 1)
+        ' Starts the hold-to-repeat timer, then moves one row at once. The row change lets waiting
+        ' messages run, so a quick click's MouseUp may run during the move and must find the timer
+        ' started.
         MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
+        If fg1.Row > -1 And fg1.Rows.Count - 1 >= fg1.Row + 1 Then fg1.Select(fg1.Row + 1, 1)
     End Sub
 
     Private Sub MouseDownTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MouseDownTimer.Tick
@@ -263,13 +265,14 @@ PROC_ERR:
     Private Sub btnScrollUp_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnScrollUp.MouseDown
         ScrollDirection1 = ScrollDirection.ScrollUp
 
-        If fg1.Row > -1 And fg1.Rows.Count > 2 And fg1.Row - 1 >= 1 Then
-            fg1.Select(fg1.Row - 1, 1)
-        End If
-
+        ' The timer starts before the move, as for scrolling down.
         MousedownStopWatch.Restart()
         MouseDownTimer.Interval = 250
         MouseDownTimer.Start()
+
+        If fg1.Row > -1 And fg1.Rows.Count > 2 And fg1.Row - 1 >= 1 Then
+            fg1.Select(fg1.Row - 1, 1)
+        End If
     End Sub
 
     Private Sub btnScrollUp_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnScrollUp.MouseUp

@@ -701,6 +701,26 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub RacksScrollDownTappedMovesOneRow()
+        Restore = Sub() Sql("DELETE FROM RackNames WHERE RackName LIKE @p0", "ZZ SCROLL%")
+        For i As Integer = 1 To 4
+            Sql("INSERT INTO RackNames (RACKID, RackName, RACKTYPE, DEFAULTRACK, MinSize, MaxSize, NoBins, PartsPerBin) VALUES (@p0, @p1, 'DROP', 0, 30, 240, 4, 10)", 900 + i, "ZZ SCROLL " & i)
+        Next
+        Dim scr As ctlRacks = FromDatabaseMenu(Function(menu) menu.btnRacks, ShowScreenTypes.Racks)
+        Grid(scr).Select(1, 1)
+        Dim mouse = Sub(e As String) GetType(Control).GetMethod(e, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(scr.btnScrollDown, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        ' A tap on the touch screen: its release is already waiting when the press is handled.
+        scr.BeginInvoke(Sub() mouse("OnMouseUp"))
+        mouse("OnMouseDown")
+        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        Do While sw.ElapsedMilliseconds < 1000
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Assert.Equal(2, Grid(scr).Row)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
