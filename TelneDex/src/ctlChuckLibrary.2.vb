@@ -40,10 +40,11 @@ Public Class ctlChuckLibrary
     Private Sub fg1_AfterEdit(sender As Object, e As RowColEventArgs) Handles fg1.AfterEdit
 
         ' Only one chuck may be the default. When a row's IsDefault box is checked, every other
-        ' row is cleared; the loop starts at 1 to skip the header row.
+        ' row of the table is cleared, also one the filter hides; grid row e.Row shows view row
+        ' e.Row - Rows.Fixed.
         If e.Col = fg1.Cols.IndexOf("IsDefault") AndAlso CBool(fg1(e.Row, e.Col)) Then
-            For r As Integer = 1 To fg1.Rows.Count - 1
-                If r <> e.Row Then fg1(r, e.Col) = False
+            For Each dr As DataRow In dcChuckLib.DT.Select("IsDefault = True")
+                If dr IsNot dcChuckLib.DT.DefaultView(e.Row - fg1.Rows.Fixed).Row Then dr("IsDefault") = False
             Next
         End If
         bChanged = True

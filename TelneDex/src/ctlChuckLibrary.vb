@@ -87,12 +87,12 @@ PROC_ERR:
     End Sub
 
     Private Sub fg1_AfterEdit(sender As Object, e As RowColEventArgs) Handles fg1.AfterEdit
-        ' Only one row may be the default, so ticking IsDefault unticks every other row. The loop
-        ' starts at 1 to skip the header row.
+        ' Only one row may be the default, so ticking IsDefault unticks every other row of the
+        ' table, also one the filter hides. Grid row e.Row shows view row e.Row - Rows.Fixed.
         If e.Col = fg1.Cols.IndexOf("IsDefault") AndAlso CBool(fg1(e.Row, e.Col)) Then
-            Dim i1 As Integer
-            For i1 = 1 To fg1.Rows.Count - 1
-                If i1 <> e.Row Then fg1(i1, e.Col) = False
+            Dim dr As DataRow
+            For Each dr In dcChuckLib.DT.Select("IsDefault = True")
+                If dr IsNot dcChuckLib.DT.DefaultView(e.Row - fg1.Rows.Fixed).Row Then dr("IsDefault") = False
             Next
         End If
         bChanged = True

@@ -496,6 +496,20 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub ChuckLibraryDefaultTickedWhileTheFilterHidesTheOldDefaultLeavesOneDefault()
+        Sql("DELETE FROM ChuckLibrary2")
+        Sql("INSERT INTO ChuckLibrary2 (ChuckName, IsDefault) VALUES (@p0, 1)", "CHUCK OLD")
+        Sql("INSERT INTO ChuckLibrary2 (ChuckName, IsDefault) VALUES (@p0, 0)", "CHUCK NEW")
+        Dim scr As ctlChuckLibrary = FromDatabaseMenu(Function(menu) menu.btnChuckLibrary, ShowScreenTypes.ChuckLibrary)
+        scr.txtFilter.Text = "NEW"
+        Dim g As C1.Win.C1FlexGrid.C1FlexGrid = Grid(scr)
+        g.Select(g.FindRow("CHUCK NEW", 1, g.Cols.IndexOf("ChuckName"), False), g.Cols.IndexOf("IsDefault"))
+        g.StartEditing()
+        TestHost.Click(scr.btnUpdate)
+        Assert.Equal({"CHUCK NEW"}, Rows("SELECT ChuckName FROM ChuckLibrary2 WHERE IsDefault = 1").Cast(Of DataRowView).Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
     Public Sub ToolLibraryAddsAToolAndNamesItsTypeFromTheName()
         Dim scr As ctlToolLibrary = FromDatabaseMenu(Function(menu) menu.btnToolLibrary, ShowScreenTypes.ToolLibrary)
 
