@@ -244,9 +244,9 @@ ErrHandler:
                                                            FabRun.PartName.Replace("'", "''") & "') AND (CUTLIST.BATCH = '" & FabRun.Batch.Replace("'", "''") & "') AND DoorGUID = '" & DoorGUID & "' ORDER BY Cutlist.Pattern", DataDB, "", True)
         Dim Side As String = ""
 
-        ' Only the first row in Pattern order decides the side. Any side other than HINGE or LOCK
-        ' leaves the current image unchanged.
-        Side = NullCheckStr(Location(0)("DoorSide"))
+        ' Only the first row in Pattern order decides the side. Any side other than HINGE or LOCK,
+        ' or a door with no fab rows left, leaves the current image unchanged.
+        If Location.Count > 0 Then Side = NullCheckStr(Location(0)("DoorSide"))
         If Side = "HINGE" Then
             picDie.Image = My.Resources.Resources.DoorImageHinge
         ElseIf Side = "LOCK" Then

@@ -735,6 +735,21 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub DoorSelectListsADoorWithNoFabRowsWithoutAnError()
+        Dim run As FabParams = FabRun
+        Restore = Sub()
+                      Sql("DELETE FROM Cutlist WHERE OrderID = 990")
+                      FabRun = run
+                  End Sub
+        FabRun.OrderID = 990 : FabRun.PartName = "DOOR STILE" : FabRun.Finish = "MILL" : FabRun.Batch = "A"
+        Sql("INSERT INTO Cutlist (OrderID, NAME, FINISH, BATCH, QTY, QTY_CUT, LENGTH, CutLength, FabOnly, FabData, DoorGUID, DoorName) VALUES (990, @p0, @p1, @p2, 1, 0, 80, 80, 1, 'HOLE', NEWID(), @p3)", "DOOR STILE", "MILL", "A", "DOOR 1")
+        TestHost.Messages.Clear()
+        ShowScreen(ShowScreenTypes.Fab5SelectDoor, True, False, True)
+        Assert.Equal("DOOR 1", Grid(CurctlFab5DoorSelect)(1, "NAME"))
+        Assert.Empty(TestHost.Messages)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAtTheStartStoresTheVersionAndFindsNoNewerOne()
         ' The start's Google thread (modGoogle.InitializeGoogleThread) runs GoogleStartup: after a new
         ' version it reads the customer data and stores the running version, then reads the version notes.
