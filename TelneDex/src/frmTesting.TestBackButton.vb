@@ -263,7 +263,7 @@ Partial Public Class frmTesting
 
             Yas1.SMMove(MinDim(mBackZ) + 0.125, mBackZ, False, False, 0, False, False, 0)
 
-            Yas1.SMMove(MinDim(mBackY) + 0.125, mBackY, False, False, 0, False, False, 0)
+            If mBackY <> -1 Then Yas1.SMMove(MinDim(mBackY) + 0.125, mBackY, False, False, 0, False, False, 0)
 
             Yas1.SMMove(0.125, mTX, False, False, 0, False, False, 0)
             If Not bHasSharedFrontDrill Then

@@ -878,6 +878,33 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' TEST BACK on a door-cabinet machine whose back head has no Y axis ends by bringing the
+    ''' tunnels back from where it parked them (top X at 10, back to 0.125), with no error shown.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelBackTestOnADoorCabinetWithoutBackYReturnsTheTunnels()
+        UseModel(RV.v1350, Motors:="backx 18, backz 20, drill_back 25")
+        ' The tunnels (top and bottom X) reach past 10, where the test parks them.
+        TestHost.Sql("UPDATE MotorSettings SET max_dim = 20 WHERE MachineNumber = @p0 AND motor_number IN (7, 9)", CInt(RV.v1350))
+        PID_TPS.Load_Defaults()
+        bHasDoorMachineCabinet = True
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        Dim before As Integer = TestHost.Messages.Count
+        Try
+            tp.txtBackQty.Text = "0"
+            TestHost.Click(tp.btnTestBack)
+            Assert.Equal(String.Empty, String.Join(" | ", TestHost.Messages.Skip(before)))
+            Assert.Equal(0.125, Yas1.SMPosition(mTX, False), 3)
+            Assert.True(tp.Enabled)
+        Finally
+            bHasDoorMachineCabinet = False
+            tp.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' On a two-saw machine (214) CUT TEST opens the dual cut test, and START with SAW 1 chosen
     ''' strokes saw 1 through to its maximum and back; releasing the clamps then moves the saw
     ''' strokes up to 0.125.
