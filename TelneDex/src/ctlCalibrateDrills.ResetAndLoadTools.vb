@@ -428,7 +428,7 @@ ErrHandler:
                 btnLoadBack.Text = "PARK"
                 Me.btnLoadBack.BackColor = System.Drawing.Color.Red
                 If bHasDoorMachineCabinet Then
-                    Yas1.SMMove(MinDim(mBackY) + 0.125, mBackX, False, False, 0, False, False, 0)
+                    Yas1.SMMove(MinDim(mBackX) + 0.125, mBackX, False, False, 0, False, False, 0)
                 Else
                     If RhinoVersion = RV.v1250 Or RhinoVersion = RV.v1450 Or RhinoVersion = RV.v1650 Then
                         Yas1.LoadTools("", -1, "", False, False)

@@ -113,6 +113,29 @@ Public Class CalibrationTests
         Assert.Equal(0.125, Yas1.SMPosition(mTX, False), 3)
     End Sub
 
+    ''' <summary>
+    ''' On a 1400 with a back head and the door cabinet, the back head's LOAD sends back X to 0.125
+    ''' above its own minimum (here 2) and offers PARK.
+    ''' </summary>
+    <Fact>
+    Public Sub DrillCalibrationLoadBackOnADoorCabinetMovesBackXAboveItsOwnMinimum()
+        Try
+            TestHost.UseModel(RV.v1400, Motors:="backx 18, backy 19, backz 20")
+            TestHost.Sql("UPDATE MotorSettings SET min_dim = 2 WHERE MachineNumber = @p0 AND motor_number = 18", CInt(RV.v1400))
+            PID_TPS.Load_Defaults()
+            bHasDoorMachineCabinet = True
+            Yas1.SMMove(50, mBackX)
+            ShowScreen(ShowScreenTypes.CalibrateDrills, True, False, True)
+            Dim cal As ctlCalibrateDrills = Shown(Of ctlCalibrateDrills)()
+            TestHost.Click(cal.btnLoadBack)
+            Assert.Equal("PARK", cal.btnLoadBack.Text)
+            Assert.Equal(2.125, Yas1.SMPosition(mBackX, False), 3)
+        Finally
+            bHasDoorMachineCabinet = False
+            TestHost.UseSeedModel()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ManualDrillCalibrationAddsTheMeasuredErrorToTheToolIndex()
         Dim was As Single = ToolIndex(mFZ)
