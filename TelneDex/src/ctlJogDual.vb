@@ -76,6 +76,7 @@ Public Class ctlJogDual
         Exit Sub
 
 Err_Handler:
+        btnTrack1Move.Enabled = True
         SafelyDisplayError(Err.Description, "")
         Exit Sub
         Resume
@@ -101,6 +102,7 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
+        btnTrack2Move.Enabled = True
         SafelyDisplayError(Err.Description, "")
 
         Exit Sub

@@ -529,6 +529,32 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' The two-track (245) jog screen: a track's MOVE TO ended by an error (the keypad, open
+    ''' already, cannot open as its dialog) shows the error and leaves that MOVE TO usable.
+    ''' </summary>
+    <Fact>
+    Public Sub JogDualMoveEndedByAnErrorLeavesItsButtonUsable()
+        Dim first As Boolean = bFirstTimeJogAxis
+        Dim keypad As frmKeypad = Global.TelneDex.My.MyProject.Forms.frmKeypad
+        UseModel(RV.v245, Motors:="pusher2 19")
+        Try
+            ' Opened once already after the start, so the jogs are not locked.
+            bFirstTimeJogAxis = False
+            Dim jog As ctlJogDual = FromSetupMenu(Of ctlJogDual)("btnJogAxis")
+            keypad.Show()
+            For Each b In {jog.btnTrack1Move, jog.btnTrack2Move}
+                Dim before As Integer = TestHost.Messages.Count
+                TestHost.Click(b)
+                Assert.True(TestHost.Messages.Count > before, b.Name & " showed no error")
+                Assert.True(b.Enabled, b.Name & " left disabled")
+            Next
+        Finally
+            If keypad.Visible Then keypad.Close()
+            bFirstTimeJogAxis = first
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The door machine's jog screen: the pusher and top X MOVE buttons move their axes to the keyed
     ''' positions, the velocity buttons keep the keyed speeds, HOME DRILLS homes the drills.
     ''' </summary>
