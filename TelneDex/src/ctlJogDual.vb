@@ -118,18 +118,22 @@ Err_Handler:
         If SystemHalt = True Then SystemHalt = False
 
 
+        frmKeypad.sValue = ""
         frmKeypad.bPassCode = False
         frmKeypad.ShowDialog()
-        ' Unlike the single-track moves, the keypad is not seeded from a position box, and both
-        ' tracks get the same target even if it is unchanged.
-        Yas1.Y_UnattendedMove(mPusher, Val(frmKeypad.sValue), 0, False)
-        Yas1.Y_UnattendedMove(mPusher2, Val(frmKeypad.sValue), 0, False)
+        ' Unlike the single-track moves, the keypad opens empty rather than seeded from a position
+        ' box, so a cancel leaves it empty and sends no move; any value entered is the target of
+        ' both tracks.
+        If frmKeypad.sValue <> "" Then
+            Yas1.Y_UnattendedMove(mPusher, Val(frmKeypad.sValue), 0, False)
+            Yas1.Y_UnattendedMove(mPusher2, Val(frmKeypad.sValue), 0, False)
 
 
-        ' Both moves are issued before either position check, so the tracks travel together rather
-        ' than one after the other.
-        Yas1.CheckMotorPosition(mPusher, Val(frmKeypad.sValue))
-        Yas1.CheckMotorPosition(mPusher2, Val(frmKeypad.sValue))
+            ' Both moves are issued before either position check, so the tracks travel together
+            ' rather than one after the other.
+            Yas1.CheckMotorPosition(mPusher, Val(frmKeypad.sValue))
+            Yas1.CheckMotorPosition(mPusher2, Val(frmKeypad.sValue))
+        End If
 
 
 

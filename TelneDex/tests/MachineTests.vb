@@ -555,6 +555,36 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' The two-track (245) jog screen's both-tracks MOVE TO, its keypad cancelled, moves neither
+    ''' track (not to the value the keypad last returned, track 1's); a keyed value moves both
+    ''' tracks there.
+    ''' </summary>
+    <Fact>
+    Public Sub JogDualBothMoveCancelledMovesNeitherTrack()
+        Dim first As Boolean = bFirstTimeJogAxis
+        UseModel(RV.v245, Motors:="pusher2 19")
+        Try
+            ' Opened once already after the start, so the jogs are not locked.
+            bFirstTimeJogAxis = False
+            Dim jog As ctlJogDual = FromSetupMenu(Of ctlJogDual)("btnJogAxis")
+            Yas1.SMMove(10, mPusher2)
+            TestHost.AnswerKeypad("40")
+            TestHost.ClickAndAnswer(jog.btnTrack1Move)
+            Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
+            TestHost.AnswerDialog(Of frmKeypad)(Sub(k) k.ctlKeypad21.btnCancel.PerformClick())
+            TestHost.ClickAndAnswer(jog.btnBothMove)
+            Assert.Equal(10.0, Yas1.YasReadPosition(mPusher2), 2)
+            Assert.Equal(40.0, Yas1.YasReadPosition(mPusher), 2)
+            TestHost.AnswerKeypad("25")
+            TestHost.ClickAndAnswer(jog.btnBothMove)
+            Assert.Equal(25.0, Yas1.YasReadPosition(mPusher), 2)
+            Assert.Equal(25.0, Yas1.YasReadPosition(mPusher2), 2)
+        Finally
+            bFirstTimeJogAxis = first
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The door machine's jog screen: the pusher and top X MOVE buttons move their axes to the keyed
     ''' positions, the velocity buttons keep the keyed speeds, HOME DRILLS homes the drills.
     ''' </summary>
