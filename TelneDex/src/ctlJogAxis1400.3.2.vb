@@ -123,8 +123,8 @@ Partial Public Class ctlJogAxis1400
 
     ''' <summary>
     ''' JogDir is -1 while this button is held and returns to 0 on MouseUp. These handlers only set
-    ''' JogMotor and JogDir and never start a move themselves. When no side flag is set, JogMotor
-    ''' keeps its previous axis but JogDir still changes.
+    ''' JogMotor and JogDir and never start a move themselves. When no side flag is set, no motor
+    ''' is chosen (JogMotor -1), so the tick jogs nothing.
     ''' </summary>
     Private Sub btnYNeg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnYNeg.MouseDown
         Select Case True
@@ -136,6 +136,8 @@ Partial Public Class ctlJogAxis1400
                 JogMotor = mBY
             Case backClicked
                 JogMotor = mBackY
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = -1
     End Sub
@@ -162,6 +164,8 @@ Partial Public Class ctlJogAxis1400
                 JogMotor = mBY
             Case backClicked
                 JogMotor = mBackY
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = 1
     End Sub
@@ -188,6 +192,8 @@ Partial Public Class ctlJogAxis1400
                 JogMotor = mBZ
             Case backClicked
                 JogMotor = mBackZ
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = -1
     End Sub
@@ -214,6 +220,8 @@ Partial Public Class ctlJogAxis1400
                 JogMotor = mBZ
             Case backClicked
                 JogMotor = mBackZ
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = 1
     End Sub

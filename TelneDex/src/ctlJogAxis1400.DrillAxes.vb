@@ -512,8 +512,8 @@ ErrHandler:
     End Sub
 
     ''' <summary>
-    ''' Y jog press has no bevel drive case. With only that flag set, JogMotor keeps its last value
-    ''' while JogDir still changes.
+    ''' Y jog press has no bevel drive case. With only that flag set, no motor is chosen (JogMotor
+    ''' -1), so the tick jogs nothing.
     ''' </summary>
     Private Sub btnYNeg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnYNeg.MouseDown
         Select Case True
@@ -525,6 +525,8 @@ ErrHandler:
                 JogMotor = mBY
             Case backClicked = True
                 JogMotor = mBackY
+            Case Else
+                JogMotor = -1
         End Select
 
         JogDir = -1
@@ -558,6 +560,8 @@ ErrHandler:
                 JogMotor = mBY
             Case backClicked = True
                 JogMotor = mBackY
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = 1
 

@@ -4,8 +4,8 @@ Partial Public Class ctlJogAxis1400
 
     ''' <summary>
     ''' Select Case True takes the first true flag in the order top, front, bottom, back. If none is
-    ''' set, for example after btnBevelDrive_Click, JogMotor keeps its last value (possibly
-    ''' mGripper) while JogDir still changes.
+    ''' set, for example after btnBevelDrive_Click, no motor is chosen (JogMotor -1), so the tick
+    ''' jogs nothing.
     ''' </summary>
     Private Sub btnZNeg_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btnZNeg.MouseDown
         Select Case True
@@ -17,6 +17,8 @@ Partial Public Class ctlJogAxis1400
                 JogMotor = mBZ
             Case backClicked
                 JogMotor = mBackZ
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = -1
     End Sub
@@ -49,6 +51,8 @@ Partial Public Class ctlJogAxis1400
                 JogMotor = mBZ
             Case backClicked
                 JogMotor = mBackZ
+            Case Else
+                JogMotor = -1
         End Select
         JogDir = 1
     End Sub
@@ -322,8 +326,8 @@ modErr:
     End Sub
 
     ''' <summary>
-    ''' Jogging the gripper overrides any head choice. JogMotor stays mGripper until a Z button is
-    ''' pressed with a head selected.
+    ''' Jogging the gripper overrides any head choice. JogMotor stays mGripper until another jog
+    ''' button is pressed.
     ''' </summary>
     Private Sub btnGripperNeg_MouseDown(eventSender As Object, eventArgs As System.Windows.Forms.MouseEventArgs) Handles btnGripperNeg.MouseDown
         On Error GoTo modErr

@@ -489,8 +489,8 @@ Resume
     End Sub
 
     ''' <summary>
-    ''' The Y and Z jog handlers map only the four stations. If none of those flags is set, JogMotor
-    ''' keeps its previous value while JogDir still changes.
+    ''' The Y and Z jog handlers map only the four stations. If none of those flags is set, no motor
+    ''' is chosen on press (JogMotor -1), so the tick jogs nothing.
     ''' </summary>
     Private Sub btnYNeg_MouseDown(sender As Object, e As MouseEventArgs) Handles btnYNeg.MouseDown
         Select Case True
@@ -502,6 +502,8 @@ Resume
                 JogMotor = mBY
             Case backClicked = True
                 JogMotor = mBackY
+            Case Else
+                JogMotor = -1
         End Select
 
         JogDir = -1
@@ -532,6 +534,8 @@ Resume
                 JogMotor = mBY
             Case backClicked = True
                 JogMotor = mBackY
+            Case Else
+                JogMotor = -1
         End Select
 
         JogDir = 1
@@ -562,6 +566,8 @@ Resume
                 JogMotor = mBZ
             Case backClicked = True
                 JogMotor = mBackZ
+            Case Else
+                JogMotor = -1
         End Select
 
         JogDir = -1
@@ -592,6 +598,8 @@ Resume
                 JogMotor = mBZ
             Case backClicked = True
                 JogMotor = mBackZ
+            Case Else
+                JogMotor = -1
         End Select
 
         JogDir = 1
