@@ -1140,6 +1140,21 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' A radius-box rout of the top head with a halt raised while the rout is set up stops its path
+    ''' short of the end, rather than waiting for the whole path with no look at the halt.
+    ''' </summary>
+    <Fact>
+    Public Sub RadiusBoxRoutStopsItsPathOnAHalt()
+        SystemHalt = True
+        Try
+            Yas1.Rout_radius_box(0, 0, 4, 0, 0, mTX, 0.5)
+            Assert.Equal(0, Yas1.YasReadStatus(mTX) And 1024)
+        Finally
+            SystemHalt = False
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Finding the motors of a Sigma 5 machine where one listed motor does not answer (the roller,
     ''' which its controllers do not drive) asks to retry, and the retry finds them all once the
     ''' roller is taken out of the list.
