@@ -12,17 +12,17 @@ Partial Public Class YASKAWA
         If motorset = mTX Or motorset = mBX Or motorset = mFZ Then
             Dim waittime As Single
 
-            If Not YasSetInterpolateVelocity(motorset, FeedRate) Then Stop
-            If Not YasSetInterpolateAccel(motorset, accel(motorset)) Then Stop
+            If Not YasSetInterpolateVelocity(motorset, FeedRate) Then Exit Sub
+            If Not YasSetInterpolateAccel(motorset, accel(motorset)) Then Exit Sub
             ' Order matters: settings, clear, fill, build, then run after a fixed 1 s wait.
-            If Not YasClearPathQueue(motorset) Then Stop
-            If Not YasAddPathQueueArc(motorset, Radius, 0, 180, False) Then Stop
-            If Not YasAddPathQueueLine(motorset, StartX2 - BoxWidth, StartY1, False) Then Stop
-            If Not YasAddPathQueueArc(motorset, Radius, 180, 0, False) Then Stop
-            If Not YasControl2.xWriteMotionTriggerBuildQueue(CInt(motorset)) Then Stop
+            If Not YasClearPathQueue(motorset) Then Exit Sub
+            If Not YasAddPathQueueArc(motorset, Radius, 0, 180, False) Then Exit Sub
+            If Not YasAddPathQueueLine(motorset, StartX2 - BoxWidth, StartY1, False) Then Exit Sub
+            If Not YasAddPathQueueArc(motorset, Radius, 180, 0, False) Then Exit Sub
+            If Not YasControl2.xWriteMotionTriggerBuildQueue(CInt(motorset)) Then Exit Sub
             waittime = 1
             Wait(waittime)
-            If Not YasRunPathQueue(motorset, True) Then Stop
+            If Not YasRunPathQueue(motorset, True) Then Exit Sub
 
             Dim Axis As Integer
             Select Case motorset
@@ -42,7 +42,7 @@ Partial Public Class YASKAWA
                 End If
                 Wait(0.02)
             End While
-            If Not YasRunPathQueue(motorset, False) Then Stop
+            If Not YasRunPathQueue(motorset, False) Then Exit Sub
         End If
 
     End Sub

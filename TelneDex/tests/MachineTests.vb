@@ -1155,6 +1155,24 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' A radius-box rout of the top head whose drive is off, so its path cannot be run, returns
+    ''' rather than waiting for a path end that never comes (here until a halt 10 s on).
+    ''' </summary>
+    <Fact>
+    Public Sub RadiusBoxRoutWhosePathCannotRunReturns()
+        Yas1.YasServoON(mTX, False)
+        Dim halter As New Threading.Timer(Sub(o) SystemHalt = True, Nothing, 10000, Threading.Timeout.Infinite)
+        Try
+            Yas1.Rout_radius_box(0, 0, 4, 0, 0, mTX, 0.5)
+            Assert.False(SystemHalt, "the rout was still waiting after 10 s")
+        Finally
+            halter.Dispose()
+            SystemHalt = False
+            Yas1.YasServoON(mTX, True)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Finding the motors of a Sigma 5 machine where one listed motor does not answer (the roller,
     ''' which its controllers do not drive) asks to retry, and the retry finds them all once the
     ''' roller is taken out of the list.
