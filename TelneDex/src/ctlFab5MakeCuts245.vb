@@ -68,9 +68,9 @@ Public Class ctlFab5MakeCuts245
             Else
                 ' Only one track has rows here. If neither has any, the total keeps its earlier
                 ' text.
-                If dvTrack1.Count > 0 Then
+                If dvTrack1 IsNot Nothing AndAlso dvTrack1.Count > 0 Then
                     txtTotalPatterns.Text = dvTrack1(dvTrack1.Count - 1)("PatternNumber")
-                ElseIf dvTrack2.Count > 0 Then
+                ElseIf dvTrack2 IsNot Nothing AndAlso dvTrack2.Count > 0 Then
                     txtTotalPatterns.Text = dvTrack2(dvTrack2.Count - 1)("PatternNumber")
                 End If
             End If
