@@ -96,7 +96,7 @@ Public Class ctlFab5MakeCuts245
 
             lblBatch.Text = "BATCH: " & FabRun.Batch
 
-            If Not dvTrack1 Is Nothing And dvTrack1.Count > 0 Then
+            If Not dvTrack1 Is Nothing AndAlso dvTrack1.Count > 0 Then
                 txtPartNumber1.Text = dvTrack1(0)("Name")
                 txtFinish1.Text = dvTrack1(0)("Finish")
                 ' The die picture is DIES\<part number>.jpg under the application path. Without

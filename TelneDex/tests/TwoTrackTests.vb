@@ -233,4 +233,18 @@ Public Class TwoTrackTests
         Assert.True(TestHost.Messages.Contains("TWO5 COMPLETED."), Said())
         Assert.Equal(ShowScreenTypes.Fab1Job, CurScreen)
     End Sub
+
+    <Fact>
+    Public Sub MakeCutsWithNoTrack1ViewShowsTrack2sPatternAndPart()
+        NewJob("TWO6", {"6223B", 30, 2})
+        Dim sb As ctlFab3SelectBatch245 = OpenBatchSelect("TWO6")
+        TestHost.Click(sb.btnSelect)
+        ' Track 1 has no view at all, only track 2 has its patterns.
+        sb.dvTrack1PatternDetails = Nothing
+        TestHost.Click(Shown(Of ctlFab4PullList245)().btnNext)
+        Dim mc As ctlFab5MakeCuts245 = Shown(Of ctlFab5MakeCuts245)()
+        Assert.False(TestHost.Messages.Any(Function(m) m.Contains("Error")), Said())
+        Assert.Equal("1", mc.txtTotalPatterns.Text)
+        Assert.Equal("6223B", mc.txtPartNumber2.Text)
+    End Sub
 End Class
