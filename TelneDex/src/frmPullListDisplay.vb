@@ -289,28 +289,25 @@ Public Class frmPullListDisplay
 
                     ' Each pass finds the cut-list row at the current sort order and works on the
                     ' row after it, the next part in SortOrder. Sort orders are stepped by 1, so a
-                    ' missing number gives -1, and row 0 is then read with no optimization run.
+                    ' missing number gives -1, and row 0 is then read.
                     iOrderRow = dvOptimizationCutlist.Find(iCutlistSortOrderNumber)
                     ' If the found row is the last one, no part remains, and the remaining cleats
                     ' stay empty.
                     If dvOptimizationCutlist.Count = iOrderRow + 1 Then GoTo CleanExit
                     dvGlobalPatterns.RowFilter = "OrderID = " & FabRun.OrderID & "AND PartName = '" & Replace(NullCheckStr(dvOptimizationCutlist.Item(iOrderRow + 1).Item("NAME")), "'", "''") & "' AND BATCH = '" & Replace(NullCheckStr(dvOptimizationCutlist.Item(iOrderRow + 1).Item("BATCH")), "'", "''") & "'"
                     iCutlistSortOrderNumber += 1
-                    If iOrderRow <> -1 Then
-                        If dvGlobalPatterns.Count = 0 Then
+                    If dvGlobalPatterns.Count = 0 Then
 
-                            ' OPTIMIZE is retried only while TrickOptimizer.RetryOptimization
-                            ' allows it. The buffers are recreated empty before each retry so a
-                            ' failed attempt leaves no partial rows.
-                            While (Not OPTIMIZE(0, "", True, dvOptimizationPatterns, dvOptimizationDetails, dvOptimizationCutlist.Item(iOrderRow + 1).Item("NAME"), dvOptimizationCutlist.Item(iOrderRow + 1).Item("FINISH"), dvOptimizationCutlist.Item(iOrderRow + 1).Item("BATCH"))) AndAlso TrickOptimizer.RetryOptimization
-                                Wait(0.05)
-                                dvOptimizationPatterns = GetDataViewLocal("SELECT * FROM Patterns WHERE PKey = -1", PLD_DB)
-                                AddDataViewColumnsLocal(dvOptimizationPatterns, "TempID", "I")
-                                dvOptimizationDetails = GetDataViewLocal("SELECT * FROM PatternDetails WHERE PKey = -1", PLD_DB)
-                                AddDataViewColumnsLocal(dvOptimizationDetails, "TempID,TempPatternID", "I,I")
-                            End While
-
-                        End If
+                        ' OPTIMIZE is retried only while TrickOptimizer.RetryOptimization
+                        ' allows it. The buffers are recreated empty before each retry so a
+                        ' failed attempt leaves no partial rows.
+                        While (Not OPTIMIZE(0, "", True, dvOptimizationPatterns, dvOptimizationDetails, dvOptimizationCutlist.Item(iOrderRow + 1).Item("NAME"), dvOptimizationCutlist.Item(iOrderRow + 1).Item("FINISH"), dvOptimizationCutlist.Item(iOrderRow + 1).Item("BATCH"))) AndAlso TrickOptimizer.RetryOptimization
+                            Wait(0.05)
+                            dvOptimizationPatterns = GetDataViewLocal("SELECT * FROM Patterns WHERE PKey = -1", PLD_DB)
+                            AddDataViewColumnsLocal(dvOptimizationPatterns, "TempID", "I")
+                            dvOptimizationDetails = GetDataViewLocal("SELECT * FROM PatternDetails WHERE PKey = -1", PLD_DB)
+                            AddDataViewColumnsLocal(dvOptimizationDetails, "TempID,TempPatternID", "I,I")
+                        End While
 
                     End If
 

@@ -135,4 +135,15 @@ Public Class ScreenTests
         Assert.True(labels.Any(Function(t) t.StartsWith("#1: PARTS - WHITE")), String.Join(" | ", labels) & " " & Said())
         Assert.False(TestHost.Messages.Any(Function(m) m.Contains("Error")), Said())
     End Sub
+
+    <Fact>
+    Public Sub APullListDisplayFillsItsCleatsWhenTheJobsFirstPartIsNotTheOneRun()
+        Sql("UPDATE Options SET UseSecondScreen = 1, AutoloadCleats = 3")
+        PID_TPS.Load_Defaults()
+        ' PARTV is run and takes one bar; the job's first part, PARTU, has no patterns yet.
+        NewJob("PLD3", {"PARTU", 40, 2, 0}, {"PARTV", 45, 1, 0})
+        OpenPullList("PARTV")
+        Dim labels = TestHost.Find(Of Label)(frmPullListDisplay1).Where(Function(l) l.Name.StartsWith("lbl")).Select(Function(l) l.Text).ToList()
+        Assert.True(labels.Any(Function(t) t.StartsWith("#1: PARTU - WHITE")), String.Join(" | ", labels) & " " & Said())
+    End Sub
 End Class
