@@ -5,7 +5,6 @@ Public Class frmUniqueFabsChangeLog
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Load, AddressOf frmUniqueFabsChangeLog_Load
     End Sub
 
     ''' <summary>
