@@ -593,17 +593,26 @@ ErrHandler:
         If Not YasRunPathQueue(motorset, True) Then Return False
         Wait(0.1)
         Do While (YasReadStatus(motorset) And 1024L) = 0
-            Application.DoEvents()
-            If SMStop(0, False) Or Stop_Button(0) Or SystemHalt Then
-                YasRunPathQueue(motorset, False)
-                motor_stop(motorset)
-                motor_stop(motorset + 1)
-                Return False
-            End If
-            Wait(0.02)
+            If PathStoppedByStopOrHalt(motorset) Then Return False
         Loop
         YasRunPathQueue(motorset, False)
         Return True
+    End Function
+
+    ''' <summary>
+    ''' One look, while the path queue of motorset runs, for a stop or halt: on one, the queue run
+    ''' is switched off, both axes stop and True is returned; else it waits 20 ms.
+    ''' </summary>
+    Private Function PathStoppedByStopOrHalt(ByVal motorset As Integer) As Boolean
+        Application.DoEvents()
+        If SMStop(0, False) Or Stop_Button(0) Or SystemHalt Then
+            YasRunPathQueue(motorset, False)
+            motor_stop(motorset)
+            motor_stop(motorset + 1)
+            Return True
+        End If
+        Wait(0.02)
+        Return False
     End Function
 
     ''' <summary>

@@ -33,14 +33,7 @@ Partial Public Class YASKAWA
             ' Waits while bit 1024 of the motion status is clear; a stop or halt switches the queue
             ' run off, stops both axes and leaves. Otherwise the run is switched off once that bit sets.
             While (YasControl2.xReadMotionStatus(CInt(motorset)) And 1024L) / 1024 = 0
-                Application.DoEvents()
-                If SMStop(0, False) Or Stop_Button(0) Or SystemHalt Then
-                    YasRunPathQueue(motorset, False)
-                    motor_stop(motorset)
-                    motor_stop(motorset + 1)
-                    Exit Sub
-                End If
-                Wait(0.02)
+                If PathStoppedByStopOrHalt(motorset) Then Exit Sub
             End While
             If Not YasRunPathQueue(motorset, False) Then Exit Sub
         End If
