@@ -903,6 +903,38 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
+    ''' A halt raised during the second cycle of the test panel's TEST BOTTOM (a drilling model,
+    ''' v1100) ends the test with the panel usable again: enabled, the cursor back and the button
+    ''' grey with its own text, the count at the cycle done.
+    ''' </summary>
+    <Fact>
+    Public Sub TestPanelBottomTestEndedByAHaltFreesThePanel()
+        UseModel(RV.v1100)
+        PressKey(Keys.F3)
+        Dim tp As frmTesting = OpenForm(Of frmTesting)()
+        ' The halt comes as the first cycle is counted.
+        Dim halt As EventHandler = Sub() If tp.lblBottomCount.Text = "1" Then SystemHalt = True
+        Try
+            tp.txtBottomQty.Text = "3"
+            AddHandler tp.lblBottomCount.TextChanged, halt
+            TestHost.Click(tp.btnTestBottom)
+            Assert.Equal("1", tp.lblBottomCount.Text)
+            Assert.False(SystemHalt)
+            Assert.True(tp.Enabled, "panel still disabled")
+            Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
+            Assert.Equal("TEST BOTTOM", tp.btnTestBottom.Text)
+            Assert.Equal(Drawing.Color.DimGray, tp.btnTestBottom.BackColor)
+        Finally
+            RemoveHandler tp.lblBottomCount.TextChanged, halt
+            SystemHalt = False
+            tp.Enabled = True
+            TestHost.MainForm().Cursor = Cursors.Default
+            tp.Close()
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A halt raised while TEST PUSHER clears the drills ends the test before any stroke and out
     ''' of its testing look: the button grey with its own text, the cursor back.
     ''' </summary>
