@@ -445,7 +445,7 @@ Public Class ctlFab5MakeCuts245
                                 ' A "NO" key ends the wait even while the saw eye still sees the
                                 ' part.
                                 If ReturnKeyStr = "NO" Then Exit Do
-                                If Stop_Button(0) Then Return False
+                                If Stop_Button(0) Then frmOPTMSG.Dispose() : frmOPTMSG = Nothing : EStop() : Return False
                                 Wait(0.25)
                             Loop
                             If Not frmOPTMSG Is Nothing Then frmOPTMSG.Dispose() : frmOPTMSG = Nothing

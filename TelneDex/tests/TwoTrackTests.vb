@@ -247,4 +247,39 @@ Public Class TwoTrackTests
         Assert.Equal("1", mc.txtTotalPatterns.Text)
         Assert.Equal("6223B", mc.txtPartNumber2.Text)
     End Sub
+
+    ''' <summary>
+    ''' With REMOVE EACH PART on, a cut part still in the saw's out eye holds the run on "WAITING FOR
+    ''' PART TO BE REMOVED"; the operator's stop there ends the run as every other stop does.
+    ''' </summary>
+    <Fact>
+    Public Sub StopWhileWaitingForACutPartToBeRemovedStopsTheRun()
+        NewJob("TWO7", {"6225A", 20, 1}, {"6223B", 15, 1})
+        TestHost.Click(OpenBatchSelect("TWO7").btnSelect)
+        TestHost.Click(Shown(Of ctlFab4PullList245)().btnNext)
+        Dim mc As ctlFab5MakeCuts245 = Shown(Of ctlFab5MakeCuts245)()
+        TestSettings.bTestRun = True ' the F3 test panel's TEST RUN, as above
+        ' The simulated inputs read off: the saw out eye's sense inverted, it sees each cut part.
+        ' Dispose's UseSeedModel reads both back from the settings.
+        bRemoveEachPart = True : INPUT_DIR(EYE_SAW_OUT) = 1
+        TestHost.Answers.Add(Function(f)
+                                 If TypeOf f IsNot frmOPTMSG OrElse DirectCast(f, frmOPTMSG).lblMessageLabel.Text <> "WAITING FOR PART TO BE REMOVED" Then Return False
+                                 Stop_Button(0) = True
+                                 Return True
+                             End Function)
+        Try
+            TestHost.Click(mc.btnStart)
+            Dim sw = Stopwatch.StartNew()
+            Do While CurScreen <> ShowScreenTypes.MainMenu AndAlso sw.ElapsedMilliseconds < 25000
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Empty(TestHost.Answers)
+            Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
+            Assert.False(Stop_Button(0))
+            Assert.False(Application.OpenForms.OfType(Of frmOPTMSG).Any(Function(f) f.Visible), "the prompt is left open")
+        Finally
+            Stop_Button(0) = False
+        End Try
+    End Sub
 End Class
