@@ -23,7 +23,8 @@ Partial Public Class YASKAWA
     Public Sub RunBackFabs(ByVal dvBackFabs As DataView)
 
         ' Any runtime error jumps to errhandler, which reports it, switches AIR_KNIFE_2 off,
-        ' clears bBackRunning and returns. Nothing after AfterRows runs on that path.
+        ' clears bBackRunning, turns the back drill off as after AfterRows when drills are turned
+        ' off between sets, and returns. Nothing after AfterRows runs on that path.
         On Error GoTo errhandler
 
         ' Cleared at the end only on the Fab6FabJob and FabTestNew screens, and by errhandler.
@@ -1387,6 +1388,7 @@ errhandler:
         SafelyDisplayYasError(Err.Description, -1)
         bBackRunning = False
         TurnOffOutput(AIR_KNIFE_2)
+        If bTurnOffDrillsBetweenSets Then Drill_OFF(4)
         Exit Sub
         Resume
         Resume Next

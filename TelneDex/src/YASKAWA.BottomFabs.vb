@@ -1124,9 +1124,10 @@ RunBottomFabs3:
 
 ErrHandler:
         ' Any runtime error in the run lands here. The message is shown, bBottomRunning is
-        ' cleared and the whole method exits.
+        ' cleared, the bottom drill is dropped as after the set and the whole method exits.
         SafelyDisplayYasError(Err.Description)
         bBottomRunning = False
+        If bTurnOffDrillsBetweenSets Then Drill_OFF(2)
         Exit Sub
         Resume
         Resume Next

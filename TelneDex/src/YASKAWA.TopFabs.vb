@@ -1144,6 +1144,7 @@ top_loop:
 errorhandler:
 		SafelyDisplayYasError(Err.Description)
 		bTopRunning = False
+		If bTurnOffDrillsBetweenSets Then Drill_OFF(1)
 		Exit Sub
 		Resume
 		Resume Next

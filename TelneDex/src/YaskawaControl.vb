@@ -1544,12 +1544,14 @@ FinishFab:
         If bTurnOffDrillsBetweenSets Then Drill_OFF(3)
         Exit Sub
 ' Any runtime error in the method lands here. The message is shown, AIR_KNIFE_2 is switched off,
-' bFrontRunning is cleared and the method returns, leaving axes and spindle as they were.
+' bFrontRunning is cleared, the spindle goes off as at the normal end when drills are turned off
+' between sets, and the method returns, leaving the axes as they were.
 ErrorHandler:
 
         SafelyDisplayYasError(Err.Description)
         bFrontRunning = False
         TurnOffOutput(AIR_KNIFE_2)
+        If bTurnOffDrillsBetweenSets Then Drill_OFF(3)
         Exit Sub
         Resume
         Resume Next
