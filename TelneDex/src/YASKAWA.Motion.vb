@@ -717,16 +717,18 @@ ErrHandler:
 
     ''' <summary>
     ''' Clears a Width by Height pocket from its start corner: outlines the rectangle, then cuts
-    ''' back and forth across it in Pocket steps (the tool diameter's worth when Pocket is 0).
+    ''' back and forth in steps of half the tool diameter, along the side that Pocket (the fab's
+    ''' pocket column, "Width" or "Height") names.
     ''' </summary>
-    Public Function RoutRectanglePocket(ByVal Location As String, ByVal Width As Single, ByVal Height As Single, ByVal Pocket As Single, ByVal FeedRate As Single, ByVal RPM As Single) As Boolean
+    Public Function RoutRectanglePocket(ByVal Location As String, ByVal Width As Single, ByVal Height As Single, ByVal Pocket As String, ByVal FeedRate As Single, ByVal RPM As Single) As Boolean
         Dim Spindle As Integer
         Dim motorset As Integer = GetRoutMotorset(Location, Spindle)
-        Dim StepOver As Single = Pocket
+        Dim StepOver As Single = 0
         Dim Y As Single
         Dim bRight As Boolean = True
+        Dim bAlongHeight As Boolean = (Pocket = "Height")
         If Demo Then Return True
-        If StepOver <= 0 AndAlso Spindle > 0 Then StepOver = tool(Spindle).DrillDia / 2
+        If Spindle > 0 Then StepOver = tool(Spindle).DrillDia / 2
         If StepOver <= 0 Then StepOver = 0.125
         If Not StartRoutQueue(motorset, Spindle, FeedRate, RPM) Then Return False
         If Not YasAddPathQueueLine(motorset, Width, 0) Then Return False
@@ -734,10 +736,15 @@ ErrHandler:
         If Not YasAddPathQueueLine(motorset, 0, Height) Then Return False
         If Not YasAddPathQueueLine(motorset, 0, 0) Then Return False
         Y = 0
-        Do While Y + StepOver < Height
+        Do While Y + StepOver < If(bAlongHeight, Width, Height)
             Y += StepOver
-            If Not YasAddPathQueueLine(motorset, If(bRight, 0, Width), Y) Then Return False
-            If Not YasAddPathQueueLine(motorset, If(bRight, Width, 0), Y) Then Return False
+            If bAlongHeight Then
+                If Not YasAddPathQueueLine(motorset, Y, If(bRight, 0, Height)) Then Return False
+                If Not YasAddPathQueueLine(motorset, Y, If(bRight, Height, 0)) Then Return False
+            Else
+                If Not YasAddPathQueueLine(motorset, If(bRight, 0, Width), Y) Then Return False
+                If Not YasAddPathQueueLine(motorset, If(bRight, Width, 0), Y) Then Return False
+            End If
             bRight = Not bRight
         Loop
         If Not YasAddPathQueueLine(motorset, 0, 0) Then Return False

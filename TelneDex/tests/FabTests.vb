@@ -490,6 +490,43 @@ Public Class FabTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A 1" by 1" front rectangle whose pocket column reads "Height" (one of the FAB TEST screen's
+    ''' pocket choices) is routed as a pocket with a 0.25" drill: the front face axes sweep it.
+    ''' </summary>
+    <Fact>
+    Public Sub AFrontRectangleWithAPocketIsRoutedAsAPocket()
+        modDbsUtils.ExecuteSQL("INSERT INTO DrillLib (DRILLNAME, DRILLTYPE, DRILLDIA, DRILLLEN, DRILLFEED, DRILLRPM, STEPFEED, STEPRPM, COLLET) VALUES ('POCKET DRILL', 'DRILL', 0.25, 3, 10, 8000, 10, 8000, 'ER16')", modDbsUtils.DataDB)
+        Try
+            PID_TPS.GetFabData("POCKET DRILL", 3)
+            Yas1.Drill_ON(3, tool(3).DrillRPM)
+            Dim dv As DataView = modDbsUtils.CreateDataView("FabID,Type,Location,XPosition,YShift,ZPosition,Height,Width,C-Diameter,DrillDepth,FabCode,Steps,Pocket,Tap,2ndPass,Clockwise,SRaC,ExtraRetract,IsComplete", "I,S,S,SINGLE,SINGLE,SINGLE,SINGLE,SINGLE,SINGLE,SINGLE,S,I,S,B,B,B,B,SINGLE,B")
+            Dim row As DataRowView = dv.AddNew
+            For Each kv In New Dictionary(Of String, Object) From {{"FabID", 1}, {"Type", "RECTANGLE"}, {"Location", "FRONT"}, {"XPosition", 1}, {"YShift", 0}, {"ZPosition", 1},
+                    {"Height", 1}, {"Width", 1}, {"C-Diameter", 0.25}, {"DrillDepth", 0.5}, {"FabCode", ""}, {"Steps", 1}, {"Pocket", "Height"}, {"Tap", False},
+                    {"2ndPass", False}, {"Clockwise", False}, {"SRaC", False}, {"ExtraRetract", 0}, {"IsComplete", False}}
+                row(kv.Key) = kv.Value
+            Next
+            row.EndEdit()
+            Dim lo() As Single = {Single.MaxValue, Single.MaxValue}, hi() As Single = {Single.MinValue, Single.MinValue}
+            Dim t As New Timer With {.Interval = 10}
+            AddHandler t.Tick, Sub()
+                                   For Each a In {(0, mFY), (1, mFZ)}
+                                       lo(a.Item1) = Math.Min(lo(a.Item1), Yas1.SMPosition(a.Item2))
+                                       hi(a.Item1) = Math.Max(hi(a.Item1), Yas1.SMPosition(a.Item2))
+                                   Next
+                               End Sub
+            t.Start()
+            Yas1.RunFrontFabs(dv)
+            t.Stop()
+            Assert.False(TestHost.Messages.Any(Function(m) m.Contains("Conversion")), Said())
+            Assert.True(hi(0) - lo(0) >= 0.7 AndAlso hi(1) - lo(1) >= 0.7, "swept " & (hi(0) - lo(0)) & " by " & (hi(1) - lo(1)) & ": " & Said())
+        Finally
+            Yas1.AllDrillsOff()
+            modDbsUtils.ExecuteSQL("DELETE FROM DrillLib WHERE DRILLNAME = 'POCKET DRILL'", modDbsUtils.DataDB)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PrintTagOfAPieceWhoseCutListLineIsGoneStillPrintsItsLabel()
         TestHost.Sql("INSERT INTO ORDERS (NAME, LoadDate, MACHINE, IsComplete) VALUES (@p0, @p1, 0, 0)", "JOBT", Now.ToString)
