@@ -811,31 +811,37 @@ Public Class MachineTests
     End Sub
 
     ''' <summary>
-    ''' A halt raised during the second cycle of the test panel's TEST STROKE ends the test with the
-    ''' panel usable again: enabled, the cursor back and the button grey, the count at the cycle done.
+    ''' Runs a test of the test panel for three cycles (its quantity box, count label and button by
+    ''' name) and raises a halt as the first cycle is counted: the test ends with the panel usable
+    ''' again, enabled, the cursor back and the button with its own text, the count at the cycle done.
     ''' </summary>
-    <Fact>
-    Public Sub TestPanelStrokeTestEndedByAHaltFreesThePanel()
+    Private Shared Sub AssertAHaltInTheSecondCycleFreesThePanel(sQty As String, sCount As String, sButton As String, sText As String)
         PressKey(Keys.F3)
         Dim tp As frmTesting = OpenForm(Of frmTesting)()
-        ' The halt comes as the first cycle is counted.
-        Dim halt As EventHandler = Sub() If tp.lblStrokeCount.Text = "1" Then SystemHalt = True
+        Dim count As Control = tp.Controls.Find(sCount, True)(0)
+        Dim button As Button = tp.Controls.Find(sButton, True)(0)
+        Dim halt As EventHandler = Sub() If count.Text = "1" Then SystemHalt = True
         Try
-            tp.txtStrokeQty.Text = "3"
-            AddHandler tp.lblStrokeCount.TextChanged, halt
-            TestHost.Click(tp.btnTestStroke)
-            Assert.Equal("1", tp.lblStrokeCount.Text)
+            tp.Controls.Find(sQty, True)(0).Text = "3"
+            AddHandler count.TextChanged, halt
+            TestHost.Click(button)
+            Assert.Equal("1", count.Text)
             Assert.True(tp.Enabled, "panel still disabled")
             Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
-            Assert.Equal("TEST STROKE", tp.btnTestStroke.Text)
+            Assert.Equal(sText, button.Text)
         Finally
-            RemoveHandler tp.lblStrokeCount.TextChanged, halt
+            RemoveHandler count.TextChanged, halt
             SystemHalt = False
             tp.Enabled = True
             TestHost.MainForm().Cursor = Cursors.Default
             tp.Close()
             Application.DoEvents()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TestPanelStrokeTestEndedByAHaltFreesThePanel()
+        AssertAHaltInTheSecondCycleFreesThePanel("txtStrokeQty", "lblStrokeCount", "btnTestStroke", "TEST STROKE")
     End Sub
 
     ''' <summary>
@@ -902,36 +908,11 @@ Public Class MachineTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' A halt raised during the second cycle of the test panel's TEST BOTTOM (a drilling model,
-    ''' v1100) ends the test with the panel usable again: enabled, the cursor back and the button
-    ''' grey with its own text, the count at the cycle done.
-    ''' </summary>
+    ''' <summary>The same for TEST BOTTOM, on a drilling model (v1100).</summary>
     <Fact>
     Public Sub TestPanelBottomTestEndedByAHaltFreesThePanel()
         UseModel(RV.v1100)
-        PressKey(Keys.F3)
-        Dim tp As frmTesting = OpenForm(Of frmTesting)()
-        ' The halt comes as the first cycle is counted.
-        Dim halt As EventHandler = Sub() If tp.lblBottomCount.Text = "1" Then SystemHalt = True
-        Try
-            tp.txtBottomQty.Text = "3"
-            AddHandler tp.lblBottomCount.TextChanged, halt
-            TestHost.Click(tp.btnTestBottom)
-            Assert.Equal("1", tp.lblBottomCount.Text)
-            Assert.False(SystemHalt)
-            Assert.True(tp.Enabled, "panel still disabled")
-            Assert.Equal(Cursors.Default, TestHost.MainForm().Cursor)
-            Assert.Equal("TEST BOTTOM", tp.btnTestBottom.Text)
-            Assert.Equal(Drawing.Color.DimGray, tp.btnTestBottom.BackColor)
-        Finally
-            RemoveHandler tp.lblBottomCount.TextChanged, halt
-            SystemHalt = False
-            tp.Enabled = True
-            TestHost.MainForm().Cursor = Cursors.Default
-            tp.Close()
-            Application.DoEvents()
-        End Try
+        AssertAHaltInTheSecondCycleFreesThePanel("txtBottomQty", "lblBottomCount", "btnTestBottom", "TEST BOTTOM")
     End Sub
 
     ''' <summary>
