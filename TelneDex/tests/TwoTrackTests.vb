@@ -26,11 +26,14 @@ Public Class TwoTrackTests
         Assert.Equal(Pusher2, mPusher2)
     End Sub
 
-    ''' <summary>START on make cuts, waited out until the job select screen is back (the job done) or 25 s.</summary>
-    Private Shared Sub RunTheJob(mc As ctlFab5MakeCuts245)
+    ''' <summary>
+    ''' START on make cuts, waited out until the job select screen is back (the job done), or the
+    ''' screen Until (the main menu after a stop), or 25 s.
+    ''' </summary>
+    Private Shared Sub RunTheJob(mc As ctlFab5MakeCuts245, Optional Until As ShowScreenTypes = ShowScreenTypes.Fab1Job)
         TestHost.Click(mc.btnStart)
         Dim sw = Stopwatch.StartNew()
-        Do While CurScreen <> ShowScreenTypes.Fab1Job AndAlso sw.ElapsedMilliseconds < 25000
+        Do While CurScreen <> Until AndAlso sw.ElapsedMilliseconds < 25000
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
@@ -268,12 +271,7 @@ Public Class TwoTrackTests
                                  Return True
                              End Function)
         Try
-            TestHost.Click(mc.btnStart)
-            Dim sw = Stopwatch.StartNew()
-            Do While CurScreen <> ShowScreenTypes.MainMenu AndAlso sw.ElapsedMilliseconds < 25000
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Loop
+            RunTheJob(mc, ShowScreenTypes.MainMenu)
             Assert.Empty(TestHost.Answers)
             Assert.Equal(ShowScreenTypes.MainMenu, CurScreen)
             Assert.False(Stop_Button(0))
